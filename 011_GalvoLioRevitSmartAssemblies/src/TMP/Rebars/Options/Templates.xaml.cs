@@ -1,0 +1,7 @@
+namespace GalvoLio.Revit.SmartAssemblies.TMP.Rebars.Options;
+
+using System.Windows;
+
+public partial class Templates : ResourceDictionary
+{
+}

@@ -1,0 +1,12 @@
+using System.Windows.Controls;
+
+namespace GalvoLio.Revit.FramingExtensions4D.Forms.FramingDimensioning.UI.Views
+{
+    public partial class CutMeasureSettingsView : UserControl
+    {
+        public CutMeasureSettingsView()
+        {
+            InitializeComponent();
+        }
+    }
+}

@@ -1,0 +1,29 @@
+Imports Autodesk.Revit.Attributes
+Imports Autodesk.Revit.DB
+
+Namespace GalvoLio.Revit.Rafter.Commands
+    <Transaction(TransactionMode.Manual), Regeneration(RegenerationOption.Manual), Journaling(JournalingMode.NoCommandData)>
+    Public Class CreateOpeningsInRoofRafterSystems
+        Implements Autodesk.Revit.UI.IExternalCommand
+
+        Function Execute(ByVal commandData As Autodesk.Revit.UI.ExternalCommandData,
+                         ByRef message As String,
+                         ByVal elements As Autodesk.Revit.DB.ElementSet) _
+            As Autodesk.Revit.UI.Result Implements Autodesk.Revit.UI.IExternalCommand.Execute
+
+            ' A new Core is built for every run, and the command's inputs are handed to it before
+            ' Start.
+            Dim core = New Core()
+            core.uiApp = commandData.Application
+            core.message = message
+            core.elements = elements
+            ' This action name is passed to Core and must keep this exact spelling; the class name
+            ' is not used.
+            core.action = "CreateOpeningsInRoofRafterSystems"
+            core.Start()
+            ' Copied back through the ByRef message so Revit can show Core's text.
+            message = core.message
+            Return core.Result
+        End Function
+    End Class
+End Namespace

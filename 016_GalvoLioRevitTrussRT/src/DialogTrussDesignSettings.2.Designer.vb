@@ -1,0 +1,53 @@
+Partial Class DialogTrussDesignSettings
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
+    Friend WithEvents ButtonOK As Button
+    Friend WithEvents Cancel_Button As Button
+    Friend WithEvents RadioButtonModeRead As RadioButton
+    Friend WithEvents RadioButtonModeModify As RadioButton
+    Friend WithEvents GroupBox2 As GroupBox
+    Friend WithEvents GroupBox3 As GroupBox
+    Friend WithEvents CheckedListBoxFamilyType As ListBox
+    Friend WithEvents RadioButtonGroupJack As RadioButton
+    Friend WithEvents RadioButtonGroupCommon As RadioButton
+    Friend WithEvents RadioButtonGroupHipEnd As RadioButton
+    Friend WithEvents RadioButtonGroupGable As RadioButton
+    Friend WithEvents RadioButtonGroupHipGirder As RadioButton
+    Friend WithEvents RadioButtonGroupValley As RadioButton
+    Friend WithEvents Label2 As Label
+    Friend WithEvents TextBoxComments As TextBox
+    Friend WithEvents Label6 As Label
+    Friend WithEvents TextBoxDescription As TextBox
+    Friend WithEvents RadioButtonGroupHipFrame As RadioButton
+    Friend WithEvents RadioButtonGroupMonoPitch As RadioButton
+    Friend WithEvents PanelTrussModeB As Panel
+    Friend WithEvents LabelSPLM As Label
+    Friend WithEvents TextBoxSPLM As TextBox
+    Friend WithEvents LabelSPLS As Label
+    Friend WithEvents TextBoxSPLS As TextBox
+    Friend WithEvents LabelBMV As Label
+    Friend WithEvents TextBoxBMV As TextBox
+    Friend WithEvents LabelVWO As Label
+    Friend WithEvents TextBoxVWO As TextBox
+    Friend WithEvents LabelBEV As Label
+    Friend WithEvents TextBoxBEV As TextBox
+    Friend WithEvents LabelBMD As Label
+    Friend WithEvents TextBoxBMD As TextBox
+    Friend WithEvents CheckBoxCentered As CheckBox
+    Friend WithEvents ButtonJackExpert As Button
+    Friend WithEvents LabelSPLC As Label
+    Friend WithEvents TextBoxSPLC As TextBox
+    Friend WithEvents TextBoxTypeMark As TextBox
+    Friend WithEvents Label3 As Label
+    Friend WithEvents RadioButtonTypeRoof As RadioButton
+    Friend WithEvents RadioButtonTypeFloor As RadioButton
+    Friend WithEvents TableLayoutPanel2 As TableLayoutPanel
+    Friend WithEvents TableLayoutPanel3 As TableLayoutPanel
+    Friend WithEvents TableLayoutPanel4 As TableLayoutPanel
+    Friend WithEvents TableLayoutPanel5 As TableLayoutPanel
+    Friend WithEvents GroupBox1 As GroupBox
+    Friend WithEvents TableLayoutPanel6 As TableLayoutPanel
+    Friend WithEvents RadioButtonGroupScissors As RadioButton
+    Friend WithEvents RadioButtonGroupSpecialMultitype As RadioButton
+End Class

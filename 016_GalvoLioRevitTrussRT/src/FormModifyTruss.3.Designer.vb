@@ -1,0 +1,4 @@
+Partial Class FormModifyTruss
+    Inherits Tallenex.Mui.Forms.MuiForm
+
+End Class

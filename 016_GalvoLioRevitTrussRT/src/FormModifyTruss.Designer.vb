@@ -1,0 +1,164 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FormModifyTruss
+    Inherits Tallenex.Mui.Forms.MuiForm
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
+    Friend WithEvents ButtonOK As Button
+    Friend WithEvents ButtonCancel As Button
+    Friend WithEvents TextBoxPitchLeft As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents GroupBox3 As GroupBox
+    Friend WithEvents ComboBoxTrussType As Tallenex.Gui.Forms.GuiComboBox
+    Friend WithEvents GroupBoxTrussConfigurationBySide As GroupBox
+    Friend WithEvents Label4 As Label
+    Friend WithEvents TextBoxPitchRight As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents CheckBoxCantilever As CheckBox
+    Friend WithEvents TextBoxRidgeDist As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents CheckBoxSetRidgeDist As CheckBox
+    Friend WithEvents CheckBoxSetOverhang As CheckBox
+    Friend WithEvents TextBoxOverhangEnd As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents TextBoxOverhangStart As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents CheckBoxFlatEnd As CheckBox
+    Friend WithEvents CheckBoxFlatStart As CheckBox
+    Friend WithEvents TextBoxTrueNumber As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents LabelTrueNumber As Label
+    Friend WithEvents TextBoxNumber As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents LabelNumber As Label
+    Friend WithEvents TextBoxSetBack As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents LabelSetBack As Label
+    Friend WithEvents TextBoxSpacing As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents LabelSpacing As Label
+    Friend WithEvents CheckBoxGirder As CheckBox
+    Friend WithEvents TableLayoutPanel5 As TableLayoutPanel
+    Friend WithEvents TableLayoutPanelMain As TableLayoutPanel
+    Friend WithEvents ImageListWebProfileLeft As ImageList
+    Friend WithEvents ImageListWebProfileRight As ImageList
+    Friend WithEvents LabelWebProfile1 As Label
+    Friend WithEvents TableLayoutPanelLeftMiddleRight As TableLayoutPanel
+    Friend WithEvents RadioButtonNewFamily As RadioButton
+    Friend WithEvents RadioButtonChangeType As RadioButton
+    Friend WithEvents TextBoxNewFamilyNameCustomPart As TextBox
+    Friend WithEvents TextBoxNewFamilyName As TextBox
+    Friend WithEvents CheckBoxUpdateType As CheckBox
+    Friend WithEvents CheckBoxUpdateFamily As CheckBox
+    Friend WithEvents LabelStart As Label
+    Friend WithEvents LabelEnd As Label
+    Friend WithEvents ComboBoxWebProfile1Left As Tallenex.Gui.Forms.GuiComboImageBox
+    Friend WithEvents ComboBoxWebProfile1Right As Tallenex.Gui.Forms.GuiComboImageBox
+    Friend WithEvents Label1 As Label
+    Friend WithEvents TextBoxLength As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents TextBoxHeelHeight As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents LabelHeelHeight As Label
+    Friend WithEvents Label6 As Label
+    Friend WithEvents TextBoxButtCut As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents ButtonCantileverSettings As Button
+    Friend WithEvents CheckBoxReplaceWithNewFamily As CheckBox
+    Friend WithEvents CheckBoxCreateAllTypes As CheckBox
+    Friend WithEvents TextBoxHeelHeightTrue As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents TextBoxOverhang As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents Label14 As Label
+    Friend WithEvents LabelHeelHeightTrue As Label
+    Friend WithEvents CheckBoxOverhangFramingEnd As CheckBox
+    Friend WithEvents CheckBoxOverhangFramingStart As CheckBox
+    Friend WithEvents ButtonOverhangFramingSettings As Button
+    Friend WithEvents CheckBoxUpdateTruss As CheckBox
+    Friend WithEvents TableLayoutPanel3 As TableLayoutPanel
+    Friend WithEvents CheckBoxCutStart As CheckBox
+    Friend WithEvents TextBoxCutStartAngle As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents TableLayoutPanel7 As TableLayoutPanel
+    Friend WithEvents CheckBoxCutEnd As CheckBox
+    Friend WithEvents TextBoxCutEndAngle As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents LabelCut As Label
+    Friend WithEvents ComboBoxWebProfile1Middle As Tallenex.Gui.Forms.GuiComboImageBox
+    Friend WithEvents LabelMiddle As Label
+    Friend WithEvents LabelTrussSystem As Label
+    Friend WithEvents ComboBoxTrussSystem As Tallenex.Gui.Forms.GuiComboBox
+    Friend WithEvents ImageListWebProfileMiddle As ImageList
+    Friend WithEvents TextBoxPitchEnd As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents LabelPitchEnd As Label
+    Friend WithEvents TextBoxPitchSide As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents LabelPitchSide As Label
+    Friend WithEvents RadioButtonJackEnd As RadioButton
+    Friend WithEvents RadioButtonJackSide As RadioButton
+    Friend WithEvents LabelJackSideEnd As Label
+    Friend WithEvents LabelJackLeftRight As Label
+    Friend WithEvents TableLayoutPanel2 As TableLayoutPanel
+    Friend WithEvents TableLayoutPanel4 As TableLayoutPanel
+    Friend WithEvents RadioButtonJackLeft As RadioButton
+    Friend WithEvents RadioButtonJackRight As RadioButton
+    Friend WithEvents LabelRoofRidgeDist As Label
+    Friend WithEvents TextBoxRoofRidgeDist As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents ButtonJackTrussSettings As Button
+    Friend WithEvents TextBoxPitchBottomLeft As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents LabelPitchBottom As Label
+    Friend WithEvents TextBoxPitchBottomRight As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents LabelSupportType As Label
+    Friend WithEvents TableLayoutPanel11 As TableLayoutPanel
+    Friend WithEvents RadioButtonSupportTypeEndWeb As RadioButton
+    Friend WithEvents RadioButtonSupportTypeBottomChord As RadioButton
+    Friend WithEvents PanelHiddenContainer As Panel
+    Friend WithEvents LabelWebProfile2 As Label
+    Friend WithEvents ComboBoxWebProfile2Left As Tallenex.Gui.Forms.GuiComboImageBox
+    Friend WithEvents ComboBoxWebProfile2Right As Tallenex.Gui.Forms.GuiComboImageBox
+    Friend WithEvents TableLayoutPanel12 As TableLayoutPanel
+    Friend WithEvents TableLayoutPanel8 As TableLayoutPanel
+    Friend WithEvents TableLayoutPanel10 As TableLayoutPanel
+    Friend WithEvents TableLayoutPanel13 As TableLayoutPanel
+    Friend WithEvents GroupBoxTrussConfigurationOther As GroupBox
+    Friend WithEvents TableLayoutPanel9 As TableLayoutPanel
+    Friend WithEvents RadioButtonTrussTruss As RadioButton
+    Friend WithEvents RadioButtonTrussRafter As RadioButton
+    Friend WithEvents GroupBoxSplitAndSupport As GroupBox
+    Friend WithEvents TableLayoutPanelSplitAndSupport As TableLayoutPanel
+    Friend WithEvents ButtonUpdateTrussFromRoof As Button
+    Friend WithEvents ButtonUpdateRidgeFromLine As Button
+    Friend WithEvents ComboBoxWebProfile3Right As Tallenex.Gui.Forms.GuiComboImageBox
+    Friend WithEvents ComboBoxWebProfile3Left As Tallenex.Gui.Forms.GuiComboImageBox
+    Friend WithEvents LabelWebProfile3 As Label
+    Friend WithEvents ImageListWebProfileLeftMulti As ImageList
+    Friend WithEvents ImageListWebProfileRightMulti As ImageList
+    Friend WithEvents TextBoxHeelHeightLeft As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents TextBoxHeelHeightRight As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents LabelHeelHeightLeftRight As Label
+    Friend WithEvents CheckBoxRoofTopFaces As CheckBox
+    Friend WithEvents TableLayoutPanel17 As TableLayoutPanel
+    Friend WithEvents TextBoxSupportRightDist As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents ButtonUpdateSupportRightFromLine As Button
+    Friend WithEvents TableLayoutPanel6 As TableLayoutPanel
+    Friend WithEvents LabelStart1 As Label
+    Friend WithEvents LabelEnd1 As Label
+    Friend WithEvents LabelSupportDist As Label
+    Friend WithEvents TableLayoutPanel15 As TableLayoutPanel
+    Friend WithEvents TextBoxSupportLeftDist As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents ButtonUpdateSupportLeftFromLine As Button
+    Friend WithEvents TableLayoutPanel16 As TableLayoutPanel
+    Friend WithEvents CheckBoxSupportRight As CheckBox
+    Friend WithEvents CheckBoxSupportLeft As CheckBox
+    Friend WithEvents GroupBoxUpdateFromRoof As GroupBox
+    Friend WithEvents TableLayoutPanel14 As TableLayoutPanel
+    Friend WithEvents TextBoxSplitMiddleDist As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents ButtonUpdateSplitMiddleFromLine As Button
+    Friend WithEvents CheckBoxSplitMiddle As CheckBox
+    Friend WithEvents TextBoxPitchBottomRightCalc As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents TextBoxPitchBottomLeftCalc As Tallenex.Gui.Forms.GuiTextBox
+    Friend WithEvents LabelPitchBottomCalc As Label
+    Friend WithEvents CheckBoxMakeSlopedRight As CheckBox
+    Friend WithEvents CheckBoxMakeSlopedLeft As CheckBox
+    Friend WithEvents LabelMakeSloped As Label
+    Friend WithEvents TableLayoutPanel18 As TableLayoutPanel
+    Friend WithEvents TableLayoutPanel19 As TableLayoutPanel
+    Friend WithEvents CheckBoxCopeTruss As CheckBox
+    Friend WithEvents TextBoxCopingDistance As Tallenex.Gui.Forms.GuiTextBox
+
+    Public m_config As Dictionary(Of String, Object)
+    Private m_trussTypeFamilyNameConstPart As String
+    Private m_group As String
+    Private m_trussTypesParams As Dictionary(Of String, Dictionary(Of String, Object))
+    Private m_allTrussFamiliesLowerCase As List(Of String)
+    Private m_webProfilesSide As Dictionary(Of String, Integer)
+    Private m_webProfilesMiddle As Dictionary(Of String, Integer)
+    Private m_trussSystems As List(Of String)
+    Private m_configCorrelation As List(Of Control)
+End Class

@@ -1,0 +1,6 @@
+namespace GalvoLio.SmartBrowser.Mui;
+
+public class SmartBrowserMuiHack
+{
+
+}
