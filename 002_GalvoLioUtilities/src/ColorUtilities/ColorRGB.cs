@@ -78,7 +78,7 @@ namespace GalvoLio.Utilities.ColorUtilities
 
                 m = L + L - v;
                 sv = (v - m) / v;
-                H *= 6.0;
+                H = (H * 6.0) % 6.0;
                 sextant = (int)H;
                 fract = H - sextant;
                 vsf = v * sv * fract;

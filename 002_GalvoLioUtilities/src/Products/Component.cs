@@ -1,0 +1,26 @@
+using System.Collections.Generic;
+
+namespace Ac.Products
+{
+	public class Component
+	{
+		public ComponentParameters Parameters { get; } = new ComponentParameters();
+	}
+
+	public class ComponentParameter
+	{
+		public string Key { get; set; }
+		public string Value { get; set; }
+	}
+
+	public class ComponentParameters : List<ComponentParameter>
+	{
+		/// <summary>
+		/// The value of the parameter with that key, null when the component has none.
+		/// </summary>
+		public string GetValue(string key)
+		{
+			return Find(x => x.Key == key)?.Value;
+		}
+	}
+}

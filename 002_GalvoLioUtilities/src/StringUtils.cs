@@ -1,0 +1,19 @@
+using System.IO;
+using System.Linq;
+
+namespace GalvoLio.Utilities
+{
+	public static class StringUtils
+	{
+		/// <summary>
+		/// Replaces the characters that a file name can't hold by '_'; the separators of a relative sub-path stay.
+		/// </summary>
+		public static string PrepareFileName(string fileName)
+		{
+			var invalid = Path.GetInvalidFileNameChars().Concat(new[] { ':', '*', '?', '"', '<', '>', '|' }).Where(c => c != '\\' && c != '/');
+			foreach (var c in invalid)
+				fileName = fileName.Replace(c, '_');
+			return fileName.Trim();
+		}
+	}
+}

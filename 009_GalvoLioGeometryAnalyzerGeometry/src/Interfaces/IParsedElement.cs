@@ -1,0 +1,6 @@
+namespace GalvoLio.GeometryAnalyzer.GeometryParsers.BeamParsers.Interfaces
+{
+    public interface IParsedElement
+    {
+    }
+}

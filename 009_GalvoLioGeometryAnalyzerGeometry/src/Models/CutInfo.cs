@@ -1,0 +1,6 @@
+namespace GalvoLio.GeometryAnalyzer.Models
+{
+    public class CutInfo
+    {
+    }
+}

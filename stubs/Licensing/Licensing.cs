@@ -1,0 +1,34 @@
+// Stand-in for the licence service: no licence can be had here, so every check is refused.
+using System;
+
+namespace GalvoLio.Licensing
+{
+    public static class Licenses
+    {
+        public static bool CheckForRafterLicense() => Refuse("Rafter");
+
+        public static bool CheckForTrussRTLicense() => Refuse("TrussRT");
+
+        private static bool Refuse(string product)
+        {
+            LicencingValidation.Message = "No valid licence for " + product + " was found.";
+            Console.WriteLine("[Licence] " + LicencingValidation.Message);
+            return false;
+        }
+    }
+
+    public static class LicencingValidation
+    {
+        /// <summary>Why the last check was refused.</summary>
+        public static string Message { get; internal set; } = "";
+
+        /// <summary>Runs the start only when the licence check passes; tells whether it ran.</summary>
+        public static bool StartIfValid(Action start, Func<bool> licenceCheck)
+        {
+            if (!licenceCheck())
+                return false;
+            start();
+            return true;
+        }
+    }
+}

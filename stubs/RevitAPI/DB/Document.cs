@@ -1,0 +1,344 @@
+// Stand-in for the Revit API: the in-memory document, its transactions and the element collector.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.Linq;
+using System.Xml.Linq;
+using Autodesk.Revit.ApplicationServices;
+
+namespace Autodesk.Revit.DB
+{
+    public class Document
+    {
+        private readonly SortedDictionary<long, Element> _elements = new SortedDictionary<long, Element>();
+        private readonly Stack<XElement> _snapshots = new Stack<XElement>();
+        internal int _openTransactions;
+        private long _nextId = 1;
+
+        internal Document(Application application)
+        {
+            Application = application;
+            Create = new Creation.Document(this);
+        }
+
+        public Application Application { get; }
+        public Creation.Document Create { get; }
+        public Settings Settings { get; } = new Settings();
+        public string Title { get; set; } = "Model";
+        public string PathName { get; internal set; } = "";
+        public DisplayUnit DisplayUnitSystem { get; internal set; } = DisplayUnit.METRIC;
+        public bool IsFamilyDocument => false;
+        public bool IsModifiable => _openTransactions > 0;
+        public bool IsReadOnly => false;
+
+        public ProjectInfo ProjectInformation => Elements.OfType<ProjectInfo>().FirstOrDefault();
+
+        public View ActiveView => Elements.OfType<View>().FirstOrDefault();
+
+        internal IEnumerable<Element> Elements => _elements.Values.ToList();
+
+        internal bool Contains(Element element) => _elements.TryGetValue(element.Id.Value, out var e) && ReferenceEquals(e, element);
+
+        public Element GetElement(ElementId id) => id != null && _elements.TryGetValue(id.Value, out var e) ? e : null;
+
+        public Element GetElement(string uniqueId) => Elements.FirstOrDefault(e => e.UniqueId == uniqueId);
+
+        public Element GetElement(Reference reference) => GetElement(reference.ElementId);
+
+        internal void CheckModifiable()
+        {
+            if (!IsModifiable)
+                throw new Exceptions.ModificationOutsideTransactionException();
+        }
+
+        /// <summary>Adds a new element under the next free id.</summary>
+        internal T AddElement<T>(T element) where T : Element
+        {
+            CheckModifiable();
+            element.Id = new ElementId(_nextId++);
+            element.Document = this;
+            _elements[element.Id.Value] = element;
+            return element;
+        }
+
+        /// <summary>Deletes the element and what depends on it (a family's types, a type's instances, a host's inserts).</summary>
+        public ICollection<ElementId> Delete(ElementId id)
+        {
+            CheckModifiable();
+            var deleted = new List<ElementId>();
+            DeleteWithDependents(id, deleted);
+            return deleted;
+        }
+
+        public ICollection<ElementId> Delete(ICollection<ElementId> ids)
+        {
+            CheckModifiable();
+            var deleted = new List<ElementId>();
+            foreach (var id in ids.ToList())
+                DeleteWithDependents(id, deleted);
+            return deleted;
+        }
+
+        private void DeleteWithDependents(ElementId id, List<ElementId> deleted)
+        {
+            var element = GetElement(id);
+            if (element == null)
+                return;
+            _elements.Remove(id.Value);
+            deleted.Add(id);
+            foreach (var dependent in Elements.Where(e => DependsOn(e, id)).ToList())
+                DeleteWithDependents(dependent.Id, deleted);
+        }
+
+        internal virtual bool DependsOn(Element element, ElementId id) =>
+            element.GetTypeId() == id
+            || (element is FamilySymbol s && s.FamilyId == id)
+            || (element is FamilyInstance f && f.HostId == id)
+            || Dependents.Any(rule => rule(element, id));
+
+        /// <summary>More rules by which an element goes with the one it depends on.</summary>
+        internal static readonly List<Func<Element, ElementId, bool>> Dependents = new List<Func<Element, ElementId, bool>>();
+
+        public void Regenerate()
+        {
+        }
+
+        public void SaveAs(string path)
+        {
+            ModelFile.Write(this).Save(path);
+            PathName = path;
+        }
+
+        public bool Close(bool saveModified) => true;
+
+        internal void PushSnapshot() => _snapshots.Push(ModelFile.Write(this));
+
+        internal void DropSnapshot() => _snapshots.Pop();
+
+        internal void RestoreSnapshot() => Load(_snapshots.Pop());
+
+        internal void Load(XElement model)
+        {
+            _elements.Clear();
+            ModelFile.Read(this, model);
+            _nextId = _elements.Count == 0 ? 1 : _elements.Keys.Max() + 1;
+        }
+
+        internal void Put(Element element)
+        {
+            element.Document = this;
+            _elements[element.Id.Value] = element;
+        }
+    }
+
+    public enum TransactionStatus { Uninitialized = 0, Started = 1, RolledBack = 2, Committed = 3, Pending = 4, Error = 5, Proceed = 6 }
+
+    /// <summary>Common part of the three kinds of transaction: each keeps a snapshot of the model to return to.</summary>
+    public abstract class TransactionBase : IDisposable
+    {
+        protected readonly Document _document;
+        private TransactionStatus _status = TransactionStatus.Uninitialized;
+
+        protected TransactionBase(Document document) { _document = document; }
+
+        protected abstract bool AllowsChanges { get; }
+
+        public TransactionStatus GetStatus() => _status;
+        public bool HasStarted() => _status != TransactionStatus.Uninitialized;
+        public bool HasEnded() => _status == TransactionStatus.Committed || _status == TransactionStatus.RolledBack;
+        public bool IsValidObject => true;
+
+        public TransactionStatus Start()
+        {
+            if (_status == TransactionStatus.Started)
+                throw new Exceptions.InvalidOperationException("The transaction has already been started.");
+            _document.PushSnapshot();
+            if (AllowsChanges)
+                _document._openTransactions++;
+            return _status = TransactionStatus.Started;
+        }
+
+        public TransactionStatus Commit()
+        {
+            End();
+            _document.DropSnapshot();
+            return _status = TransactionStatus.Committed;
+        }
+
+        public TransactionStatus RollBack()
+        {
+            End();
+            _document.RestoreSnapshot();
+            return _status = TransactionStatus.RolledBack;
+        }
+
+        private void End()
+        {
+            if (_status != TransactionStatus.Started)
+                throw new Exceptions.InvalidOperationException("The transaction has not been started.");
+            if (AllowsChanges)
+                _document._openTransactions--;
+        }
+
+        public void Dispose()
+        {
+            if (_status == TransactionStatus.Started)
+                RollBack();
+        }
+    }
+
+    public class Transaction : TransactionBase
+    {
+        public Transaction(Document document) : base(document) { }
+        public Transaction(Document document, string name) : base(document) { Name = name; }
+        public string Name { get; set; }
+        protected override bool AllowsChanges => true;
+        public TransactionStatus Start(string name)
+        {
+            Name = name;
+            return Start();
+        }
+    }
+
+    public class SubTransaction : TransactionBase
+    {
+        public SubTransaction(Document document) : base(document) { }
+        protected override bool AllowsChanges => true;
+    }
+
+    public class TransactionGroup : TransactionBase
+    {
+        public TransactionGroup(Document document) : base(document) { }
+        public TransactionGroup(Document document, string name) : base(document) { Name = name; }
+        public string Name { get; set; }
+        protected override bool AllowsChanges => false;
+        public TransactionStatus Assimilate() => Commit();
+    }
+
+    public abstract class ElementFilter
+    {
+        internal abstract bool Passes(Element element);
+    }
+
+    public class ElementCategoryFilter : ElementFilter
+    {
+        private readonly BuiltInCategory _category;
+        public ElementCategoryFilter(BuiltInCategory category) { _category = category; }
+        internal override bool Passes(Element element) => element.Category?.BuiltInCategory == _category;
+    }
+
+    public class ElementClassFilter : ElementFilter
+    {
+        private readonly Type _type;
+        public ElementClassFilter(Type type) { _type = type; }
+        internal override bool Passes(Element element) => _type.IsInstanceOfType(element);
+    }
+
+    public class LogicalOrFilter : ElementFilter
+    {
+        private readonly ElementFilter _a, _b;
+        public LogicalOrFilter(ElementFilter a, ElementFilter b) { _a = a; _b = b; }
+        internal override bool Passes(Element element) => _a.Passes(element) || _b.Passes(element);
+    }
+
+    public class FilteredElementCollector : IEnumerable<Element>
+    {
+        private readonly Document _document;
+        private readonly List<Func<Element, bool>> _filters = new List<Func<Element, bool>>();
+
+        public FilteredElementCollector(Document document) { _document = document; }
+
+        public FilteredElementCollector(Document document, ElementId viewId) : this(document)
+        {
+            _filters.Add(e => !(e is ElementType) && !(e is Family) && !(e is View));
+        }
+
+        public FilteredElementCollector(Document document, ICollection<ElementId> elementIds) : this(document)
+        {
+            var ids = new HashSet<ElementId>(elementIds);
+            _filters.Add(e => ids.Contains(e.Id));
+        }
+
+        private FilteredElementCollector Add(Func<Element, bool> filter)
+        {
+            _filters.Add(filter);
+            return this;
+        }
+
+        public FilteredElementCollector OfClass(Type type) => Add(type.IsInstanceOfType);
+        public FilteredElementCollector OfCategory(BuiltInCategory category) => Add(e => e.Category?.BuiltInCategory == category);
+        public FilteredElementCollector OfCategoryId(ElementId categoryId) => Add(e => e.Category?.Id == categoryId);
+        public FilteredElementCollector WhereElementIsNotElementType() => Add(e => !(e is ElementType));
+        public FilteredElementCollector WhereElementIsElementType() => Add(e => e is ElementType);
+        public FilteredElementCollector WherePasses(ElementFilter filter) => Add(filter.Passes);
+        public FilteredElementCollector Excluding(ICollection<ElementId> ids) => Add(e => !ids.Contains(e.Id));
+
+        public IList<Element> ToElements() => this.ToList();
+        public ICollection<ElementId> ToElementIds() => this.Select(e => e.Id).ToList();
+        public Element FirstElement() => this.FirstOrDefault();
+        public ElementId FirstElementId() => FirstElement()?.Id ?? ElementId.InvalidElementId;
+        public int GetElementCount() => this.Count();
+
+        public IEnumerator<Element> GetEnumerator() => _document.Elements.Where(e => _filters.All(f => f(e))).GetEnumerator();
+        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+    }
+}
+
+namespace Autodesk.Revit.Creation
+{
+    using Autodesk.Revit.DB;
+    using Autodesk.Revit.DB.Structure;
+
+    public class Document
+    {
+        private readonly DB.Document _document;
+        internal Document(DB.Document document) { _document = document; }
+
+        public FamilyInstance NewFamilyInstance(XYZ location, FamilySymbol symbol, Level level, StructuralType structuralType) =>
+            Place(symbol, level, structuralType, new LocationPoint(location));
+
+        public FamilyInstance NewFamilyInstance(XYZ location, FamilySymbol symbol, StructuralType structuralType) =>
+            Place(symbol, null, structuralType, new LocationPoint(location));
+
+        public FamilyInstance NewFamilyInstance(Curve curve, FamilySymbol symbol, Level level, StructuralType structuralType) =>
+            Place(symbol, level, structuralType, new LocationCurve(curve));
+
+        private FamilyInstance Place(FamilySymbol symbol, Level level, StructuralType structuralType, Location location)
+        {
+            if (!symbol.IsActive)
+                throw new Exceptions.ArgumentException("The symbol is not active.");
+            var instance = new FamilyInstance { StructuralType = structuralType };
+            instance.SetTypeId(symbol.Id);
+            instance.LevelId = level?.Id ?? ElementId.InvalidElementId;
+            instance.Location = location;
+            instance._parameters.AddRange(symbol.Family._instanceParameters.Select(p => p.CopyTo(instance)));
+            return _document.AddElement(instance);
+        }
+
+        public ModelCurve NewModelCurve(Curve curve, SketchPlane sketchPlane)
+        {
+            var line = new ModelLine { Location = new LocationCurve(curve) };
+            return _document.AddElement(line);
+        }
+    }
+}
+
+namespace Autodesk.Revit.DB
+{
+    public class SketchPlane : Element
+    {
+        public Plane GetPlane() => _plane;
+        internal Plane _plane;
+
+        public static SketchPlane Create(Document document, Plane plane) => document.AddElement(new SketchPlane { _plane = plane });
+
+        internal override void ReadXml(XElement xml) =>
+            _plane = Plane.CreateByNormalAndOrigin(XYZ.Parse((string)xml.Attribute("normal")), XYZ.Parse((string)xml.Attribute("origin")));
+
+        internal override void WriteXml(XElement xml)
+        {
+            xml.SetAttributeValue("normal", _plane.Normal.ToText());
+            xml.SetAttributeValue("origin", _plane.Origin.ToText());
+        }
+    }
+}

@@ -1,0 +1,594 @@
+// Stand-in for the Revit API: elements, their ids, categories and parameters.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.Drawing;
+using System.Linq;
+using System.Xml.Linq;
+using Autodesk.Revit.DB.Structure;
+
+namespace Autodesk.Revit.DB
+{
+    public class ElementId : IEquatable<ElementId>, IComparable<ElementId>
+    {
+        public ElementId(int id) { Value = id; }
+        public ElementId(long id) { Value = id; }
+        public ElementId(BuiltInCategory category) { Value = (int)category; }
+
+        public long Value { get; }
+        public int IntegerValue => (int)Value;
+
+        public static ElementId InvalidElementId => new ElementId(-1);
+
+        public bool Equals(ElementId other) => other is object && other.Value == Value;
+        public override bool Equals(object obj) => Equals(obj as ElementId);
+        public override int GetHashCode() => Value.GetHashCode();
+        public int CompareTo(ElementId other) => Value.CompareTo(other.Value);
+        public static bool operator ==(ElementId a, ElementId b) => a is null ? b is null : a.Equals(b);
+        public static bool operator !=(ElementId a, ElementId b) => !(a == b);
+        public override string ToString() => Value.ToString();
+    }
+
+    public class Category
+    {
+        internal Category(BuiltInCategory category)
+        {
+            BuiltInCategory = category;
+            Id = new ElementId(category);
+            Name = NameOf(category);
+        }
+
+        public ElementId Id { get; }
+        public string Name { get; }
+        public BuiltInCategory BuiltInCategory { get; }
+
+        public static Category GetCategory(Document document, BuiltInCategory category) => document.Settings.Categories.get_Item(category);
+
+        internal static string NameOf(BuiltInCategory category)
+        {
+            var name = category.ToString().Substring(4);
+            return string.Concat(name.Select((c, i) => i > 0 && char.IsUpper(c) && !char.IsUpper(name[i - 1]) ? " " + c : c.ToString()));
+        }
+    }
+
+    public class Categories : IEnumerable<Category>
+    {
+        private readonly Dictionary<BuiltInCategory, Category> _items = new Dictionary<BuiltInCategory, Category>();
+
+        public Category get_Item(BuiltInCategory category)
+        {
+            if (!Enum.IsDefined(typeof(BuiltInCategory), category) || category == BuiltInCategory.INVALID)
+                return null;
+            if (!_items.TryGetValue(category, out var result))
+                _items[category] = result = new Category(category);
+            return result;
+        }
+
+        public Category get_Item(string name) =>
+            Enum.GetValues(typeof(BuiltInCategory)).Cast<BuiltInCategory>().Select(get_Item).FirstOrDefault(c => c != null && c.Name == name);
+
+        public IEnumerator<Category> GetEnumerator() =>
+            Enum.GetValues(typeof(BuiltInCategory)).Cast<BuiltInCategory>().Select(get_Item).Where(c => c != null).GetEnumerator();
+
+        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+    }
+
+    public class Settings
+    {
+        public Categories Categories { get; } = new Categories();
+    }
+
+    public enum StorageType { None = 0, Integer = 1, Double = 2, String = 3, ElementId = 4 }
+
+    public class Definition
+    {
+        internal Definition(string name) { Name = name; }
+        public string Name { get; }
+    }
+
+    public class Parameter
+    {
+        internal object _value;
+
+        internal Parameter(Element element, string name, StorageType storageType, object value, BuiltInParameter builtIn = BuiltInParameter.INVALID, bool isReadOnly = false)
+        {
+            Element = element;
+            Definition = new Definition(name);
+            StorageType = storageType;
+            _value = value;
+            BuiltInParameter = builtIn;
+            IsReadOnly = isReadOnly;
+        }
+
+        public Element Element { get; internal set; }
+        public Definition Definition { get; }
+        public StorageType StorageType { get; }
+        public bool IsReadOnly { get; }
+        public bool HasValue => _value != null;
+        internal BuiltInParameter BuiltInParameter { get; }
+
+        public double AsDouble() => _value is double d ? d : Convert.ToDouble(_value ?? 0.0);
+        public int AsInteger() => _value is int i ? i : Convert.ToInt32(_value ?? 0);
+        public string AsString() => StorageType == StorageType.String ? (string)_value : null;
+        public ElementId AsElementId() => _value as ElementId ?? ElementId.InvalidElementId;
+
+        public string AsValueString()
+        {
+            switch (StorageType)
+            {
+                case StorageType.Double: return AsDouble().ToString(System.Globalization.CultureInfo.InvariantCulture);
+                case StorageType.Integer: return AsInteger().ToString();
+                case StorageType.ElementId: return Element?.Document?.GetElement(AsElementId())?.Name;
+                default: return AsString();
+            }
+        }
+
+        public bool Set(double value) => SetValue(StorageType.Double, value);
+        public bool Set(int value) => SetValue(StorageType.Integer, value);
+        public bool Set(string value) => SetValue(StorageType.String, value);
+        public bool Set(ElementId value) => SetValue(StorageType.ElementId, value);
+
+        private bool SetValue(StorageType storageType, object value)
+        {
+            if (IsReadOnly)
+                throw new Exceptions.InvalidOperationException("The parameter is read-only.");
+            if (storageType != StorageType)
+                throw new Exceptions.ArgumentException("The parameter's storage type is not " + storageType + ".");
+            Element?.Document?.CheckModifiable();
+            _value = value;
+            return true;
+        }
+
+        internal Parameter CopyTo(Element element) => new Parameter(element, Definition.Name, StorageType, _value, BuiltInParameter, IsReadOnly);
+    }
+
+    public class ParameterSet : IEnumerable<Parameter>
+    {
+        private readonly List<Parameter> _items;
+        internal ParameterSet(IEnumerable<Parameter> items) { _items = items.ToList(); }
+        public int Size => _items.Count;
+        public bool IsEmpty => _items.Count == 0;
+        public IEnumerator<Parameter> GetEnumerator() => _items.GetEnumerator();
+        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+    }
+
+    public class ElementSet : IEnumerable<Element>
+    {
+        private readonly List<Element> _items = new List<Element>();
+        public int Size => _items.Count;
+        public bool IsEmpty => _items.Count == 0;
+        public bool Insert(Element element)
+        {
+            if (Contains(element))
+                return false;
+            _items.Add(element);
+            return true;
+        }
+        public bool Contains(Element element) => _items.Any(e => e.Id == element.Id);
+        public int Erase(Element element) => _items.RemoveAll(e => e.Id == element.Id);
+        public void Clear() => _items.Clear();
+        public IEnumerator<Element> GetEnumerator() => _items.GetEnumerator();
+        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+    }
+
+    public abstract class Location
+    {
+        public abstract bool Move(XYZ translation);
+        public abstract bool Rotate(Line axis, double angle);
+        internal Element Owner { get; set; }
+    }
+
+    public class LocationPoint : Location
+    {
+        private XYZ _point;
+        internal LocationPoint(XYZ point) { _point = point; }
+
+        public XYZ Point
+        {
+            get => _point;
+            set { Owner?.Document?.CheckModifiable(); _point = value; }
+        }
+
+        public double Rotation { get; internal set; }
+
+        public override bool Move(XYZ translation)
+        {
+            Point = Point + translation;
+            return true;
+        }
+
+        public override bool Rotate(Line axis, double angle)
+        {
+            Point = Transform.CreateRotationAtPoint(axis.Direction, angle, axis.Origin).OfPoint(Point);
+            Rotation += angle;
+            return true;
+        }
+    }
+
+    public class LocationCurve : Location
+    {
+        private Curve _curve;
+        internal LocationCurve(Curve curve) { _curve = curve; }
+
+        public Curve Curve
+        {
+            get => _curve;
+            set { Owner?.Document?.CheckModifiable(); _curve = value; }
+        }
+
+        public override bool Move(XYZ translation)
+        {
+            Curve = Curve.CreateTransformed(Transform.CreateTranslation(translation));
+            return true;
+        }
+
+        public override bool Rotate(Line axis, double angle)
+        {
+            Curve = Curve.CreateTransformed(Transform.CreateRotationAtPoint(axis.Direction, angle, axis.Origin));
+            return true;
+        }
+    }
+
+    public class Reference
+    {
+        internal Reference(ElementId elementId, int faceIndex = -1, XYZ globalPoint = null)
+        {
+            ElementId = elementId;
+            FaceIndex = faceIndex;
+            GlobalPoint = globalPoint;
+        }
+
+        public ElementId ElementId { get; }
+        public XYZ GlobalPoint { get; }
+        public ElementId LinkedElementId => ElementId.InvalidElementId;
+        internal int FaceIndex { get; }
+
+        public string ConvertToStableRepresentation(Document document) =>
+            document.GetElement(ElementId).UniqueId + (FaceIndex >= 0 ? ":" + FaceIndex + ":SURFACE" : "");
+    }
+
+    public class Options
+    {
+        public bool ComputeReferences { get; set; }
+        public bool IncludeNonVisibleObjects { get; set; }
+        public View View { get; set; }
+    }
+
+    public class Solid : GeometryObject
+    {
+        internal Solid(IEnumerable<Face> faces) { Faces = new FaceArray(faces); }
+        public FaceArray Faces { get; }
+    }
+
+    public class FaceArray : IEnumerable<Face>
+    {
+        private readonly List<Face> _items;
+        internal FaceArray(IEnumerable<Face> faces) { _items = faces.ToList(); }
+        public int Size => _items.Count;
+        public bool IsEmpty => _items.Count == 0;
+        public Face get_Item(int index) => _items[index];
+        public IEnumerator<Face> GetEnumerator() => _items.GetEnumerator();
+        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+    }
+
+    public class GeometryElement : IEnumerable<GeometryObject>
+    {
+        private readonly List<GeometryObject> _items;
+        internal GeometryElement(IEnumerable<GeometryObject> items) { _items = items.ToList(); }
+        public IEnumerator<GeometryObject> GetEnumerator() => _items.GetEnumerator();
+        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+    }
+
+    public class Element
+    {
+        private string _name = "";
+        private ElementId _levelId = ElementId.InvalidElementId;
+        private ElementId _typeId = ElementId.InvalidElementId;
+        private Location _location;
+        internal readonly List<Parameter> _parameters = new List<Parameter>();
+        internal readonly List<IList<IList<XYZ>>> _faces = new List<IList<IList<XYZ>>>();
+
+        internal Element() { }
+
+        public ElementId Id { get; internal set; }
+        public Document Document { get; internal set; }
+        public bool IsValidObject => Document != null && Document.Contains(this);
+        public string UniqueId => "00000000-0000-0000-0000-000000000000-" + Id.Value.ToString("x8");
+
+        public virtual string Name
+        {
+            get => _name;
+            set { Document?.CheckModifiable(); _name = value; }
+        }
+
+        internal BuiltInCategory CategoryValue { get; set; } = BuiltInCategory.INVALID;
+        protected virtual BuiltInCategory DefaultCategory => BuiltInCategory.INVALID;
+
+        public Category Category => Document?.Settings.Categories.get_Item(CategoryValue == BuiltInCategory.INVALID ? DefaultCategory : CategoryValue);
+
+        public ElementId LevelId
+        {
+            get => _levelId;
+            internal set => _levelId = value;
+        }
+
+        public Location Location
+        {
+            get => _location;
+            internal set
+            {
+                _location = value;
+                if (value != null)
+                    value.Owner = this;
+            }
+        }
+
+        public ParameterSet Parameters => new ParameterSet(_parameters);
+
+        public Parameter LookupParameter(string name) => _parameters.FirstOrDefault(p => p.Definition.Name == name);
+
+        public IList<Parameter> GetParameters(string name) => _parameters.Where(p => p.Definition.Name == name).ToList();
+
+        public Parameter get_Parameter(BuiltInParameter parameter) =>
+            parameter == BuiltInParameter.INVALID ? null : _parameters.FirstOrDefault(p => p.BuiltInParameter == parameter);
+
+        public ElementId GetTypeId() => _typeId;
+
+        internal void SetTypeId(ElementId typeId) => _typeId = typeId;
+
+        public virtual void ChangeTypeId(ElementId typeId)
+        {
+            Document.CheckModifiable();
+            _typeId = typeId;
+        }
+
+        /// <summary>The element's faces as one solid; faces get references when asked for.</summary>
+        public GeometryElement get_Geometry(Options options)
+        {
+            if (_faces.Count == 0)
+                return null;
+            return new GeometryElement(new GeometryObject[] { new Solid(GetFaces()) });
+        }
+
+        public GeometryObject GetGeometryObjectFromReference(Reference reference) =>
+            reference.FaceIndex >= 0 && reference.FaceIndex < _faces.Count ? GetFaces()[reference.FaceIndex] : null;
+
+        internal IList<Face> GetFaces() =>
+            _faces.Select((loops, i) => (Face)new PlanarFace(loops) { Reference = new Reference(Id, i) }).ToList();
+
+        /// <summary>Adds a parameter to the element (the stand-in's way of describing a model).</summary>
+        internal Parameter AddParameter(string name, StorageType storageType, object value, BuiltInParameter builtIn = BuiltInParameter.INVALID, bool isReadOnly = false)
+        {
+            var parameter = new Parameter(this, name, storageType, value, builtIn, isReadOnly);
+            _parameters.Add(parameter);
+            return parameter;
+        }
+
+        internal virtual void CopyFrom(Element source)
+        {
+            _name = source._name;
+            CategoryValue = source.CategoryValue;
+            _levelId = source._levelId;
+            _typeId = source._typeId;
+            _parameters.AddRange(source._parameters.Select(p => p.CopyTo(this)));
+            _faces.AddRange(source._faces);
+        }
+
+        internal virtual void ReadXml(XElement xml) { }
+        internal virtual void WriteXml(XElement xml) { }
+    }
+
+    public class ElementType : Element
+    {
+        public virtual string FamilyName => "";
+
+        public virtual ElementType Duplicate(string name)
+        {
+            Document.CheckModifiable();
+            if (new FilteredElementCollector(Document).OfClass(GetType()).Any(e => e.Name == name && ((ElementType)e).FamilyName == FamilyName))
+                throw new Exceptions.ArgumentException("The name '" + name + "' is already in use.");
+            var copy = (ElementType)Activator.CreateInstance(GetType(), true);
+            copy.CopyFrom(this);
+            copy.Name = name;
+            Document.AddElement(copy);
+            return copy;
+        }
+
+        /// <summary>A plain picture with the type's name on it.</summary>
+        public Bitmap GetPreviewImage(Size size)
+        {
+            var bitmap = new Bitmap(Math.Max(1, size.Width), Math.Max(1, size.Height));
+            using (var g = Graphics.FromImage(bitmap))
+            {
+                g.Clear(Color.White);
+                g.DrawString(Name, SystemFonts.DefaultFont, Brushes.Black, 2, 2);
+            }
+            return bitmap;
+        }
+    }
+
+    public class Family : Element
+    {
+        internal readonly List<Parameter> _instanceParameters = new List<Parameter>();
+
+        public Category FamilyCategory => Category;
+
+        public ISet<ElementId> GetFamilySymbolIds() =>
+            new HashSet<ElementId>(Document.Elements.OfType<FamilySymbol>().Where(s => s.FamilyId == Id).Select(s => s.Id));
+
+        internal override void CopyFrom(Element source)
+        {
+            base.CopyFrom(source);
+            _instanceParameters.AddRange(((Family)source)._instanceParameters.Select(p => p.CopyTo(null)));
+        }
+    }
+
+    public class FamilySymbol : ElementType
+    {
+        private bool _isActive;
+
+        internal ElementId FamilyId { get; set; } = ElementId.InvalidElementId;
+
+        public Family Family => Document.GetElement(FamilyId) as Family;
+        public override string FamilyName => Family?.Name ?? "";
+        public bool IsActive => _isActive;
+
+        public void Activate()
+        {
+            Document.CheckModifiable();
+            _isActive = true;
+        }
+
+        internal override void CopyFrom(Element source)
+        {
+            base.CopyFrom(source);
+            FamilyId = ((FamilySymbol)source).FamilyId;
+            _isActive = ((FamilySymbol)source)._isActive;
+        }
+
+        protected override BuiltInCategory DefaultCategory => Family?.CategoryValue ?? BuiltInCategory.INVALID;
+
+        internal override void ReadXml(XElement xml)
+        {
+            FamilyId = new ElementId(int.Parse((string)xml.Attribute("family")));
+            _isActive = (bool?)xml.Attribute("active") ?? false;
+        }
+
+        internal override void WriteXml(XElement xml)
+        {
+            xml.SetAttributeValue("family", FamilyId.Value);
+            xml.SetAttributeValue("active", _isActive);
+        }
+    }
+
+    public class Instance : Element
+    {
+    }
+
+    public class FamilyInstance : Instance
+    {
+        public FamilySymbol Symbol
+        {
+            get => Document.GetElement(GetTypeId()) as FamilySymbol;
+            set => ChangeTypeId(value.Id);
+        }
+
+        public Element Host => Document.GetElement(HostId);
+        internal ElementId HostId { get; set; } = ElementId.InvalidElementId;
+        public StructuralType StructuralType { get; internal set; }
+
+        protected override BuiltInCategory DefaultCategory => Symbol?.Category?.BuiltInCategory ?? BuiltInCategory.INVALID;
+
+        internal override void CopyFrom(Element source)
+        {
+            base.CopyFrom(source);
+            HostId = ((FamilyInstance)source).HostId;
+            StructuralType = ((FamilyInstance)source).StructuralType;
+        }
+
+        internal override void ReadXml(XElement xml)
+        {
+            HostId = new ElementId(int.Parse((string)xml.Attribute("host") ?? "-1"));
+            StructuralType = (StructuralType)Enum.Parse(typeof(StructuralType), (string)xml.Attribute("structuralType") ?? "NonStructural");
+        }
+
+        internal override void WriteXml(XElement xml)
+        {
+            if (HostId != ElementId.InvalidElementId)
+                xml.SetAttributeValue("host", HostId.Value);
+            xml.SetAttributeValue("structuralType", StructuralType);
+        }
+    }
+
+    public class Level : Element
+    {
+        private double _elevation;
+
+        public double Elevation
+        {
+            get => _elevation;
+            set { Document?.CheckModifiable(); _elevation = value; }
+        }
+
+        /// <summary>The elevation above the project base point, which the stand-in keeps at zero.</summary>
+        public double ProjectElevation => _elevation;
+
+        protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Levels;
+
+        internal override void ReadXml(XElement xml) => _elevation = (double)xml.Attribute("elevation");
+        internal override void WriteXml(XElement xml) => xml.SetAttributeValue("elevation", _elevation);
+    }
+
+    public enum ViewType { Undefined = 0, FloorPlan = 1, CeilingPlan = 2, Elevation = 3, ThreeD = 4, Schedule = 5, DrawingSheet = 6, Section = 117 }
+
+    public class View : Element
+    {
+        public ViewType ViewType { get; internal set; } = ViewType.ThreeD;
+
+        protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Views;
+
+        internal override void ReadXml(XElement xml) =>
+            ViewType = (ViewType)Enum.Parse(typeof(ViewType), (string)xml.Attribute("viewType") ?? "ThreeD");
+
+        internal override void WriteXml(XElement xml) => xml.SetAttributeValue("viewType", ViewType);
+    }
+
+    public class ProjectInfo : Element
+    {
+        protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_ProjectInformation;
+    }
+
+    public class HostObject : Element
+    {
+    }
+
+    public class Wall : HostObject
+    {
+        protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Walls;
+
+        /// <summary>The wall's thickness, read from its "Width" parameter.</summary>
+        public double Width => LookupParameter("Width")?.AsDouble() ?? 0;
+    }
+
+    public class CeilingAndFloor : HostObject
+    {
+    }
+
+    public class Floor : CeilingAndFloor
+    {
+        protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Floors;
+    }
+
+    public class RoofBase : HostObject
+    {
+        protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Roofs;
+    }
+
+    public class FootPrintRoof : RoofBase
+    {
+    }
+
+    public class CurveElement : Element
+    {
+        public Curve GeometryCurve
+        {
+            get => (Location as LocationCurve)?.Curve;
+            set => ((LocationCurve)Location).Curve = value;
+        }
+
+        protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Lines;
+    }
+
+    public class ModelCurve : CurveElement
+    {
+    }
+
+    public class ModelLine : ModelCurve
+    {
+    }
+}
+
+namespace Autodesk.Revit.DB.Structure
+{
+    public enum StructuralType { NonStructural = 0, Beam = 1, Brace = 2, Column = 3, Footing = 4, UnknownFraming = 5 }
+}

@@ -1,0 +1,44 @@
+// Stand-in for the Revit API: the built-in categories (at Revit's own integer values) and parameters.
+namespace Autodesk.Revit.DB
+{
+    public enum BuiltInCategory
+    {
+        INVALID = -1,
+        OST_Walls = -2000011,
+        OST_Windows = -2000014,
+        OST_Doors = -2000023,
+        OST_Floors = -2000032,
+        OST_Roofs = -2000035,
+        OST_Ceilings = -2000038,
+        OST_Lines = -2000051,
+        OST_GenericModel = -2000151,
+        OST_Rooms = -2000160,
+        OST_Grids = -2000220,
+        OST_Levels = -2000240,
+        OST_Assemblies = -2000267,
+        OST_Views = -2000279,
+        OST_StructuralFoundation = -2001300,
+        OST_StructuralFraming = -2001320,
+        OST_StructuralFramingSystem = -2001327,
+        OST_StructuralColumns = -2001330,
+        OST_StructuralTruss = -2001336,
+        OST_Sheets = -2003100,
+        OST_ProjectInformation = -2003101,
+        OST_MEPSpaces = -2003600,
+        OST_Rebar = -2009000,
+    }
+
+    public enum BuiltInParameter
+    {
+        INVALID = -1,
+        ALL_MODEL_MARK,
+        ALL_MODEL_TYPE_MARK,
+        ALL_MODEL_INSTANCE_COMMENTS,
+        ALL_MODEL_TYPE_COMMENTS,
+        ALL_MODEL_DESCRIPTION,
+        LEVEL_ELEV,
+        SYMBOL_NAME_PARAM,
+    }
+
+    public enum DisplayUnit { IMPERIAL = 0, METRIC = 1 }
+}

@@ -1,0 +1,352 @@
+// Stand-in for the Revit API: transforms, planes, curves and faces.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.Linq;
+
+namespace Autodesk.Revit.DB
+{
+    public abstract class GeometryObject
+    {
+    }
+
+    public class Transform
+    {
+        public Transform(Transform source)
+        {
+            Origin = source.Origin;
+            BasisX = source.BasisX;
+            BasisY = source.BasisY;
+            BasisZ = source.BasisZ;
+        }
+
+        private Transform(XYZ origin, XYZ x, XYZ y, XYZ z)
+        {
+            Origin = origin;
+            BasisX = x;
+            BasisY = y;
+            BasisZ = z;
+        }
+
+        public XYZ Origin { get; set; }
+        public XYZ BasisX { get; set; }
+        public XYZ BasisY { get; set; }
+        public XYZ BasisZ { get; set; }
+
+        public static Transform Identity => new Transform(XYZ.Zero, XYZ.BasisX, XYZ.BasisY, XYZ.BasisZ);
+
+        public static Transform CreateTranslation(XYZ vector) => new Transform(vector, XYZ.BasisX, XYZ.BasisY, XYZ.BasisZ);
+
+        public static Transform CreateRotation(XYZ axis, double angle) => CreateRotationAtPoint(axis, angle, XYZ.Zero);
+
+        public static Transform CreateRotationAtPoint(XYZ axis, double angle, XYZ origin)
+        {
+            var a = axis.Normalize();
+            XYZ Rotate(XYZ v) => v * Math.Cos(angle) + a.CrossProduct(v) * Math.Sin(angle) + a * a.DotProduct(v) * (1 - Math.Cos(angle));
+            var t = new Transform(XYZ.Zero, Rotate(XYZ.BasisX), Rotate(XYZ.BasisY), Rotate(XYZ.BasisZ));
+            t.Origin = origin - t.OfVector(origin);
+            return t;
+        }
+
+        public XYZ OfPoint(XYZ p) => Origin + OfVector(p);
+
+        public XYZ OfVector(XYZ v) => BasisX * v.X + BasisY * v.Y + BasisZ * v.Z;
+
+        public Transform Multiply(Transform right) =>
+            new Transform(OfPoint(right.Origin), OfVector(right.BasisX), OfVector(right.BasisY), OfVector(right.BasisZ));
+
+        public static Transform operator *(Transform left, Transform right) => left.Multiply(right);
+
+        public Transform Inverse
+        {
+            get
+            {
+                // Rows of the inverse of the 3x3 matrix whose columns are the bases.
+                var det = BasisX.TripleProduct(BasisY, BasisZ);
+                var r0 = BasisY.CrossProduct(BasisZ) / det;
+                var r1 = BasisZ.CrossProduct(BasisX) / det;
+                var r2 = BasisX.CrossProduct(BasisY) / det;
+                var x = new XYZ(r0.X, r1.X, r2.X);
+                var y = new XYZ(r0.Y, r1.Y, r2.Y);
+                var z = new XYZ(r0.Z, r1.Z, r2.Z);
+                var t = new Transform(XYZ.Zero, x, y, z);
+                t.Origin = -t.OfVector(Origin);
+                return t;
+            }
+        }
+
+        public bool IsIdentity => Origin.IsZeroLength() && BasisX.IsAlmostEqualTo(XYZ.BasisX)
+            && BasisY.IsAlmostEqualTo(XYZ.BasisY) && BasisZ.IsAlmostEqualTo(XYZ.BasisZ);
+    }
+
+    public class Plane : GeometryObject
+    {
+        private Plane(XYZ origin, XYZ normal, XYZ xVec)
+        {
+            Origin = origin;
+            Normal = normal.Normalize();
+            XVec = xVec.Normalize();
+            YVec = Normal.CrossProduct(XVec).Normalize();
+        }
+
+        public XYZ Origin { get; }
+        public XYZ Normal { get; }
+        public XYZ XVec { get; }
+        public XYZ YVec { get; }
+
+        public static Plane CreateByNormalAndOrigin(XYZ normal, XYZ origin)
+        {
+            var n = normal.Normalize();
+            var helper = Math.Abs(n.Z) < 0.9 ? XYZ.BasisZ : XYZ.BasisX;
+            return new Plane(origin, n, helper.CrossProduct(n));
+        }
+
+        public static Plane CreateByOriginAndBasis(XYZ origin, XYZ basisX, XYZ basisY) =>
+            new Plane(origin, basisX.CrossProduct(basisY), basisX);
+
+        public static Plane CreateByThreePoints(XYZ p1, XYZ p2, XYZ p3) =>
+            new Plane(p1, (p2 - p1).CrossProduct(p3 - p1), p2 - p1);
+
+        /// <summary>Projects the point onto the plane: its UV in the plane's basis and its distance.</summary>
+        public void Project(XYZ point, out UV uv, out double distance)
+        {
+            var d = point - Origin;
+            uv = new UV(d.DotProduct(XVec), d.DotProduct(YVec));
+            distance = Math.Abs(d.DotProduct(Normal));
+        }
+    }
+
+    public class IntersectionResult
+    {
+        public XYZ XYZPoint { get; internal set; }
+        public UV UVPoint { get; internal set; }
+        public double Parameter { get; internal set; }
+        public double Distance { get; internal set; }
+    }
+
+    public abstract class Curve : GeometryObject
+    {
+        public abstract bool IsBound { get; }
+        public abstract double Length { get; }
+        public abstract XYZ GetEndPoint(int index);
+        public abstract XYZ Evaluate(double parameter, bool normalized);
+        public abstract IntersectionResult Project(XYZ point);
+        public abstract Curve CreateTransformed(Transform transform);
+        public abstract Curve CreateReversed();
+
+        public double Distance(XYZ point) => Project(point).Distance;
+
+        public Curve Clone() => CreateTransformed(Transform.Identity);
+    }
+
+    public class Line : Curve
+    {
+        private readonly XYZ _start;
+        private readonly XYZ _end;
+
+        private Line(XYZ origin, XYZ direction, XYZ end)
+        {
+            _start = origin;
+            _end = end;
+            Direction = direction;
+        }
+
+        public static Line CreateBound(XYZ start, XYZ end)
+        {
+            if (start.DistanceTo(end) < 1.0 / 256 / 12)
+                throw new Exceptions.ArgumentException("Curve length is too small for Revit's tolerance.");
+            return new Line(start, (end - start).Normalize(), end);
+        }
+
+        public static Line CreateUnbound(XYZ origin, XYZ direction) => new Line(origin, direction.Normalize(), null);
+
+        public XYZ Origin => _start;
+        public XYZ Direction { get; }
+        public override bool IsBound => _end != null;
+        public override double Length => IsBound ? _start.DistanceTo(_end) : double.PositiveInfinity;
+
+        public override XYZ GetEndPoint(int index)
+        {
+            if (!IsBound)
+                throw new Exceptions.InvalidOperationException("The curve is unbound.");
+            return index == 0 ? _start : _end;
+        }
+
+        public override XYZ Evaluate(double parameter, bool normalized) =>
+            _start + Direction * (normalized ? parameter * Length : parameter);
+
+        public override IntersectionResult Project(XYZ point)
+        {
+            var t = (point - _start).DotProduct(Direction);
+            if (IsBound)
+                t = Math.Max(0, Math.Min(Length, t));
+            var p = _start + Direction * t;
+            return new IntersectionResult { XYZPoint = p, Parameter = t, Distance = p.DistanceTo(point) };
+        }
+
+        public override Curve CreateTransformed(Transform transform) => IsBound
+            ? new Line(transform.OfPoint(_start), transform.OfVector(Direction).Normalize(), transform.OfPoint(_end))
+            : new Line(transform.OfPoint(_start), transform.OfVector(Direction).Normalize(), null);
+
+        public override Curve CreateReversed() => IsBound ? CreateBound(_end, _start) : CreateUnbound(_start, -Direction);
+    }
+
+    public class CurveArray : IEnumerable<Curve>
+    {
+        private readonly List<Curve> _items = new List<Curve>();
+        public int Size => _items.Count;
+        public bool IsEmpty => _items.Count == 0;
+        public Curve get_Item(int index) => _items[index];
+        public void Append(Curve curve) => _items.Add(curve);
+        public IEnumerator<Curve> GetEnumerator() => _items.GetEnumerator();
+        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+    }
+
+    public class CurveLoop : IEnumerable<Curve>
+    {
+        private readonly List<Curve> _items = new List<Curve>();
+        public static CurveLoop Create(IList<Curve> curves)
+        {
+            var loop = new CurveLoop();
+            loop._items.AddRange(curves);
+            return loop;
+        }
+        public void Append(Curve curve) => _items.Add(curve);
+        public int NumberOfCurves() => _items.Count;
+        public double GetExactLength() => _items.Sum(c => c.Length);
+        public IEnumerator<Curve> GetEnumerator() => _items.GetEnumerator();
+        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+    }
+
+    public class Edge : GeometryObject
+    {
+        private readonly Curve _curve;
+        internal Edge(Curve curve) { _curve = curve; }
+        public Curve AsCurve() => _curve;
+        public double ApproximateLength => _curve.Length;
+        public XYZ Evaluate(double parameter) => _curve.Evaluate(parameter, true);
+    }
+
+    public class EdgeArray : IEnumerable<Edge>
+    {
+        private readonly List<Edge> _items;
+        internal EdgeArray(IEnumerable<Edge> edges) { _items = edges.ToList(); }
+        public int Size => _items.Count;
+        public bool IsEmpty => _items.Count == 0;
+        public Edge get_Item(int index) => _items[index];
+        public IEnumerator<Edge> GetEnumerator() => _items.GetEnumerator();
+        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+    }
+
+    public class EdgeArrayArray : IEnumerable<EdgeArray>
+    {
+        private readonly List<EdgeArray> _items;
+        internal EdgeArrayArray(IEnumerable<EdgeArray> loops) { _items = loops.ToList(); }
+        public int Size => _items.Count;
+        public bool IsEmpty => _items.Count == 0;
+        public EdgeArray get_Item(int index) => _items[index];
+        public IEnumerator<EdgeArray> GetEnumerator() => _items.GetEnumerator();
+        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+    }
+
+    public abstract class Face : GeometryObject
+    {
+        public abstract EdgeArrayArray EdgeLoops { get; }
+        public abstract double Area { get; }
+        public Reference Reference { get; internal set; }
+        public abstract IntersectionResult Project(XYZ point);
+        public abstract XYZ ComputeNormal(UV point);
+        public IList<CurveLoop> GetEdgesAsCurveLoops() =>
+            EdgeLoops.Select(loop => CurveLoop.Create(loop.Select(e => e.AsCurve()).ToList())).ToList();
+    }
+
+    /// <summary>A flat face bounded by polygon loops (the first loop is the outer one).</summary>
+    public class PlanarFace : Face
+    {
+        internal PlanarFace(IList<IList<XYZ>> loops)
+        {
+            Loops = loops;
+            var outer = loops[0];
+            // Newell's method gives the normal of the outer loop, oriented by its winding.
+            var n = XYZ.Zero;
+            for (var i = 0; i < outer.Count; i++)
+            {
+                var a = outer[i];
+                var b = outer[(i + 1) % outer.Count];
+                n += new XYZ((a.Y - b.Y) * (a.Z + b.Z), (a.Z - b.Z) * (a.X + b.X), (a.X - b.X) * (a.Y + b.Y));
+            }
+            FaceNormal = n.Normalize();
+            Origin = outer[0];
+            XVector = (outer[1] - outer[0]).Normalize();
+            YVector = FaceNormal.CrossProduct(XVector).Normalize();
+        }
+
+        internal IList<IList<XYZ>> Loops { get; }
+
+        public XYZ FaceNormal { get; }
+        public XYZ Origin { get; }
+        public XYZ XVector { get; }
+        public XYZ YVector { get; }
+
+        public override EdgeArrayArray EdgeLoops => new EdgeArrayArray(Loops.Select(loop =>
+            new EdgeArray(loop.Select((p, i) => new Edge(Line.CreateBound(p, loop[(i + 1) % loop.Count]))))));
+
+        public override double Area
+        {
+            get
+            {
+                double area = 0;
+                for (var l = 0; l < Loops.Count; l++)
+                {
+                    var loop = Loops[l];
+                    var n = XYZ.Zero;
+                    for (var i = 0; i < loop.Count; i++)
+                        n += loop[i].CrossProduct(loop[(i + 1) % loop.Count]);
+                    area += (l == 0 ? 1 : -1) * Math.Abs(n.DotProduct(FaceNormal)) / 2;
+                }
+                return area;
+            }
+        }
+
+        public override XYZ ComputeNormal(UV point) => FaceNormal;
+
+        /// <summary>Projects the point onto the face plane; null when it falls outside the outer loop or inside a hole.</summary>
+        public override IntersectionResult Project(XYZ point)
+        {
+            var d = point - Origin;
+            var uv = new UV(d.DotProduct(XVector), d.DotProduct(YVector));
+            var onPlane = Origin + XVector * uv.U + YVector * uv.V;
+            if (!Contains(onPlane))
+                return null;
+            return new IntersectionResult { XYZPoint = onPlane, UVPoint = uv, Distance = Math.Abs(d.DotProduct(FaceNormal)) };
+        }
+
+        private bool Contains(XYZ p)
+        {
+            var inside = false;
+            for (var l = 0; l < Loops.Count; l++)
+            {
+                var inLoop = InPolygon(Loops[l], p);
+                if (l == 0 && !inLoop)
+                    return false;
+                inside = l == 0 ? inLoop : inside && !inLoop;
+            }
+            return inside;
+        }
+
+        private bool InPolygon(IList<XYZ> loop, XYZ p)
+        {
+            double U(XYZ q) => (q - Origin).DotProduct(XVector);
+            double V(XYZ q) => (q - Origin).DotProduct(YVector);
+            var inside = false;
+            double pu = U(p), pv = V(p);
+            for (int i = 0, j = loop.Count - 1; i < loop.Count; j = i++)
+            {
+                double ui = U(loop[i]), vi = V(loop[i]), uj = U(loop[j]), vj = V(loop[j]);
+                if ((vi > pv) != (vj > pv) && pu < (uj - ui) * (pv - vi) / (vj - vi) + ui)
+                    inside = !inside;
+            }
+            return inside;
+        }
+    }
+}

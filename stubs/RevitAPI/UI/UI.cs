@@ -1,0 +1,201 @@
+// Stand-in for the Revit API: the user interface side (commands, documents, picks, dialogs).
+using System;
+using System.Collections.Generic;
+using System.Globalization;
+using System.Linq;
+using Autodesk.Revit.DB;
+using Autodesk.Revit.UI.Selection;
+
+namespace Autodesk.Revit.UI
+{
+    public enum Result { Failed = -1, Succeeded = 0, Cancelled = 1 }
+
+    public interface IExternalCommand
+    {
+        Result Execute(ExternalCommandData commandData, ref string message, ElementSet elements);
+    }
+
+    public interface IExternalApplication
+    {
+        Result OnStartup(UIControlledApplication application);
+        Result OnShutdown(UIControlledApplication application);
+    }
+
+    public class ExternalCommandData
+    {
+        public ExternalCommandData(UIApplication application) { Application = application; }
+        public UIApplication Application { get; }
+        public IDictionary<string, string> JournalData { get; } = new Dictionary<string, string>();
+        public View View => Application.ActiveUIDocument?.ActiveView;
+    }
+
+    public class UIApplication
+    {
+        public UIApplication(ApplicationServices.Application application) { Application = application; }
+
+        public ApplicationServices.Application Application { get; }
+        public UIDocument ActiveUIDocument { get; private set; }
+
+        public UIDocument OpenAndActivateDocument(string path)
+        {
+            ActiveUIDocument = new UIDocument(Application.OpenDocumentFile(path));
+            return ActiveUIDocument;
+        }
+    }
+
+    public class UIDocument
+    {
+        public UIDocument(Document document)
+        {
+            Document = document;
+            Selection = new Selection.Selection(document);
+        }
+
+        public Document Document { get; }
+        public Selection.Selection Selection { get; }
+        public View ActiveView => Document.ActiveView;
+        public void RefreshActiveView() { }
+        public void ShowElements(ElementId elementId) { }
+        public void ShowElements(ICollection<ElementId> elementIds) { }
+    }
+
+    public enum TaskDialogResult { None = 0, Ok = 1, Cancel = 2, Retry = 4, Yes = 6, No = 7, Close = 8 }
+
+    [Flags]
+    public enum TaskDialogCommonButtons { None = 0, Ok = 1, Yes = 2, No = 4, Cancel = 8, Retry = 16, Close = 32 }
+
+    /// <summary>Writes the dialog to the console; a dialog with buttons answers with its default or first button.</summary>
+    public class TaskDialog
+    {
+        public TaskDialog(string title) { Title = title; }
+
+        public string Title { get; set; }
+        public string MainInstruction { get; set; }
+        public string MainContent { get; set; }
+        public TaskDialogCommonButtons CommonButtons { get; set; } = TaskDialogCommonButtons.Close;
+        public TaskDialogResult DefaultButton { get; set; } = TaskDialogResult.None;
+
+        public static TaskDialogResult Show(string title, string mainInstruction) =>
+            new TaskDialog(title) { MainInstruction = mainInstruction }.Show();
+
+        public static TaskDialogResult Show(string title, string mainInstruction, TaskDialogCommonButtons buttons) =>
+            new TaskDialog(title) { MainInstruction = mainInstruction, CommonButtons = buttons }.Show();
+
+        public TaskDialogResult Show()
+        {
+            Console.WriteLine("[TaskDialog] " + Title + ": " + MainInstruction + (string.IsNullOrEmpty(MainContent) ? "" : " " + MainContent));
+            if (DefaultButton != TaskDialogResult.None)
+                return DefaultButton;
+            foreach (var (button, result) in new[] {
+                (TaskDialogCommonButtons.Ok, TaskDialogResult.Ok), (TaskDialogCommonButtons.Yes, TaskDialogResult.Yes),
+                (TaskDialogCommonButtons.Retry, TaskDialogResult.Retry), (TaskDialogCommonButtons.No, TaskDialogResult.No),
+                (TaskDialogCommonButtons.Cancel, TaskDialogResult.Cancel) })
+                if (CommonButtons.HasFlag(button))
+                    return result;
+            return TaskDialogResult.Close;
+        }
+    }
+}
+
+namespace Autodesk.Revit.UI.Selection
+{
+    public enum ObjectType { Nothing = 0, Element = 1, PointOnElement = 2, Edge = 3, Face = 4, LinkedElement = 5, Subelement = 6 }
+
+    [Flags]
+    public enum ObjectSnapTypes { None = 0, Endpoints = 1, Midpoints = 2, Nearest = 4, Intersections = 32 }
+
+    public interface ISelectionFilter
+    {
+        bool AllowElement(Element elem);
+        bool AllowReference(Reference reference, XYZ position);
+    }
+
+    /// <summary>
+    /// Picks are answered from a queue that the host (or a test) fills: "12" is element 12, "12/0" face 0 of
+    /// element 12, "12/0@1:2:3" a point on that face, "12,13" several elements for PickObjects, and "1:2:3"
+    /// a point for PickPoint. An empty queue is the user pressing Esc.
+    /// </summary>
+    public class Selection
+    {
+        private readonly Document _document;
+        private readonly Queue<string> _picks = new Queue<string>();
+        private List<ElementId> _selected = new List<ElementId>();
+
+        internal Selection(Document document) { _document = document; }
+
+        public void QueuePick(string answer) => _picks.Enqueue(answer);
+
+        public int PendingPicks => _picks.Count;
+
+        public ICollection<ElementId> GetElementIds() => _selected.ToList();
+
+        public void SetElementIds(ICollection<ElementId> elementIds) => _selected = elementIds.ToList();
+
+        public Reference PickObject(ObjectType objectType) => PickObject(objectType, null, "");
+        public Reference PickObject(ObjectType objectType, string statusPrompt) => PickObject(objectType, null, statusPrompt);
+        public Reference PickObject(ObjectType objectType, ISelectionFilter filter) => PickObject(objectType, filter, "");
+
+        public Reference PickObject(ObjectType objectType, ISelectionFilter filter, string statusPrompt)
+        {
+            while (true)
+            {
+                var references = ReadReferences(Next(statusPrompt), objectType);
+                var allowed = references.Where(r => Allows(filter, r)).ToList();
+                if (allowed.Count > 0)
+                    return allowed[0];
+            }
+        }
+
+        public IList<Reference> PickObjects(ObjectType objectType) => PickObjects(objectType, null, "");
+        public IList<Reference> PickObjects(ObjectType objectType, string statusPrompt) => PickObjects(objectType, null, statusPrompt);
+        public IList<Reference> PickObjects(ObjectType objectType, ISelectionFilter filter) => PickObjects(objectType, filter, "");
+
+        public IList<Reference> PickObjects(ObjectType objectType, ISelectionFilter filter, string statusPrompt) =>
+            ReadReferences(Next(statusPrompt), objectType).Where(r => Allows(filter, r)).ToList();
+
+        public XYZ PickPoint() => PickPoint("");
+        public XYZ PickPoint(ObjectSnapTypes snapSettings, string statusPrompt) => PickPoint(statusPrompt);
+        public XYZ PickPoint(string statusPrompt) => ReadPoint(Next(statusPrompt));
+
+        private string Next(string prompt)
+        {
+            Console.WriteLine("[Pick] " + prompt);
+            if (_picks.Count == 0)
+                throw new Exceptions.OperationCanceledException("The user aborted the pick operation.");
+            return _picks.Dequeue();
+        }
+
+        private bool Allows(ISelectionFilter filter, Reference reference)
+        {
+            if (filter == null)
+                return true;
+            var element = _document.GetElement(reference.ElementId);
+            var allowed = reference.FaceIndex >= 0 ? filter.AllowReference(reference, reference.GlobalPoint) || filter.AllowElement(element) : filter.AllowElement(element);
+            if (!allowed)
+                Console.WriteLine("[Pick] element " + reference.ElementId + " is not allowed here");
+            return allowed;
+        }
+
+        private List<Reference> ReadReferences(string answer, ObjectType objectType)
+        {
+            var result = new List<Reference>();
+            foreach (var part in answer.Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries))
+            {
+                var at = part.Split('@');
+                var ids = at[0].Split('/');
+                var id = new ElementId(int.Parse(ids[0], CultureInfo.InvariantCulture));
+                if (_document.GetElement(id) == null)
+                    throw new Exceptions.ArgumentException("The model has no element " + id + ".");
+                var face = ids.Length > 1 ? int.Parse(ids[1], CultureInfo.InvariantCulture) : -1;
+                result.Add(new Reference(id, face, at.Length > 1 ? ReadPoint(at[1]) : null));
+            }
+            return result;
+        }
+
+        private static XYZ ReadPoint(string text)
+        {
+            var c = text.Split(':').Select(s => double.Parse(s, CultureInfo.InvariantCulture)).ToArray();
+            return new XYZ(c[0], c[1], c[2]);
+        }
+    }
+}
