@@ -8,7 +8,7 @@ namespace Autodesk.Revit.ApplicationServices
 {
     public enum LanguageType { Unknown = -1, English_USA = 0, German = 1 }
 
-    public class Application
+    public partial class Application
     {
         public string VersionNumber => "2024";
         public string VersionName => "Autodesk Revit 2024 (stand-in)";
@@ -25,7 +25,7 @@ namespace Autodesk.Revit.ApplicationServices
         }
     }
 
-    public class ControlledApplication
+    public partial class ControlledApplication
     {
         private IDictionary<string, string> _libraryPaths = new Dictionary<string, string>();
 

@@ -8,7 +8,7 @@ using Autodesk.Revit.ApplicationServices;
 
 namespace Autodesk.Revit.DB
 {
-    public class Document
+    public partial class Document
     {
         private readonly SortedDictionary<long, Element> _elements = new SortedDictionary<long, Element>();
         private readonly Stack<XElement> _snapshots = new Stack<XElement>();
@@ -134,7 +134,7 @@ namespace Autodesk.Revit.DB
     public enum TransactionStatus { Uninitialized = 0, Started = 1, RolledBack = 2, Committed = 3, Pending = 4, Error = 5, Proceed = 6 }
 
     /// <summary>Common part of the three kinds of transaction: each keeps a snapshot of the model to return to.</summary>
-    public abstract class TransactionBase : IDisposable
+    public abstract partial class TransactionBase : IDisposable
     {
         protected readonly Document _document;
         private TransactionStatus _status = TransactionStatus.Uninitialized;
@@ -187,7 +187,7 @@ namespace Autodesk.Revit.DB
         }
     }
 
-    public class Transaction : TransactionBase
+    public partial class Transaction : TransactionBase
     {
         public Transaction(Document document) : base(document) { }
         public Transaction(Document document, string name) : base(document) { Name = name; }
@@ -200,13 +200,13 @@ namespace Autodesk.Revit.DB
         }
     }
 
-    public class SubTransaction : TransactionBase
+    public partial class SubTransaction : TransactionBase
     {
         public SubTransaction(Document document) : base(document) { }
         protected override bool AllowsChanges => true;
     }
 
-    public class TransactionGroup : TransactionBase
+    public partial class TransactionGroup : TransactionBase
     {
         public TransactionGroup(Document document) : base(document) { }
         public TransactionGroup(Document document, string name) : base(document) { Name = name; }
@@ -215,33 +215,33 @@ namespace Autodesk.Revit.DB
         public TransactionStatus Assimilate() => Commit();
     }
 
-    public abstract class ElementFilter
+    public abstract partial class ElementFilter
     {
         internal abstract bool Passes(Element element);
     }
 
-    public class ElementCategoryFilter : ElementFilter
+    public partial class ElementCategoryFilter : ElementFilter
     {
         private readonly BuiltInCategory _category;
         public ElementCategoryFilter(BuiltInCategory category) { _category = category; }
         internal override bool Passes(Element element) => element.Category?.BuiltInCategory == _category;
     }
 
-    public class ElementClassFilter : ElementFilter
+    public partial class ElementClassFilter : ElementFilter
     {
         private readonly Type _type;
         public ElementClassFilter(Type type) { _type = type; }
         internal override bool Passes(Element element) => _type.IsInstanceOfType(element);
     }
 
-    public class LogicalOrFilter : ElementFilter
+    public partial class LogicalOrFilter : ElementFilter
     {
         private readonly ElementFilter _a, _b;
         public LogicalOrFilter(ElementFilter a, ElementFilter b) { _a = a; _b = b; }
         internal override bool Passes(Element element) => _a.Passes(element) || _b.Passes(element);
     }
 
-    public class FilteredElementCollector : IEnumerable<Element>
+    public partial class FilteredElementCollector : IEnumerable<Element>
     {
         private readonly Document _document;
         private readonly List<Func<Element, bool>> _filters = new List<Func<Element, bool>>();
@@ -289,7 +289,7 @@ namespace Autodesk.Revit.Creation
     using Autodesk.Revit.DB;
     using Autodesk.Revit.DB.Structure;
 
-    public class Document
+    public partial class Document
     {
         private readonly DB.Document _document;
         internal Document(DB.Document document) { _document = document; }
@@ -325,7 +325,7 @@ namespace Autodesk.Revit.Creation
 
 namespace Autodesk.Revit.DB
 {
-    public class SketchPlane : Element
+    public partial class SketchPlane : Element
     {
         public Plane GetPlane() => _plane;
         internal Plane _plane;

@@ -9,7 +9,7 @@ using Autodesk.Revit.DB.Structure;
 
 namespace Autodesk.Revit.DB
 {
-    public class ElementId : IEquatable<ElementId>, IComparable<ElementId>
+    public partial class ElementId : IEquatable<ElementId>, IComparable<ElementId>
     {
         public ElementId(int id) { Value = id; }
         public ElementId(long id) { Value = id; }
@@ -29,7 +29,7 @@ namespace Autodesk.Revit.DB
         public override string ToString() => Value.ToString();
     }
 
-    public class Category
+    public partial class Category
     {
         internal Category(BuiltInCategory category)
         {
@@ -51,7 +51,7 @@ namespace Autodesk.Revit.DB
         }
     }
 
-    public class Categories : IEnumerable<Category>
+    public partial class Categories : IEnumerable<Category>
     {
         private readonly Dictionary<BuiltInCategory, Category> _items = new Dictionary<BuiltInCategory, Category>();
 
@@ -73,20 +73,20 @@ namespace Autodesk.Revit.DB
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
-    public class Settings
+    public partial class Settings
     {
         public Categories Categories { get; } = new Categories();
     }
 
     public enum StorageType { None = 0, Integer = 1, Double = 2, String = 3, ElementId = 4 }
 
-    public class Definition
+    public partial class Definition
     {
         internal Definition(string name) { Name = name; }
         public string Name { get; }
     }
 
-    public class Parameter
+    public partial class Parameter
     {
         internal object _value;
 
@@ -142,7 +142,7 @@ namespace Autodesk.Revit.DB
         internal Parameter CopyTo(Element element) => new Parameter(element, Definition.Name, StorageType, _value, BuiltInParameter, IsReadOnly);
     }
 
-    public class ParameterSet : IEnumerable<Parameter>
+    public partial class ParameterSet : IEnumerable<Parameter>
     {
         private readonly List<Parameter> _items;
         internal ParameterSet(IEnumerable<Parameter> items) { _items = items.ToList(); }
@@ -152,7 +152,7 @@ namespace Autodesk.Revit.DB
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
-    public class ElementSet : IEnumerable<Element>
+    public partial class ElementSet : IEnumerable<Element>
     {
         private readonly List<Element> _items = new List<Element>();
         public int Size => _items.Count;
@@ -171,14 +171,14 @@ namespace Autodesk.Revit.DB
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
-    public abstract class Location
+    public abstract partial class Location
     {
         public abstract bool Move(XYZ translation);
         public abstract bool Rotate(Line axis, double angle);
         internal Element Owner { get; set; }
     }
 
-    public class LocationPoint : Location
+    public partial class LocationPoint : Location
     {
         private XYZ _point;
         internal LocationPoint(XYZ point) { _point = point; }
@@ -205,7 +205,7 @@ namespace Autodesk.Revit.DB
         }
     }
 
-    public class LocationCurve : Location
+    public partial class LocationCurve : Location
     {
         private Curve _curve;
         internal LocationCurve(Curve curve) { _curve = curve; }
@@ -229,7 +229,7 @@ namespace Autodesk.Revit.DB
         }
     }
 
-    public class Reference
+    public partial class Reference
     {
         internal Reference(ElementId elementId, int faceIndex = -1, XYZ globalPoint = null)
         {
@@ -247,20 +247,20 @@ namespace Autodesk.Revit.DB
             document.GetElement(ElementId).UniqueId + (FaceIndex >= 0 ? ":" + FaceIndex + ":SURFACE" : "");
     }
 
-    public class Options
+    public partial class Options
     {
         public bool ComputeReferences { get; set; }
         public bool IncludeNonVisibleObjects { get; set; }
         public View View { get; set; }
     }
 
-    public class Solid : GeometryObject
+    public partial class Solid : GeometryObject
     {
         internal Solid(IEnumerable<Face> faces) { Faces = new FaceArray(faces); }
         public FaceArray Faces { get; }
     }
 
-    public class FaceArray : IEnumerable<Face>
+    public partial class FaceArray : IEnumerable<Face>
     {
         private readonly List<Face> _items;
         internal FaceArray(IEnumerable<Face> faces) { _items = faces.ToList(); }
@@ -271,7 +271,7 @@ namespace Autodesk.Revit.DB
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
-    public class GeometryElement : IEnumerable<GeometryObject>
+    public partial class GeometryElement : IEnumerable<GeometryObject>
     {
         private readonly List<GeometryObject> _items;
         internal GeometryElement(IEnumerable<GeometryObject> items) { _items = items.ToList(); }
@@ -279,7 +279,7 @@ namespace Autodesk.Revit.DB
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
-    public class Element
+    public partial class Element
     {
         private string _name = "";
         private ElementId _levelId = ElementId.InvalidElementId;
@@ -378,7 +378,7 @@ namespace Autodesk.Revit.DB
         internal virtual void WriteXml(XElement xml) { }
     }
 
-    public class ElementType : Element
+    public partial class ElementType : Element
     {
         public virtual string FamilyName => "";
 
@@ -407,7 +407,7 @@ namespace Autodesk.Revit.DB
         }
     }
 
-    public class Family : Element
+    public partial class Family : Element
     {
         internal readonly List<Parameter> _instanceParameters = new List<Parameter>();
 
@@ -423,7 +423,7 @@ namespace Autodesk.Revit.DB
         }
     }
 
-    public class FamilySymbol : ElementType
+    public partial class FamilySymbol : ElementType
     {
         private bool _isActive;
 
@@ -461,11 +461,11 @@ namespace Autodesk.Revit.DB
         }
     }
 
-    public class Instance : Element
+    public partial class Instance : Element
     {
     }
 
-    public class FamilyInstance : Instance
+    public partial class FamilyInstance : Instance
     {
         public FamilySymbol Symbol
         {
@@ -500,7 +500,7 @@ namespace Autodesk.Revit.DB
         }
     }
 
-    public class Level : Element
+    public partial class Level : Element
     {
         private double _elevation;
 
@@ -521,7 +521,7 @@ namespace Autodesk.Revit.DB
 
     public enum ViewType { Undefined = 0, FloorPlan = 1, CeilingPlan = 2, Elevation = 3, ThreeD = 4, Schedule = 5, DrawingSheet = 6, Section = 117 }
 
-    public class View : Element
+    public partial class View : Element
     {
         public ViewType ViewType { get; internal set; } = ViewType.ThreeD;
 
@@ -533,16 +533,16 @@ namespace Autodesk.Revit.DB
         internal override void WriteXml(XElement xml) => xml.SetAttributeValue("viewType", ViewType);
     }
 
-    public class ProjectInfo : Element
+    public partial class ProjectInfo : Element
     {
         protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_ProjectInformation;
     }
 
-    public class HostObject : Element
+    public partial class HostObject : Element
     {
     }
 
-    public class Wall : HostObject
+    public partial class Wall : HostObject
     {
         protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Walls;
 
@@ -550,25 +550,25 @@ namespace Autodesk.Revit.DB
         public double Width => LookupParameter("Width")?.AsDouble() ?? 0;
     }
 
-    public class CeilingAndFloor : HostObject
+    public partial class CeilingAndFloor : HostObject
     {
     }
 
-    public class Floor : CeilingAndFloor
+    public partial class Floor : CeilingAndFloor
     {
         protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Floors;
     }
 
-    public class RoofBase : HostObject
+    public partial class RoofBase : HostObject
     {
         protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Roofs;
     }
 
-    public class FootPrintRoof : RoofBase
+    public partial class FootPrintRoof : RoofBase
     {
     }
 
-    public class CurveElement : Element
+    public partial class CurveElement : Element
     {
         public Curve GeometryCurve
         {
@@ -579,11 +579,11 @@ namespace Autodesk.Revit.DB
         protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Lines;
     }
 
-    public class ModelCurve : CurveElement
+    public partial class ModelCurve : CurveElement
     {
     }
 
-    public class ModelLine : ModelCurve
+    public partial class ModelLine : ModelCurve
     {
     }
 }

@@ -6,11 +6,11 @@ using System.Linq;
 
 namespace Autodesk.Revit.DB
 {
-    public abstract class GeometryObject
+    public abstract partial class GeometryObject
     {
     }
 
-    public class Transform
+    public partial class Transform
     {
         public Transform(Transform source)
         {
@@ -79,7 +79,7 @@ namespace Autodesk.Revit.DB
             && BasisY.IsAlmostEqualTo(XYZ.BasisY) && BasisZ.IsAlmostEqualTo(XYZ.BasisZ);
     }
 
-    public class Plane : GeometryObject
+    public partial class Plane : GeometryObject
     {
         private Plane(XYZ origin, XYZ normal, XYZ xVec)
         {
@@ -116,7 +116,7 @@ namespace Autodesk.Revit.DB
         }
     }
 
-    public class IntersectionResult
+    public partial class IntersectionResult
     {
         public XYZ XYZPoint { get; internal set; }
         public UV UVPoint { get; internal set; }
@@ -124,7 +124,7 @@ namespace Autodesk.Revit.DB
         public double Distance { get; internal set; }
     }
 
-    public abstract class Curve : GeometryObject
+    public abstract partial class Curve : GeometryObject
     {
         public abstract bool IsBound { get; }
         public abstract double Length { get; }
@@ -139,7 +139,7 @@ namespace Autodesk.Revit.DB
         public Curve Clone() => CreateTransformed(Transform.Identity);
     }
 
-    public class Line : Curve
+    public partial class Line : Curve
     {
         private readonly XYZ _start;
         private readonly XYZ _end;
@@ -191,7 +191,7 @@ namespace Autodesk.Revit.DB
         public override Curve CreateReversed() => IsBound ? CreateBound(_end, _start) : CreateUnbound(_start, -Direction);
     }
 
-    public class CurveArray : IEnumerable<Curve>
+    public partial class CurveArray : IEnumerable<Curve>
     {
         private readonly List<Curve> _items = new List<Curve>();
         public int Size => _items.Count;
@@ -202,7 +202,7 @@ namespace Autodesk.Revit.DB
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
-    public class CurveLoop : IEnumerable<Curve>
+    public partial class CurveLoop : IEnumerable<Curve>
     {
         private readonly List<Curve> _items = new List<Curve>();
         public static CurveLoop Create(IList<Curve> curves)
@@ -218,7 +218,7 @@ namespace Autodesk.Revit.DB
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
-    public class Edge : GeometryObject
+    public partial class Edge : GeometryObject
     {
         private readonly Curve _curve;
         internal Edge(Curve curve) { _curve = curve; }
@@ -227,7 +227,7 @@ namespace Autodesk.Revit.DB
         public XYZ Evaluate(double parameter) => _curve.Evaluate(parameter, true);
     }
 
-    public class EdgeArray : IEnumerable<Edge>
+    public partial class EdgeArray : IEnumerable<Edge>
     {
         private readonly List<Edge> _items;
         internal EdgeArray(IEnumerable<Edge> edges) { _items = edges.ToList(); }
@@ -238,7 +238,7 @@ namespace Autodesk.Revit.DB
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
-    public class EdgeArrayArray : IEnumerable<EdgeArray>
+    public partial class EdgeArrayArray : IEnumerable<EdgeArray>
     {
         private readonly List<EdgeArray> _items;
         internal EdgeArrayArray(IEnumerable<EdgeArray> loops) { _items = loops.ToList(); }
@@ -249,7 +249,7 @@ namespace Autodesk.Revit.DB
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
-    public abstract class Face : GeometryObject
+    public abstract partial class Face : GeometryObject
     {
         public abstract EdgeArrayArray EdgeLoops { get; }
         public abstract double Area { get; }
@@ -261,7 +261,7 @@ namespace Autodesk.Revit.DB
     }
 
     /// <summary>A flat face bounded by polygon loops (the first loop is the outer one).</summary>
-    public class PlanarFace : Face
+    public partial class PlanarFace : Face
     {
         internal PlanarFace(IList<IList<XYZ>> loops)
         {

@@ -4,7 +4,7 @@ using System.Globalization;
 
 namespace Autodesk.Revit.DB
 {
-    public class XYZ
+    public partial class XYZ
     {
         public const double Tolerance = 1e-9;
 
@@ -95,7 +95,7 @@ namespace Autodesk.Revit.DB
         }
     }
 
-    public class UV
+    public partial class UV
     {
         public UV(double u, double v)
         {

@@ -8,7 +8,7 @@ using Autodesk.Revit.ApplicationServices;
 
 namespace Autodesk.Revit.UI
 {
-    public class UIControlledApplication
+    public partial class UIControlledApplication
     {
         private readonly Dictionary<string, List<RibbonPanel>> _tabs = new Dictionary<string, List<RibbonPanel>>();
         public const string AddInsTab = "Add-Ins";
@@ -52,7 +52,7 @@ namespace Autodesk.Revit.UI
 
     public enum ContextualHelpType { Url = 0, ChmFile = 1, ContextId = 2 }
 
-    public class ContextualHelp
+    public partial class ContextualHelp
     {
         public ContextualHelp(ContextualHelpType helpType, string helpPath)
         {
@@ -64,7 +64,7 @@ namespace Autodesk.Revit.UI
         public string HelpPath { get; set; }
     }
 
-    public abstract class RibbonItemData
+    public abstract partial class RibbonItemData
     {
         protected RibbonItemData(string name, string text)
         {
@@ -81,14 +81,14 @@ namespace Autodesk.Revit.UI
         public void SetContextualHelp(ContextualHelp help) => ContextualHelp = help;
     }
 
-    public abstract class ButtonData : RibbonItemData
+    public abstract partial class ButtonData : RibbonItemData
     {
         protected ButtonData(string name, string text) : base(name, text) { }
         public Image Image { get; set; }
         public Image LargeImage { get; set; }
     }
 
-    public class PushButtonData : ButtonData
+    public partial class PushButtonData : ButtonData
     {
         public PushButtonData(string name, string text, string assemblyName, string className) : base(name, text)
         {
@@ -101,17 +101,17 @@ namespace Autodesk.Revit.UI
         public string AvailabilityClassName { get; set; }
     }
 
-    public class PulldownButtonData : ButtonData
+    public partial class PulldownButtonData : ButtonData
     {
         public PulldownButtonData(string name, string text) : base(name, text) { }
     }
 
-    public class SplitButtonData : PulldownButtonData
+    public partial class SplitButtonData : PulldownButtonData
     {
         public SplitButtonData(string name, string text) : base(name, text) { }
     }
 
-    public class RibbonItem
+    public partial class RibbonItem
     {
         internal RibbonItem(RibbonItemData data)
         {
@@ -135,7 +135,7 @@ namespace Autodesk.Revit.UI
         public ContextualHelp GetContextualHelp() => ContextualHelp;
     }
 
-    public class RibbonButton : RibbonItem
+    public partial class RibbonButton : RibbonItem
     {
         internal RibbonButton(ButtonData data) : base(data)
         {
@@ -147,7 +147,7 @@ namespace Autodesk.Revit.UI
         public Image LargeImage { get; set; }
     }
 
-    public class PushButton : RibbonButton
+    public partial class PushButton : RibbonButton
     {
         internal PushButton(PushButtonData data) : base(data)
         {
@@ -160,12 +160,12 @@ namespace Autodesk.Revit.UI
     }
 
     /// <summary>A separator between the buttons of a panel or pull-down.</summary>
-    public class RibbonSeparator : RibbonItem
+    public partial class RibbonSeparator : RibbonItem
     {
         internal RibbonSeparator() : base(null) { }
     }
 
-    public class PulldownButton : RibbonButton
+    public partial class PulldownButton : RibbonButton
     {
         private readonly List<RibbonItem> _items = new List<RibbonItem>();
 
@@ -187,14 +187,14 @@ namespace Autodesk.Revit.UI
         internal IList<RibbonItem> Items => _items;
     }
 
-    public class SplitButton : PulldownButton
+    public partial class SplitButton : PulldownButton
     {
         internal SplitButton(SplitButtonData data) : base(data) { }
         public bool IsSynchronizedWithCurrentItem { get; set; } = true;
         public PushButton CurrentButton { get; set; }
     }
 
-    public class RibbonPanel
+    public partial class RibbonPanel
     {
         private readonly List<RibbonItem> _items = new List<RibbonItem>();
 

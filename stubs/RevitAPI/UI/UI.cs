@@ -21,7 +21,7 @@ namespace Autodesk.Revit.UI
         Result OnShutdown(UIControlledApplication application);
     }
 
-    public class ExternalCommandData
+    public partial class ExternalCommandData
     {
         public ExternalCommandData(UIApplication application) { Application = application; }
         public UIApplication Application { get; }
@@ -29,7 +29,7 @@ namespace Autodesk.Revit.UI
         public View View => Application.ActiveUIDocument?.ActiveView;
     }
 
-    public class UIApplication
+    public partial class UIApplication
     {
         public UIApplication(ApplicationServices.Application application) { Application = application; }
 
@@ -43,7 +43,7 @@ namespace Autodesk.Revit.UI
         }
     }
 
-    public class UIDocument
+    public partial class UIDocument
     {
         public UIDocument(Document document)
         {
@@ -65,7 +65,7 @@ namespace Autodesk.Revit.UI
     public enum TaskDialogCommonButtons { None = 0, Ok = 1, Yes = 2, No = 4, Cancel = 8, Retry = 16, Close = 32 }
 
     /// <summary>Writes the dialog to the console; a dialog with buttons answers with its default or first button.</summary>
-    public class TaskDialog
+    public partial class TaskDialog
     {
         public TaskDialog(string title) { Title = title; }
 
@@ -115,7 +115,7 @@ namespace Autodesk.Revit.UI.Selection
     /// element 12, "12/0@1:2:3" a point on that face, "12,13" several elements for PickObjects, and "1:2:3"
     /// a point for PickPoint. An empty queue is the user pressing Esc.
     /// </summary>
-    public class Selection
+    public partial class Selection
     {
         private readonly Document _document;
         private readonly Queue<string> _picks = new Queue<string>();
