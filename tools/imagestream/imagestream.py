@@ -110,7 +110,8 @@ def image_list_stream(images, cx, cy, depth):
                     at = line * stride + column * depth // 8
                     bits[at:at + depth // 8] = bytes((b, g, r, a)[:depth // 8])
                     mask[line * mask_stride + column // 8] &= ~(0x80 >> column % 8)
-    head = struct.pack('<2sHHHHHHIH4h', b'IL', 0x101, count, count, 4, cx, cy, 0xFFFFFFFF, 0x01 | depth, -1, -1, -1, -1)
+    head = struct.pack('<2sHHHHHHIH4h', b'IL', 0x101, count, count, 4, cx, cy, 0xFFFFFFFF, 0x01 | depth,
+                       -1, -1, -1, -1)
     return head + bitmap(width, height, depth, bits) + bitmap(width, height, 1, mask, b'\0\0\0\0\xff\xff\xff\0')
 
 
@@ -148,7 +149,10 @@ def write_entry(resx, name, blob):
     newline = '\r\n' if '\r\n' in content else '\n'
     content = content.replace('\r\n', '\n')
     old = re.compile(r'[ \t]*<data name="%s\.ImageStream".*?</data>\n?' % re.escape(name), re.S)
-    content = old.sub(lambda m: entry, content) if old.search(content) else content.replace('</root>', entry + '</root>')
+    if old.search(content):
+        content = old.sub(lambda m: entry, content)
+    else:
+        content = content.replace('</root>', entry + '</root>')
     with open(resx, 'w', encoding='utf-8', newline=newline) as f:
         f.write(content)
 
