@@ -9,8 +9,6 @@ using Autodesk.Revit.DB;
 using Autodesk.Revit.DB.Structure;
 using Autodesk.Revit.UI;
 
-using GalvoLio.Truss.AssemblyTT.Extentions;
-
 namespace GalvoLio.Truss.AssemblyTT.Forms
 {
     public partial class EditProfile : Window, ICanvasOwner, IExternalEventHandler

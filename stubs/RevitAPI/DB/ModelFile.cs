@@ -74,6 +74,7 @@ namespace Autodesk.Revit.DB
                     .Select(l => (System.Collections.Generic.IList<XYZ>)l.Value.Split(new[] { ' ', '\n', '\t', '\r' }, StringSplitOptions.RemoveEmptyEntries).Select(XYZ.Parse).ToList())
                     .ToList());
             element.ReadXml(xml);
+            element.ReadEntities(xml);
             return element;
         }
 
@@ -90,6 +91,7 @@ namespace Autodesk.Revit.DB
             if (element.GetTypeId() != ElementId.InvalidElementId)
                 xml.SetAttributeValue("type", element.GetTypeId().Value);
             element.WriteXml(xml);
+            element.WriteEntities(xml);
             foreach (var p in element._parameters)
                 xml.Add(WriteParameter("param", p));
             if (element is Family family)

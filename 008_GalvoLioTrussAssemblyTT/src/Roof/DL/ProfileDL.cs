@@ -37,6 +37,7 @@ namespace GalvoLio.Truss.AssemblyTT.Roof.DL
         public ProfileDL(double b, double tchAX, bool isBottom = false)
         {
             TCHh = b / 2.0 - (b / 2) * tchAX;
+            Bottom = isBottom;
             if (isBottom)
             {
                 if(GLOBAL_SETTINGS.RECALCULATE_BOTTOM_CHORDS)
