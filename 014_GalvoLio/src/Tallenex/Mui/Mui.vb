@@ -54,15 +54,15 @@ Friend Class Mui
     ''' </summary>
     Private Shared Function GetManager(resourceName As String) As MuiManager
 
-        ' A missing or blank name means the assembly's own product resource. First throws if the
+        ' A missing or blank name means the product's own resource. First throws if the product
         ' assembly has no AssemblyProductAttribute.
         If resourceName Is Nothing OrElse resourceName.Trim = "" Then
-            resourceName = CType(GetType(Mui).Assembly.GetCustomAttributes(GetType(AssemblyProductAttribute), False).First, AssemblyProductAttribute).Product
+            resourceName = CType(MuiManagerLoader.ProductAssembly().GetCustomAttributes(GetType(AssemblyProductAttribute), False).First, AssemblyProductAttribute).Product
         End If
         ' A leading "&" is relative to the product name. For example, "&Forms" becomes
         ' "<Product>.Forms" before the suffix is added.
         If resourceName.Chars(0) = "&" Then
-            resourceName = CType(GetType(Mui).Assembly.GetCustomAttributes(GetType(AssemblyProductAttribute), False).First, AssemblyProductAttribute).Product & "." & resourceName.Substring(1)
+            resourceName = CType(MuiManagerLoader.ProductAssembly().GetCustomAttributes(GetType(AssemblyProductAttribute), False).First, AssemblyProductAttribute).Product & "." & resourceName.Substring(1)
         End If
         ' Callers pass the name without the suffix. For example, "Tallenex.Mui" resolves to
         ' "Tallenex.Mui.MuiResource".
@@ -123,7 +123,7 @@ Friend Class Mui
     ''' Fallback order is the translation, then the trimmed default, then "$name". The last step is
     ''' skipped when canReturnEmptyString is set, and "" is returned instead.
     ''' </summary>
-    Shared Function GetMuiText(name As String, <DefaultValue(Nothing)> Optional defaultValue As String = Nothing,
+    Shared Function GetMuiText(name As String, <DefaultValue(CStr(Nothing))> Optional defaultValue As String = Nothing,
                                Optional resourceName As String = Nothing, Optional skipDebug As Boolean = False, Optional canReturnEmptyString As Boolean = False) As String
 
         Dim value As String = GetMuiStringOptional(name, resourceName, skipDebug)
@@ -149,7 +149,7 @@ Friend Class Mui
 
     End Function
 
-    Shared Function GetMuiTextFormatted(name As String, args As Object(), <[DefaultValue](Nothing)>
+    Shared Function GetMuiTextFormatted(name As String, args As Object(), <[DefaultValue](CStr(Nothing))>
                                         Optional defaultValue As String = Nothing, Optional resourceName As String = Nothing, Optional skipDebug As Boolean = False, Optional canReturnEmptyString As Boolean = False) As String
 
         ' Empty is requested here so a missing key is not fed to String.Format as "$name".
@@ -344,7 +344,7 @@ Friend Class Mui
 
     End Function
 
-    Shared Function GetMuiImage(name As String, <DefaultValue(Nothing)> Optional defaultValue As Bitmap = Nothing,
+    Shared Function GetMuiImage(name As String, <DefaultValue(CStr(Nothing))> Optional defaultValue As Bitmap = Nothing,
                                Optional resourceName As String = Nothing, Optional skipDebug As Boolean = False, Optional canReturnNothing As Boolean = False) As Bitmap
 
 

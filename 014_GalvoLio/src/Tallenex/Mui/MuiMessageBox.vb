@@ -7,7 +7,7 @@ Namespace Tallenex.Mui
 ''' </summary>
 Friend Class MuiMessageBox
 
-    Public Shared Sub ShowError(name As String, <DefaultValue(Nothing)> Optional defaultValue As String = Nothing, <DefaultValue(Nothing)>
+    Public Shared Sub ShowError(name As String, <DefaultValue(CStr(Nothing))> Optional defaultValue As String = Nothing, <DefaultValue(CStr(Nothing))>
                         Optional errorCode As String = Nothing, Optional resourceName As String = Nothing, Optional skipDebug As Boolean = False)
 
         ' The empty-string option is not set here, so a missing text with no default shows as
@@ -18,12 +18,12 @@ Friend Class MuiMessageBox
 
     End Sub
 
-    Public Shared Sub ShowErrorFormatted(name As String, arg0 As Object, <DefaultValue(Nothing)>
+    Public Shared Sub ShowErrorFormatted(name As String, arg0 As Object, <DefaultValue(CStr(Nothing))>
                         Optional defaultValue As String = Nothing, Optional errorCode As String = Nothing, Optional resourceName As String = Nothing, Optional skipDebug As Boolean = False)
         ShowErrorFormatted(name, New Object() {arg0}, defaultValue, errorCode, resourceName, skipDebug)
     End Sub
 
-    Public Shared Sub ShowErrorFormatted(name As String, args As Object(), <DefaultValue(Nothing)>
+    Public Shared Sub ShowErrorFormatted(name As String, args As Object(), <DefaultValue(CStr(Nothing))>
                             Optional defaultValue As String = Nothing, Optional errorCode As String = Nothing, Optional resourceName As String = Nothing, Optional skipDebug As Boolean = False)
 
         Dim text As String = Mui.GetMuiTextFormatted(name, args, defaultValue, resourceName, skipDebug, False)
@@ -43,14 +43,14 @@ Friend Class MuiMessageBox
 
     End Sub
 
-    Public Shared Sub ShowWarningFormatted(name As String, arg0 As Object, <DefaultValue(Nothing)>
+    Public Shared Sub ShowWarningFormatted(name As String, arg0 As Object, <DefaultValue(CStr(Nothing))>
                             Optional defaultValue As String = Nothing, Optional errorCode As String = Nothing, Optional resourceName As String = Nothing, Optional skipDebug As Boolean = False)
 
         ShowWarningFormatted(name, New Object() {arg0}, defaultValue, errorCode, resourceName, skipDebug)
 
     End Sub
 
-    Public Shared Sub ShowWarningFormatted(name As String, args As Object(), <DefaultValue(Nothing)>
+    Public Shared Sub ShowWarningFormatted(name As String, args As Object(), <DefaultValue(CStr(Nothing))>
                         Optional defaultValue As String = Nothing, Optional errorCode As String = Nothing, Optional resourceName As String = Nothing, Optional skipDebug As Boolean = False)
 
         Dim text As String = Mui.GetMuiTextFormatted(name, args, defaultValue, resourceName, skipDebug, False)
@@ -59,7 +59,7 @@ Friend Class MuiMessageBox
 
     End Sub
 
-    Public Shared Function ShowNotice(name As String, <DefaultValue(Nothing)> Optional defaultValue As String = Nothing, Optional resourceName As String = Nothing, Optional skipDebug As Boolean = False) As Boolean
+    Public Shared Function ShowNotice(name As String, <DefaultValue(CStr(Nothing))> Optional defaultValue As String = Nothing, Optional resourceName As String = Nothing, Optional skipDebug As Boolean = False) As Boolean
 
         Dim text As String = Mui.GetMuiText(name, defaultValue, resourceName, skipDebug)
         Dim caption As String = Mui.GetMuiText("MuiMessageBox_Notice_Caption", "Notice", "Tallenex.Mui")
@@ -67,14 +67,14 @@ Friend Class MuiMessageBox
 
     End Function
 
-    Public Shared Sub ShowNoticeFormatted(name As String, arg0 As Object, <DefaultValue(Nothing)>
+    Public Shared Sub ShowNoticeFormatted(name As String, arg0 As Object, <DefaultValue(CStr(Nothing))>
                         Optional defaultValue As String = Nothing, Optional errorCode As String = Nothing, Optional resourceName As String = Nothing, Optional skipDebug As Boolean = False)
 
         ShowNoticeFormatted(name, New Object() {arg0}, defaultValue, errorCode, resourceName, skipDebug)
 
     End Sub
 
-    Public Shared Sub ShowNoticeFormatted(name As String, args As Object(), <DefaultValue(Nothing)>
+    Public Shared Sub ShowNoticeFormatted(name As String, args As Object(), <DefaultValue(CStr(Nothing))>
                             Optional defaultValue As String = Nothing, Optional errorCode As String = Nothing, Optional resourceName As String = Nothing, Optional skipDebug As Boolean = False)
 
         Dim text As String = Mui.GetMuiTextFormatted(name, args, defaultValue, resourceName, skipDebug)
@@ -88,8 +88,8 @@ Friend Class MuiMessageBox
     ''' The generic question caption is replaced only when captionName is non-empty. The custom
     ''' caption is looked up in the caller's resource.
     ''' </summary>
-    Public Shared Function ShowQuestion(name As String, <DefaultValue(Nothing)> Optional defaultValue As String = Nothing,
-                                        Optional captionName As String = Nothing, <DefaultValue(Nothing)> Optional captionDefaultValue As String = Nothing,
+    Public Shared Function ShowQuestion(name As String, <DefaultValue(CStr(Nothing))> Optional defaultValue As String = Nothing,
+                                        Optional captionName As String = Nothing, <DefaultValue(CStr(Nothing))> Optional captionDefaultValue As String = Nothing,
                                         Optional buttons As Windows.Forms.MessageBoxButtons = Windows.Forms.MessageBoxButtons.YesNoCancel,
                                         Optional icon As MessageBoxIcon = MessageBoxIcon.Question,
                                         Optional resourceName As String = Nothing, Optional skipDebug As Boolean = False) As DialogResult
@@ -117,7 +117,7 @@ Friend Class MuiMessageBox
         Dim strTitle As String = Mui.GetMuiText(title, titleDefaultValue, resourceName, skipDebug)
         Dim strText As String = Mui.GetMuiText(text, textDefaultValue, resourceName, skipDebug)
 
-        Dim dlg As New Global.MuiInputDialog(strTitle, strText, input, allowEmpty)
+        Dim dlg As New GalvoLio.Revit.Rafter.MuiInputDialog(strTitle, strText, input, allowEmpty)
 
         dlg.ShowDialog()
         Dim result As DialogResult = dlg.DialogResult

@@ -16,7 +16,7 @@ Namespace Tallenex.Revit.Libs
             ' last one collected.
             For Each e As DB.Level In collector
                 'impostazione elemento sel
-                LevelList(e.Elevation) = e
+                LevelList.Item(e.Elevation) = e
             Next
 
         End Function

@@ -1,0 +1,109 @@
+Imports System.ComponentModel
+
+Namespace Tallenex.Mui.Forms
+
+    ''' <summary>
+    ''' Mui CheckBox control
+    ''' </summary>
+    Friend Class MuiCheckBox
+        Inherits CheckBox
+        Implements MuiControlInterface
+
+        Private Const m_MuiFormat_Default As String = "{0}"
+
+        Private m_MuiName As String = ""
+        Private m_MuiVariant As String = ""
+        Private m_MuiFormat As String = m_MuiFormat_Default
+        Private m_MuiArg0 As String = ""
+        Private m_MuiArg1 As String = ""
+        Private m_MuiArg2 As String = ""
+
+        Protected Overrides Sub OnCreateControl()
+            MyBase.OnCreateControl()
+            SetMuiText()
+            AddHandler MuiHot.MuiHotCultureChanged, AddressOf MuiRefresh
+        End Sub
+
+        Public Sub MuiRefresh() Implements MuiControlInterface.MuiRefresh
+            SetMuiText()
+        End Sub
+
+        <DefaultValue("")>
+        Public Property MuiName As String Implements MuiControlInterface.MuiName
+            Get
+                Return m_MuiName
+            End Get
+            Set
+                m_MuiName = If(Value, "").Trim()
+                SetMuiText()
+            End Set
+        End Property
+
+        <DefaultValue("")>
+        Public Property MuiVariant As String Implements MuiControlInterface.MuiVariant
+            Get
+                Return m_MuiVariant
+            End Get
+            Set
+                m_MuiVariant = If(Value, "").Trim()
+                SetMuiText()
+            End Set
+        End Property
+
+        <DefaultValue(m_MuiFormat_Default)>
+        Public Property MuiFormat As String Implements MuiControlInterface.MuiFormat
+            Get
+                Return m_MuiFormat
+            End Get
+            Set
+                m_MuiFormat = If(Value, "").Trim()
+                If Not m_MuiFormat.Contains(m_MuiFormat_Default) Then m_MuiFormat = m_MuiFormat_Default
+                SetMuiText()
+            End Set
+        End Property
+
+        <DefaultValue("")>
+        Public Property MuiArg0 As String Implements MuiControlInterface.MuiArg0
+            Get
+                Return m_MuiArg0
+            End Get
+            Set
+                m_MuiArg0 = If(Value, "").Trim()
+                SetMuiText()
+            End Set
+        End Property
+
+        <DefaultValue("")>
+        Public Property MuiArg1 As String Implements MuiControlInterface.MuiArg1
+            Get
+                Return m_MuiArg1
+            End Get
+            Set
+                m_MuiArg1 = If(Value, "").Trim()
+                SetMuiText()
+            End Set
+        End Property
+
+        <DefaultValue("")>
+        Public Property MuiArg2 As String Implements MuiControlInterface.MuiArg2
+            Get
+                Return m_MuiArg2
+            End Get
+            Set
+                m_MuiArg2 = If(Value, "").Trim()
+                SetMuiText()
+            End Set
+        End Property
+
+        Private Sub SetMuiText() Implements MuiControlInterface.SetMuiText
+            If Not DesignMode And Created Then
+                Dim text As String = Mui.GetMuiControlText(Me)
+                If text <> "" Then
+                    MyBase.Text = text
+                End If
+            End If
+        End Sub
+
+    End Class
+
+End Namespace

@@ -1,0 +1,75 @@
+Imports System.Globalization
+Imports System.Reflection
+Imports System.Resources
+Imports System.Runtime.CompilerServices
+
+Namespace Tallenex.Mui
+    ''' <summary>
+    ''' Localized texts of an assembly, read from its "&lt;assembly name&gt;.MuiResource" set in the
+    ''' current Language.
+    ''' </summary>
+    Public NotInheritable Class Localization
+
+        Private Shared m_managers As New Dictionary(Of Assembly, ResourceManager)
+
+        Public Shared Property Language As String = "en"
+
+        ''' <summary>
+        ''' When on, every code without a text is traced.
+        ''' </summary>
+        Public Shared Property DebugMode As Boolean = False
+
+        ''' <summary>
+        ''' The text of code in the calling assembly. A found text is formatted with args; the one
+        ''' argument of a code without a text is its default, else the code itself is returned.
+        ''' </summary>
+        <MethodImpl(MethodImplOptions.NoInlining)>
+        Public Shared Function GetString(code As String, ParamArray args As String()) As String
+            Dim text As String = Find(Assembly.GetCallingAssembly(), code)
+            If text Is Nothing Then Return If(args.Length = 1, args(0), code)
+            Try
+                Return String.Format(text, args)
+            Catch ex As FormatException
+                ' The argument was a default, not a format value, for a text with placeholders.
+                Return text
+            End Try
+        End Function
+
+        Public Shared Function GetString(asm As Assembly, code As String, defaultValue As String) As String
+            Return If(Find(asm, code), defaultValue)
+        End Function
+
+        ''' <summary>
+        ''' Sets the text of the container and of every control in it that has a text keyed by its
+        ''' name; the others keep their designer text.
+        ''' </summary>
+        Public Shared Sub SetControlsText(container As Control)
+            Dim text As String = Find(container.GetType().Assembly, container.Name)
+            If text IsNot Nothing Then container.Text = text
+            For Each ctrl As Control In container.Controls
+                SetControlsText(ctrl)
+            Next
+        End Sub
+
+        Private Shared Function Find(asm As Assembly, code As String) As String
+            Dim manager As ResourceManager = Nothing
+            SyncLock m_managers
+                If Not m_managers.TryGetValue(asm, manager) Then
+                    manager = New ResourceManager(asm.GetName().Name & ".MuiResource", asm)
+                    m_managers(asm) = manager
+                End If
+            End SyncLock
+            Dim text As String = Nothing
+            If code <> "" Then
+                Try
+                    text = manager.GetString(code, CultureInfo.GetCultureInfo(Language))
+                Catch ex As MissingManifestResourceException
+                Catch ex As CultureNotFoundException
+                End Try
+            End If
+            If text Is Nothing AndAlso DebugMode Then Trace.WriteLine("Localization: no text for '" & code & "' in " & asm.GetName().Name)
+            Return text
+        End Function
+
+    End Class
+End Namespace
