@@ -1,0 +1,13 @@
+using System.Collections.Generic;
+using System.Linq;
+
+namespace GalvoLio.Utilities
+{
+	public static class CollectionUtils
+	{
+		public static bool IsNullOrEmpty<T>(this IEnumerable<T> collection)
+		{
+			return collection == null || !collection.Any();
+		}
+	}
+}

@@ -1,0 +1,51 @@
+Imports Tallenex.Gui
+Imports Tallenex.Mui
+Imports Tallenex.Mui.Utils
+Imports GalvoLio.Utilities.AppDomainUtils
+Imports Autodesk.Revit.DB
+Imports Autodesk.Revit.UI
+
+Namespace GalvoLio.Revit.Rafter
+''' <summary>
+''' Runs the action a command names on the active document. Each area of actions adds its own
+''' Case lines below and its own Core.&lt;Area&gt;.vb part.
+''' </summary>
+Partial Friend Class Core
+
+    ''' <summary>
+    ''' The metal build of the product (metal rafters) instead of the timber one.
+    ''' </summary>
+    Public Shared ReadOnly MetalRafterBuild As Boolean = False
+
+    Public uiApp As UIApplication
+    Public message As String
+    Public elements As ElementSet
+    Public action As String
+    Public Result As Result = Result.Failed
+
+    Public Sub Start()
+        Result = Result.Failed
+
+        ' Forms read and write numbers with "." whatever the user's culture.
+        Culture.ResetCurrentCultureToOriginal()
+        Culture.SetEnglishDecimalNumberFormat()
+        Localization.Language = ConfigAppDomain.GetDesiredLanguage("en")
+        Mui.CultureName = Localization.Language
+        GuiUnits.UnitSystem = If(uiApp.ActiveUIDocument.Document.DisplayUnitSystem = DisplayUnit.IMPERIAL, MyUnitSystem.Imperial, MyUnitSystem.Metric)
+
+        Try
+            Select Case action
+                Case Else
+                    message = "Unknown action '" & action & "'."
+            End Select
+        Catch ex As Autodesk.Revit.Exceptions.OperationCanceledException
+            Result = Result.Cancelled
+        Catch ex As Exception
+            MuiExceptionHandler.HandleException(ex)
+            message = ex.Message
+            Result = Result.Failed
+        End Try
+    End Sub
+
+End Class
+End Namespace
