@@ -33,18 +33,29 @@ Partial Friend Class Core
         Mui.CultureName = Localization.Language
         GuiUnits.UnitSystem = If(uiApp.ActiveUIDocument.Document.DisplayUnitSystem = DisplayUnit.IMPERIAL, MyUnitSystem.Imperial, MyUnitSystem.Metric)
 
-        Try
-            Select Case action
-                Case Else
-                    message = "Unknown action '" & action & "'."
-            End Select
-        Catch ex As Autodesk.Revit.Exceptions.OperationCanceledException
-            Result = Result.Cancelled
-        Catch ex As Exception
-            MuiExceptionHandler.HandleException(ex)
-            message = ex.Message
-            Result = Result.Failed
-        End Try
+        ' Each action makes its changes in transactions of its own inside this group; the group
+        ' keeps them only when the action succeeds, so a cancelled or failed run leaves the model
+        ' as it was.
+        Using group As New TransactionGroup(uiApp.ActiveUIDocument.Document, action)
+            group.Start()
+            Try
+                Select Case action
+                    Case Else
+                        message = "Unknown action '" & action & "'."
+                End Select
+            Catch ex As Autodesk.Revit.Exceptions.OperationCanceledException
+                Result = Result.Cancelled
+            Catch ex As Exception
+                MuiExceptionHandler.HandleException(ex)
+                message = ex.Message
+                Result = Result.Failed
+            End Try
+            If Result = Result.Succeeded Then
+                group.Assimilate()
+            Else
+                group.RollBack()
+            End If
+        End Using
     End Sub
 
 End Class
