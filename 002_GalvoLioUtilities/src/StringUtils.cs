@@ -15,5 +15,21 @@ namespace GalvoLio.Utilities
 				fileName = fileName.Replace(c, '_');
 			return fileName.Trim();
 		}
+
+		/// <summary>
+		/// True when the text begins with the given part.
+		/// </summary>
+		public static bool CompareByLeft(string text, string part)
+		{
+			return text != null && text.StartsWith(part, System.StringComparison.Ordinal);
+		}
+
+		/// <summary>
+		/// True when the text ends with the given part.
+		/// </summary>
+		public static bool CompareByRight(string text, string part)
+		{
+			return text != null && text.EndsWith(part, System.StringComparison.Ordinal);
+		}
 	}
 }

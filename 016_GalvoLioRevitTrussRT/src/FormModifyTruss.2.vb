@@ -363,7 +363,7 @@ Partial Friend Class FormModifyTruss
                     TextBoxPitchRight.GuiHardMetricMin = 0.0
                 End If
 
-                If GuiUnits.UnitSystem = MyUnitSystem.Metric Then
+                If Tallenex.Gui.GuiUnits.UnitSystem = Tallenex.Gui.MyUnitSystem.Metric Then
                     If m_group = "Jack" Or m_group = "HipGirder" Then
                         TextBoxPitchLeft.GuiHardMetricMin = 0.0
                         TextBoxPitchSide.GuiHardMetricMin = 0.0

@@ -1,0 +1,34 @@
+Imports Autodesk.Revit.DB
+
+Namespace Tallenex.Revit.Libs
+    ''' <summary>
+    ''' Truss types are family symbols. These regroup them, as symbols or as element types.
+    ''' </summary>
+    Friend Class MyTruss
+
+        Public Shared Function TrussTypesToSymbols(ByVal trussTypes As Dictionary(Of String, Dictionary(Of String, FamilySymbol))) As Dictionary(Of String, Dictionary(Of String, ElementType))
+            Dim result As New Dictionary(Of String, Dictionary(Of String, ElementType))
+            For Each group In trussTypes
+                result(group.Key) = group.Value.ToDictionary(Function(kvp) kvp.Key, Function(kvp) CType(kvp.Value, ElementType))
+            Next
+            Return result
+        End Function
+
+        Public Shared Function SymbolsToTrussTypes(ByVal symbols As Dictionary(Of String, ElementType)) As Dictionary(Of String, FamilySymbol)
+            Return symbols.ToDictionary(Function(kvp) kvp.Key, Function(kvp) CType(kvp.Value, FamilySymbol))
+        End Function
+
+        ''' <summary>
+        ''' Family name -&gt; type name -&gt; type.
+        ''' </summary>
+        Public Shared Function GetTypesGroupedByFamily(ByVal trussTypes As Dictionary(Of String, FamilySymbol)) As Dictionary(Of String, Dictionary(Of String, FamilySymbol))
+            Dim result As New Dictionary(Of String, Dictionary(Of String, FamilySymbol))
+            For Each symbol In trussTypes.Values
+                If Not result.ContainsKey(symbol.FamilyName) Then result(symbol.FamilyName) = New Dictionary(Of String, FamilySymbol)
+                result(symbol.FamilyName)(symbol.Name) = symbol
+            Next
+            Return result
+        End Function
+
+    End Class
+End Namespace

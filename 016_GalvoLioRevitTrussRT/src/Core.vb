@@ -1,0 +1,95 @@
+Imports Autodesk.Revit.DB
+Imports Autodesk.Revit.UI
+Imports GalvoLio.Licensing
+
+''' <summary>
+''' Runs one TrussRT command per call. What the command writes to the model is one named undo
+''' step, kept only when the command returns Succeeded.
+''' </summary>
+Partial Friend Class Core
+
+    Public uiApp As UIApplication
+    Public message As String
+    Public elements As ElementSet
+    Public action As String
+    ''' <summary>
+    ''' A one-shot callback, cleared after it runs.
+    ''' </summary>
+    Public CalledFromCLT As System.Action
+    Public Result As Result
+
+    Private m_doc As Document
+    Private m_transactionGroup As TransactionGroup
+    Private m_transaction As Transaction
+
+    ''' <summary>
+    ''' StartProtected runs only if the TrussRT licence check passes.
+    ''' </summary>
+    Public Sub Start()
+        Result = Result.Failed
+        If Not LicencingValidation.StartIfValid(AddressOf StartProtected, AddressOf Licenses.CheckForTrussRTLicense) Then
+            message = LicencingValidation.Message
+        End If
+    End Sub
+
+    Public Sub StartProtected()
+        ' Failed is the default, so a path that never sets Result rolls the group back.
+        Result = Result.Failed
+        Try
+            If CalledFromCLT IsNot Nothing Then
+                CalledFromCLT.Invoke()
+                CalledFromCLT = Nothing
+            End If
+
+            m_doc = uiApp.ActiveUIDocument.Document
+            ' Each run starts from the original culture, with numbers read and written as English
+            ' does, and shows lengths in the document's unit system.
+            Tallenex.Mui.Utils.Culture.ResetCurrentCultureToOriginal()
+            Tallenex.Mui.Utils.Culture.SetEnglishDecimalNumberFormat()
+            Dim metric = m_doc.DisplayUnitSystem = DisplayUnit.METRIC
+            Tallenex.Gui.GuiUnits.UnitSystem = If(metric, Tallenex.Gui.MyUnitSystem.Metric, Tallenex.Gui.MyUnitSystem.Imperial)
+            GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.UnitSystem = If(metric, GalvoLio.Truss.AssemblyTT.RT.Util.MyUnitSystem.Metric, GalvoLio.Truss.AssemblyTT.RT.Util.MyUnitSystem.US_UNITS)
+            GalvoLio.Truss.AssemblyTT.GLOBAL_SETTINGS.RECALCULATE_BOTTOM_CHORDS = CBool(Tallenex.Revit.Libs.MyConfigReg.LoadLastValue(
+                CurrentPackage.Package.Definition.Id & "\" & CurrentComponent.Component.Definition.Id, "CheckBoxRecalculateBottomChord", False))
+
+            m_transactionGroup = New TransactionGroup(m_doc, action)
+            m_transactionGroup.Start()
+            m_transaction = New Transaction(m_doc, action)
+            m_transaction.Start()
+
+            Select Case action
+                Case "TrussDatabaseManagerB"
+                    Result = TrussDatabaseManager("B")
+                Case "TrussDesignSettings"
+                    Result = TrussDesignSettings()
+                Case "TrussSystemConfigB"
+                    Result = TrussSystemConfig("B")
+                Case Else
+                    message = "The command '" & action & "' is not available."
+            End Select
+
+            If m_transaction.GetStatus() = TransactionStatus.Started Then
+                If Result = Result.Succeeded Then
+                    m_transaction.Commit()
+                Else
+                    m_transaction.RollBack()
+                End If
+            End If
+            If Result = Result.Succeeded Then
+                m_transactionGroup.Assimilate()
+            Else
+                m_transactionGroup.RollBack()
+            End If
+        Catch ex As Exception
+            Result = Result.Failed
+            message = ex.Message
+            Try
+                If m_transaction IsNot Nothing AndAlso m_transaction.GetStatus() = TransactionStatus.Started Then m_transaction.RollBack()
+                If m_transactionGroup IsNot Nothing AndAlso m_transactionGroup.GetStatus() = TransactionStatus.Started Then m_transactionGroup.RollBack()
+            Catch
+            End Try
+        End Try
+        Tallenex.Revit.Libs.MyTrace.WriteLine(action & ": " & Result.ToString() & If(String.IsNullOrEmpty(message), "", " (" & message & ")"))
+    End Sub
+
+End Class
