@@ -5,11 +5,15 @@ namespace GalvoLio.Utilities.FormUtils
 	public static class AutoFocusControl
 	{
 		/// <summary>
-		/// Gives the control the focus each time the form is shown, so Enter presses it.
+		/// Gives the control the focus each time its form or user control is shown, so Enter presses it.
 		/// </summary>
-		public static void Bind(Form form, Control control)
+		public static void Bind(Control container, Control control)
 		{
-			form.Shown += (sender, e) => control.Focus();
+			container.VisibleChanged += (sender, e) =>
+			{
+				if (container.Visible)
+					control.Select();
+			};
 		}
 	}
 }

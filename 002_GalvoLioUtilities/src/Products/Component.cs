@@ -9,17 +9,13 @@ namespace Ac.Products
 		public ComponentParameters Parameters { get; } = new ComponentParameters();
 	}
 
-	public class Package
-	{
-		public Definition Definition { get; set; } = new Definition();
-	}
-
 	/// <summary>
 	/// What names a package or a component: its id is the key its settings are kept under.
 	/// </summary>
 	public class Definition
 	{
 		public string Id { get; set; }
+		public int VersionMajor { get; set; }
 	}
 
 	public class ComponentParameter

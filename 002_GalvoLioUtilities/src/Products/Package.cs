@@ -3,14 +3,9 @@ namespace Ac.Products
 	public class Package
 	{
 		public string DisplayName { get; set; }
-		public PackageDefinition Definition { get; } = new PackageDefinition();
+		public Definition Definition { get; set; } = new Definition();
 		public int VersionMinor { get; set; }
 		public int VersionBuild { get; set; }
-	}
-
-	public class PackageDefinition
-	{
-		public int VersionMajor { get; set; }
 	}
 
 	/// <summary>
