@@ -5,7 +5,7 @@ Imports System.Runtime.CompilerServices
 
 Namespace Tallenex.Mui
     ''' <summary>
-    ''' Localized texts of an assembly, read from its "&lt;assembly name&gt;.MuiResource" set in the
+    ''' Localized texts of an assembly, read from its "&lt;assembly name&gt;.Localization" set in the
     ''' current Language.
     ''' </summary>
     Public NotInheritable Class Localization
@@ -41,13 +41,17 @@ Namespace Tallenex.Mui
 
         ''' <summary>
         ''' Sets the text of the container and of every control in it that has a text keyed by its
-        ''' name; the others keep their designer text.
+        ''' name in the container's assembly; the others keep their designer text.
         ''' </summary>
         Public Shared Sub SetControlsText(container As Control)
-            Dim text As String = Find(container.GetType().Assembly, container.Name)
-            If text IsNot Nothing Then container.Text = text
-            For Each ctrl As Control In container.Controls
-                SetControlsText(ctrl)
+            SetControlsText(container, container.GetType().Assembly)
+        End Sub
+
+        Private Shared Sub SetControlsText(ctrl As Control, asm As Assembly)
+            Dim text As String = Find(asm, ctrl.Name)
+            If text IsNot Nothing Then ctrl.Text = text
+            For Each child As Control In ctrl.Controls
+                SetControlsText(child, asm)
             Next
         End Sub
 
@@ -55,7 +59,7 @@ Namespace Tallenex.Mui
             Dim manager As ResourceManager = Nothing
             SyncLock m_managers
                 If Not m_managers.TryGetValue(asm, manager) Then
-                    manager = New ResourceManager(asm.GetName().Name & ".MuiResource", asm)
+                    manager = New ResourceManager(asm.GetName().Name & ".Localization", asm)
                     m_managers(asm) = manager
                 End If
             End SyncLock
