@@ -312,6 +312,8 @@ namespace Autodesk.Revit.Creation
             instance.LevelId = level?.Id ?? ElementId.InvalidElementId;
             instance.Location = location;
             instance._parameters.AddRange(symbol.Family._instanceParameters.Select(p => p.CopyTo(instance)));
+            if (structuralType == StructuralType.Beam)
+                instance.AddFramingParameters();
             return _document.AddElement(instance);
         }
 

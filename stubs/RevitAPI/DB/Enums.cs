@@ -45,6 +45,7 @@ namespace Autodesk.Revit.DB
         ROOF_LEVEL_OFFSET_PARAM,
         ROOF_ATTR_THICKNESS_PARAM,
         ROOF_SLOPE,
+        Z_JUSTIFICATION,
     }
 
     public enum DisplayUnit { IMPERIAL = 0, METRIC = 1 }

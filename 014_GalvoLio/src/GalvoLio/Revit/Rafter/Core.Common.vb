@@ -1,0 +1,108 @@
+Imports Autodesk.Revit.DB
+Imports Autodesk.Revit.DB.Structure
+Imports Autodesk.Revit.UI.Selection
+Imports GalvoLio.ElementUtils.StorageClasses
+Imports Tallenex.Gui
+Imports Tallenex.Revit.Libs
+
+Namespace GalvoLio.Revit.Rafter
+Partial Friend Class Core
+
+    ''' <summary>
+    ''' The structural framing types of the document, as the beam type lists of the forms show them.
+    ''' </summary>
+    Public Shared Function GetBeamTypes(ByVal doc As Document) As List(Of FamilySymbolExt)
+        Return New FilteredElementCollector(doc).OfClass(GetType(FamilySymbol)).OfCategory(BuiltInCategory.OST_StructuralFraming) _
+            .Cast(Of FamilySymbol)().Select(Function(s) New FamilySymbolExt(s)).OrderBy(Function(t) t.ToString()).ToList()
+    End Function
+
+    ''' <summary>
+    ''' The entry of beamTypes for the symbol (the forms find their CurrentBeamType in the list by reference).
+    ''' </summary>
+    Public Shared Function FindBeamType(ByVal beamTypes As List(Of FamilySymbolExt), ByVal symbol As FamilySymbol) As FamilySymbolExt
+        Return beamTypes.Find(Function(t) t.Symbol.Id = symbol.Id)
+    End Function
+
+    ''' <summary>
+    ''' Replaces each value of the form's data by the one last saved for it; data holds the defaults.
+    ''' </summary>
+    Public Shared Sub LoadLastValues(ByVal formName As String, ByVal data As Dictionary(Of String, Object))
+        For Each key As String In data.Keys.ToList()
+            data(key) = MyConfigReg.LoadLastValue(CurrentComponentId.Id, formName & "_" & key, data(key))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Saves the plain values (numbers, flags, texts) of the form's data for the next run.
+    ''' </summary>
+    Public Shared Sub SaveLastValues(ByVal formName As String, ByVal data As Dictionary(Of String, Object))
+        For Each pair In data
+            If pair.Value Is Nothing OrElse Not (TypeOf pair.Value Is String OrElse pair.Value.GetType().IsPrimitive) Then Continue For
+            MyConfigReg.SaveLastValue(CurrentComponentId.Id, formName & "_" & pair.Key, pair.Value)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The type of the symbol's family with the section b × h (feet): the symbol itself, another type of the
+    ''' family, or a new type duplicated from the symbol and named by its size. Runs inside a transaction.
+    ''' </summary>
+    Public Shared Function GetBeamType(ByVal symbol As FamilySymbol, ByVal b As Double, ByVal h As Double) As FamilySymbol
+        Dim doc = symbol.Document
+        Dim sizeOf = Function(s As FamilySymbol) Math.Abs(MyParameter.GetValue(s, "b") - b) < 0.0001 AndAlso Math.Abs(MyParameter.GetValue(s, "h", "d") - h) < 0.0001
+        If sizeOf(symbol) Then Return symbol
+        For Each id As ElementId In symbol.Family.GetFamilySymbolIds()
+            Dim other = CType(doc.GetElement(id), FamilySymbol)
+            If sizeOf(other) Then Return other
+        Next
+
+        Dim round = GuiUnits.RoundLength(MyUnitType.Length)
+        Dim name = Math.Round(GuiUnits.FeetToUserUnits(b), round) & "x" & Math.Round(GuiUnits.FeetToUserUnits(h), round)
+        Dim names = symbol.Family.GetFamilySymbolIds().Select(Function(id) doc.GetElement(id).Name).ToList()
+        Dim newName = name
+        Dim i = 1
+        While names.Contains(newName)
+            i += 1
+            newName = name & " (" & i & ")"
+        End While
+        Dim newType = CType(symbol.Duplicate(newName), FamilySymbol)
+        newType.LookupParameter("b").Set(b)
+        Dim depth = If(newType.LookupParameter("h"), newType.LookupParameter("d"))
+        depth.Set(h)
+        Return newType
+    End Function
+
+    ''' <summary>
+    ''' A structural framing beam of the type along the curve on the level, with its top, centre or bottom
+    ''' on the curve. Runs inside a transaction.
+    ''' </summary>
+    Public Shared Function CreateBeam(ByVal doc As Document, ByVal curve As Curve, ByVal symbol As FamilySymbol, ByVal level As Level,
+                                      ByVal justification As ZJustification) As FamilyInstance
+        If Not symbol.IsActive Then symbol.Activate()
+        Dim beam = doc.Create.NewFamilyInstance(curve, symbol, level, StructuralType.Beam)
+        beam.get_Parameter(BuiltInParameter.Z_JUSTIFICATION).Set(CInt(justification))
+        Return beam
+    End Function
+
+    ''' <summary>
+    ''' One element of the categories, picked by the user.
+    ''' </summary>
+    Public Function PickElement(ByVal categories As BuiltInCategory(), ByVal prompt As String) As Element
+        Dim uiDoc = uiApp.ActiveUIDocument
+        Return uiDoc.Document.GetElement(uiDoc.Selection.PickObject(ObjectType.Element, New ElementCategorySelectionFilter(categories), prompt))
+    End Function
+
+    ''' <summary>
+    ''' The selected elements of the categories or, when none is selected, the ones the user picks.
+    ''' </summary>
+    Public Function GetSelectedOrPickedElements(ByVal categories As BuiltInCategory(), ByVal prompt As String) As List(Of Element)
+        Dim uiDoc = uiApp.ActiveUIDocument
+        Dim filter As New ElementCategorySelectionFilter(categories)
+        Dim picked = uiDoc.Selection.GetElementIds().Select(Function(id) uiDoc.Document.GetElement(id)).Where(Function(e) filter.AllowElement(e)).ToList()
+        If picked.Count = 0 Then
+            picked = uiDoc.Selection.PickObjects(ObjectType.Element, filter, prompt).Select(Function(r) uiDoc.Document.GetElement(r)).ToList()
+        End If
+        Return picked
+    End Function
+
+End Class
+End Namespace
