@@ -1,0 +1,39 @@
+Imports Autodesk.Revit.UI
+Imports GalvoLio.Revit.TrussRT.Commands
+
+Public Class TrussDatabaseManagerTests
+
+    ''' <summary>
+    ''' A type made from other chord profiles goes into both Common families; a deleted one leaves
+    ''' every family of the group.
+    ''' </summary>
+    <Fact>
+    Public Sub CreatedAndDeletedTypesAreInTheSavedModel()
+        Dim uiApp = Model.Open()
+        Ui.When(Of DialogTrussDatabaseManager)(
+            Sub(d)
+                d.RadioButtonGroupCommon.PerformClick()
+                d.ListViewTypes.Items("45x145-45x145-45x95-45x95").Selected = True
+                d.ButtonCreate.PerformClick()
+                d.cbBottomChords.SelectedIndex = d.cbBottomChords.FindStringExact("Timber Profile: 45x195")
+                Assert.Equal("45x145-45x195-45x95-45x95", d.TextBoxTypeName.Text)
+                d.ButtonCreateOK.PerformClick()
+                d.ListViewTypes.SelectedItems.Clear()
+                d.ListViewTypes.Items("45x195-45x145-45x95-45x95").Selected = True
+                d.ButtonDelete.PerformClick()
+                d.ButtonOK.PerformClick()
+            End Sub)
+        Ui.Answer("OK")
+        Ui.Answer("Yes")
+        Ui.Answer("OK")
+
+        Dim result = New TrussDatabaseManager().Start(uiApp, Nothing, False)
+
+        Assert.True(Ui.Done())
+        Assert.Equal(Result.Succeeded, result)
+        Dim doc = Model.Saved(uiApp)
+        Assert.Equal({"45x145-45x145-45x95-45x95", "45x145-45x195-45x95-45x95"}, Model.TypeNames(doc, "TrussB_Common"))
+        Assert.Equal({"45x145-45x145-45x95-45x95", "45x145-45x195-45x95-45x95"}, Model.TypeNames(doc, "TrussB_Common 2 Panels"))
+    End Sub
+
+End Class
