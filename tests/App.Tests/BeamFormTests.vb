@@ -31,6 +31,26 @@ Public Class BeamFormTests
     End Sub
 
     <Fact>
+    Public Sub CancelLeavesTheCallersDataAlone()
+        Dim uiApp = Ui.OpenHouse()
+        Dim data = Ui.Data("Beam=;Cut=0.1;Spacing=2;IsHorizontalBeams=True;IsRafterBeam=False;EndType=0;HorizontalDirection=True;CutBeamEnds=True;JustificationBottom=False;RoofTop=False")
+        Dim create As New FormRafterCreate With {.data = data, .beamTypes = Ui.BeamTypes(uiApp), .familyKey = "Beam"}
+        create.Show()
+        create.TextBoxSpacing.Text = "300"
+        create.ButtonCancel.PerformClick()
+        Assert.Equal(DialogResult.Cancel, create.DialogResult)
+        Assert.Equal({"", "2"}, {data("Beam").ToString(), data("Spacing").ToString()})
+
+        Dim config = Ui.Data("BeamB=0.2;BeamH=0.5;Spacing=2;Offset=0.5;JustificationBeginning=False;JustificationCenter=True")
+        Dim frame As New FormFrameTwoBeams(config)
+        frame.Show()
+        frame.TextBoxSpacing.Text = "300"
+        frame.ButtonCancel.PerformClick()
+        Assert.Equal(DialogResult.Cancel, frame.DialogResult)
+        Assert.Equal(2.0, config("Spacing"))
+    End Sub
+
+    <Fact>
     Public Sub RafterUpdateReturnsItsValuesAndRefusesAnEmptyWidth()
         Dim uiApp = Ui.OpenHouse()
         Dim types = Ui.BeamTypes(uiApp)

@@ -1,0 +1,57 @@
+Imports System.Reflection
+Imports GalvoLio.Revit.Rafter
+Imports Tallenex.Mui
+Imports Tallenex.Mui.Inner
+
+''' <summary>
+''' The Tallenex dialogs: text input, the exception report and the progress window.
+''' </summary>
+Public Class MuiDialogTests
+
+    <Fact>
+    Public Sub InputDialogRefusesAnEmptyTextAndReturnsTheTypedOne()
+        Dim input = "Standard"
+        Dim texts As String() = Nothing
+        Ui.Answer(Of MuiInputDialog)(Sub(dialog)
+                                         texts = {dialog.Text, dialog.LabelText.Text, dialog.ButtonCancel.Text, dialog.TextBoxInput.Text}
+                                         dialog.TextBoxInput.Text = " "
+                                         dialog.ButtonOK.PerformClick()
+                                         Assert.True(dialog.Visible)
+                                         dialog.TextBoxInput.Text = "Dormer 2"
+                                         dialog.ButtonOK.PerformClick()
+                                     End Sub,
+                                     Sub() Assert.Equal(DialogResult.OK, MuiMessageBox.ShowInput("MuiInputDialog", "MuiInputDialog_LabelText", False, input, resourceName:="Tallenex.Mui")))
+
+        Assert.Equal({"Input dialog", "Input:", "Cancel", "Standard"}, texts)
+        Assert.Equal("Dormer 2", input)
+    End Sub
+
+    <Fact>
+    Public Sub ExceptionHandlerShowsTheError()
+        Dim texts As String() = Nothing
+        Ui.Answer(Of MuiExceptionHandlerForm)(Sub(form)
+                                                  texts = {form.Text, form.LabelErrorOccured.Text, form.RichTextBox1.Text}
+                                                  form.ButtonClose.PerformClick()
+                                              End Sub,
+                                              Sub() MuiExceptionHandler.HandleException(New InvalidOperationException("No roof was picked.")))
+
+        Assert.Equal({"Unhandled error", "Unhandled error occured."}, texts.Take(2))
+        Assert.StartsWith("System.InvalidOperationException: No roof was picked.", texts(2))
+    End Sub
+
+    <Fact>
+    Public Sub ProgressWindowShowsItsStatusOnItsOwnThread()
+        MuiProgress.Start("Creating rafters")
+        MuiProgress.ProgressInit(3)
+        MuiProgress.ProgressNext()
+        MuiProgress.MuiStatusFormatted("MyGui_Error_CheckNumberLimits", New Object() {1, 3}, "", "Tallenex.Mui")
+        Dim form = CType(GetType(MuiProgress).GetProperty("m_instance", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), MuiProgressFormThreaded)
+        Dim shown = CType(form.Invoke(Function() {form.Text, form.LabelStatus.Text, form.ProgressBarProgress.Value.ToString(), form.ButtonCancel.Text}), String())
+
+        MuiProgress.Finish()
+
+        Assert.Equal({"Creating rafters", "Value must be between 1 and 3.", "1", "Cancel"}, shown)
+        Assert.False(MuiProgress.Started)
+    End Sub
+
+End Class
