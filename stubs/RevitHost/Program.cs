@@ -59,12 +59,15 @@ internal static class Program
         if (command == null)
             return 0;
 
-        var type = entries.Select(e => e.Assembly).Distinct()
-            .SelectMany(a => a.GetTypes())
-            .FirstOrDefault(t => typeof(IExternalCommand).IsAssignableFrom(t) && (t.FullName == command || t.Name == command));
+        // As in Revit, a command can be run when the manifest registers it or a started application put a button for it on the ribbon.
+        var available = entries.Where(e => e.Type == "Command").Select(e => e.Assembly.GetType(e.ClassName, true))
+            .Concat(controlled.RibbonTabs.SelectMany(t => t.Value).SelectMany(p => p.GetItems()).SelectMany(Buttons)
+                .Select(b => entries.Select(e => e.Assembly.GetType(b.ClassName)).FirstOrDefault(t => t != null)))
+            .Where(t => t != null);
+        var type = available.FirstOrDefault(t => t.FullName == command || t.Name == command);
         if (type == null)
         {
-            Console.Error.WriteLine("No command " + command + " in the add-in.");
+            Console.Error.WriteLine("No command " + command + " is available: neither the manifest nor the ribbon has it.");
             return 2;
         }
 
@@ -82,6 +85,9 @@ internal static class Program
         Console.WriteLine("Saved " + save);
         return 0;
     }
+
+    private static IEnumerable<PushButton> Buttons(RibbonItem item) =>
+        item is PulldownButton pulldown ? pulldown.GetItems() : item is PushButton push ? new[] { push } : new PushButton[0];
 
     private static void PrintRibbon(UIControlledApplication application)
     {
