@@ -1,0 +1,18 @@
+namespace Ac.Products
+{
+	public class Package
+	{
+		public string DisplayName { get; set; }
+		public Definition Definition { get; set; } = new Definition();
+		public int VersionMinor { get; set; }
+		public int VersionBuild { get; set; }
+	}
+
+	/// <summary>
+	/// A package as it is installed on this machine.
+	/// </summary>
+	public class InstalledPackage
+	{
+		public string Language { get; set; }
+	}
+}
