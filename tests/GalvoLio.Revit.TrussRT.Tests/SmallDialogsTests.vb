@@ -6,39 +6,18 @@ Imports Autodesk.Revit.DB
 ''' </summary>
 Public Class SmallDialogsTests
 
-    ''' <summary>
-    ''' Shows the dialog and acts on it; the message boxes it then shows get the answers given.
-    ''' </summary>
-    Friend Shared Function Show(Of T As Form)(dialog As T, act As Action(Of T), ParamArray answers As String()) As DialogResult
-        Ui.When(act)
-        For Each button As String In answers
-            Ui.Answer(button)
-        Next
-        Dim result = dialog.ShowDialog()
-        Assert.True(Ui.Done())
-        Return result
-    End Function
-
-    Private Shared Function Config(ParamArray entries As Object()) As Dictionary(Of String, Object)
-        Dim result As New Dictionary(Of String, Object)
-        For i = 0 To entries.Length - 1 Step 2
-            result(CStr(entries(i))) = entries(i + 1)
-        Next
-        Return result
-    End Function
-
     Private Shared ReadOnly Mm As Double = 1 / 304.8
 
     <Fact>
     Public Sub JackExpertAndFrameTwoBeamsReturnTheirValues()
-        Dim jack = Config("MinLengthBEV", "300", "MinLengthBMD", "300", "MinLengthBMV", "300")
-        Dim frame = Config("BeamB", "45", "BeamH", "195", "Spacing", "600", "Offset", "0")
+        Dim jack = Ui.Config("MinLengthBEV", "300", "MinLengthBMD", "300", "MinLengthBMV", "300")
+        Dim frame = Ui.Config("BeamB", "45", "BeamH", "195", "Spacing", "600", "Offset", "0")
 
-        Assert.Equal(DialogResult.OK, Show(New DialogConfigGridJackExpert(jack), Sub(d)
+        Assert.Equal(DialogResult.OK, Ui.Show(New DialogConfigGridJackExpert(jack), Sub(d)
                                                                                    d.TextBoxMinLengthBMD.Text = "450"
                                                                                    d.OK_Button.PerformClick()
                                                                                End Sub))
-        Assert.Equal(DialogResult.OK, Show(New DialogConfigFrameTwoBeams(frame), Sub(d)
+        Assert.Equal(DialogResult.OK, Ui.Show(New DialogConfigFrameTwoBeams(frame), Sub(d)
                                                                                    Assert.Equal("195", d.TextBoxBeamH.Text)
                                                                                    d.TextBoxSpacing.Text = "400"
                                                                                    d.OK_Button.PerformClick()
@@ -54,15 +33,15 @@ Public Class SmallDialogsTests
     ''' </summary>
     <Fact>
     Public Sub ValueOutOfRangeKeepsTheDialogOpen()
-        Dim frame = Config("BeamB", "45", "BeamH", "195", "Spacing", "600", "Offset", "0")
-        Dim cantilever = Config("OFFrontHeelHeight", 0.5, "OFFrontVWOverhang", 0.5, "OFFrontVWh", 0.3, "OFNextVWh", 0.3, "OFHWh", 0.3,
+        Dim frame = Ui.Config("BeamB", "45", "BeamH", "195", "Spacing", "600", "Offset", "0")
+        Dim cantilever = Ui.Config("OFFrontHeelHeight", 0.5, "OFFrontVWOverhang", 0.5, "OFFrontVWh", 0.3, "OFNextVWh", 0.3, "OFHWh", 0.3,
                                 "OFFrontVWBottomOffset", 0.0, "OFNextVWBottomOffset", 0.0, "OFNextVWWallOffset", 0.2, "OFHWWallOffset", 0.2, "Overhang", 1.0)
-        Dim frameResult = Show(New DialogConfigFrameTwoBeams(frame), Sub(d)
+        Dim frameResult = Ui.Show(New DialogConfigFrameTwoBeams(frame), Sub(d)
                                                                          d.TextBoxBeamB.Text = "5"
                                                                          d.OK_Button.PerformClick()
                                                                          d.Cancel_Button.PerformClick()
                                                                      End Sub, "OK")
-        Dim framingResult = Show(New FormModifyTrussOverhangFraming(cantilever), Sub(d)
+        Dim framingResult = Ui.Show(New FormModifyTrussOverhangFraming(cantilever), Sub(d)
                                                                                      d.TextBoxOFFrontVWOverhang.GuiValue = 2.0
                                                                                      d.ButtonOK.PerformClick()
                                                                                      d.ButtonCancel.PerformClick()
@@ -76,8 +55,8 @@ Public Class SmallDialogsTests
 
     <Fact>
     Public Sub LoadFamiliesNotesCloseWithTheUsersAnswer()
-        Assert.Equal(DialogResult.OK, Show(New DialogLoadFamilies("", False, False, Nothing), Sub(d) d.ButtonOK.PerformClick()))
-        Assert.Equal(DialogResult.Cancel, Show(New DialogLoadFloorFamilies("", False, False, Nothing), Sub(d)
+        Assert.Equal(DialogResult.OK, Ui.Show(New DialogLoadFamilies("", False, False, Nothing), Sub(d) d.ButtonOK.PerformClick()))
+        Assert.Equal(DialogResult.Cancel, Ui.Show(New DialogLoadFloorFamilies("", False, False, Nothing), Sub(d)
                                                                                                           Assert.Contains("Floor Truss", d.Label1.Text)
                                                                                                           d.ButtonCancel.PerformClick()
                                                                                                       End Sub))
@@ -85,22 +64,22 @@ Public Class SmallDialogsTests
 
     <Fact>
     Public Sub TrussSubFormsReturnTheirValues()
-        Dim cantilever = Config("CantilLengthInc", True, "CantilWedge", False, "CantilVWeb", True)
-        Dim jack = Config("HipRafter", True, "HipGirder", False, "EndJackOffset", 2.0, "EndJackTrussNumber", 3.0,
+        Dim cantilever = Ui.Config("CantilLengthInc", True, "CantilWedge", False, "CantilVWeb", True)
+        Dim jack = Ui.Config("HipRafter", True, "HipGirder", False, "EndJackOffset", 2.0, "EndJackTrussNumber", 3.0,
                           "SideJackOffset", 2.0, "SideJackTrussNumber", 3.0, "SideJacksConnectsTo", 1.0)
-        Dim framing = Config("OFFrontHeelHeight", 0.5, "OFFrontVWOverhang", 0.5, "OFFrontVWh", 0.3, "OFNextVWh", 0.3, "OFHWh", 0.3,
+        Dim framing = Ui.Config("OFFrontHeelHeight", 0.5, "OFFrontVWOverhang", 0.5, "OFFrontVWh", 0.3, "OFNextVWh", 0.3, "OFHWh", 0.3,
                              "OFFrontVWBottomOffset", 0.0, "OFNextVWBottomOffset", 0.0, "OFNextVWWallOffset", 0.2, "OFHWWallOffset", 0.2, "Overhang", 1.0)
 
-        Show(New FormModifyTrussCantilever(cantilever), Sub(d)
+        Ui.Show(New FormModifyTrussCantilever(cantilever), Sub(d)
                                                             d.CheckBoxCantilWedge.Checked = True
                                                             d.ButtonOK.PerformClick()
                                                         End Sub)
-        Show(New FormModifyTrussJack(jack), Sub(d)
+        Ui.Show(New FormModifyTrussJack(jack), Sub(d)
                                                 d.RadioButtonHipGirder.Checked = True
                                                 d.TextBoxSideJackTrussNumber.Text = "4"
                                                 d.ButtonOK.PerformClick()
                                             End Sub)
-        Show(New FormModifyTrussOverhangFraming(framing), Sub(d)
+        Ui.Show(New FormModifyTrussOverhangFraming(framing), Sub(d)
                                                               d.TextBoxOFFrontVWOverhang.GuiValue = 300 * Mm
                                                               d.ButtonOK.PerformClick()
                                                           End Sub)

@@ -18,6 +18,27 @@ Friend Module Ui
     End Sub
 
     ''' <summary>
+    ''' Shows the dialog and acts on it; the message boxes it then shows get the answers given.
+    ''' </summary>
+    Public Function Show(Of T As Form)(dialog As T, act As Action(Of T), ParamArray answers As String()) As DialogResult
+        [When](act)
+        For Each button As String In answers
+            Ui.Answer(button)
+        Next
+        Dim result = dialog.ShowDialog()
+        Assert.True(Ui.Done())
+        Return result
+    End Function
+
+    Public Function Config(ParamArray entries As Object()) As Dictionary(Of String, Object)
+        Dim result As New Dictionary(Of String, Object)
+        For i = 0 To entries.Length - 1 Step 2
+            result(CStr(entries(i))) = entries(i + 1)
+        Next
+        Return result
+    End Function
+
+    ''' <summary>
     ''' Presses the button of the next message box.
     ''' </summary>
     Public Sub Answer(button As String)
