@@ -169,4 +169,76 @@ Public Class TrussDialogsTests
         Assert.Equal("LineValley", dialog.what)
     End Sub
 
+    ''' <summary>
+    ''' A new grid takes the locked values from its roof and its heel from the roof's offset.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfigGridTakesTheLockedValuesFromTheRoof()
+        Dim doc = Model.Open().ActiveUIDocument.Document
+        Dim gridTypes = New FilteredElementCollector(doc).OfClass(GetType(FamilySymbol)).Cast(Of FamilySymbol)() _
+            .Where(Function(s) s.FamilyName = "TST 3D Truss System").ToDictionary(Function(s) s.Name)
+        Dim config = Ui.Config("RoofTopFaces", False, "Width", "9000", "SidePitch", "25", "EndPitch", "0", "SideOverhang", "500", "EndOverhang", "500",
+                               "ValleyOverhang", "0", "Offset", "0", "Spacing", "600", "HeelHeight", "300", "LeftLineLength", "0", "RightLineLength", "0",
+                               "FormLeftRidge", False, "LeftRidge", "0", "FormRightRidge", False, "RightRidge", "0", "ValleyPitch", "0",
+                               "TrussGirderPly", "1", "TrussSecondGirder", False, "TrussSecondGirderPly", "1", "SetBackAutoSearchLeft", False,
+                               "SetBackAutoSearchRight", False, "ActualSetBack", "0", "MainRoof", True, "ValleyPlacementTopDown", False,
+                               "ValleyHalfSpacing", False, "BottomChordOfValley", False, "SheetingThickness", "20", "Bottom", False, "Attached_Roof", True)
+        For Each name In {"RoofWidth", "SidePitch", "EndPitch", "ValleyPitch", "SideOverhang", "EndOverhang", "ValleyOverhang", "Offset",
+                          "LeftLineLength", "RightLineLength", "LeftRidge", "RightRidge"}
+            config("Locked_" & name) = name = "SidePitch"
+            config("Roof_" & name) = If(name = "SidePitch", "30", "0")
+        Next
+        config("Locked_HeelHeight") = False
+        Dim dialog As New DialogConfigGrid(gridTypes, config, gridTypes("Standard-GE-HR-JR-45x145-0"), False, "B", False, False,
+                                           CType(doc.GetElement(New ElementId(50)), RoofBase))
+
+        Dim result = Ui.Show(dialog, Sub(d)
+                                         Assert.Equal("30.000", d.TextBoxSidePitch.Text)
+                                         d.TextBoxSpacing.Text = "400"
+                                         d.OK_Button.PerformClick()
+                                     End Sub)
+
+        Assert.Equal(DialogResult.OK, result)
+        Assert.Equal("30.000", config("SidePitch"))
+        Assert.Equal("400", config("Spacing"))
+        Assert.Equal("300", config("HeelHeight"))
+        Assert.Equal("Standard-GE-HR-JR-45x145-0", dialog.m_GridType.Name)
+    End Sub
+
+    Private Shared Function ModifyTruss(config As Dictionary(Of String, Object)) As FormModifyTruss
+        Dim params = Ui.Config("TCH h", 145 * Mm, "Truss b", 45 * Mm, "BCH h", 145 * Mm, "Panels", 4)
+        Return New FormModifyTruss(config, "", "TrussB_Common", "Common",
+                                   New Dictionary(Of String, Dictionary(Of String, Object)) From {{"TrussB_Common", params}},
+                                   New List(Of String) From {"trussb_common"}, New Dictionary(Of String, Integer) From {{"Fink", 1}, {"Queen", 2}},
+                                   New Dictionary(Of String, Integer) From {{"Fink", 1}}, New List(Of String))
+    End Function
+
+    ''' <summary>
+    ''' The truss editor returns its values on OK, asks for the roof on "Update from roof", and
+    ''' keeps itself open when a new family would overwrite one of the project's.
+    ''' </summary>
+    <Fact>
+    Public Sub ModifyTrussReturnsItsValuesOrAsksForTheRoof()
+        Dim config = Ui.Config("TrussType", "TrussB_Common", "ChangeType", True, "NewFamily", False, "PitchLeft", 0.5, "PitchRight", 0.5,
+                               "HeelHeight", 300 * Mm, "Spacing", 600 * Mm, "SetBack", 0.0, "Number", 1.0, "Length", 20.0,
+                               "OverhangStart_Default", 500 * Mm, "OverhangEnd_Default", 500 * Mm, "CutStart", False, "CutStartAngle", 0.0,
+                               "CutEnd", False, "CutEndAngle", 0.0)
+        Dim form = ModifyTruss(config)
+
+        Dim ok = Ui.Show(form, Sub(d)
+                                   d.TextBoxSpacing.GuiValue = 400 * Mm
+                                   d.RadioButtonNewFamily.PerformClick()
+                                   d.ButtonOK.PerformClick()
+                                   Assert.True(d.Visible)
+                                   d.RadioButtonChangeType.PerformClick()
+                                   d.ButtonOK.PerformClick()
+                               End Sub, "Cancel")
+        Dim retry = Ui.Show(ModifyTruss(config), Sub(d) d.ButtonUpdateTrussFromRoof.PerformClick())
+
+        Assert.Equal(DialogResult.OK, ok)
+        Assert.Equal(FormModifyTruss.ExitCodes.Close, form.ExitCode)
+        Assert.Equal(400 * Mm, CDbl(config("Spacing")), 9)
+        Assert.Equal(DialogResult.Retry, retry)
+    End Sub
+
 End Class

@@ -85,7 +85,8 @@ Friend Module Ui
             Dim act = m_steps.Dequeue().Value
             shown.BeginInvoke(New MethodInvoker(Sub() Run(act, shown)))
         ElseIf DateTime.Now - m_lastStep > TimeSpan.FromSeconds(20) Then
-            Fail(New TimeoutException("No step for the window '" & shown.Text & "'."))
+            Dim text = shown.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(shown)
+            Fail(New TimeoutException("No step for the window '" & shown.Text & "' " & CStr(text) & "."))
         End If
     End Sub
 
