@@ -2,13 +2,13 @@ Imports Autodesk.Revit.DB
 Imports Autodesk.Revit.UI
 
 ''' <summary>
-''' The sample model with truss families, opened in the Revit stand-in.
+''' The sample models, opened in the Revit stand-in; the one with truss families by default.
 ''' </summary>
 Friend Module Model
 
-    Public Function Open() As UIApplication
+    Public Function Open(Optional file As String = "Trusses.xml") As UIApplication
         Dim uiApp As New UIApplication(New Autodesk.Revit.ApplicationServices.Application())
-        uiApp.OpenAndActivateDocument(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Trusses.xml"))
+        uiApp.OpenAndActivateDocument(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, file))
         Return uiApp
     End Function
 

@@ -36,4 +36,25 @@ Public Class TrussDatabaseManagerTests
         Assert.Equal({"45x145-45x145-45x95-45x95", "45x145-45x195-45x95-45x95"}, Model.TypeNames(doc, "TrussB_Common 2 Panels"))
     End Sub
 
+    ''' <summary>
+    ''' On a model without truss types the editors end at once; the callback of the caller runs
+    ''' once first.
+    ''' </summary>
+    <Fact>
+    Public Sub ModelWithoutTrussTypesEndsTheEditors()
+        Dim uiApp = Model.Open("House.xml")
+        Dim calls = 0
+        Ui.Answer("OK")
+
+        Dim manager = New TrussDatabaseManager().Start(uiApp, Sub() calls += 1, False)
+        Dim core As New Core With {.uiApp = uiApp, .action = "TrussDesignSettings"}
+        core.StartProtected()
+
+        Assert.True(Ui.Done())
+        Assert.Equal(Result.Cancelled, manager)
+        Assert.Equal(1, calls)
+        Assert.Equal(Result.Failed, core.Result)
+        Assert.StartsWith("No truss types found in model.", core.message)
+    End Sub
+
 End Class

@@ -36,4 +36,30 @@ Public Class TrussSystemConfigurationTests
         Assert.Equal(195 / 304.8, grid.LookupParameter("Top Chord h").AsDouble(), 9)
     End Sub
 
+    ''' <summary>
+    ''' A grid type that would repeat an existing one, or whose setback does not fit its end type,
+    ''' is refused and nothing is made.
+    ''' </summary>
+    <Fact>
+    Public Sub RepeatedOrWrongGridTypeIsRefused()
+        Dim uiApp = Model.Open()
+        Ui.When(Of DialogConfigTrussSystem)(
+            Sub(d)
+                d.ButtonCreate.PerformClick()
+                d.ButtonCreateModifyOK.PerformClick()
+                d.TextBoxSetBack.Text = "100"
+                d.ButtonCreateModifyOK.PerformClick()
+                d.ButtonCreateModifyCancel.PerformClick()
+                d.OK_Button.PerformClick()
+            End Sub)
+        Ui.Answer("OK")
+        Ui.Answer("OK")
+        Dim core As New Core With {.uiApp = uiApp, .action = "TrussSystemConfigB"}
+
+        core.StartProtected()
+
+        Assert.True(Ui.Done())
+        Assert.Equal(2, Model.TypeNames(Model.Saved(uiApp), "TST 3D Truss System").Count)
+    End Sub
+
 End Class
