@@ -14,11 +14,13 @@ Namespace Tallenex.Mui.Inner
         End Function
 
         ''' <summary>
-        ''' The product is the loaded assembly that embeds its own "&lt;Product&gt;.MuiResource" set, else
-        ''' the assembly that contains MuiManagerLoader.
+        ''' The product is the nearest caller's assembly that embeds its own "&lt;Product&gt;.MuiResource"
+        ''' set (several add-ins may share this library in one process), else the first loaded one
+        ''' that does, else the assembly that contains MuiManagerLoader.
         ''' </summary>
         Public Shared Function ProductAssembly() As Assembly
-            For Each asm As Assembly In AppDomain.CurrentDomain.GetAssemblies()
+            Dim callers = New StackTrace().GetFrames().Select(Function(f) f.GetMethod()?.DeclaringType?.Assembly).Where(Function(a) a IsNot Nothing)
+            For Each asm As Assembly In callers.Concat(AppDomain.CurrentDomain.GetAssemblies()).Distinct()
                 If asm.IsDynamic Then Continue For
                 Dim product = CType(asm.GetCustomAttributes(GetType(AssemblyProductAttribute), False).FirstOrDefault, AssemblyProductAttribute)
                 If product IsNot Nothing AndAlso asm.GetManifestResourceNames().Contains(product.Product & ".MuiResource.resources") Then Return asm
