@@ -1,5 +1,6 @@
 Imports Autodesk.Revit.DB
 Imports Autodesk.Revit.DB.Structure
+Imports Autodesk.Revit.UI.Selection
 Imports GalvoLio.Truss.AssemblyTT.RT.Database
 Imports GalvoLio.Truss.AssemblyTT.RT.Util
 Imports Tallenex.Revit.Libs
@@ -96,8 +97,106 @@ Partial Friend Class Core
         Return truss
     End Function
 
+    ''' <summary>
+    ''' Connects each truss end that bears on no wall of the roof over it to the truss it meets
+    ''' within the overhang search distance, trimmed or extended along its line: the end moves onto
+    ''' that truss's line and SupportedBy names it (none when no truss is met).
+    ''' </summary>
+    Friend Shared Sub ConnectTrusses(connected As List(Of FamilyInstance))
+        If connected.Count = 0 Then Return
+        Dim doc = connected(0).Document
+        Dim all = Trusses(doc)
+        Dim search = DialogTrussDesignSettings.GetMaxOverhangSearchDistance()
+        For Each item In connected
+            Dim line = SpanLine(item)
+            Dim roof = RoofOver(doc, line.Evaluate(0.5, True))
+            Dim onWall = Function(point As XYZ) roof IsNot Nothing AndAlso FootprintLines(roof).Any(
+                             Function(l) Line.CreateBound(Plan(l.GeometryCurve.GetEndPoint(0)), Plan(l.GeometryCurve.GetEndPoint(1))).Distance(Plan(point)) < 0.001)
+            Dim start = line.GetEndPoint(0)
+            Dim [end] = line.GetEndPoint(1)
+            If onWall([end]) Then
+                If onWall(start) Then Continue For
+                start = line.GetEndPoint(1)
+                [end] = line.GetEndPoint(0)
+            End If
+            Dim direction = Plan([end] - start).Normalize()
+            Dim best As FamilyInstance = Nothing
+            Dim bestAt = 0.0
+            For Each other In all.Where(Function(t) t.Id <> item.Id)
+                Dim a = Plan(SpanLine(other).GetEndPoint(0))
+                Dim b = Plan(SpanLine(other).GetEndPoint(1))
+                Dim denominator = direction.X * (b.Y - a.Y) - direction.Y * (b.X - a.X)
+                If Math.Abs(denominator) < 0.000001 Then Continue For
+                Dim w = a - Plan(start)
+                Dim along = (w.X * (b.Y - a.Y) - w.Y * (b.X - a.X)) / denominator
+                Dim onOther = (w.X * direction.Y - w.Y * direction.X) / denominator
+                If along > 0.001 AndAlso onOther >= -0.000001 AndAlso onOther <= 1.000001 AndAlso Math.Abs(along - line.Length) <= search AndAlso
+                    (best Is Nothing OrElse Math.Abs(along - line.Length) < Math.Abs(bestAt - line.Length)) Then
+                    best = other
+                    bestAt = along
+                End If
+            Next
+            If best IsNot Nothing Then
+                Dim moved = start + direction * bestAt + New XYZ(0, 0, [end].Z - start.Z)
+                CType(item.Location, LocationCurve).Curve = If(start.IsAlmostEqualTo(line.GetEndPoint(0)), Line.CreateBound(start, moved), Line.CreateBound(moved, start))
+            End If
+            item.LookupParameter("SupportedBy")?.Set(If(best Is Nothing, ElementId.InvalidElementId, best.Id))
+        Next
+    End Sub
+
     Friend Shared Function GridTrusses(grid As Element) As List(Of FamilyInstance)
         Return Trusses(grid.Document).Where(Function(t) t.LookupParameter("Grid")?.AsElementId() = grid.Id).ToList()
+    End Function
+
+#End Region
+
+#Region "Picks"
+
+    ''' <summary>
+    ''' Lets the user pick the elements the test passes.
+    ''' </summary>
+    Friend Class PickFilter
+        Implements ISelectionFilter
+
+        Private ReadOnly m_allow As Func(Of Element, Boolean)
+
+        Public Sub New(allow As Func(Of Element, Boolean))
+            m_allow = allow
+        End Sub
+
+        Public Function AllowElement(element As Element) As Boolean Implements ISelectionFilter.AllowElement
+            Return m_allow(element)
+        End Function
+
+        Public Function AllowReference(reference As Reference, position As XYZ) As Boolean Implements ISelectionFilter.AllowReference
+            Return False
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' The selected elements the test passes; when there are none, those the user picks (none
+    ''' when the pick is cancelled).
+    ''' </summary>
+    Friend Function SelectedOrPicked(allow As Func(Of Element, Boolean), prompt As String) As List(Of Element)
+        Dim selection = uiApp.ActiveUIDocument.Selection
+        Dim selected = selection.GetElementIds().Select(Function(id) m_doc.GetElement(id)).Where(allow).ToList()
+        If selected.Count > 0 Then Return selected
+        Try
+            Return selection.PickObjects(ObjectType.Element, New PickFilter(allow), prompt).Select(Function(r) m_doc.GetElement(r)).ToList()
+        Catch ex As Autodesk.Revit.Exceptions.OperationCanceledException
+            Return New List(Of Element)
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The element the user picks, Nothing when the pick is cancelled.
+    ''' </summary>
+    Friend Function PickOne(allow As Func(Of Element, Boolean), prompt As String) As Element
+        Try
+            Return m_doc.GetElement(uiApp.ActiveUIDocument.Selection.PickObject(ObjectType.Element, New PickFilter(allow), prompt))
+        Catch ex As Autodesk.Revit.Exceptions.OperationCanceledException
+            Return Nothing
+        End Try
     End Function
 
 #End Region

@@ -64,6 +64,20 @@ Partial Friend Class Core
                     Result = TrussDesignSettings()
                 Case "TrussSystemConfigB"
                     Result = TrussSystemConfig("B")
+                Case "Modify3DGridAutoB"
+                    Result = Modify3DGridAuto()
+                Case "UpdateTrussFromRoof"
+                    Result = UpdateTrussFromRoof()
+                Case "UpdateTrussConnections"
+                    Result = UpdateTrussConnections()
+                Case "SortTrusses"
+                    Result = SortTrusses()
+                Case "ModifyTrussReplaceWithNew"
+                    Result = ModifyTrussReplaceWithNew()
+                Case "CreateTrussFromProfile"
+                    Result = CreateTrussFromProfile()
+                Case "TrimExtendTruss"
+                    Result = TrimExtendTruss()
                 Case Else
                     message = "The command '" & action & "' is not available."
             End Select

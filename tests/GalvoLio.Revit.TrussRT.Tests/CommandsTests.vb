@@ -36,7 +36,7 @@ Public Class CommandsTests
         Ui.When(Of Form)(readTrace)
 
         Assert.Equal(Result.Succeeded, New Debug_MyTraceClear().Execute(data, "", New ElementSet()))
-        Dim core As New Core With {.uiApp = uiApp, .action = "SortTrusses"}
+        Dim core As New Core With {.uiApp = uiApp, .action = "NoSuchAction"}
         core.StartProtected()
         Assert.Equal(Result.Succeeded, New _Debug_ShowMyTrace().Execute(data, "", New ElementSet()))
         Dim trace = shown
@@ -45,8 +45,8 @@ Public Class CommandsTests
 
         Assert.True(Ui.Done())
         Assert.Equal(Result.Failed, core.Result)
-        Assert.Equal("The command 'SortTrusses' is not available.", core.message)
-        Assert.Contains("SortTrusses: Failed", trace)
+        Assert.Equal("The command 'NoSuchAction' is not available.", core.message)
+        Assert.Contains("NoSuchAction: Failed", trace)
         Assert.Equal("", shown)
     End Sub
 

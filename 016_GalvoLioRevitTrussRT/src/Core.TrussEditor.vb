@@ -1,0 +1,217 @@
+Imports Autodesk.Revit.DB
+Imports Autodesk.Revit.UI
+Imports Tallenex.Revit.Libs
+
+Partial Friend Class Core
+
+    ''' <summary>
+    ''' The truss editor on a picked truss; on OK the truss takes the family and values chosen.
+    ''' </summary>
+    Private Function ModifyTrussReplaceWithNew() As Result
+        Dim picked = SelectedOrPicked(AddressOf IsTruss, "Select the truss to modify")
+        If picked.Count = 0 Then Return Result.Cancelled
+        Dim truss = CType(picked(0), FamilyInstance)
+        Dim line = SpanLine(truss)
+        Dim form = ModifyTrussForm(TrussConfig(truss), TrussGroup(truss), truss.Symbol.Name)
+        If ShowModifyTruss(form, line.GetEndPoint(0), line.GetEndPoint(1)) <> DialogResult.OK Then Return Result.Cancelled
+        ApplyTrussConfig(truss, form.m_config)
+        Return Result.Succeeded
+    End Function
+
+    ''' <summary>
+    ''' A new truss along a picked model line, of the family and with the values chosen in the
+    ''' truss editor; it starts with the values of the roof over the line.
+    ''' </summary>
+    Private Function CreateTrussFromProfile() As Result
+        Const group As String = "Common"
+        Dim families = TrussTypes(m_doc).Where(Function(f) MyTrussTrussB.GetTypeGroup(f.Key) = group).ToList()
+        If families.Count = 0 Then
+            message = "No truss family of the group '" & group & "' is loaded."
+            Return Result.Failed
+        End If
+        Dim line = TryCast(PickOne(Function(e) TypeOf e Is ModelLine, "Pick the model line the truss spans"), ModelLine)
+        If line Is Nothing Then Return Result.Cancelled
+        Dim start = line.GeometryCurve.GetEndPoint(0)
+        Dim [end] = line.GeometryCurve.GetEndPoint(1)
+        Dim config As New Dictionary(Of String, Object) From {
+            {"TrussType", families(0).Key}, {"ChangeType", True}, {"NewFamily", False}, {"UpdateFamily", False}, {"UpdateType", False},
+            {"CreateAllTypes", False}, {"UpdateTruss", True}, {"ReplaceWithNewFamily", True}, {"NewFamilyNameCustomPart", ""},
+            {"Length", line.GeometryCurve.Length}, {"SetOverhang", False}, {"OverhangStart_Default", 0.0}, {"OverhangEnd_Default", 0.0},
+            {"CutStart", False}, {"CutStartAngle", 0.0}, {"CutEnd", False}, {"CutEndAngle", 0.0}}
+        Dim roof = RoofOver(m_doc, line.GeometryCurve.Evaluate(0.5, True))
+        If roof IsNot Nothing Then ReadRoofAtTruss(roof, start, [end], config)
+
+        Dim form = ModifyTrussForm(config, group, "")
+        If ShowModifyTruss(form, start, [end]) <> DialogResult.OK Then Return Result.Cancelled
+        config = form.m_config
+        Dim source = TypeIn(TrussFamily(CStr(config("TrussType"))), "")
+        Dim family = source.Family
+        If CBool(config("NewFamily")) Then
+            Dim made = NewTrussFamily(source, CStr(config("NewFamilyName")).Trim(), CBool(config("CreateAllTypes")))
+            If CBool(config("ReplaceWithNewFamily")) Then family = made
+        End If
+        Dim level = TryCast(m_doc.GetElement(line.LevelId), Level)
+        PlaceTruss(TypeIn(family, source.Name), level, start, start + (([end] - start).Normalize() * CDbl(config("Length"))), TrussValues(config))
+        Return Result.Succeeded
+    End Function
+
+    ''' <summary>
+    ''' The end type and cut of the selected trusses, as FormModifyTrussEndsAndOverhang sets them.
+    ''' </summary>
+    Private Function TrimExtendTruss() As Result
+        Dim picked = SelectedOrPicked(AddressOf IsTruss, "Select the trusses whose ends to set")
+        If picked.Count = 0 Then Return Result.Cancelled
+        Dim values = ReadParameters(picked(0))
+        Dim config As New Dictionary(Of String, Object) From {
+            {"EndType", values("EndType")}, {"Cut", values("Cut")}, {"OFFrontVWOverhang", values("OFFrontVWOverhang")}, {"SetOverhang", False},
+            {"OverhangStart", values("OverhangStart")}, {"OverhangEnd", values("OverhangEnd")},
+            {"OverhangStart_Default", values("OverhangStart")}, {"OverhangEnd_Default", values("OverhangEnd")}}
+        Dim form As New FormModifyTrussEndsAndOverhang(TrussGroup(CType(picked(0), FamilyInstance))) With {.m_config = config}
+        If form.ShowDialog() <> DialogResult.OK Then Return Result.Cancelled
+        For Each truss As Element In picked
+            WriteParameters(truss, New Dictionary(Of String, Object) From {
+                {"EndType", form.m_config("EndType")}, {"Cut", form.m_config("Cut")}, {"OFFrontVWOverhang", form.m_config("OFFrontVWOverhang")},
+                {"Cantilever", form.m_config("Cantilever")}})
+        Next
+        Return Result.Succeeded
+    End Function
+
+    ''' <summary>
+    ''' FormModifyTruss for a truss of the group, offering the group's families, each by its type of
+    ''' the name given (else its first).
+    ''' </summary>
+    Private Function ModifyTrussForm(config As Dictionary(Of String, Object), group As String, typeName As String, Optional hidden As Boolean = False) As FormModifyTruss
+        Dim all = TrussTypes(m_doc)
+        Dim params = all.Where(Function(f) MyTrussTrussB.GetTypeGroup(f.Key) = group) _
+            .ToDictionary(Function(f) f.Key, Function(f) TrussTypeParameters(If(f.Value.ContainsKey(typeName), f.Value(typeName), f.Value.Values.First())))
+        Return New FormModifyTruss(config, typeName, MyTrussTrussB.GetFamilyNamePartByGroup(group), group, params,
+                                   all.Keys.Select(Function(n) n.ToLower()).ToList(), New Dictionary(Of String, Integer), New Dictionary(Of String, Integer),
+                                   MyTrussGrid.GetGroupList(), hidden)
+    End Function
+
+    ''' <summary>
+    ''' Shows the truss editor until it is closed with OK or Cancel. Retry asks for something to
+    ''' pick: the roof, whose values the truss takes, or a model line, whose crossing with the
+    ''' truss sets the ridge, the middle split or a support (the right one measured from the end).
+    ''' A cancelled pick goes back to the editor as it was.
+    ''' </summary>
+    Private Function ShowModifyTruss(form As FormModifyTruss, start As XYZ, [end] As XYZ) As DialogResult
+        Do
+            Dim result = form.ShowDialog()
+            If result <> DialogResult.Retry Then Return result
+            If form.ExitCode = FormModifyTruss.ExitCodes.UpdateTrussFromRoof Then
+                Dim roof = TryCast(PickOne(Function(e) TypeOf e Is FootPrintRoof, "Pick the roof"), FootPrintRoof)
+                If roof IsNot Nothing Then ReadRoofAtTruss(roof, start, [end], form.m_config)
+                Continue Do
+            End If
+            Dim line = TryCast(PickOne(Function(e) TypeOf e Is ModelLine, "Pick the model line"), ModelLine)
+            If line Is Nothing Then Continue Do
+            Dim a = Plan(start)
+            Dim direction = (Plan([end]) - a).Normalize()
+            Dim p = Plan(line.GeometryCurve.GetEndPoint(0))
+            Dim q = Plan(line.GeometryCurve.GetEndPoint(1))
+            Dim denominator = direction.X * (q.Y - p.Y) - direction.Y * (q.X - p.X)
+            If Math.Abs(denominator) < 0.000001 Then Continue Do
+            Dim along = ((p.X - a.X) * (q.Y - p.Y) - (p.Y - a.Y) * (q.X - p.X)) / denominator
+            Select Case form.ExitCode
+                Case FormModifyTruss.ExitCodes.UpdateRidgeFromLine
+                    form.m_config("SetRidgeDist") = True
+                    form.m_config("RidgeDist") = along
+                Case FormModifyTruss.ExitCodes.UpdateMiddleSplitFromLine
+                    form.m_config("SplitMiddle") = True
+                    form.m_config("SplitMiddleDist") = along
+                Case FormModifyTruss.ExitCodes.UpdateSupportLeftFromLine
+                    form.m_config("SupportLeft") = True
+                    form.m_config("SupportLeftDist") = along
+                Case FormModifyTruss.ExitCodes.UpdateSupportRightFromLine
+                    form.m_config("SupportRight") = True
+                    form.m_config("SupportRightDist") = a.DistanceTo(Plan([end])) - along
+            End Select
+        Loop
+    End Function
+
+    ''' <summary>
+    ''' FormModifyTruss's values of a truss: its own, its family as the truss type, and its length.
+    ''' </summary>
+    Private Shared Function TrussConfig(truss As FamilyInstance) As Dictionary(Of String, Object)
+        Dim config = ReadParameters(truss)
+        config("TrussType") = truss.Symbol.FamilyName
+        config("Length") = SpanLine(truss).Length
+        config("Cantilever") = CInt(config("Cantilever")) <> 0
+        config("CutStart") = CDbl(config("CutStartAngle")) > 0
+        config("CutEnd") = CDbl(config("CutEndAngle")) > 0
+        config("SetRidgeDist") = CDbl(config("RidgeDist")) > 0
+        config("SetOverhang") = True
+        config("OverhangStart_Default") = config("OverhangStart")
+        config("OverhangEnd_Default") = config("OverhangEnd")
+        For Each name In {"ChangeType", "UpdateTruss"}
+            config(name) = True
+        Next
+        For Each name In {"NewFamily", "UpdateFamily", "UpdateType", "CreateAllTypes", "ReplaceWithNewFamily"}
+            config(name) = False
+        Next
+        config("NewFamilyNameCustomPart") = ""
+        Return config
+    End Function
+
+    ''' <summary>
+    ''' The truss parameters of FormModifyTruss's values: an end not cut has no cut angle, and the
+    ''' ridge distance counts only when set.
+    ''' </summary>
+    Private Shared Function TrussValues(config As Dictionary(Of String, Object)) As Dictionary(Of String, Object)
+        Dim values As New Dictionary(Of String, Object)(config)
+        values("CutStartAngle") = If(CBool(config("CutStart")), config("CutStartAngle"), 0.0)
+        values("CutEndAngle") = If(CBool(config("CutEnd")), config("CutEndAngle"), 0.0)
+        values("RidgeDist") = If(CBool(config("SetRidgeDist")), config("RidgeDist"), 0.0)
+        Return values
+    End Function
+
+    ''' <summary>
+    ''' Applies FormModifyTruss's values to the truss. A type change moves it to the family chosen;
+    ''' a new family is made from the truss's own and takes it when it replaces the old one. The
+    ''' truss's parameters take the values unless only a new family was asked for.
+    ''' </summary>
+    Private Sub ApplyTrussConfig(truss As FamilyInstance, config As Dictionary(Of String, Object))
+        Dim family = TrussFamily(CStr(config("TrussType")))
+        Dim update = True
+        If CBool(config("NewFamily")) Then
+            Dim made = NewTrussFamily(truss.Symbol, CStr(config("NewFamilyName")).Trim(), CBool(config("CreateAllTypes")))
+            family = If(CBool(config("ReplaceWithNewFamily")), made, Nothing)
+            update = CBool(config("UpdateTruss"))
+        End If
+        If family IsNot Nothing AndAlso family.Id <> truss.Symbol.Family.Id Then truss.Symbol = TypeIn(family, truss.Symbol.Name)
+        If update Then WriteParameters(truss, TrussValues(config))
+    End Sub
+
+    Private Function TrussFamily(name As String) As Family
+        Return New FilteredElementCollector(m_doc).OfClass(GetType(Family)).Cast(Of Family)().FirstOrDefault(Function(f) f.Name = name)
+    End Function
+
+    ''' <summary>
+    ''' The family's type of the name, else its first.
+    ''' </summary>
+    Private Function TypeIn(family As Family, name As String) As FamilySymbol
+        Dim types = family.GetFamilySymbolIds().Select(Function(id) CType(m_doc.GetElement(id), FamilySymbol)).OrderBy(Function(t) t.Id).ToList()
+        Return If(types.FirstOrDefault(Function(t) t.Name = name), types(0))
+    End Function
+
+    ''' <summary>
+    ''' A copy of the type's family under the name, with all its types or only this one; a family
+    ''' of that name takes its types.
+    ''' </summary>
+    Private Function NewTrussFamily(trussType As FamilySymbol, name As String, allTypes As Boolean) As Family
+        Dim familyDoc = m_doc.EditFamily(trussType.Family)
+        If Not allTypes Then
+            Using t As New Transaction(familyDoc, "Types")
+                t.Start()
+                familyDoc.Delete(New FilteredElementCollector(familyDoc).OfClass(GetType(FamilySymbol)).Where(Function(s) s.Name <> trussType.Name).Select(Function(s) s.Id).ToList())
+                t.Commit()
+            End Using
+        End If
+        familyDoc.SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), name & ".rfa"))
+        Dim family = familyDoc.LoadFamily(m_doc)
+        familyDoc.Close(False)
+        Return family
+    End Function
+
+End Class
