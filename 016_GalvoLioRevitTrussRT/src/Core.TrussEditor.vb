@@ -56,22 +56,23 @@ Partial Friend Class Core
     End Function
 
     ''' <summary>
-    ''' The end type and cut of the selected trusses, as FormModifyTrussEndsAndOverhang sets them.
+    ''' The end type and cut of the selected trusses, as FormModifyTrussEndsAndOverhang sets them;
+    ''' it starts from the first one's.
     ''' </summary>
     Private Function TrimExtendTruss() As Result
         Dim picked = SelectedOrPicked(AddressOf IsTruss, "Select the trusses whose ends to set")
         If picked.Count = 0 Then Return Result.Cancelled
-        Dim values = ReadParameters(picked(0))
-        Dim config As New Dictionary(Of String, Object) From {
-            {"EndType", values("EndType")}, {"Cut", values("Cut")}, {"OFFrontVWOverhang", values("OFFrontVWOverhang")}, {"SetOverhang", False},
-            {"OverhangStart", values("OverhangStart")}, {"OverhangEnd", values("OverhangEnd")},
-            {"OverhangStart_Default", values("OverhangStart")}, {"OverhangEnd_Default", values("OverhangEnd")}}
+        Dim config = ReadParameters(picked(0))
+        config("SetOverhang") = False
+        config("OverhangStart_Default") = config("OverhangStart")
+        config("OverhangEnd_Default") = config("OverhangEnd")
         Dim form As New FormModifyTrussEndsAndOverhang(TrussGroup(CType(picked(0), FamilyInstance))) With {.m_config = config}
         If form.ShowDialog() <> DialogResult.OK Then Return Result.Cancelled
+        For Each name In {"Mark", "Grid", "SupportedBy"}
+            form.m_config.Remove(name)
+        Next
         For Each truss As Element In picked
-            WriteParameters(truss, New Dictionary(Of String, Object) From {
-                {"EndType", form.m_config("EndType")}, {"Cut", form.m_config("Cut")}, {"OFFrontVWOverhang", form.m_config("OFFrontVWOverhang")},
-                {"Cantilever", form.m_config("Cantilever")}})
+            WriteParameters(truss, form.m_config)
         Next
         Return Result.Succeeded
     End Function
@@ -137,7 +138,9 @@ Partial Friend Class Core
         Dim config = ReadParameters(truss)
         config("TrussType") = truss.Symbol.FamilyName
         config("Length") = SpanLine(truss).Length
-        config("Cantilever") = CInt(config("Cantilever")) <> 0
+        For Each name In {"Cantilever", "CantilLengthInc", "CantilWedge", "CantilVWeb", "HipRafter", "HipGirder"}
+            If config.ContainsKey(name) Then config(name) = CInt(config(name)) <> 0
+        Next
         config("CutStart") = CDbl(config("CutStartAngle")) > 0
         config("CutEnd") = CDbl(config("CutEndAngle")) > 0
         config("SetRidgeDist") = CDbl(config("RidgeDist")) > 0

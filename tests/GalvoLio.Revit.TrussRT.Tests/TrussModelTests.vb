@@ -174,13 +174,18 @@ Public Class TrussModelTests
     End Sub
 
     ''' <summary>
-    ''' The truss editor asks for the roof, shows its values, and the truss takes them with the
-    ''' other family of its group.
+    ''' The truss editor asks for the roof and shows its values; the cantilevered truss takes them,
+    ''' the other family of its group and the cantilever detail chosen.
     ''' </summary>
     <Fact>
     Public Sub ModifiedTrussTakesTheRoofPickedInTheEditor()
         Dim uiApp = Model.Open()
         Dim id = Place(uiApp, 30, 12)(0)
+        Using t As New Transaction(uiApp.ActiveUIDocument.Document, "Cantilever")
+            t.Start()
+            uiApp.ActiveUIDocument.Document.GetElement(id).LookupParameter("Cantilever").Set(1)
+            t.Commit()
+        End Using
         uiApp.ActiveUIDocument.Selection.QueuePick(id.ToString())
         uiApp.ActiveUIDocument.Selection.QueuePick("50")
         Dim shown As Double
@@ -188,8 +193,13 @@ Public Class TrussModelTests
         Ui.When(Of FormModifyTruss)(Sub(f)
                                         shown = f.TextBoxPitchLeft.GuiValue
                                         f.ComboBoxTrussType.SelectedItem = "TrussB_Common 2 Panels"
+                                        f.ButtonCantileverSettings.PerformClick()
                                         f.ButtonOK.PerformClick()
                                     End Sub)
+        Ui.When(Of FormModifyTrussCantilever)(Sub(f)
+                                                  f.CheckBoxCantilWedge.Checked = True
+                                                  f.ButtonOK.PerformClick()
+                                              End Sub)
 
         Dim result = New ModifyTrussReplaceWithNew().Start(uiApp, Nothing, False)
 
@@ -199,6 +209,7 @@ Public Class TrussModelTests
         Dim truss = CType(Model.Saved(uiApp).GetElement(id), FamilyInstance)
         Assert.Equal(30 * Math.PI / 180, Value(truss, "PitchLeft"), 9)
         Assert.Equal(32, truss.Symbol.Id.IntegerValue)
+        Assert.Equal(1, truss.LookupParameter("CantilWedge").AsInteger())
     End Sub
 
     ''' <summary>
