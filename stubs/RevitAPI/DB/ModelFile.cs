@@ -44,7 +44,7 @@ namespace Autodesk.Revit.DB
             return model;
         }
 
-        private static Element ReadElement(XElement xml)
+        internal static Element ReadElement(XElement xml)
         {
             var className = (string)xml.Attribute("class");
             var type = typeof(Element).Assembly.GetTypes().FirstOrDefault(t => t.Name == className && typeof(Element).IsAssignableFrom(t))
@@ -75,6 +75,7 @@ namespace Autodesk.Revit.DB
                     .ToList());
             element.ReadXml(xml);
             element.ReadEntities(xml);
+            element.ReadJoins(xml);
             return element;
         }
 
@@ -92,6 +93,7 @@ namespace Autodesk.Revit.DB
                 xml.SetAttributeValue("type", element.GetTypeId().Value);
             element.WriteXml(xml);
             element.WriteEntities(xml);
+            element.WriteJoins(xml);
             foreach (var p in element._parameters)
                 xml.Add(WriteParameter("param", p));
             if (element is Family family)

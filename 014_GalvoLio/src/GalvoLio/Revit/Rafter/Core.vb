@@ -40,6 +40,16 @@ Partial Friend Class Core
             group.Start()
             Try
                 Select Case action
+                    Case "CreateRoofRafterSystems", "CreateHorizontalBeamSystems", "CreateFloorBeamSystems", "CreateBattenBeamSystems"
+                        CreateBeamSystems()
+                    Case "CreateOpeningsInRoofRafterSystems"
+                        CreateOpeningsInRoofRafterSystems()
+                    Case "AllignBeamSystemBySelectedBeam"
+                        AllignBeamSystemBySelectedBeam()
+                    Case "ConnectBeams"
+                        ConnectBeams()
+                    Case "cLoadFamilies"
+                        LoadFamilies()
                     Case Else
                         message = "Unknown action '" & action & "'."
                 End Select
