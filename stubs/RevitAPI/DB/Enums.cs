@@ -44,7 +44,9 @@ namespace Autodesk.Revit.DB
         TRUSS_FAMILY_VERT_WEB_STRUCTURAL_TYPE,
         ROOF_LEVEL_OFFSET_PARAM,
         ROOF_ATTR_THICKNESS_PARAM,
+        FLOOR_ATTR_THICKNESS_PARAM,
         ROOF_SLOPE,
+        Z_JUSTIFICATION,
     }
 
     public enum DisplayUnit { IMPERIAL = 0, METRIC = 1 }
