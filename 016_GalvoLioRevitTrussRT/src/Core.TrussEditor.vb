@@ -68,11 +68,9 @@ Partial Friend Class Core
         config("OverhangEnd_Default") = config("OverhangEnd")
         Dim form As New FormModifyTrussEndsAndOverhang(TrussGroup(CType(picked(0), FamilyInstance))) With {.m_config = config}
         If form.ShowDialog() <> DialogResult.OK Then Return Result.Cancelled
-        For Each name In {"Mark", "Grid", "SupportedBy"}
-            form.m_config.Remove(name)
-        Next
+        Dim ends = {"EndType", "Cut", "OFFrontVWOverhang", "Cantilever"}.ToDictionary(Function(name) name, Function(name) form.m_config(name))
         For Each truss As Element In picked
-            WriteParameters(truss, form.m_config)
+            WriteParameters(truss, ends)
         Next
         Return Result.Succeeded
     End Function
