@@ -64,6 +64,20 @@ Partial Friend Class Core
                     Result = TrussDesignSettings()
                 Case "TrussSystemConfigB"
                     Result = TrussSystemConfig("B")
+                Case "CopyTruss"
+                    Result = CopyTruss()
+                Case "AutoCopyOnlyTwoTruss"
+                    Result = AutoCopyOnlyTwoTruss()
+                Case "ReplaceTrussWithTrussTypeFromProject"
+                    Result = ChangeTrussType(False)
+                Case "ReplaceTrussWithTrussTypeFromOtherTrussType"
+                    Result = ChangeTrussType(True)
+                Case "TrimExtendTruss"
+                    Result = TrimExtendTruss()
+                Case "FrameTwoBeams"
+                    Result = FrameTwoBeams(False)
+                Case "FrameTwoBeamsBySize"
+                    Result = FrameTwoBeams(True)
                 Case Else
                     message = "The command '" & action & "' is not available."
             End Select

@@ -8,7 +8,9 @@ Public Class CommandsTests
     Public Sub LicenceCheckRefusesEveryCommand()
         Dim uiApp = Model.Open()
         Dim commands As IExternalCommand() = {New TrussDatabaseManager(), New TrussDesignSettings(), New TrussSystemConfiguration(),
-            New UpdateGridFromRoofB(), New UpdateMultiPanelTruss(), New UpdateTrussConnections(), New SortTrusses()}
+            New UpdateGridFromRoofB(), New UpdateMultiPanelTruss(), New UpdateTrussConnections(), New SortTrusses(),
+            New CopyTruss(), New AutoCopyOnlyTwoTruss(), New ReplaceTrussWithTrussTypeFromProject(), New ReplaceTrussWithTrussTypeFromOtherTrussType(),
+            New TrimExtendTruss(), New FrameTwoBeams(), New FrameTwoBeamsBySize()}
         For Each cmd In commands
             Dim message = ""
 
