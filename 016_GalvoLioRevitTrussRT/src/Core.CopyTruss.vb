@@ -1,6 +1,5 @@
 Imports Autodesk.Revit.DB
 Imports Autodesk.Revit.UI
-Imports Autodesk.Revit.UI.Selection
 Imports GalvoLio.Truss.AssemblyTT.RT.Util
 Imports Tallenex.Revit.Libs
 
@@ -19,7 +18,7 @@ Partial Friend Class Core
     ''' </summary>
     Private Function CopyTruss() As Result
         If Not HasTrussTypes() Then Return Result.Failed
-        Dim truss = CType(PickElement("Pick the truss to move or copy", AddressOf IsTruss), FamilyInstance)
+        Dim truss = CType(PickOne(AddressOf IsTruss, "Pick the truss to move or copy"), FamilyInstance)
         If truss Is Nothing Then Return Result.Cancelled
 
         Dim cutAtEnd = If(truss.LookupParameter("CutEndAngle")?.AsDouble(), 0) <> 0
@@ -77,9 +76,9 @@ Partial Friend Class Core
     ''' </summary>
     Private Function AutoCopyOnlyTwoTruss() As Result
         If Not HasTrussTypes() Then Return Result.Failed
-        Dim first = CType(PickElement("Pick the first truss", AddressOf IsTruss), FamilyInstance)
+        Dim first = CType(PickOne(AddressOf IsTruss, "Pick the first truss"), FamilyInstance)
         If first Is Nothing Then Return Result.Cancelled
-        Dim second = CType(PickElement("Pick the second truss", Function(e) IsTruss(e) AndAlso e.Id <> first.Id), FamilyInstance)
+        Dim second = CType(PickOne(Function(e) IsTruss(e) AndAlso e.Id <> first.Id, "Pick the second truss"), FamilyInstance)
         If second Is Nothing Then Return Result.Cancelled
         Dim across = LeftOf(first)
         If Math.Abs(across.DotProduct(SpanLine(second).Direction)) > 0.001 Then
@@ -102,7 +101,7 @@ Partial Friend Class Core
                 Case DialogResult.OK
                     Exit Do
                 Case DialogResult.Retry
-                    Dim picked = PickElement("Pick the truss on the side of the less spacing", Function(e) e.Id = first.Id OrElse e.Id = second.Id)
+                    Dim picked = PickOne(Function(e) e.Id = first.Id OrElse e.Id = second.Id, "Pick the truss on the side of the less spacing")
                     If picked IsNot Nothing Then reference = CType(picked, FamilyInstance)
                     config("LessSpacingMiddle") = False
                     config("LessSpacingBothSides") = False
@@ -147,11 +146,11 @@ Partial Friend Class Core
     ''' </summary>
     Private Function ChangeTrussType(fromOtherTruss As Boolean) As Result
         If Not HasTrussTypes() Then Return Result.Failed
-        Dim truss = CType(PickElement("Pick the truss to change", AddressOf IsTruss), FamilyInstance)
+        Dim truss = CType(PickOne(AddressOf IsTruss, "Pick the truss to change"), FamilyInstance)
         If truss Is Nothing Then Return Result.Cancelled
         Dim newType = truss.Symbol
         If fromOtherTruss Then
-            Dim other = CType(PickElement("Pick the truss whose type to take", Function(e) IsTruss(e) AndAlso e.Id <> truss.Id), FamilyInstance)
+            Dim other = CType(PickOne(Function(e) IsTruss(e) AndAlso e.Id <> truss.Id, "Pick the truss whose type to take"), FamilyInstance)
             If other Is Nothing Then Return Result.Cancelled
             newType = other.Symbol
         End If
@@ -220,33 +219,6 @@ Partial Friend Class Core
         Return Result.Succeeded
     End Function
 
-    ''' <summary>
-    ''' Trims or extends a picked truss to a picked line: the end of its span nearer the line moves
-    ''' along the span to where it meets the line in plan.
-    ''' </summary>
-    Private Function TrimExtendTruss() As Result
-        If Not HasTrussTypes() Then Return Result.Failed
-        Dim boundary = PickElement("Pick the line to trim or extend to", Function(e) TypeOf e.Location Is LocationCurve AndAlso TypeOf CType(e.Location, LocationCurve).Curve Is Line)
-        If boundary Is Nothing Then Return Result.Cancelled
-        Dim truss = CType(PickElement("Pick the truss to trim or extend", Function(e) IsTruss(e) AndAlso e.Id <> boundary.Id), FamilyInstance)
-        If truss Is Nothing Then Return Result.Cancelled
-
-        Dim span = SpanLine(truss)
-        Dim edge = CType(CType(boundary.Location, LocationCurve).Curve, Line)
-        Dim along = span.Direction
-        Dim edgeAlong = edge.Direction
-        Dim across = along.X * edgeAlong.Y - along.Y * edgeAlong.X
-        If Math.Abs(across) < 0.000001 Then
-            message = "The truss is parallel to the line."
-            Return Result.Failed
-        End If
-        Dim a = edge.Origin - span.Origin
-        Dim t = (a.X * edgeAlong.Y - a.Y * edgeAlong.X) / across
-        Dim meet = span.Origin + along * t
-        CType(truss.Location, LocationCurve).Curve = If(t < span.Length / 2, Line.CreateBound(meet, span.GetEndPoint(1)), Line.CreateBound(span.GetEndPoint(0), meet))
-        Return Result.Succeeded
-    End Function
-
 #End Region
 
 #Region "Helpers"
@@ -256,31 +228,6 @@ Partial Friend Class Core
         message = "No truss types found in model. Please run 'Load Truss Types' command."
         Return False
     End Function
-
-    ''' <summary>
-    ''' The element picked among those allowed; Nothing when the user presses Esc.
-    ''' </summary>
-    Private Function PickElement(prompt As String, allow As Func(Of Element, Boolean)) As Element
-        Try
-            Return m_doc.GetElement(uiApp.ActiveUIDocument.Selection.PickObject(ObjectType.Element, New ElementPickFilter With {.Allow = allow}, prompt))
-        Catch ex As Autodesk.Revit.Exceptions.OperationCanceledException
-            Return Nothing
-        End Try
-    End Function
-
-    Private Class ElementPickFilter
-        Implements ISelectionFilter
-
-        Public Allow As Func(Of Element, Boolean)
-
-        Public Function AllowElement(elem As Element) As Boolean Implements ISelectionFilter.AllowElement
-            Return Allow(elem)
-        End Function
-
-        Public Function AllowReference(reference As Reference, position As XYZ) As Boolean Implements ISelectionFilter.AllowReference
-            Return False
-        End Function
-    End Class
 
     Private Shared ReadOnly Property LastValuesKey As String
         Get
@@ -336,15 +283,16 @@ Partial Friend Class Core
     End Sub
 
     ''' <summary>
-    ''' Takes the truss's pitches, overhangs and heel from the roof over it, where there is one.
+    ''' Rebuilds the truss from the roof over it, where there is one, as UpdateTrussFromRoof does.
     ''' </summary>
-    Private Shared Sub UpdateFromRoofOver(truss As FamilyInstance)
+    Private Sub UpdateFromRoofOver(truss As FamilyInstance)
         Dim line = SpanLine(truss)
-        Dim roof = RoofOver(truss.Document, line.Evaluate(0.5, True))
+        Dim roof = RoofOver(m_doc, line.Evaluate(0.5, True))
         If roof Is Nothing Then Return
-        Dim values As New Dictionary(Of String, Object)
-        ReadRoofAtTruss(roof, line.GetEndPoint(0), line.GetEndPoint(1), values)
-        WriteParameters(truss, values)
+        Dim config = TrussConfig(truss)
+        ReadRoofAtTruss(roof, line.GetEndPoint(0), line.GetEndPoint(1), config)
+        Dim form = ModifyTrussForm(config, TrussGroup(truss), truss.Symbol.Name, True)
+        If form.ShowDialog() = DialogResult.OK Then ApplyTrussConfig(truss, form.m_config)
     End Sub
 
     ''' <summary>

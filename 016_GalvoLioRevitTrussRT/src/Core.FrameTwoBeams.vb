@@ -22,9 +22,9 @@ Partial Friend Class Core
         End If
         Dim isBeam = Function(e As Element) TypeOf e Is FamilyInstance AndAlso e.Category?.BuiltInCategory = BuiltInCategory.OST_StructuralFraming _
                                             AndAlso TypeOf TryCast(e.Location, LocationCurve)?.Curve Is Line
-        Dim first = PickElement("Pick the first beam", isBeam)
+        Dim first = PickOne(isBeam, "Pick the first beam")
         If first Is Nothing Then Return Result.Cancelled
-        Dim second = PickElement("Pick the second beam", Function(e) isBeam(e) AndAlso e.Id <> first.Id)
+        Dim second = PickOne(Function(e) isBeam(e) AndAlso e.Id <> first.Id, "Pick the second beam")
         If second Is Nothing Then Return Result.Cancelled
 
         Dim beamType As FamilySymbol

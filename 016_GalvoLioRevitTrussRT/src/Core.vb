@@ -72,12 +72,24 @@ Partial Friend Class Core
                     Result = ChangeTrussType(False)
                 Case "ReplaceTrussWithTrussTypeFromOtherTrussType"
                     Result = ChangeTrussType(True)
-                Case "TrimExtendTruss"
-                    Result = TrimExtendTruss()
                 Case "FrameTwoBeams"
                     Result = FrameTwoBeams(False)
                 Case "FrameTwoBeamsBySize"
                     Result = FrameTwoBeams(True)
+                Case "Modify3DGridAutoB"
+                    Result = Modify3DGridAuto()
+                Case "UpdateTrussFromRoof"
+                    Result = UpdateTrussFromRoof()
+                Case "UpdateTrussConnections"
+                    Result = UpdateTrussConnections()
+                Case "SortTrusses"
+                    Result = SortTrusses()
+                Case "ModifyTrussReplaceWithNew"
+                    Result = ModifyTrussReplaceWithNew()
+                Case "CreateTrussFromProfile"
+                    Result = CreateTrussFromProfile()
+                Case "TrimExtendTruss"
+                    Result = TrimExtendTruss()
                 Case Else
                     message = "The command '" & action & "' is not available."
             End Select

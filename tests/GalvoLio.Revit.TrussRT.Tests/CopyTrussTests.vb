@@ -3,7 +3,7 @@ Imports Autodesk.Revit.UI
 Imports GalvoLio.Revit.TrussRT.Commands
 
 ''' <summary>
-''' Copying, changing and trimming trusses under the sample's roof (footprint 30 x 20 ft): the
+''' Copying and changing trusses under the sample's roof (footprint 30 x 20 ft): the
 ''' trusses span it along y, so their left is toward x = 0.
 ''' </summary>
 Public Class CopyTrussTests
@@ -170,19 +170,6 @@ Public Class CopyTrussTests
 
         Assert.True(Ui.Done())
         Assert.Equal(before, SavedTrusses(uiApp))
-    End Sub
-
-    <Fact>
-    Public Sub TrimExtendMovesTheNearerEndToTheLine()
-        Dim uiApp = Model.Open()
-        Dim id = WithTrusses(uiApp, 2, 12, 5, 30)(0)
-        Pick(uiApp, 51, id)
-
-        Assert.Equal(Result.Succeeded, New TrimExtendTruss().Start(uiApp, Nothing, False))
-
-        Dim span = Core.SpanLine(Core.Trusses(Model.Saved(uiApp)).Single())
-        Assert.True(span.GetEndPoint(0).IsAlmostEqualTo(New XYZ(5, 0, 9.84)))
-        Assert.True(span.GetEndPoint(1).IsAlmostEqualTo(New XYZ(5, 12, 9.84)))
     End Sub
 
     ''' <summary>

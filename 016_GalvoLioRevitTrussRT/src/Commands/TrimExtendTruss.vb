@@ -9,8 +9,7 @@ Namespace Commands
 Public Class TrimExtendTruss
     Implements IExternalCommand
 
-    Public Overloads Function Execute(commandData As ExternalCommandData,
-                                      ByRef message As String, elements As ElementSet) As Result Implements IExternalCommand.Execute
+    Public Overloads Function Execute(commandData As ExternalCommandData, ByRef message As String, elements As ElementSet) As Result Implements IExternalCommand.Execute
 
         Dim core As New Core
         With core
@@ -25,9 +24,7 @@ Public Class TrimExtendTruss
 
     End Function
 
-    Public Overloads Function Start(uiApp As UIApplication,
-                                    calledFromCLT As Action,
-                                    Optional checkForLicence As Boolean = True) As Result
+    Public Overloads Function Start(uiApp As UIApplication, calledFromCLT As Action, Optional checkForLicence As Boolean = True) As Result
 
         Dim core As New Core
         With core
