@@ -64,6 +64,18 @@ Partial Friend Class Core
                     Result = TrussDesignSettings()
                 Case "TrussSystemConfigB"
                     Result = TrussSystemConfig("B")
+                Case "CopyTruss"
+                    Result = CopyTruss()
+                Case "AutoCopyOnlyTwoTruss"
+                    Result = AutoCopyOnlyTwoTruss()
+                Case "ReplaceTrussWithTrussTypeFromProject"
+                    Result = ChangeTrussType(False)
+                Case "ReplaceTrussWithTrussTypeFromOtherTrussType"
+                    Result = ChangeTrussType(True)
+                Case "FrameTwoBeams"
+                    Result = FrameTwoBeams(False)
+                Case "FrameTwoBeamsBySize"
+                    Result = FrameTwoBeams(True)
                 Case "Modify3DGridAutoB"
                     Result = Modify3DGridAuto()
                 Case "UpdateTrussFromRoof"
