@@ -273,7 +273,8 @@ Partial Friend Class Core
     End Enum
 
     ''' <summary>
-    ''' DialogConfigGrid's values kept on a grid, and the unit of each.
+    ''' DialogConfigGrid's values kept on a grid (with those of its hip, jack and truss system
+    ''' dialogs), and the unit of each.
     ''' </summary>
     Private Shared ReadOnly GridValues As New Dictionary(Of String, GridValue) From {
         {"Width", GridValue.Length}, {"SidePitch", GridValue.Angle}, {"EndPitch", GridValue.Angle}, {"ValleyPitch", GridValue.Angle},
@@ -289,7 +290,11 @@ Partial Friend Class Core
         {"Locked_ValleyPitch", GridValue.Flag}, {"Locked_SideOverhang", GridValue.Flag}, {"Locked_EndOverhang", GridValue.Flag},
         {"Locked_ValleyOverhang", GridValue.Flag}, {"Locked_Offset", GridValue.Flag}, {"Locked_HeelHeight", GridValue.Flag},
         {"Locked_LeftLineLength", GridValue.Flag}, {"Locked_RightLineLength", GridValue.Flag},
-        {"Locked_LeftRidge", GridValue.Flag}, {"Locked_RightRidge", GridValue.Flag}}
+        {"Locked_LeftRidge", GridValue.Flag}, {"Locked_RightRidge", GridValue.Flag},
+        {"CornerRafters", GridValue.Flag}, {"CornerRafterOffset", GridValue.Length}, {"PreDefinedFirstSideJack", GridValue.Flag},
+        {"PreDefinedFirstSideJackNOT", GridValue.Flag}, {"JackOffsetDefinable", GridValue.Length}, {"EndJackTrussNumber", GridValue.Count},
+        {"SideJackTrussNumber", GridValue.Count}, {"SideJacksConnectTo", GridValue.Count}, {"MinLengthBEV", GridValue.Length},
+        {"MinLengthBMD", GridValue.Length}, {"MinLengthBMV", GridValue.Length}, {"RafterSupport", GridValue.Flag}, {"ButtCut", GridValue.Length}}
 
     Friend Shared Function IsGrid(element As Element) As Boolean
         Return TypeOf element Is FamilyInstance AndAlso CType(element, FamilyInstance).Symbol.FamilyName.StartsWith(FAMILY_GRID_LEFTPART)

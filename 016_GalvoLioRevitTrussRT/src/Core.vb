@@ -64,6 +64,16 @@ Partial Friend Class Core
                     Result = TrussDesignSettings()
                 Case "TrussSystemConfigB"
                     Result = TrussSystemConfig("B")
+                Case "Insert3DGridB"
+                    Result = InsertGrid()
+                Case "Modify3DGridB"
+                    Result = ModifyGrid()
+                Case "ModifyTrussSystemB"
+                    Result = ModifyTrussSystem()
+                Case "LoadFamilies"
+                    Result = LoadFamilies(False)
+                Case "LoadFloorFamilies"
+                    Result = LoadFamilies(True)
                 Case "Modify3DGridAutoB"
                     Result = Modify3DGridAuto()
                 Case "UpdateTrussFromRoof"

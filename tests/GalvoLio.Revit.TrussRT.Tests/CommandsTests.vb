@@ -8,7 +8,8 @@ Public Class CommandsTests
     Public Sub LicenceCheckRefusesEveryCommand()
         Dim uiApp = Model.Open()
         Dim commands As IExternalCommand() = {New TrussDatabaseManager(), New TrussDesignSettings(), New TrussSystemConfiguration(),
-            New UpdateGridFromRoofB(), New UpdateMultiPanelTruss(), New UpdateTrussConnections(), New SortTrusses()}
+            New UpdateGridFromRoofB(), New UpdateMultiPanelTruss(), New UpdateTrussConnections(), New SortTrusses(),
+            New InsertTruss(), New ModifyGridB(), New ModifyTrussSystem(), New LoadFamilies(), New LoadFloorFamilies()}
         For Each cmd In commands
             Dim message = ""
 

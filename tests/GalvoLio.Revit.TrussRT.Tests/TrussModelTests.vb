@@ -43,7 +43,7 @@ Public Class TrussModelTests
     ''' A grid of the type along the roof's west line, its values locked to the roof except the
     ''' heel, with its common trusses.
     ''' </summary>
-    Private Shared Function GridModel(Optional typeId As Integer = 41, Optional onRoof As Boolean = True) As UIApplication
+    Friend Shared Function GridModel(Optional typeId As Integer = 41, Optional onRoof As Boolean = True) As UIApplication
         Dim uiApp = Model.Open()
         Dim doc = uiApp.ActiveUIDocument.Document
         Dim line = Function(id As Integer) CType([Get](doc, id), ModelLine)
@@ -66,7 +66,7 @@ Public Class TrussModelTests
         Return uiApp
     End Function
 
-    Private Shared Function Grid(doc As Document) As Element
+    Friend Shared Function Grid(doc As Document) As Element
         Return New FilteredElementCollector(doc).OfClass(GetType(FamilyInstance)).First(AddressOf Core.IsGrid)
     End Function
 

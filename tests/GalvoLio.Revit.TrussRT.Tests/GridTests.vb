@@ -1,0 +1,210 @@
+Imports Autodesk.Revit.DB
+Imports Autodesk.Revit.UI
+Imports GalvoLio.Revit.TrussRT.Commands
+
+''' <summary>
+''' Inserting a 3D truss system grid on the sample roof (30 × 20 ft, 30° on every side, 500 mm
+''' overhangs) and generating its trusses, changing it and its truss system, loading the truss
+''' families.
+''' </summary>
+Public Class GridTests
+
+    Private Shared ReadOnly Mm As Double = 1 / 304.8
+
+    Private Shared Function Grid(doc As Document) As FamilyInstance
+        Return CType(TrussModelTests.Grid(doc), FamilyInstance)
+    End Function
+
+    ''' <summary>
+    ''' Queues the picks of the roof and of its east line as end line, and answers the pick dialog
+    ''' until the roof lines are attached.
+    ''' </summary>
+    Private Shared Sub PickRoofAndEndLine(uiApp As UIApplication)
+        uiApp.ActiveUIDocument.Selection.QueuePick("50")
+        uiApp.ActiveUIDocument.Selection.QueuePick("52")
+        Ui.When(Of DialogPickRoofLines)(Sub(d) d.ButtonPickRoof.PerformClick())
+        Ui.When(Of DialogPickRoofLines)(Sub(d) d.ButtonPickLineEnd.PerformClick())
+        Ui.When(Of DialogPickRoofLines)(Sub(d)
+                                            Assert.Equal("Line length: 9144", d.LabelLineLeftLength.Text)
+                                            d.ButtonOK.PerformClick()
+                                        End Sub)
+        Ui.When(Of DialogConfigGrid)(Sub(d)
+                                         d.TextBoxSpacing.Text = "600"
+                                         d.OK_Button.PerformClick()
+                                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The grid lies on the end line with the roof's values; the groups the model has truss
+    ''' types for are generated, the others (hip end, hip girder) are offered locked.
+    ''' </summary>
+    <Fact>
+    Public Sub InsertTrussPutsAGridOnThePickedRoofWithItsTrusses()
+        Dim uiApp = Model.Open()
+        PickRoofAndEndLine(uiApp)
+        Ui.When(Of DialogGenerateTrusses)(Sub(d)
+                                              Assert.False(d.CheckBoxGenerateHipEnd.Checked)
+                                              Assert.True(d.CheckBoxGenerateJack.Checked)
+                                              d.ButtonOK.PerformClick()
+                                          End Sub)
+
+        Assert.Equal(Result.Succeeded, New InsertTruss().Start(uiApp, Nothing, False))
+
+        Assert.True(Ui.Done())
+        Dim saved = Grid(Model.Saved(uiApp))
+        Assert.Equal("California-HE-HG-JT-45x145-1200", saved.Symbol.Name)
+        Assert.Equal(600 * Mm, saved.LookupParameter("Spacing").AsDouble(), 9)
+        Assert.Equal(Math.PI / 6, saved.LookupParameter("SidePitch").AsDouble(), 9)
+        Assert.Equal(51, saved.LookupParameter("LineLeft").AsElementId().IntegerValue)
+        Assert.Equal(1, saved.LookupParameter("Locked_SidePitch").AsInteger())
+        Dim trusses = Core.GridTrusses(saved)
+        Assert.Equal({"Common", "Jack"}, trusses.Select(AddressOf Core.TrussGroup).Distinct().OrderBy(Function(g) g))
+        Assert.Equal(Core.GridLayout(saved).Where(Function(p) p.Group = "Common" OrElse p.Group = "Jack").Count(), trusses.Count)
+    End Sub
+
+    ''' <summary>
+    ''' A pick broken off, a line shown (marked red) or removed bring the dialog back; OK waits for
+    ''' a roof and its end line, and Cancel leaves the model as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub PickRoofLinesComesBackAfterEachAction()
+        Dim uiApp = Model.Open()
+        uiApp.ActiveUIDocument.Selection.QueuePick("50")
+        uiApp.ActiveUIDocument.Selection.QueuePick("53")
+        Ui.When(Of DialogPickRoofLines)(Sub(d)
+                                            Assert.False(d.ButtonOK.Enabled)
+                                            d.ButtonPickRoof.PerformClick()
+                                        End Sub)
+        Ui.When(Of DialogPickRoofLines)(Sub(d)
+                                            Assert.False(d.ButtonOK.Enabled)
+                                            d.ButtonPickLineEnd.PerformClick()
+                                        End Sub)
+        Ui.When(Of DialogPickRoofLines)(Sub(d) d.ButtonShowLineLeft.PerformClick())
+        Ui.When(Of DialogPickRoofLines)(Sub(d)
+                                            Assert.Equal(Drawing.Color.Red, d.PanelLineLeft.BackColor)
+                                            d.ButtonRemoveLineLeft.PerformClick()
+                                        End Sub)
+        Ui.When(Of DialogPickRoofLines)(Sub(d) d.ButtonPickLineLeft.PerformClick())
+        Ui.When(Of DialogPickRoofLines)(Sub(d)
+                                            Assert.Equal("(Try to calculate automatically)", d.LabelLineLeftOverhang.Text)
+                                            Assert.True(d.ButtonOK.Enabled)
+                                            d.Cancel_Button.PerformClick()
+                                        End Sub)
+
+        Assert.Equal(Result.Cancelled, New InsertTruss().Start(uiApp, Nothing, False))
+
+        Assert.True(Ui.Done())
+        Assert.Equal({52}, uiApp.ActiveUIDocument.Selection.GetElementIds().Select(Function(id) id.IntegerValue))
+        Assert.False(New FilteredElementCollector(Model.Saved(uiApp)).OfClass(GetType(FamilyInstance)).Any())
+    End Sub
+
+    ''' <summary>
+    ''' Without truss families nothing is inserted; a grid cancelled at the generation is taken out
+    ''' again; a grid command with nothing picked ends at once.
+    ''' </summary>
+    <Fact>
+    Public Sub InsertNeedsTrussFamiliesAndCancelLeavesTheModelUnchanged()
+        Dim house As New Core With {.uiApp = Model.Open("House.xml"), .action = "Insert3DGridB"}
+        house.StartProtected()
+        Dim uiApp = Model.Open()
+        PickRoofAndEndLine(uiApp)
+        Ui.When(Of DialogGenerateTrusses)(Sub(d) d.ButtonCancel.PerformClick())
+
+        Assert.Equal(Result.Cancelled, New InsertTruss().Start(uiApp, Nothing, False))
+        Assert.Equal(Result.Cancelled, New ModifyGridB().Start(uiApp, Nothing, False))
+
+        Assert.True(Ui.Done())
+        Assert.Equal(Result.Failed, house.Result)
+        Assert.StartsWith("No truss types found", house.message)
+        Assert.False(New FilteredElementCollector(Model.Saved(uiApp)).OfClass(GetType(FamilyInstance)).Any())
+    End Sub
+
+    ''' <summary>
+    ''' The grid takes the new spacing and the hip and jack settings, and its trusses, with jacks
+    ''' now that its type has them, are laid out again.
+    ''' </summary>
+    <Fact>
+    Public Sub ModifyGridChangesTheGridAndItsTrusses()
+        Dim uiApp = TrussModelTests.GridModel(42)
+        uiApp.ActiveUIDocument.Selection.QueuePick(Grid(uiApp.ActiveUIDocument.Document).Id.ToString())
+        Ui.When(Of DialogConfigGrid)(Sub(d)
+                                         d.TextBoxSpacing.Text = "900"
+                                         d.ButtonHipConfiguration.PerformClick()
+                                     End Sub)
+        Ui.When(Of DialogConfigGridHip)(Sub(d)
+                                            d.TextBoxSideJackTrussNumber.Text = "4"
+                                            d.OK_Button.PerformClick()
+                                        End Sub)
+        Ui.When(Of DialogConfigGrid)(Sub(d) d.ButtonJackExpert.PerformClick())
+        Ui.When(Of DialogConfigGridJackExpert)(Sub(d)
+                                                   d.TextBoxMinLengthBMD.Text = "450"
+                                                   d.OK_Button.PerformClick()
+                                               End Sub)
+        Ui.When(Of DialogConfigGrid)(Sub(d) d.OK_Button.PerformClick())
+
+        Assert.Equal(Result.Succeeded, New ModifyGridB().Start(uiApp, Nothing, False))
+
+        Assert.True(Ui.Done())
+        Dim saved = Grid(Model.Saved(uiApp))
+        Assert.Equal(900 * Mm, saved.LookupParameter("Spacing").AsDouble(), 9)
+        Assert.Equal(4, saved.LookupParameter("SideJackTrussNumber").AsInteger())
+        Assert.Equal(450 * Mm, saved.LookupParameter("MinLengthBMD").AsDouble(), 9)
+        Dim common = Core.GridTrusses(saved).Where(Function(t) Core.TrussGroup(t) = "Common").Select(Function(t) Core.SpanLine(t).Origin.X).OrderBy(Function(x) x).ToList()
+        Assert.Equal(900 * Mm, common(1) - common(0), 9)
+        Assert.Contains(Core.GridTrusses(saved), Function(t) Core.TrussGroup(t) = "Jack")
+    End Sub
+
+    ''' <summary>
+    ''' A system type and flags the model has no grid type for give the grid, here one on no roof,
+    ''' a new one.
+    ''' </summary>
+    <Fact>
+    Public Sub ModifyTrussSystemGivesTheGridTheChosenSystem()
+        Dim uiApp = TrussModelTests.GridModel(41, False)
+        uiApp.ActiveUIDocument.Selection.QueuePick(Grid(uiApp.ActiveUIDocument.Document).Id.ToString())
+        Ui.When(Of DialogModifyTrussSystem)(Sub(d)
+                                                d.ComboBoxSystemType.SelectedItem = "California"
+                                                d.CheckBoxJackTrusses.Checked = True
+                                                d.TextBoxSheetingThickness.Text = "25"
+                                                d.OK_Button.PerformClick()
+                                            End Sub)
+
+        Assert.Equal(Result.Succeeded, New ModifyTrussSystem().Start(uiApp, Nothing, False))
+
+        Assert.True(Ui.Done())
+        Dim saved = Grid(Model.Saved(uiApp))
+        Assert.Equal("California-GE-HR-JT-45x145-0", saved.Symbol.Name)
+        Assert.Equal("California", saved.Symbol.LookupParameter("System Type").AsString())
+        Assert.Equal(25 * Mm, saved.LookupParameter("SheetingThickness").AsDouble(), 9)
+        Assert.NotEmpty(Core.GridTrusses(saved))
+    End Sub
+
+    ''' <summary>
+    ''' The roof and floor truss families and the grid family come into a model without them, with
+    ''' their types and the profiles these use; a second load finds them there.
+    ''' </summary>
+    <Fact>
+    Public Sub LoadFamiliesBringsTheShippedFamilies()
+        Dim uiApp = Model.Open("House.xml")
+        Ui.When(Of DialogLoadFamilies)(Sub(d) d.ButtonOK.PerformClick())
+        Ui.When(Of DialogLoadFloorFamilies)(Sub(d) d.ButtonOK.PerformClick())
+        Ui.When(Of DialogLoadFamilies)(Sub(d) d.ButtonOK.PerformClick())
+
+        Assert.Equal(Result.Succeeded, New LoadFamilies().Start(uiApp, Nothing, False))
+        Assert.Equal(Result.Succeeded, New LoadFloorFamilies().Start(uiApp, Nothing, False))
+        Dim again As New Core With {.uiApp = uiApp, .action = "LoadFamilies"}
+        again.StartProtected()
+
+        Assert.True(Ui.Done())
+        Assert.Equal(Result.Cancelled, again.Result)
+        Dim doc = Model.Saved(uiApp)
+        Assert.Equal({"45x145-45x145-45x95-45x95"}, Model.TypeNames(doc, "TrussB_Jack"))
+        Assert.Equal({"45x195-45x195-45x95-45x95"}, Model.TypeNames(doc, "TrussB_F_Common"))
+        Assert.Equal(2, Model.TypeNames(doc, "TST 3D Truss System").Count)
+        Dim jack = New FilteredElementCollector(doc).OfClass(GetType(FamilySymbol)).Cast(Of FamilySymbol)().Single(Function(s) s.FamilyName = "TrussB_Jack")
+        Dim topChord = doc.GetElement(jack.get_Parameter(BuiltInParameter.TRUSS_FAMILY_TOP_CHORD_STRUCTURAL_TYPE).AsElementId())
+        Assert.Equal("45x145", topChord.Name)
+        Assert.Equal({"45x145", "45x195", "45x95"}, Model.TypeNames(doc, "Timber Profile"))
+    End Sub
+
+End Class
