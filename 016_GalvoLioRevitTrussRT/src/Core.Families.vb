@@ -20,7 +20,8 @@ Partial Friend Class Core
 
         Dim loaded = 0
         For Each file In IO.Directory.GetFiles(libraryPath, "*.rfa").OrderBy(Function(f) f)
-            If m_doc.LoadFamily(file) Then loaded += 1
+            Dim family As Family = Nothing
+            If m_doc.LoadFamily(file, family) Then loaded += 1
         Next
         If loaded = 0 Then
             message = "The truss families of " & libraryPath & " are already loaded."

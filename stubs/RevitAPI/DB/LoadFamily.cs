@@ -1,38 +1,39 @@
-// Stand-in for the Revit API: loading a family file into the document. A family file is written in the
-// stand-in's model format (ModelFile.cs): the family named as the file, its types, and the families and types
-// these name in their ElementId parameters (e.g. the framing types of a truss type's chords). A family or type
-// the document already has, by name, is kept and used in place of the file's.
-using System;
+// Stand-in for the Revit API: loading a family from a file. The stand-in's family file is a model file (see
+// ModelFile.cs) holding the family named as the file and its FamilySymbols, with the families and types these name in
+// their ElementId parameters (e.g. the framing types of a truss type's chords). They get new ids in the document; a
+// family or type of those the document already holds by name is used in place of the file's. A family whose name the
+// document already holds is not loaded again.
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
+using System.Xml.Linq;
 
 namespace Autodesk.Revit.DB
 {
     public partial class Document
     {
-        /// <summary>False when the document already has a family of the file's name.</summary>
-        public bool LoadFamily(string filename)
+        public bool LoadFamily(string filename, out Family family)
         {
             CheckModifiable();
-            if (Elements.OfType<Family>().Any(f => f.Name == Path.GetFileNameWithoutExtension(filename)))
+            family = null;
+            var elements = XElement.Load(filename).Elements("element").Select(ModelFile.ReadElement).ToList();
+            var loaded = elements.OfType<Family>().Single(f => f.Name == Path.GetFileNameWithoutExtension(filename));
+            if (Elements.OfType<Family>().Any(f => f.Name == loaded.Name))
                 return false;
-            var source = Application.OpenDocumentFile(filename);
             var ids = new Dictionary<ElementId, ElementId>();
             var added = new List<Element>();
-            foreach (var element in source.Elements.OrderBy(e => e is ElementType))
+            foreach (var element in elements.OrderBy(e => e is ElementType))
             {
+                var fileId = element.Id;
                 var existing = element is FamilySymbol symbol
                     ? Elements.OfType<FamilySymbol>().FirstOrDefault(s => s.Name == symbol.Name && s.FamilyId == ids[symbol.FamilyId])
                     : Elements.FirstOrDefault(e => e.GetType() == element.GetType() && e.Name == element.Name);
                 if (existing == null)
                 {
-                    existing = (Element)Activator.CreateInstance(element.GetType(), true);
-                    existing.CopyFrom(element);
-                    AddElement(existing);
-                    added.Add(existing);
+                    existing = AddElement(element);
+                    added.Add(element);
                 }
-                ids[element.Id] = existing.Id;
+                ids[fileId] = existing.Id;
             }
             foreach (var element in added)
             {
@@ -41,6 +42,7 @@ namespace Autodesk.Revit.DB
                 foreach (var parameter in element._parameters.Where(p => p.StorageType == StorageType.ElementId && p.HasValue))
                     parameter._value = ids.TryGetValue(parameter.AsElementId(), out var id) ? id : ElementId.InvalidElementId;
             }
+            family = loaded;
             return true;
         }
     }
