@@ -10,7 +10,8 @@ Public Class CommandsTests
         Dim commands As IExternalCommand() = {New TrussDatabaseManager(), New TrussDesignSettings(), New TrussSystemConfiguration(),
             New UpdateGridFromRoofB(), New UpdateMultiPanelTruss(), New UpdateTrussConnections(), New SortTrusses(),
             New CopyTruss(), New AutoCopyOnlyTwoTruss(), New ReplaceTrussWithTrussTypeFromProject(), New ReplaceTrussWithTrussTypeFromOtherTrussType(),
-            New TrimExtendTruss(), New FrameTwoBeams(), New FrameTwoBeamsBySize()}
+            New TrimExtendTruss(), New FrameTwoBeams(), New FrameTwoBeamsBySize(),
+            New InsertTruss(), New ModifyGridB(), New ModifyTrussSystem(), New LoadFamilies(), New LoadFloorFamilies()}
         For Each cmd In commands
             Dim message = ""
 
