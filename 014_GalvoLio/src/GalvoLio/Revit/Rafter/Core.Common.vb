@@ -3,10 +3,20 @@ Imports Autodesk.Revit.DB.Structure
 Imports Autodesk.Revit.UI.Selection
 Imports GalvoLio.ElementUtils.StorageClasses
 Imports Tallenex.Gui
+Imports Tallenex.Mui
 Imports Tallenex.Revit.Libs
 
 Namespace GalvoLio.Revit.Rafter
 Partial Friend Class Core
+
+    ''' <summary>
+    ''' Ends the action as failed with the product text, shown in an error box and handed back as the command's message.
+    ''' </summary>
+    Public Sub Fail(ByVal name As String)
+        message = Mui.GetMuiText(name)
+        MuiMessageBox.ShowError(name)
+        Result = Result.Failed
+    End Sub
 
     ''' <summary>
     ''' The structural framing types of the document, as the beam type lists of the forms show them.

@@ -40,6 +40,12 @@ Partial Friend Class Core
             group.Start()
             Try
                 Select Case action
+                    Case "FrameOpeningsByFace"
+                        FrameOpeningsByFace()
+                    Case "FrameTwoBeams"
+                        FrameTwoBeams()
+                    Case "InsertUpdateCollarBeams"
+                        InsertUpdateCollarBeams()
                     Case Else
                         message = "Unknown action '" & action & "'."
                 End Select
