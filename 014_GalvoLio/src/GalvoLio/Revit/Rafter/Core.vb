@@ -50,6 +50,12 @@ Partial Friend Class Core
                         ConnectBeams()
                     Case "cLoadFamilies"
                         LoadFamilies()
+                    Case "FrameOpeningsByFace"
+                        FrameOpeningsByFace()
+                    Case "FrameTwoBeams"
+                        FrameTwoBeams()
+                    Case "InsertUpdateCollarBeams"
+                        InsertUpdateCollarBeams()
                     Case Else
                         message = "Unknown action '" & action & "'."
                 End Select
