@@ -64,6 +64,42 @@ Partial Friend Class Core
                     Result = TrussDesignSettings()
                 Case "TrussSystemConfigB"
                     Result = TrussSystemConfig("B")
+                Case "CopyTruss"
+                    Result = CopyTruss()
+                Case "AutoCopyOnlyTwoTruss"
+                    Result = AutoCopyOnlyTwoTruss()
+                Case "ReplaceTrussWithTrussTypeFromProject"
+                    Result = ChangeTrussType(False)
+                Case "ReplaceTrussWithTrussTypeFromOtherTrussType"
+                    Result = ChangeTrussType(True)
+                Case "FrameTwoBeams"
+                    Result = FrameTwoBeams(False)
+                Case "FrameTwoBeamsBySize"
+                    Result = FrameTwoBeams(True)
+                Case "Insert3DGridB"
+                    Result = InsertGrid()
+                Case "Modify3DGridB"
+                    Result = ModifyGrid()
+                Case "ModifyTrussSystemB"
+                    Result = ModifyTrussSystem()
+                Case "LoadFamilies"
+                    Result = LoadFamilies(False)
+                Case "LoadFloorFamilies"
+                    Result = LoadFamilies(True)
+                Case "Modify3DGridAutoB"
+                    Result = Modify3DGridAuto()
+                Case "UpdateTrussFromRoof"
+                    Result = UpdateTrussFromRoof()
+                Case "UpdateTrussConnections"
+                    Result = UpdateTrussConnections()
+                Case "SortTrusses"
+                    Result = SortTrusses()
+                Case "ModifyTrussReplaceWithNew"
+                    Result = ModifyTrussReplaceWithNew()
+                Case "CreateTrussFromProfile"
+                    Result = CreateTrussFromProfile()
+                Case "TrimExtendTruss"
+                    Result = TrimExtendTruss()
                 Case Else
                     message = "The command '" & action & "' is not available."
             End Select
