@@ -185,11 +185,11 @@ Public Class BeamSystemTests
     Public Sub LoadFamiliesLoadsTheRafterFamilyOnce()
         Dim uiApp = OpenModel(framing:="")
         Dim doc = uiApp.ActiveUIDocument.Document
-        Assert.Equal({"Information: Families loaded: Rafter."}, Ui.MessagesOf(Sub() Assert.Equal(Result.Succeeded, Run(New cLoadFamilies(), uiApp, Nothing))))
+        Assert.Equal({"Information: Families loaded: Dormer Front Double, Dormer Side Double, Dormer Side Mono, Rafter."}, Ui.MessagesOf(Sub() Assert.Equal(Result.Succeeded, Run(New cLoadFamilies(), uiApp, Nothing))))
         Assert.Equal({"Rafter : 40x60", "Rafter : 60x180", "Rafter : 80x220"}, GalvoLio.Revit.Rafter.Core.GetBeamTypes(doc).Select(Function(t) t.ToString()))
 
         Assert.Equal({"Information: The families are already loaded."}, Ui.MessagesOf(Sub() Run(New cLoadFamilies(), uiApp, Nothing)))
-        Assert.Single(New FilteredElementCollector(doc).OfClass(GetType(Family)))
+        Assert.Equal(4, New FilteredElementCollector(doc).OfClass(GetType(Family)).Count())
     End Sub
 
     <Fact>

@@ -490,6 +490,9 @@ namespace Autodesk.Revit.DB
         {
             HostId = new ElementId(int.Parse((string)xml.Attribute("host") ?? "-1"));
             StructuralType = (StructuralType)Enum.Parse(typeof(StructuralType), (string)xml.Attribute("structuralType") ?? "NonStructural");
+            ReadEndReferences(xml);
+            if (StructuralType == StructuralType.Beam)
+                AddFramingParameters();
         }
 
         internal override void WriteXml(XElement xml)
@@ -497,6 +500,7 @@ namespace Autodesk.Revit.DB
             if (HostId != ElementId.InvalidElementId)
                 xml.SetAttributeValue("host", HostId.Value);
             xml.SetAttributeValue("structuralType", StructuralType);
+            WriteEndReferences(xml);
         }
     }
 

@@ -47,6 +47,7 @@ namespace Autodesk.Revit.DB
         FLOOR_ATTR_THICKNESS_PARAM,
         ROOF_SLOPE,
         Z_JUSTIFICATION,
+        STRUCTURAL_BEND_DIR_ANGLE,
     }
 
     public enum DisplayUnit { IMPERIAL = 0, METRIC = 1 }

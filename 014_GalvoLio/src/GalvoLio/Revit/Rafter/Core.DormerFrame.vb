@@ -1,7 +1,261 @@
 Imports Autodesk.Revit.DB
+Imports Autodesk.Revit.DB.Structure
+Imports Autodesk.Revit.UI
+Imports GalvoLio.ElementUtils.StorageClasses
+Imports GalvoLio.Revit.Rafter.Forms
+Imports Tallenex.Mui
+Imports Tallenex.Revit.Libs
 
 Namespace GalvoLio.Revit.Rafter
 Partial Friend Class Core
+
+    ''' <summary>
+    ''' The three dormer frame families: the gable front, the side with one pitch and the side with two.
+    ''' </summary>
+    Public Shared ReadOnly DormerFrameFamilyNames As String() = {"Dormer Front Double", "Dormer Side Mono", "Dormer Side Double"}
+
+    ''' <summary>
+    ''' The picks of FormDormerFrame; each has its Picked, PickedNow and Info values.
+    ''' </summary>
+    Private Shared ReadOnly DormerFramePicks As String() = {"FramePickBeamPosition1", "FramePickBeamPosition2", "FramePickPitchTopLeft", "FramePickPitchTopRight",
+        "FramePickPitchBottomLeft", "FramePickPitchBottomRight", "FramePickSetRidgeTop", "FramePickSetRidgeBottom", "OpeningPickElement"}
+
+    ''' <summary>
+    ''' Inserts a dormer frame of the chosen type on the beam or wall picked for its position, with the
+    ''' values of FormDormerFrame as the frame's parameters.
+    ''' </summary>
+    Private Sub InsertDormerFrame()
+        Dim doc = uiApp.ActiveUIDocument.Document
+        Dim families = DormerFrameFamilyNames.Select(Function(name) New FilteredElementCollector(doc).OfClass(GetType(Family)).Cast(Of Family)().FirstOrDefault(Function(f) f.Name = name)).ToArray()
+        If families.Contains(Nothing) Then
+            Fail("Error_DormerFrameFamiliesMissing")
+            Return
+        End If
+        Dim levels = MyLevel.LevelList2(doc)
+
+        Dim remembered = DormerFrameConfig()
+        LoadLastValues("FormDormerFrame", remembered)
+        ' The family, type and level last used may not be in this model.
+        Dim types = DormerFrameLoadTypes(families(0), families(1), families(2), True)
+        If Not types.ContainsKey(remembered("FrameFamily")) Then remembered("FrameFamily") = families(0).Name
+        If Not types(remembered("FrameFamily")).ContainsKey(remembered("FrameType")) Then remembered("FrameType") = types(remembered("FrameFamily")).Keys.First()
+        If Not levels.ContainsKey(remembered("FrameLevel")) Then remembered("FrameLevel") = levels.Keys.First()
+        Dim config As New Dictionary(Of String, Object)(remembered)
+        For Each pick In DormerFramePicks
+            config(pick & "Picked") = False
+            config(pick & "PickedNow") = False
+            config(pick & "Info") = ""
+        Next
+        For Each key In {"FramePickBeamPosition1", "FramePickBeamPosition2"}.SelectMany(Function(pick) {"BottomZ", "GirderOffset", "Length", "TopZ", "TopZFix", "Width", "Z"}.Select(Function(value) pick & value)).Concat(
+            {"FramePickPitchTopLeftPitch", "FramePickPitchTopRightPitch", "FramePickPitchBottomLeftPitch", "FramePickPitchBottomRightPitch", "FramePickSetRidgeTopRidgeB",
+             "FramePickSetRidgeTopRidgeCenterOffset", "FramePickSetRidgeTopSetRidgeDist", "FramePickSetRidgeTopTopRafterB", "FramePickSetRidgeTopTopRafterH",
+             "FramePickSetRidgeBottomSetRidgeDist", "OpeningPickElementBottomZ", "OpeningPickElementDistFromStart", "OpeningPickElementTopZ", "OpeningPickElementWidth"})
+            config(key) = 0.0
+        Next
+        For Each pick In {"FramePickBeamPosition1", "FramePickBeamPosition2"}
+            config(pick & "IsGirder") = False
+            config(pick & "LevelTitle") = ""
+            config(pick & "Type") = "Beam"
+        Next
+        config("OpeningPickElementType") = "Window"
+
+        ' The elements picked so far, by pick; the frame's place is taken from them.
+        Dim picked As New Dictionary(Of String, Element)
+        Dim form As New FormDormerFrame(True, config, levels, families(0), families(1), families(2))
+        Do
+            Select Case form.ShowDialog()
+                Case DialogResult.Retry
+                    Try
+                        PickForDormerFrame(form.Pick, config, picked, levels)
+                    Catch ex As Autodesk.Revit.Exceptions.OperationCanceledException
+                    End Try
+                Case DialogResult.OK
+                    If form.SourceSymbol.IsValidObject Then Exit Do
+                    MuiMessageBox.ShowError("Error_DormerFrameTypePurged")
+                Case Else
+                    Result = Result.Cancelled
+                    Return
+            End Select
+        Loop
+
+        For Each key In remembered.Keys.ToList()
+            remembered(key) = config(key)
+        Next
+        SaveLastValues("FormDormerFrame", remembered)
+
+        Using t As New Transaction(doc, "Insert dormer frame")
+            t.Start()
+            If Not form.SourceSymbol.IsActive Then form.SourceSymbol.Activate()
+            Dim frame = doc.Create.NewFamilyInstance(DormerFrameLine(config, picked, levels), form.SourceSymbol, levels(CStr(config("FrameLevel"))), StructuralType.NonStructural)
+            SetParametersFromConfig(frame, config)
+            t.Commit()
+        End Using
+        Result = Result.Succeeded
+    End Sub
+
+    ''' <summary>
+    ''' The frame's values before any type or last use gives its own (feet, radians).
+    ''' </summary>
+    Private Shared Function DormerFrameConfig() As Dictionary(Of String, Object)
+        Dim mm = Function(value As Double) value / 304.8
+        Return New Dictionary(Of String, Object) From {
+            {"FrameFamily", DormerFrameFamilyNames(0)}, {"FrameType", ""}, {"FramePitchTopLeft", Math.PI / 4}, {"FramePitchTopRight", Math.PI / 4},
+            {"FramePitchBottomLeft", 0.0}, {"FramePitchBottomRight", 0.0}, {"FrameOrientationByPickPitchTopLeft", False}, {"FrameOrientationByPickPitchBottomLeft", False},
+            {"FramePositionManual", False}, {"FramePositionByPickBeam1", True}, {"FramePositionByPickBeam2", False}, {"FramePositionByPickBeamX", "Start"},
+            {"FramePositionByPickBeamY", "Center"}, {"FramePositionByPickBeamXFix", 0.0}, {"FramePositionByPickBeamYFix", 0.0}, {"FrameLevel", ""},
+            {"FrameOffset", 0.0}, {"FrameLength", mm(2000)}, {"FrameHeight", mm(1500)}, {"FrameGirderOffset", 0.0}, {"FrameJustification", "Center"},
+            {"OpeningTypeNone", True}, {"OpeningTypeWindow", False}, {"OpeningTypeDoor", False}, {"OpeningHeadHeight", mm(1200)}, {"OpeningSillHeight", mm(300)},
+            {"OpeningDistFromStart", mm(1000)}, {"OpeningWidth", mm(800)}, {"OpeningHeadHeightFix", 0.0}, {"OpeningSillHeightFix", 0.0},
+            {"OpeningDistFromStartFix", 0.0}, {"OpeningWidthFix", 0.0}, {"SetRidgeTop", False}, {"SetRidgeTopDist", mm(1000)}, {"SetRidgeBottom", False},
+            {"SetRidgeBottomDist", mm(1000)}, {"TopRafterB", mm(80)}, {"TopRafterH", mm(200)}, {"TopRidgeB", mm(100)}, {"TopRidgeCenterOffset", 0.0},
+            {"FramingType", 0.0}, {"ExtendStudsToRafters", False}, {"CutStudsForRafters", False}, {"MirrorRafterConnections", False},
+            {"VerticalStudSpacing", mm(600)}, {"FrameDepth", mm(120)}, {"VerticalStudWidth", mm(60)}, {"TopPlateWidth", mm(60)}, {"BottomPlateWidth", mm(60)},
+            {"BottomPlateQuantity", 1.0}, {"JustGableStudsSide", True}, {"JustGableStudsCenter", False}, {"JustVerticalStudsSide", True},
+            {"JustVerticalStudsCenter", False}, {"JustJackStudsVertical", True}, {"JustJackStudsCenter", False}, {"RidgeStudExists", True},
+            {"KingStudWidth", mm(60)}, {"KingStudQuantity", 1.0}, {"TrimmingStudWidth", mm(60)}, {"JackStudWidth", mm(60)}, {"LintelPlateWidth", mm(60)},
+            {"LintelPlateDepth", mm(200)}, {"LintelPlateQuantity", 1.0}, {"LintelPlateConfiguration", 0.0}, {"SillPlateWidth", mm(60)},
+            {"SillPlateQuantity", 1.0}, {"OpeningAdvanced", False}}
+    End Function
+
+    ''' <summary>
+    ''' Runs the pick the form asked for and writes what was picked into its values.
+    ''' </summary>
+    Private Sub PickForDormerFrame(ByVal pick As String, ByVal config As Dictionary(Of String, Object), ByVal picked As Dictionary(Of String, Element),
+                                   ByVal levels As Dictionary(Of String, Level))
+        Dim elem As Element
+        If pick = "OpeningPickElement" Then
+            elem = PickElement({BuiltInCategory.OST_Windows, BuiltInCategory.OST_Doors}, Mui.GetMuiText("Prompt_PickOpening"))
+        ElseIf pick.StartsWith("FramePickBeamPosition") Then
+            elem = PickElement({BuiltInCategory.OST_StructuralFraming, BuiltInCategory.OST_Walls}, Mui.GetMuiText("Prompt_PickDormerFramePosition"))
+        Else
+            elem = PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickRafter"))
+        End If
+        picked(pick) = elem
+        config(pick & "Picked") = True
+        config(pick & "PickedNow") = True
+        config(pick & "Info") = If(TypeOf elem Is FamilyInstance, New FamilySymbolExt(CType(elem, FamilyInstance).Symbol).ToString(), elem.Name)
+
+        If pick = "OpeningPickElement" Then
+            Dim opening = CType(elem, FamilyInstance)
+            Dim levelZ = CType(elem.Document.GetElement(elem.LevelId), Level).ProjectElevation
+            config(pick & "Type") = If(opening.Category.Id.IntegerValue = BuiltInCategory.OST_Doors, "Door", "Window")
+            config(pick & "TopZ") = levelZ + opening.LookupParameter("Head Height").AsDouble()
+            config(pick & "BottomZ") = levelZ + opening.LookupParameter("Sill Height").AsDouble()
+            config(pick & "Width") = If(opening.LookupParameter("Width"), opening.Symbol.LookupParameter("Width")).AsDouble()
+            Dim frame = DormerFrameLine(config, picked, levels)
+            config(pick & "DistFromStart") = (CType(opening.Location, LocationPoint).Point - frame.GetEndPoint(0)).DotProduct(frame.Direction)
+            Return
+        End If
+
+        Dim axis = CType(elem.Location, LocationCurve).Curve
+        Dim p0 = axis.GetEndPoint(0), p1 = axis.GetEndPoint(1)
+        Dim run = New XYZ(p1.X - p0.X, p1.Y - p0.Y, 0).GetLength()
+        Dim slope = Math.Atan2(Math.Abs(p1.Z - p0.Z), run)
+
+        If pick.StartsWith("FramePickPitch") Then
+            config(pick & "Pitch") = slope
+
+        ElseIf pick.StartsWith("FramePickSetRidge") Then
+            ' The ridge lies where the picked rafter ends at the top, measured along the frame from its start.
+            Dim frame = DormerFrameLine(config, picked, levels)
+            Dim top = If(p0.Z > p1.Z, p0, p1)
+            config(pick & "SetRidgeDist") = (top - frame.GetEndPoint(0)).DotProduct(frame.Direction)
+            If pick = "FramePickSetRidgeTop" Then
+                Dim rafter = CType(elem, FamilyInstance)
+                config(pick & "TopRafterB") = MyParameter.GetValue(rafter.Symbol, "b")
+                config(pick & "TopRafterH") = MyParameter.GetValue(rafter.Symbol, "h", "d")
+                ' The ridge beam the rafter leans on: the nearest level beam at the rafter's top.
+                Dim ridge = New FilteredElementCollector(elem.Document).OfCategory(BuiltInCategory.OST_StructuralFraming).WhereElementIsNotElementType() _
+                    .OfType(Of FamilyInstance)().Where(Function(f) f.Id <> elem.Id AndAlso TypeOf f.Location Is LocationCurve) _
+                    .Select(Function(f) New With {.Beam = f, .Axis = CType(f.Location, LocationCurve).Curve}) _
+                    .Where(Function(r) Math.Abs(r.Axis.GetEndPoint(0).Z - r.Axis.GetEndPoint(1).Z) < 0.0001 AndAlso
+                                       r.Axis.Distance(top) <= CDbl(MyParameter.GetValue(r.Beam.Symbol, "b")) / 2 + CDbl(config(pick & "TopRafterH"))) _
+                    .OrderBy(Function(r) r.Axis.Distance(top)).FirstOrDefault()
+                config(pick & "RidgeB") = If(ridge Is Nothing, 0.0, MyParameter.GetValue(ridge.Beam.Symbol, "b"))
+                config(pick & "RidgeCenterOffset") = If(ridge Is Nothing, 0.0, (ridge.Axis.Project(top).XYZPoint - top).DotProduct(frame.Direction))
+            End If
+
+        Else
+            ' The beam or wall the frame stands on: the frame's level, base and length come from it.
+            Dim bottom, topZ As Double
+            config(pick & "Length") = run
+            If TypeOf elem Is Wall Then
+                bottom = Math.Min(p0.Z, p1.Z)
+                topZ = bottom + If(elem.LookupParameter("Unconnected Height")?.AsDouble(), 0.0)
+                config(pick & "Type") = "Wall"
+                config(pick & "Width") = CType(elem, Wall).Width
+                config(pick & "IsGirder") = False
+                config(pick & "GirderOffset") = 0.0
+            Else
+                Dim beam = CType(elem, FamilyInstance)
+                Dim depth = CDbl(MyParameter.GetValue(beam.Symbol, "h", "d")) / Math.Cos(slope)
+                Dim onTop = Array.IndexOf({ZJustification.Top, ZJustification.Center, ZJustification.Origin, ZJustification.Bottom},
+                                          CType(beam.get_Parameter(BuiltInParameter.Z_JUSTIFICATION).AsInteger(), ZJustification))
+                topZ = Math.Max(p0.Z, p1.Z) + depth * {0, 0.5, 0.5, 1}(onTop)
+                bottom = topZ - depth
+                ' A level beam is a girder: the frame's girder offset is its depth.
+                Dim isGirder = Math.Abs(p0.Z - p1.Z) < 0.0001
+                config(pick & "Type") = If(isGirder, "Girder", "Beam")
+                config(pick & "Width") = MyParameter.GetValue(beam.Symbol, "b")
+                config(pick & "IsGirder") = isGirder
+                config(pick & "GirderOffset") = If(isGirder, depth, 0.0)
+            End If
+            config(pick & "TopZ") = topZ
+            config(pick & "BottomZ") = bottom
+            config(pick & "Z") = topZ
+            config(pick & "TopZFix") = 0.0
+            config(pick & "LevelTitle") = MyLevel.Title(CType(elem.Document.GetElement(elem.LevelId), Level))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The frame's base line: from the insert point on the beam picked for its position, along that beam,
+    ''' at the frame's level and offset, turned so that its start is on the side of a rafter picked for a left pitch.
+    ''' </summary>
+    Private Shared Function DormerFrameLine(ByVal config As Dictionary(Of String, Object), ByVal picked As Dictionary(Of String, Element),
+                                            ByVal levels As Dictionary(Of String, Level)) As Line
+        Dim pick = If(CBool(config("FramePositionByPickBeam2")), "FramePickBeamPosition2", "FramePickBeamPosition1")
+        Dim axis = CType(picked(pick).Location, LocationCurve).Curve
+        Dim p0 = axis.GetEndPoint(0), p1 = axis.GetEndPoint(1)
+        Dim direction = New XYZ(p1.X - p0.X, p1.Y - p0.Y, 0).Normalize()
+        Dim point = p0
+        Select Case CStr(config("FramePositionByPickBeamX"))
+            Case "Middle" : point = (p0 + p1) / 2
+            Case "End" : point = p1
+        End Select
+        ' Left or interior is the beam's left face, right or exterior its right face.
+        Dim side = 0.0
+        Select Case CStr(config("FramePositionByPickBeamY"))
+            Case "Left", "Interior" : side = 1
+            Case "Right", "Exterior" : side = -1
+        End Select
+        point += direction * CDbl(config("FramePositionByPickBeamXFix")) +
+            XYZ.BasisZ.CrossProduct(direction) * (side * CDbl(config(pick & "Width")) / 2 + CDbl(config("FramePositionByPickBeamYFix")))
+        Dim start = New XYZ(point.X, point.Y, levels(CStr(config("FrameLevel"))).ProjectElevation + CDbl(config("FrameOffset")))
+        Dim frame = Line.CreateBound(start, start + direction * CDbl(config("FrameLength")))
+        For Each pitch In {"TopLeft", "BottomLeft"}
+            If CBool(config("FrameOrientationByPickPitch" & pitch)) AndAlso picked.ContainsKey("FramePickPitch" & pitch) Then
+                Dim rafter = CType(picked("FramePickPitch" & pitch).Location, LocationCurve).Curve
+                If ((rafter.GetEndPoint(0) + rafter.GetEndPoint(1)) / 2 - start).DotProduct(direction) > frame.Length / 2 Then frame = CType(frame.CreateReversed(), Line)
+            End If
+        Next
+        Return frame
+    End Function
+
+    ''' <summary>
+    ''' Sets each parameter of the element named like a config value to that value (flags as 0 or 1).
+    ''' </summary>
+    Private Shared Sub SetParametersFromConfig(ByVal elem As Element, ByVal config As Dictionary(Of String, Object))
+        For Each param As Parameter In elem.Parameters
+            If param.IsReadOnly OrElse Not config.ContainsKey(param.Definition.Name) Then Continue For
+            Dim value = config(param.Definition.Name)
+            Select Case param.StorageType
+                Case StorageType.Double : param.Set(CDbl(value))
+                Case StorageType.Integer : param.Set(If(TypeOf value Is Boolean, If(CBool(value), 1, 0), CInt(value)))
+                Case StorageType.String : param.Set(CStr(value))
+            End Select
+        Next
+    End Sub
 
     ''' <summary>
     ''' The types of the three dormer frame families: family name, then type name.
@@ -31,12 +285,48 @@ Partial Friend Class Core
         Next
     End Sub
 
+    ''' <summary>
+    ''' Saves the config as the default configuration of a frame type of the family: the type of the name
+    ''' the user gives, made from frameType when the family has none of that name. Nothing when the user
+    ''' cancels.
+    ''' </summary>
     Public Shared Function DormerFrameCreateOrUpdateType(ByVal frameType As FamilySymbol, ByVal config As Dictionary(Of String, Object)) As FamilySymbol
-        Throw New NotImplementedException("Saving dormer frame types comes with the dormer frame action.")
+        Dim name = frameType.Name
+        If MuiMessageBox.ShowInput("DormerFrameSaveType_Title", "DormerFrameSaveType_Text", False, name) <> DialogResult.OK Then Return Nothing
+        Dim doc = frameType.Document
+        Dim target = frameType.Family.GetFamilySymbolIds().Select(Function(id) CType(doc.GetElement(id), FamilySymbol)).FirstOrDefault(Function(s) s.Name = name)
+        Using t As New Transaction(doc, "Save dormer frame type")
+            t.Start()
+            If target Is Nothing Then target = CType(frameType.Duplicate(name), FamilySymbol)
+            SetParametersFromConfig(target, config)
+            t.Commit()
+        End Using
+        Return target
     End Function
 
+    ''' <summary>
+    ''' Deletes, when the user agrees, the types of the three families that no frame uses; each family
+    ''' keeps at least one type.
+    ''' </summary>
     Public Shared Sub DormerFramePurgeTypes(ByVal familyFrontDouble As Family, ByVal familySideMono As Family, ByVal familySideDouble As Family)
-        Throw New NotImplementedException("Purging dormer frame types comes with the dormer frame action.")
+        Dim doc = familyFrontDouble.Document
+        Dim used = New FilteredElementCollector(doc).OfClass(GetType(FamilyInstance)).Select(Function(e) e.GetTypeId()).ToList()
+        Dim unused As New List(Of ElementId)
+        For Each family As Family In {familyFrontDouble, familySideMono, familySideDouble}
+            Dim ids = family.GetFamilySymbolIds().OrderBy(Function(id) doc.GetElement(id).Name).ToList()
+            Dim free = ids.Where(Function(id) Not used.Contains(id)).ToList()
+            unused.AddRange(If(free.Count = ids.Count, free.Skip(1), free))
+        Next
+        If unused.Count = 0 Then
+            MuiMessageBox.ShowNotice("Notice_DormerFrameNoTypesToPurge")
+            Return
+        End If
+        If MuiMessageBox.ShowQuestion("Question_DormerFramePurgeTypes", buttons:=MessageBoxButtons.YesNo) <> DialogResult.Yes Then Return
+        Using t As New Transaction(doc, "Purge dormer frame types")
+            t.Start()
+            doc.Delete(unused)
+            t.Commit()
+        End Using
     End Sub
 
 End Class

@@ -50,6 +50,14 @@ Partial Friend Class Core
                         ConnectBeams()
                     Case "cLoadFamilies"
                         LoadFamilies()
+                    Case "InsertTrimmer"
+                        InsertTrimmer()
+                    Case "InsertDormerFrame"
+                        InsertDormerFrame()
+                    Case "SplitBeamSystem"
+                        SplitBeamSystem()
+                    Case "UpdateRoofRafterSystems"
+                        UpdateRoofRafterSystems()
                     Case Else
                         message = "Unknown action '" & action & "'."
                 End Select
