@@ -56,6 +56,14 @@ Partial Friend Class Core
                         FrameTwoBeams()
                     Case "InsertUpdateCollarBeams"
                         InsertUpdateCollarBeams()
+                    Case "InsertTrimmer"
+                        InsertTrimmer()
+                    Case "InsertDormerFrame"
+                        InsertDormerFrame()
+                    Case "SplitBeamSystem"
+                        SplitBeamSystem()
+                    Case "UpdateRoofRafterSystems"
+                        UpdateRoofRafterSystems()
                     Case Else
                         message = "Unknown action '" & action & "'."
                 End Select
