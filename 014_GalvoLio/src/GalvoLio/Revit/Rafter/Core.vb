@@ -64,6 +64,14 @@ Partial Friend Class Core
                         SplitBeamSystem()
                     Case "UpdateRoofRafterSystems"
                         UpdateRoofRafterSystems()
+                    Case "CreateRidge"
+                        CreateRidge()
+                    Case "CreateGirder"
+                        CreateGirder()
+                    Case "CreateHipValleyBeams"
+                        CreateHipValleyBeams()
+                    Case "InsertUpdateSleeper"
+                        InsertUpdateSleeper()
                     Case Else
                         message = "Unknown action '" & action & "'."
                 End Select
