@@ -34,7 +34,7 @@ Public Class InsertDormerFrameTests
         uiApp.ActiveUIDocument.Selection.QueuePick("50")
         uiApp.ActiveUIDocument.Selection.QueuePick("51")
         Dim outcome As Result
-        AnswerEach(Of FormDormerFrame)(Sub() outcome = Run(New InsertDormerFrame(), uiApp),
+        AnswerEach(Of FormDormerFrame)(Sub() outcome = Runs.Run(New InsertDormerFrame(), uiApp),
             Sub(form) form.ButtonFramePickBeamPosition1.PerformClick(),
             Sub(form) form.ButtonFramePickPitchTopLeft.PerformClick(),
             Sub(form)
@@ -67,7 +67,7 @@ Public Class InsertDormerFrameTests
         Dim uiApp = OpenModel(Dormer & Beams)
         Dim doc = uiApp.ActiveUIDocument.Document
         Dim outcome As Result
-        AnswerEach(Of FormDormerFrame)(Sub() outcome = Run(New InsertDormerFrame(), uiApp),
+        AnswerEach(Of FormDormerFrame)(Sub() outcome = Runs.Run(New InsertDormerFrame(), uiApp),
             Sub(form)
                 form.ComboBoxFrameFamily.SelectedItem = "Dormer Front Double"
                 form.TextBoxVerticalStudSpacing.Text = "400"
@@ -94,7 +94,7 @@ Public Class InsertDormerFrameTests
     <Fact>
     Public Sub WithoutTheFamiliesTheCommandFails()
         Dim message As String = Nothing
-        Assert.Equal({"Error: Load the dormer frame families first."}, Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Run(New InsertDormerFrame(), OpenModel(Beams), message))))
+        Assert.Equal({"Error: Load the dormer frame families first."}, Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Runs.Run(New InsertDormerFrame(), OpenModel(Beams), message))))
         Assert.Equal("Load the dormer frame families first.", message)
     End Sub
 

@@ -32,7 +32,7 @@ Public Class InsertTrimmerTests
             uiApp.ActiveUIDocument.Selection.QueuePick(pick)
         Next
         Dim outcome As Result
-        AnswerEach(Of FormTrimmer)(Sub() outcome = Run(New InsertTrimmer(), uiApp),
+        AnswerEach(Of FormTrimmer)(Sub() outcome = Runs.Run(New InsertTrimmer(), uiApp),
             Sub(form)
                 form.RadioButtonPlaceOnStart.Checked = True
                 form.RadioButtonHorizontalInside.Checked = True
@@ -67,7 +67,7 @@ Public Class InsertTrimmerTests
             Dim uiApp = OpenModel(Rafters)
             uiApp.ActiveUIDocument.Selection.QueuePick("50")
             uiApp.ActiveUIDocument.Selection.QueuePick("51")
-            AnswerEach(Of FormTrimmer)(Sub() Run(New InsertTrimmer(), uiApp),
+            AnswerEach(Of FormTrimmer)(Sub() Runs.Run(New InsertTrimmer(), uiApp),
                 Sub(form)
                     form.RadioButtonPlaceOnEnd.Checked = True
                     Assert.False(form.RadioButtonRotationCustom.Enabled)
@@ -96,13 +96,13 @@ Public Class InsertTrimmerTests
         uiApp.ActiveUIDocument.Selection.QueuePick("50")
         uiApp.ActiveUIDocument.Selection.QueuePick("50")
         Dim message As String = Nothing
-        Assert.Equal({"Error: Pick two different beams for the trimmer to run between."}, Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Run(New InsertTrimmer(), uiApp, message))))
+        Assert.Equal({"Error: Pick two different beams for the trimmer to run between."}, Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Runs.Run(New InsertTrimmer(), uiApp, message))))
         Assert.Equal("Pick two different beams for the trimmer to run between.", message)
 
         uiApp.ActiveUIDocument.Selection.QueuePick("50")
         uiApp.ActiveUIDocument.Selection.QueuePick("51")
         Dim outcome As Result
-        AnswerEach(Of FormTrimmer)(Sub() outcome = Run(New InsertTrimmer(), uiApp), Sub(form) form.ButtonCancel.PerformClick())
+        AnswerEach(Of FormTrimmer)(Sub() outcome = Runs.Run(New InsertTrimmer(), uiApp), Sub(form) form.ButtonCancel.PerformClick())
         Assert.Equal(Result.Cancelled, outcome)
         Assert.Equal(2, New FilteredElementCollector(doc).OfClass(GetType(FamilyInstance)).Count())
     End Sub

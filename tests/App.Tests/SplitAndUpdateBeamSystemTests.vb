@@ -47,7 +47,7 @@ Public Class SplitAndUpdateBeamSystemTests
             selection.QueuePick(pick)
         Next
         Dim outcome As Result
-        AnswerEach(Of FormSplitBeamSystem)(Sub() outcome = Run(New SplitBeamSystem(), uiApp),
+        AnswerEach(Of FormSplitBeamSystem)(Sub() outcome = Runs.Run(New SplitBeamSystem(), uiApp),
             Sub(form)
                 Assert.Equal({5.0, 5.0}, {CDbl(form.Config("LengthLeft")), CDbl(form.Config("LengthRight"))})
                 form.RadioButtonPickOffsetLeftAlignMiddle.Checked = True
@@ -75,12 +75,12 @@ Public Class SplitAndUpdateBeamSystemTests
         Dim doc = uiApp.ActiveUIDocument.Document
         uiApp.ActiveUIDocument.Selection.QueuePick("70")
         uiApp.ActiveUIDocument.Selection.QueuePick("12:3:10")
-        Assert.Equal({"Error: Pick a point inside the beam system to split it at."}, Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Run(New SplitBeamSystem(), uiApp))))
+        Assert.Equal({"Error: Pick a point inside the beam system to split it at."}, Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Runs.Run(New SplitBeamSystem(), uiApp))))
 
         uiApp.ActiveUIDocument.Selection.QueuePick("70")
         uiApp.ActiveUIDocument.Selection.QueuePick("5:3:10")
         Dim outcome As Result
-        AnswerEach(Of FormSplitBeamSystem)(Sub() outcome = Run(New SplitBeamSystem(), uiApp), Sub(form) form.ButtonCancel.PerformClick())
+        AnswerEach(Of FormSplitBeamSystem)(Sub() outcome = Runs.Run(New SplitBeamSystem(), uiApp), Sub(form) form.ButtonCancel.PerformClick())
         Assert.Equal(Result.Cancelled, outcome)
         Assert.Equal({2.0, 4.0, 6.0, 8.0}, BeamXs(doc, Systems(doc).Single()))
     End Sub
@@ -90,7 +90,7 @@ Public Class SplitAndUpdateBeamSystemTests
         Dim uiApp = OpenModel(Framing & SystemXml(70, 0, 1) & SystemXml(90, 20, 1))
         uiApp.ActiveUIDocument.Selection.SetElementIds({New ElementId(70), New ElementId(90)})
         Dim outcome As Result
-        AnswerEach(Of FormRafterUpdate)(Sub() outcome = Run(New UpdateRoofRafterSystems(), uiApp),
+        AnswerEach(Of FormRafterUpdate)(Sub() outcome = Runs.Run(New UpdateRoofRafterSystems(), uiApp),
             Sub(form)
                 Assert.True(form.GroupBoxUpdateMode.Visible)
                 form.TextBoxB.Text = "80"
@@ -119,7 +119,7 @@ Public Class SplitAndUpdateBeamSystemTests
         Dim doc = uiApp.ActiveUIDocument.Document
         uiApp.ActiveUIDocument.Selection.SetElementIds({New ElementId(70), New ElementId(90)})
         Dim outcome As Result
-        AnswerEach(Of FormRafterUpdate)(Sub() outcome = Run(New UpdateRoofRafterSystems(), uiApp),
+        AnswerEach(Of FormRafterUpdate)(Sub() outcome = Runs.Run(New UpdateRoofRafterSystems(), uiApp),
             Sub(form)
                 form.TextBoxB.Text = "80"
                 form.RadioDoNotApplyToAll.Checked = True
@@ -134,7 +134,7 @@ Public Class SplitAndUpdateBeamSystemTests
 
         uiApp.ActiveUIDocument.Selection.SetElementIds(New List(Of ElementId))
         uiApp.ActiveUIDocument.Selection.QueuePick("80")
-        Assert.Equal({"Error: Select or pick the rafter systems to update."}, Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Run(New UpdateRoofRafterSystems(), uiApp))))
+        Assert.Equal({"Error: Select or pick the rafter systems to update."}, Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Runs.Run(New UpdateRoofRafterSystems(), uiApp))))
     End Sub
 
 End Class
