@@ -66,6 +66,8 @@ Public Class RidgeGirderHipSleeperTests
                                            failure = shown.RichTextBox1.Text
                                            shown.Close()
                                        Next
+                                       ' A message box a dialog shows while it loads is answered first.
+                                       If Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm") Then Return
                                        Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
                                        If busy OrElse dialog Is Nothing Then Return
                                        If Not waiting.ContainsKey(dialog) Then
