@@ -35,8 +35,7 @@ Public Class RidgeGirderHipSleeperTests
         "<element id='63' class='FamilyInstance' type='11' level='4' structuralType='Beam'><line start='5,20,10' end='5,10,17.5'/></element>" &
         "<element id='64' class='FamilyInstance' type='11' level='4' structuralType='Beam'><line start='15,20,10' end='15,10,17.5'/></element>" &
         "<element id='65' class='FamilyInstance' type='11' level='4' structuralType='Beam'><line start='25,20,10' end='25,10,17.5'/></element>" &
-        "<element id='66' class='FamilyInstance' type='11' level='4' structuralType='Beam'><line start='0,0,10' end='30,0,10'/>" &
-        "<param name='Cross-Section Rotation' bip='STRUCTURAL_BEND_DIR_ANGLE' storage='Double' value='0'/></element>" &
+        "<element id='66' class='FamilyInstance' type='11' level='4' structuralType='Beam'><line start='0,0,10' end='30,0,10'/></element>" &
         "</model>"
 
     Private Const Mm As Double = 1 / 304.8
