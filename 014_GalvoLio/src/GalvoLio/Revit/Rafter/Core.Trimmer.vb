@@ -3,7 +3,6 @@ Imports Autodesk.Revit.DB.Structure
 Imports Autodesk.Revit.UI
 Imports GalvoLio.ElementUtils.StorageClasses
 Imports GalvoLio.Revit.Rafter.Forms
-Imports Tallenex.Gui
 Imports Tallenex.Mui
 Imports Tallenex.Revit.Libs
 
