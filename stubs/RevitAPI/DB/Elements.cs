@@ -493,8 +493,6 @@ namespace Autodesk.Revit.DB
             ReadEndReferences(xml);
             if (StructuralType == StructuralType.Beam)
                 AddFramingParameters();
-            if (StructuralType == StructuralType.Beam)
-                AddFramingParameters();
         }
 
         internal override void WriteXml(XElement xml)
