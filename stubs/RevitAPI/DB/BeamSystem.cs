@@ -136,9 +136,6 @@ namespace Autodesk.Revit.DB
 
         public ICollection<ElementId> GetBeamIds() => _beamIds.Where(id => Document.GetElement(id) != null).ToList();
 
-        public static BeamSystem BeamBelongsTo(FamilyInstance beam) =>
-            beam.Document.Elements.OfType<BeamSystem>().FirstOrDefault(s => s._beamIds.Contains(beam.Id));
-
         private void Regenerate()
         {
             var old = GetBeamIds().ToList();

@@ -27,9 +27,7 @@ namespace Autodesk.Revit.DB
         public string Title { get; set; } = "Model";
         public string PathName { get; internal set; } = "";
         public DisplayUnit DisplayUnitSystem { get; internal set; } = DisplayUnit.METRIC;
-        public bool IsFamilyDocument => false;
         public bool IsModifiable => _openTransactions > 0;
-        public bool IsReadOnly => false;
 
         public ProjectInfo ProjectInformation => Elements.OfType<ProjectInfo>().FirstOrDefault();
 
@@ -144,8 +142,6 @@ namespace Autodesk.Revit.DB
         protected abstract bool AllowsChanges { get; }
 
         public TransactionStatus GetStatus() => _status;
-        public bool HasStarted() => _status != TransactionStatus.Uninitialized;
-        public bool HasEnded() => _status == TransactionStatus.Committed || _status == TransactionStatus.RolledBack;
         public bool IsValidObject => true;
 
         public TransactionStatus Start()
@@ -227,20 +223,6 @@ namespace Autodesk.Revit.DB
         internal override bool Passes(Element element) => element.Category?.BuiltInCategory == _category;
     }
 
-    public partial class ElementClassFilter : ElementFilter
-    {
-        private readonly Type _type;
-        public ElementClassFilter(Type type) { _type = type; }
-        internal override bool Passes(Element element) => _type.IsInstanceOfType(element);
-    }
-
-    public partial class LogicalOrFilter : ElementFilter
-    {
-        private readonly ElementFilter _a, _b;
-        public LogicalOrFilter(ElementFilter a, ElementFilter b) { _a = a; _b = b; }
-        internal override bool Passes(Element element) => _a.Passes(element) || _b.Passes(element);
-    }
-
     public partial class FilteredElementCollector : IEnumerable<Element>
     {
         private readonly Document _document;
@@ -267,16 +249,10 @@ namespace Autodesk.Revit.DB
 
         public FilteredElementCollector OfClass(Type type) => Add(type.IsInstanceOfType);
         public FilteredElementCollector OfCategory(BuiltInCategory category) => Add(e => e.Category?.BuiltInCategory == category);
-        public FilteredElementCollector OfCategoryId(ElementId categoryId) => Add(e => e.Category?.Id == categoryId);
         public FilteredElementCollector WhereElementIsNotElementType() => Add(e => !(e is ElementType));
-        public FilteredElementCollector WhereElementIsElementType() => Add(e => e is ElementType);
-        public FilteredElementCollector WherePasses(ElementFilter filter) => Add(filter.Passes);
-        public FilteredElementCollector Excluding(ICollection<ElementId> ids) => Add(e => !ids.Contains(e.Id));
 
         public IList<Element> ToElements() => this.ToList();
         public ICollection<ElementId> ToElementIds() => this.Select(e => e.Id).ToList();
-        public Element FirstElement() => this.FirstOrDefault();
-        public ElementId FirstElementId() => FirstElement()?.Id ?? ElementId.InvalidElementId;
         public int GetElementCount() => this.Count();
 
         public IEnumerator<Element> GetEnumerator() => _document.Elements.Where(e => _filters.All(f => f(e))).GetEnumerator();

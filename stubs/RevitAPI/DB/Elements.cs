@@ -112,17 +112,6 @@ namespace Autodesk.Revit.DB
         public string AsString() => StorageType == StorageType.String ? (string)_value : null;
         public ElementId AsElementId() => _value as ElementId ?? ElementId.InvalidElementId;
 
-        public string AsValueString()
-        {
-            switch (StorageType)
-            {
-                case StorageType.Double: return AsDouble().ToString(System.Globalization.CultureInfo.InvariantCulture);
-                case StorageType.Integer: return AsInteger().ToString();
-                case StorageType.ElementId: return Element?.Document?.GetElement(AsElementId())?.Name;
-                default: return AsString();
-            }
-        }
-
         public bool Set(double value) => SetValue(StorageType.Double, value);
         public bool Set(int value) => SetValue(StorageType.Integer, value);
         public bool Set(string value) => SetValue(StorageType.String, value);
@@ -165,7 +154,6 @@ namespace Autodesk.Revit.DB
             return true;
         }
         public bool Contains(Element element) => _items.Any(e => e.Id == element.Id);
-        public int Erase(Element element) => _items.RemoveAll(e => e.Id == element.Id);
         public void Clear() => _items.Clear();
         public IEnumerator<Element> GetEnumerator() => _items.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
@@ -174,7 +162,6 @@ namespace Autodesk.Revit.DB
     public abstract partial class Location
     {
         public abstract bool Move(XYZ translation);
-        public abstract bool Rotate(Line axis, double angle);
         internal Element Owner { get; set; }
     }
 
@@ -196,13 +183,6 @@ namespace Autodesk.Revit.DB
             Point = Point + translation;
             return true;
         }
-
-        public override bool Rotate(Line axis, double angle)
-        {
-            Point = Transform.CreateRotationAtPoint(axis.Direction, angle, axis.Origin).OfPoint(Point);
-            Rotation += angle;
-            return true;
-        }
     }
 
     public partial class LocationCurve : Location
@@ -221,12 +201,6 @@ namespace Autodesk.Revit.DB
             Curve = Curve.CreateTransformed(Transform.CreateTranslation(translation));
             return true;
         }
-
-        public override bool Rotate(Line axis, double angle)
-        {
-            Curve = Curve.CreateTransformed(Transform.CreateRotationAtPoint(axis.Direction, angle, axis.Origin));
-            return true;
-        }
     }
 
     public partial class Reference
@@ -240,7 +214,6 @@ namespace Autodesk.Revit.DB
 
         public ElementId ElementId { get; }
         public XYZ GlobalPoint { get; }
-        public ElementId LinkedElementId => ElementId.InvalidElementId;
         internal int FaceIndex { get; }
 
         public string ConvertToStableRepresentation(Document document) =>
@@ -250,7 +223,6 @@ namespace Autodesk.Revit.DB
     public partial class Options
     {
         public bool ComputeReferences { get; set; }
-        public bool IncludeNonVisibleObjects { get; set; }
         public View View { get; set; }
     }
 
@@ -326,8 +298,6 @@ namespace Autodesk.Revit.DB
         public ParameterSet Parameters => new ParameterSet(_parameters);
 
         public Parameter LookupParameter(string name) => _parameters.FirstOrDefault(p => p.Definition.Name == name);
-
-        public IList<Parameter> GetParameters(string name) => _parameters.Where(p => p.Definition.Name == name).ToList();
 
         public Parameter get_Parameter(BuiltInParameter parameter) =>
             parameter == BuiltInParameter.INVALID ? null : _parameters.FirstOrDefault(p => p.BuiltInParameter == parameter);
@@ -410,8 +380,6 @@ namespace Autodesk.Revit.DB
     public partial class Family : Element
     {
         internal readonly List<Parameter> _instanceParameters = new List<Parameter>();
-
-        public Category FamilyCategory => Category;
 
         public ISet<ElementId> GetFamilySymbolIds() =>
             new HashSet<ElementId>(Document.Elements.OfType<FamilySymbol>().Where(s => s.FamilyId == Id).Select(s => s.Id));

@@ -12,14 +12,6 @@ namespace Autodesk.Revit.DB
 
     public partial class Transform
     {
-        public Transform(Transform source)
-        {
-            Origin = source.Origin;
-            BasisX = source.BasisX;
-            BasisY = source.BasisY;
-            BasisZ = source.BasisZ;
-        }
-
         private Transform(XYZ origin, XYZ x, XYZ y, XYZ z)
         {
             Origin = origin;
@@ -36,17 +28,6 @@ namespace Autodesk.Revit.DB
         public static Transform Identity => new Transform(XYZ.Zero, XYZ.BasisX, XYZ.BasisY, XYZ.BasisZ);
 
         public static Transform CreateTranslation(XYZ vector) => new Transform(vector, XYZ.BasisX, XYZ.BasisY, XYZ.BasisZ);
-
-        public static Transform CreateRotation(XYZ axis, double angle) => CreateRotationAtPoint(axis, angle, XYZ.Zero);
-
-        public static Transform CreateRotationAtPoint(XYZ axis, double angle, XYZ origin)
-        {
-            var a = axis.Normalize();
-            XYZ Rotate(XYZ v) => v * Math.Cos(angle) + a.CrossProduct(v) * Math.Sin(angle) + a * a.DotProduct(v) * (1 - Math.Cos(angle));
-            var t = new Transform(XYZ.Zero, Rotate(XYZ.BasisX), Rotate(XYZ.BasisY), Rotate(XYZ.BasisZ));
-            t.Origin = origin - t.OfVector(origin);
-            return t;
-        }
 
         public XYZ OfPoint(XYZ p) => Origin + OfVector(p);
 
@@ -74,9 +55,6 @@ namespace Autodesk.Revit.DB
                 return t;
             }
         }
-
-        public bool IsIdentity => Origin.IsZeroLength() && BasisX.IsAlmostEqualTo(XYZ.BasisX)
-            && BasisY.IsAlmostEqualTo(XYZ.BasisY) && BasisZ.IsAlmostEqualTo(XYZ.BasisZ);
     }
 
     public partial class Plane : GeometryObject
@@ -101,12 +79,6 @@ namespace Autodesk.Revit.DB
             return new Plane(origin, n, helper.CrossProduct(n));
         }
 
-        public static Plane CreateByOriginAndBasis(XYZ origin, XYZ basisX, XYZ basisY) =>
-            new Plane(origin, basisX.CrossProduct(basisY), basisX);
-
-        public static Plane CreateByThreePoints(XYZ p1, XYZ p2, XYZ p3) =>
-            new Plane(p1, (p2 - p1).CrossProduct(p3 - p1), p2 - p1);
-
         /// <summary>Projects the point onto the plane: its UV in the plane's basis and its distance.</summary>
         public void Project(XYZ point, out UV uv, out double distance)
         {
@@ -119,7 +91,6 @@ namespace Autodesk.Revit.DB
     public partial class IntersectionResult
     {
         public XYZ XYZPoint { get; internal set; }
-        public UV UVPoint { get; internal set; }
         public double Parameter { get; internal set; }
         public double Distance { get; internal set; }
     }
@@ -202,28 +173,11 @@ namespace Autodesk.Revit.DB
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
-    public partial class CurveLoop : IEnumerable<Curve>
-    {
-        private readonly List<Curve> _items = new List<Curve>();
-        public static CurveLoop Create(IList<Curve> curves)
-        {
-            var loop = new CurveLoop();
-            loop._items.AddRange(curves);
-            return loop;
-        }
-        public void Append(Curve curve) => _items.Add(curve);
-        public int NumberOfCurves() => _items.Count;
-        public double GetExactLength() => _items.Sum(c => c.Length);
-        public IEnumerator<Curve> GetEnumerator() => _items.GetEnumerator();
-        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
-    }
-
     public partial class Edge : GeometryObject
     {
         private readonly Curve _curve;
         internal Edge(Curve curve) { _curve = curve; }
         public Curve AsCurve() => _curve;
-        public double ApproximateLength => _curve.Length;
         public XYZ Evaluate(double parameter) => _curve.Evaluate(parameter, true);
     }
 
@@ -255,9 +209,6 @@ namespace Autodesk.Revit.DB
         public abstract double Area { get; }
         public Reference Reference { get; internal set; }
         public abstract IntersectionResult Project(XYZ point);
-        public abstract XYZ ComputeNormal(UV point);
-        public IList<CurveLoop> GetEdgesAsCurveLoops() =>
-            EdgeLoops.Select(loop => CurveLoop.Create(loop.Select(e => e.AsCurve()).ToList())).ToList();
     }
 
     /// <summary>A flat face bounded by polygon loops (the first loop is the outer one).</summary>
@@ -308,8 +259,6 @@ namespace Autodesk.Revit.DB
             }
         }
 
-        public override XYZ ComputeNormal(UV point) => FaceNormal;
-
         /// <summary>Projects the point onto the face plane; null when it falls outside the outer loop or inside a hole.</summary>
         public override IntersectionResult Project(XYZ point)
         {
@@ -318,7 +267,7 @@ namespace Autodesk.Revit.DB
             var onPlane = Origin + XVector * uv.U + YVector * uv.V;
             if (!Contains(onPlane))
                 return null;
-            return new IntersectionResult { XYZPoint = onPlane, UVPoint = uv, Distance = Math.Abs(d.DotProduct(FaceNormal)) };
+            return new IntersectionResult { XYZPoint = onPlane, Distance = Math.Abs(d.DotProduct(FaceNormal)) };
         }
 
         private bool Contains(XYZ p)
