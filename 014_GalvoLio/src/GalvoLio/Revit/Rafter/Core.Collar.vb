@@ -55,7 +55,7 @@ Partial Friend Class Core
             {"PickedBeamZPicked", False}, {"PickedBeamZPickedNow", False}, {"PickedBeamZLevelProjectElevation", 0.0}, {"PickedBeamZOffset", 0.0}}
         If updateMode Then
             ' No limits until the source rafter is picked.
-            Dim collarZ = GuiUnits.FeetToUserUnits(TopZ(collars(0)))
+            Dim collarZ = GuiUnits.FeetToUserUnits(TopLine(collars(0)).Evaluate(0.5, True).Z)
             data("CollarHLevel") = TryCast(doc.GetElement(collars(0).LevelId), Level)
             data("CollarZ") = collarZ
             data("TopZ") = collarZ
@@ -103,7 +103,7 @@ Partial Friend Class Core
                         End If
                         girder = picked
                         data("PickedGirderDefined") = True
-                        data("PickedGirderZ") = GuiUnits.FeetToUserUnits(TopZ(picked))
+                        data("PickedGirderZ") = GuiUnits.FeetToUserUnits(TopLine(picked).Evaluate(0.5, True).Z)
                         data("PickedGirderB") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(picked.Symbol, "b"))
                         data("PickedGirderH") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(picked.Symbol, "h", "d"))
                     Case "beam z"
@@ -112,7 +112,7 @@ Partial Friend Class Core
                         data("PickedBeamZPicked") = True
                         data("PickedBeamZPickedNow") = True
                         data("PickedBeamZLevelProjectElevation") = GuiUnits.FeetToUserUnits(level.ProjectElevation)
-                        data("PickedBeamZOffset") = GuiUnits.FeetToUserUnits(TopZ(picked) - level.ProjectElevation)
+                        data("PickedBeamZOffset") = GuiUnits.FeetToUserUnits(TopLine(picked).Evaluate(0.5, True).Z - level.ProjectElevation)
                 End Select
             Catch ex As Autodesk.Revit.Exceptions.OperationCanceledException
                 ' Esc during the pick returns to the form.
@@ -140,7 +140,7 @@ Partial Friend Class Core
                     collar.Symbol = collarType
                     ' Raised or lowered to the new height; with the source rafterBeam picked, each end follows its slope.
                     Dim axisLine = Axis(collar)
-                    Dim dz = z - TopZ(collar)
+                    Dim dz = z - TopLine(collar).Evaluate(0.5, True).Z
                     Dim longer = If(source Is Nothing, 0.0, -dz / Slope(source))
                     CType(collar.Location, LocationCurve).Curve = Line.CreateBound(axisLine.GetEndPoint(0) - axisLine.Direction * longer + XYZ.BasisZ * dz,
                                                                                    axisLine.GetEndPoint(1) + axisLine.Direction * longer + XYZ.BasisZ * dz)
@@ -229,23 +229,6 @@ Partial Friend Class Core
     Private Shared Function AtHeight(ByVal beam As FamilyInstance, ByVal z As Double) As XYZ
         Dim e = Ends(beam)
         Return e(0) + (e(1) - e(0)) * ((z - e(0).Z) / (e(1).Z - e(0).Z))
-    End Function
-
-    ''' <summary>
-    ''' The top of a horizontal beam, by the face its z justification puts on its axis.
-    ''' </summary>
-    Private Shared Function TopZ(ByVal beam As FamilyInstance) As Double
-        Dim justification = beam.get_Parameter(BuiltInParameter.Z_JUSTIFICATION)
-        Dim h As Double = MyParameter.GetValue(beam.Symbol, "h", "d")
-        Dim z = Axis(beam).Evaluate(0.5, True).Z
-        Select Case If(justification Is Nothing, ZJustification.Top, CType(justification.AsInteger(), ZJustification))
-            Case ZJustification.Center
-                Return z + h / 2
-            Case ZJustification.Bottom
-                Return z + h
-            Case Else
-                Return z
-        End Select
     End Function
 
     ''' <summary>
