@@ -21,21 +21,12 @@ Public Class BeamSystemTests
     Private Const Spacing As Double = 600 / 304.8
 
     Private Shared Function OpenModel(Optional framing As String = Framing) As UIApplication
-        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xml")
-        File.WriteAllText(path, "<model title='Roof' units='Metric'><element id='1' class='View' name='{3D}'/>" &
-            "<element id='3' class='Level' name='Level 1' elevation='0'/><element id='4' class='Level' name='Level 2' elevation='10'/>" &
+        Return Runs.OpenModel(
             "<element id='30' class='Floor' name='Floor' level='3'><param name='Thickness' bip='FLOOR_ATTR_THICKNESS_PARAM' storage='Double' value='1'/>" &
             "<face><loop>0,0,0 20,0,0 20,12,0 0,12,0</loop></face></element>" &
             "<element id='40' class='FootPrintRoof' name='Roof' level='4'><param name='Thickness' bip='ROOF_ATTR_THICKNESS_PARAM' storage='Double' value='0.5'/>" &
             "<face><loop>0,0,10 20,0,10 20,10,20 0,10,20</loop><loop>8,4,14 12,4,14 12,6,16 8,6,16</loop></face></element>" &
-            framing & "</model>")
-        Dim uiApp As New UIApplication(New Autodesk.Revit.ApplicationServices.Application())
-        uiApp.OpenAndActivateDocument(path)
-        Return uiApp
-    End Function
-
-    Private Shared Function Run(command As IExternalCommand, uiApp As UIApplication, ByRef message As String) As Result
-        Return command.Execute(New ExternalCommandData(uiApp), message, New ElementSet())
+            framing)
     End Function
 
     ''' <summary>
@@ -49,7 +40,7 @@ Public Class BeamSystemTests
                                            form.TextBoxSpacing.Text = spacing
                                            setUp(form)
                                            form.ButtonOK.PerformClick()
-                                       End Sub, Sub() result = Run(command, uiApp, Nothing))
+                                       End Sub, Sub() result = Runs.Run(command, uiApp, Nothing))
         Return result
     End Function
 
@@ -59,12 +50,6 @@ Public Class BeamSystemTests
 
     Private Shared Function Systems(doc As Document) As List(Of BeamSystem)
         Return New FilteredElementCollector(doc).OfClass(GetType(BeamSystem)).Cast(Of BeamSystem)().ToList()
-    End Function
-
-    Private Shared Function Saved(doc As Document) As Document
-        Dim path = IO.Path.GetTempFileName()
-        doc.SaveAs(path)
-        Return New Autodesk.Revit.ApplicationServices.Application().OpenDocumentFile(path)
     End Function
 
     <Fact>
@@ -140,7 +125,7 @@ Public Class BeamSystemTests
         RunCreate(New CreateRoofRafterSystems(), uiApp, "60", "600", Sub(form) form.RadioButtonRoofBottom.Checked = True)
         uiApp.ActiveUIDocument.Selection.QueuePick("40")
 
-        Assert.Equal(Result.Succeeded, Run(New CreateOpeningsInRoofRafterSystems(), uiApp, Nothing))
+        Assert.Equal(Result.Succeeded, Runs.Run(New CreateOpeningsInRoofRafterSystems(), uiApp, Nothing))
 
         ' The two rafters at x = 5 and 6 spacings cross the opening (x 8 to 12) and stop at its edges.
         Dim doc = uiApp.ActiveUIDocument.Document
@@ -160,7 +145,7 @@ Public Class BeamSystemTests
         selection.QueuePick(Systems(doc).Single().Id.ToString())
         selection.QueuePick("52")
 
-        Assert.Equal(Result.Succeeded, Run(New AllignBeamSystemBySelectedBeam(), uiApp, Nothing))
+        Assert.Equal(Result.Succeeded, Runs.Run(New AllignBeamSystemBySelectedBeam(), uiApp, Nothing))
 
         Dim system = Systems(doc).Single()
         Assert.Equal(Enumerable.Range(-2, 10).Select(Function(k) 5 + k * Spacing), Beams(doc, system).Select(Function(l) l.Origin.X), New Tolerance())
@@ -172,7 +157,7 @@ Public Class BeamSystemTests
         Dim uiApp = OpenModel()
         uiApp.ActiveUIDocument.Selection.QueuePick("50,51")
 
-        Assert.Equal(Result.Succeeded, Run(New ConnectBeams(), uiApp, Nothing))
+        Assert.Equal(Result.Succeeded, Runs.Run(New ConnectBeams(), uiApp, Nothing))
 
         Dim doc = Saved(uiApp.ActiveUIDocument.Document)
         Dim a = CType(CType(doc.GetElement(New ElementId(50)).Location, LocationCurve).Curve, Line)
@@ -185,10 +170,10 @@ Public Class BeamSystemTests
     Public Sub LoadFamiliesLoadsTheRafterFamilyOnce()
         Dim uiApp = OpenModel(framing:="")
         Dim doc = uiApp.ActiveUIDocument.Document
-        Assert.Equal({"Information: Families loaded: Dormer Front Double, Dormer Side Double, Dormer Side Mono, Rafter."}, Ui.MessagesOf(Sub() Assert.Equal(Result.Succeeded, Run(New cLoadFamilies(), uiApp, Nothing))))
+        Assert.Equal({"Information: Families loaded: Dormer Front Double, Dormer Side Double, Dormer Side Mono, Rafter."}, Ui.MessagesOf(Sub() Assert.Equal(Result.Succeeded, Runs.Run(New cLoadFamilies(), uiApp, Nothing))))
         Assert.Equal({"Rafter : 40x60", "Rafter : 60x180", "Rafter : 80x220"}, GalvoLio.Revit.Rafter.Core.GetBeamTypes(doc).Select(Function(t) t.ToString()))
 
-        Assert.Equal({"Information: The families are already loaded."}, Ui.MessagesOf(Sub() Run(New cLoadFamilies(), uiApp, Nothing)))
+        Assert.Equal({"Information: The families are already loaded."}, Ui.MessagesOf(Sub() Runs.Run(New cLoadFamilies(), uiApp, Nothing)))
         Assert.Equal(4, New FilteredElementCollector(doc).OfClass(GetType(Family)).Count())
     End Sub
 
@@ -197,7 +182,7 @@ Public Class BeamSystemTests
         Dim message As String = Nothing
         Dim uiApp = OpenModel(framing:="")
         Assert.Equal({"Error: No structural framing type is loaded in the project. Load the framing families first."},
-                     Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Run(New CreateRoofRafterSystems(), uiApp, message))))
+                     Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Runs.Run(New CreateRoofRafterSystems(), uiApp, message))))
         Assert.Equal("No structural framing type is loaded in the project. Load the framing families first.", message)
 
         uiApp = OpenModel()
@@ -210,12 +195,12 @@ Public Class BeamSystemTests
         Ui.Answer(Of FormRafterCreate)(Sub(form)
                                            shown = form.TextBoxSpacing.Text
                                            form.ButtonCancel.PerformClick()
-                                       End Sub, Sub() Assert.Equal(Result.Cancelled, Run(New CreateRoofRafterSystems(), uiApp, Nothing)))
+                                       End Sub, Sub() Assert.Equal(Result.Cancelled, Runs.Run(New CreateRoofRafterSystems(), uiApp, Nothing)))
         Assert.Equal("650", shown)
         ' Esc during the pick; a roof with no rafter systems at its opening.
         Assert.Equal(Result.Cancelled, RunCreate(New CreateRoofRafterSystemsFloor(), uiApp, "60", "600", Sub(form) Return))
         selection.QueuePick("40")
-        Assert.Equal({"Error: The picked roof has no openings in faces with rafter systems."}, Ui.MessagesOf(Sub() Run(New CreateOpeningsInRoofRafterSystems(), uiApp, Nothing)))
+        Assert.Equal({"Error: The picked roof has no openings in faces with rafter systems."}, Ui.MessagesOf(Sub() Runs.Run(New CreateOpeningsInRoofRafterSystems(), uiApp, Nothing)))
         Assert.Equal(before, ModelText(uiApp))
 
         ' A beam across the beam system, and beams that cannot meet.
@@ -225,9 +210,9 @@ Public Class BeamSystemTests
         selection.QueuePick(Systems(uiApp.ActiveUIDocument.Document).Single().Id.ToString())
         selection.QueuePick("51")
         Assert.Equal({"Error: The picked beam is not parallel to the beams of the beam system."},
-                     Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Run(New AllignBeamSystemBySelectedBeam(), uiApp, Nothing))))
+                     Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Runs.Run(New AllignBeamSystemBySelectedBeam(), uiApp, Nothing))))
         selection.QueuePick("50")
-        Assert.Equal({"Error: Pick at least two beams that are not parallel."}, Ui.MessagesOf(Sub() Run(New ConnectBeams(), uiApp, Nothing)))
+        Assert.Equal({"Error: Pick at least two beams that are not parallel."}, Ui.MessagesOf(Sub() Runs.Run(New ConnectBeams(), uiApp, Nothing)))
         Assert.Equal(before, ModelText(uiApp))
     End Sub
 

@@ -1,4 +1,3 @@
-Imports System.IO
 Imports Autodesk.Revit.DB
 Imports Autodesk.Revit.DB.Structure
 Imports Autodesk.Revit.UI
@@ -14,9 +13,6 @@ Imports Tallenex.Mui.Forms
 Public Class RidgeGirderHipSleeperTests
 
     Private Const Model As String =
-        "<model title='Roofs' units='Metric'>" &
-        "<element id='2' class='View' name='{3D}' viewType='ThreeD'/>" &
-        "<element id='3' class='Level' name='Level 1' elevation='0'/><element id='4' class='Level' name='Level 2' elevation='10'/>" &
         "<element id='10' class='Family' name='Rectangular Timber' category='OST_StructuralFraming'>" &
         "<instanceParam name='End Type' storage='Integer' value='0'/><instanceParam name='h1' storage='Double' value='0'/></element>" &
         "<element id='11' class='FamilySymbol' name='50x150' family='10' active='true'>" &
@@ -35,17 +31,12 @@ Public Class RidgeGirderHipSleeperTests
         "<element id='63' class='FamilyInstance' type='11' level='4' structuralType='Beam'><line start='5,20,10' end='5,10,17.5'/></element>" &
         "<element id='64' class='FamilyInstance' type='11' level='4' structuralType='Beam'><line start='15,20,10' end='15,10,17.5'/></element>" &
         "<element id='65' class='FamilyInstance' type='11' level='4' structuralType='Beam'><line start='25,20,10' end='25,10,17.5'/></element>" &
-        "<element id='66' class='FamilyInstance' type='11' level='4' structuralType='Beam'><line start='0,0,10' end='30,0,10'/></element>" &
-        "</model>"
+        "<element id='66' class='FamilyInstance' type='11' level='4' structuralType='Beam'><line start='0,0,10' end='30,0,10'/></element>"
 
     Private Const Mm As Double = 1 / 304.8
 
     Private Shared Function Open() As UIApplication
-        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "Roofs-" & Guid.NewGuid().ToString("N") & ".xml")
-        File.WriteAllText(path, Model)
-        Dim uiApp As New UIApplication(New Autodesk.Revit.ApplicationServices.Application())
-        uiApp.OpenAndActivateDocument(path)
-        Return uiApp
+        Return Runs.OpenModel(Model)
     End Function
 
     ''' <summary>
