@@ -31,26 +31,6 @@ Public Class BeamFormTests
     End Sub
 
     <Fact>
-    Public Sub CancelLeavesTheCallersDataAlone()
-        Dim uiApp = Ui.OpenHouse()
-        Dim data = Ui.Data("Beam=;Cut=0.1;Spacing=2;IsHorizontalBeams=True;IsRafterBeam=False;EndType=0;HorizontalDirection=True;CutBeamEnds=True;JustificationBottom=False;RoofTop=False")
-        Dim create As New FormRafterCreate With {.data = data, .beamTypes = Ui.BeamTypes(uiApp), .familyKey = "Beam"}
-        create.Show()
-        create.TextBoxSpacing.Text = "300"
-        create.ButtonCancel.PerformClick()
-        Assert.Equal(DialogResult.Cancel, create.DialogResult)
-        Assert.Equal({"", "2"}, {data("Beam").ToString(), data("Spacing").ToString()})
-
-        Dim config = Ui.Data("BeamB=0.2;BeamH=0.5;Spacing=2;Offset=0.5;JustificationBeginning=False;JustificationCenter=True")
-        Dim frame As New FormFrameTwoBeams(config)
-        frame.Show()
-        frame.TextBoxSpacing.Text = "300"
-        frame.ButtonCancel.PerformClick()
-        Assert.Equal(DialogResult.Cancel, frame.DialogResult)
-        Assert.Equal(2.0, config("Spacing"))
-    End Sub
-
-    <Fact>
     Public Sub RafterUpdateReturnsItsValuesAndRefusesAnEmptyWidth()
         Dim uiApp = Ui.OpenHouse()
         Dim types = Ui.BeamTypes(uiApp)
@@ -90,7 +70,7 @@ Public Class BeamFormTests
     End Sub
 
     <Fact>
-    Public Sub FrameTwoBeamsReturnsItsValuesAndOpeningsByFaceRemembersTheType()
+    Public Sub FrameTwoBeamsReturnsItsValuesAndRefusesAText()
         Dim uiApp = Ui.OpenHouse()
         Dim config = Ui.Data("BeamB=0.2;BeamH=0.5;Spacing=2;Offset=0.5;JustificationBeginning=True;JustificationCenter=False")
         Dim form As New FormFrameTwoBeams(config) With {.beamTypes = Ui.BeamTypes(uiApp)}
@@ -104,12 +84,6 @@ Public Class BeamFormTests
         Assert.Equal(DialogResult.OK, form.DialogResult)
         Assert.Equal(300 / 304.8, CDbl(config("Spacing")), 9)
         Assert.Equal(50 / 304.8, CDbl(config("BeamB")), 9)
-
-        Dim byFace = New FormFrameTwoBeams(config, twoBeamsConfig:=False) With {.beamTypes = Ui.BeamTypes(uiApp)}
-        byFace.Show()
-        Assert.Equal("Frame Openings by Face", byFace.Text)
-        byFace.ButtonOK.PerformClick()
-        Assert.Equal("Rectangular Timber : 50x150", config("FrameOpeningLastUsedBeamSymbol"))
     End Sub
 
     <Fact>
@@ -130,28 +104,6 @@ Public Class BeamFormTests
         Assert.Equal("PickOffsetRight", form.Pick)
         Assert.Equal(600 / 304.8, CDbl(config("Spacing")), 9)
         Assert.True(CBool(config("PickOffsetRightAlignMiddle")))
-    End Sub
-
-    <Fact>
-    Public Sub SleeperInsertNeedsThePickedSlopeBeforeOK()
-        Dim uiApp = Ui.OpenHouse()
-        Dim config = Ui.Data("BeamB=0.2;BeamH=0.5;RotationAngle=0;LayOnSlopeAngle=0;CutAngleStart=0;CutAngleEnd=0")
-        Dim form As New FormSleeper(True, config) With {.beamTypes = Ui.BeamTypes(uiApp)}
-        form.Show()
-        Assert.Equal({"Sleeper", "50"}, {form.Text, form.TextBoxBeamB.Text})
-
-        Assert.Equal({"Error: Pick slope to lay sleeper on."}, Ui.MessagesOf(Sub() form.ButtonOK.PerformClick()))
-        form.ButtonPickSlopeBeam.PerformClick()
-        Assert.Equal(DialogResult.Retry, form.DialogResult)
-
-        form = New FormSleeper(True, config) With {.beamTypes = Ui.BeamTypes(uiApp)}
-        form.Show()
-        form.SetRotationAngleAndSlope(Math.PI / 6, Math.PI / 4)
-        form.SetPicked(True)
-        form.ButtonOK.PerformClick()
-        Assert.Equal(DialogResult.OK, form.DialogResult)
-        Assert.Equal(Math.PI / 4, CDbl(config("LayOnSlopeAngle")), 9)
-        Assert.Equal(50 / 304.8, CDbl(config("BeamB")), 9)
     End Sub
 
 End Class

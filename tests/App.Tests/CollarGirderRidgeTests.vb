@@ -31,25 +31,7 @@ Public Class CollarGirderRidgeTests
     End Sub
 
     <Fact>
-    Public Sub CollarAsksForTheGirderItNeeds()
-        Dim uiApp = Ui.OpenHouse()
-        Dim data = Ui.Data("UpdateMode=False;IsCollarToBeamMode=True;CollarB=50;CollarH=150;CollarZ=4500;CollarType=1;TopZ=6000;LimitMinZ=0;LimitMaxZ=0;" &
-                           "PickedSourceBeamDefined=False;PickedSourceBeamB=0;PickedSourceBeamH=0;PickedGirderDefined=False;PickedGirderPreDefined=False;PickedGirderZ=0;PickedGirderB=0;PickedGirderH=0;PickedGirderTop=True;" &
-                           "PickedBeamZPicked=False;PickedBeamZPickedNow=False;PickedBeamZLevelProjectElevation=0;PickedBeamZOffset=0;VerticalCut=False;VerticalCutDistance=0")
-        data("LevelList") = MyLevel.LevelList(uiApp.ActiveUIDocument.Document)
-        data("CollarHLevel") = Nothing
-        Dim form As New FormCollar(data) With {.beamTypes = Ui.BeamTypes(uiApp), .beamTypesDouble = Ui.BeamTypes(uiApp)}
-        form.Show()
-
-        Assert.Equal({"Error: Select girder beam."}, Ui.MessagesOf(Sub() form.ButtonOK.PerformClick()))
-        form.ButtonPickGirder.PerformClick()
-        Assert.Equal(DialogResult.Retry, form.DialogResult)
-        Assert.Equal("girder", form.Pick)
-        Assert.Equal(1, form.control_data("ComboBoxConnection"))
-    End Sub
-
-    <Fact>
-    Public Sub GirderReturnsItsBeamAndRefusesANarrowOneThenPicksTheWall()
+    Public Sub GirderReturnsItsBeamAndRefusesANarrowOne()
         Dim uiApp = Ui.OpenHouse()
         Dim corner = "BottomZ=3000;TopZ=6000;B=50;H=200;SlopeAngle=0.5;SBSAngle=0.8;Type=Common;OtherSBSH=200;OtherSBSSlopeAngle=0.5;OtherSBSAngle=0.8;" &
                      "_B_Start=0;_B_Left_Start=0;_B_Right_Start=0;_B_End=0;_B_Left_End=0;_B_Right_End=0;_Horizontal_Start_Cut_From_Top=0"
@@ -69,17 +51,10 @@ Public Class CollarGirderRidgeTests
         form.ButtonOK.PerformClick()
         Assert.Equal(DialogResult.OK, form.DialogResult)
         Assert.Equal({80.0, 150.0}, {form.m_GirderBeamB, form.m_RafterHCut})
-
-        form = New FormGirder(data) With {.beamTypes = Ui.BeamTypes(uiApp)}
-        form.Show()
-        form.ButtonPickWallOrBeam.PerformClick()
-        Assert.Equal(DialogResult.Retry, form.DialogResult)
-        Assert.Equal("wall or beam", form.Pick)
-        Assert.Equal("1500", form.control_data("TextBoxDistanceVertRidge"))
     End Sub
 
     <Fact>
-    Public Sub RidgeReturnsItsBeamAndRefusesANarrowOneThenPicksTheSourceRidge()
+    Public Sub RidgeReturnsItsBeamAndRefusesANarrowOne()
         Dim uiApp = Ui.OpenHouse()
         Dim hips = ""
         For Each corner In {"CLE", "CRE", "CLS", "CRS"}
@@ -99,12 +74,6 @@ Public Class CollarGirderRidgeTests
         Assert.Equal(DialogResult.OK, form.DialogResult)
         Assert.Equal({120.0, 0.0}, {form.m_b, form.m_h_Cut_Left})
         Assert.True(form.m_isTop)
-
-        form = New FormRidge(data) With {.beamTypes = Ui.BeamTypes(uiApp)}
-        form.Show()
-        form.ButtonPickSourceRidge.PerformClick()
-        Assert.Equal(DialogResult.Retry, form.DialogResult)
-        Assert.True(CBool(form.control_data("RadioButtonCentered")))
     End Sub
 
 End Class

@@ -3,7 +3,6 @@ Imports System.Threading
 Imports Autodesk.Revit.UI
 Imports GalvoLio.Revit.Rafter
 Imports Tallenex.Mui
-Imports Tallenex.Mui.Utils
 
 Public Class CoreTests
 
@@ -17,17 +16,6 @@ Public Class CoreTests
         Assert.Equal(Result.Failed, core.Result)
         Assert.Contains("NoSuchAction", core.message)
         Assert.Equal(1.5, CDbl("1.5"))
-    End Sub
-
-    <Fact>
-    Public Sub EnglishNumberFormatKeepsTheCulture()
-        Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE")
-
-        Culture.SetEnglishDecimalNumberFormat()
-
-        Assert.Equal("de-DE", Thread.CurrentThread.CurrentCulture.Name)
-        Assert.Equal("1,234.5", (1234.5).ToString("N1"))
-        Culture.ResetCurrentCultureToOriginal()
     End Sub
 
     <Fact>

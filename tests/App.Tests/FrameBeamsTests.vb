@@ -10,13 +10,16 @@ Public Class FrameBeamsTests
     <Fact>
     Public Sub OpeningsByFaceFramesEachPickedFaceAndOffersTheTypeUsedLast()
         Dim uiApp = FramingModel.Open("30/1,30/2")
+        Dim title As String = Nothing
         Dim ran = FramingModel.Run(Of FormFrameTwoBeams)(New FrameOpeningsByFace(), uiApp,
                                                         Sub(f)
+                                                            title = f.Text
                                                             f.ComboBoxBeamType.SelectedIndex = 1
                                                             f.ButtonOK.PerformClick()
                                                         End Sub)
 
         Assert.Equal(Result.Succeeded, ran)
+        Assert.Equal("Frame Openings by Face", title)
         ' Along the upper long edge of each face, the beam's side on the face.
         Assert.Equal({"12: 1.877,8,10 1.877,3,10", "12: 2,2.877,10 6,2.877,10"}, FramingModel.Beams(uiApp))
 

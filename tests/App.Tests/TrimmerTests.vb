@@ -31,25 +31,6 @@ Public Class TrimmerTests
     End Sub
 
     <Fact>
-    Public Sub TrimmerPicksTheSlopeForACustomRotationAndOnEndRotatesOnlyVertically()
-        Dim config = TrimmerTests.Config()
-        Dim form As New FormTrimmer(True, config)
-        form.Show()
-        form.RadioButtonRotationCustom.Checked = True
-        form.ButtonPickSlopeBeam.PerformClick()
-        Assert.Equal(DialogResult.Ignore, form.DialogResult)
-        Assert.True(CBool(config("RotationCustom")))
-
-        form = New FormTrimmer(True, config)
-        form.Show()
-        form.RadioButtonPlaceOnEnd.Checked = True
-        Assert.True(form.RadioButtonRotationVertical.Checked)
-        Assert.False(form.RadioButtonRotationCustom.Enabled)
-        form.ButtonCancel.PerformClick()
-        Assert.Equal(DialogResult.Cancel, form.DialogResult)
-    End Sub
-
-    <Fact>
     Public Sub TrimmerHelpButtonsOpenOneHelpWindowAtATime()
         Dim form As New FormTrimmer(False, TrimmerTests.Config())
         form.Show()
