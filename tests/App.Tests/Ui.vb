@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Reflection
-Imports Autodesk.Revit.DB
 Imports Autodesk.Revit.UI
 Imports GalvoLio.ElementUtils.StorageClasses
 
@@ -18,8 +17,7 @@ Friend Module Ui
     End Function
 
     Function BeamTypes(uiApp As UIApplication) As List(Of FamilySymbolExt)
-        Return New FilteredElementCollector(uiApp.ActiveUIDocument.Document).OfClass(GetType(FamilySymbol)) _
-            .Cast(Of FamilySymbol)().Select(Function(s) New FamilySymbolExt(s)).ToList()
+        Return GalvoLio.Revit.Rafter.Core.GetBeamTypes(uiApp.ActiveUIDocument.Document)
     End Function
 
     ''' <summary>
