@@ -20,6 +20,13 @@ namespace Autodesk.Revit.UI
         /// <summary>The tabs in the order they were made, with their panels (the stand-in's view of the ribbon).</summary>
         public IEnumerable<KeyValuePair<string, List<RibbonPanel>>> RibbonTabs => _tabs;
 
+        public void CreateRibbonTab(string tabName)
+        {
+            if (_tabs.ContainsKey(tabName))
+                throw new Exceptions.ArgumentException("A tab with the name '" + tabName + "' already exists.");
+            _tabs[tabName] = new List<RibbonPanel>();
+        }
+
         public RibbonPanel CreateRibbonPanel(string panelName) => CreateRibbonPanel(AddInsTab, panelName);
 
         public RibbonPanel CreateRibbonPanel(string tabName, string panelName)
@@ -193,6 +200,18 @@ namespace Autodesk.Revit.UI
             var item = Create(data);
             _items.Add(item);
             return item;
+        }
+
+        public IList<RibbonItem> AddStackedItems(RibbonItemData item1, RibbonItemData item2) => AddStackedItems(new[] { item1, item2 });
+
+        public IList<RibbonItem> AddStackedItems(RibbonItemData item1, RibbonItemData item2, RibbonItemData item3) =>
+            AddStackedItems(new[] { item1, item2, item3 });
+
+        private IList<RibbonItem> AddStackedItems(RibbonItemData[] data)
+        {
+            var items = data.Select(Create).ToList();
+            _items.AddRange(items);
+            return items;
         }
 
         public void AddSeparator() => _items.Add(new RibbonSeparator());

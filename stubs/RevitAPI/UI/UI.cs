@@ -57,6 +57,17 @@ namespace Autodesk.Revit.UI
         public void ShowElements(ElementId elementId) { }
     }
 
+    public enum TaskDialogResult { None = 0, Ok = 1, Cancel = 2, Yes = 6, No = 7, Close = 8 }
+
+    /// <summary>Writes the dialog to the console, where nobody can answer it: it closes.</summary>
+    public partial class TaskDialog
+    {
+        public static TaskDialogResult Show(string title, string mainInstruction)
+        {
+            Console.WriteLine("[TaskDialog] " + title + ": " + mainInstruction);
+            return TaskDialogResult.Close;
+        }
+    }
 }
 
 namespace Autodesk.Revit.UI.Selection
