@@ -1,20 +1,13 @@
 // Stand-in for the Revit API: the application objects.
-using System;
 using System.Collections.Generic;
 using System.Xml.Linq;
 using Autodesk.Revit.DB;
 
 namespace Autodesk.Revit.ApplicationServices
 {
-    public enum LanguageType { Unknown = -1, English_USA = 0, German = 1 }
-
     public partial class Application
     {
         public string VersionNumber => "2024";
-        public string VersionName => "Autodesk Revit 2024 (stand-in)";
-        public string VersionBuild => "24.0.0.0";
-        public LanguageType Language => LanguageType.English_USA;
-        public string Username => Environment.UserName;
 
         /// <summary>Opens a model from the stand-in's plain XML model file.</summary>
         public Document OpenDocumentFile(string path)
@@ -28,9 +21,6 @@ namespace Autodesk.Revit.ApplicationServices
     public partial class ControlledApplication
     {
         private IDictionary<string, string> _libraryPaths = new Dictionary<string, string>();
-
-        public string VersionNumber => "2024";
-        public LanguageType Language => LanguageType.English_USA;
 
         public IDictionary<string, string> GetLibraryPaths() => new Dictionary<string, string>(_libraryPaths);
 

@@ -5,7 +5,7 @@ namespace Autodesk.Revit.Attributes
 {
     public enum TransactionMode { Manual = 1, ReadOnly = 2 }
     public enum RegenerationOption { Manual = 1 }
-    public enum JournalingMode { UsingCommandData = 0, NoCommandData = 1 }
+    public enum JournalingMode { NoCommandData = 1 }
 
     [AttributeUsage(AttributeTargets.Class)]
     public partial class TransactionAttribute : Attribute

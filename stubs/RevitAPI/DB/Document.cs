@@ -27,9 +27,7 @@ namespace Autodesk.Revit.DB
         public string Title { get; set; } = "Model";
         public string PathName { get; internal set; } = "";
         public DisplayUnit DisplayUnitSystem { get; internal set; } = DisplayUnit.METRIC;
-        public bool IsFamilyDocument => false;
         public bool IsModifiable => _openTransactions > 0;
-        public bool IsReadOnly => false;
 
         public ProjectInfo ProjectInformation => Elements.OfType<ProjectInfo>().FirstOrDefault();
 
@@ -131,7 +129,7 @@ namespace Autodesk.Revit.DB
         }
     }
 
-    public enum TransactionStatus { Uninitialized = 0, Started = 1, RolledBack = 2, Committed = 3, Pending = 4, Error = 5, Proceed = 6 }
+    public enum TransactionStatus { Uninitialized = 0, Started = 1, RolledBack = 2, Committed = 3 }
 
     /// <summary>Common part of the three kinds of transaction: each keeps a snapshot of the model to return to.</summary>
     public abstract partial class TransactionBase : IDisposable
@@ -144,9 +142,6 @@ namespace Autodesk.Revit.DB
         protected abstract bool AllowsChanges { get; }
 
         public TransactionStatus GetStatus() => _status;
-        public bool HasStarted() => _status != TransactionStatus.Uninitialized;
-        public bool HasEnded() => _status == TransactionStatus.Committed || _status == TransactionStatus.RolledBack;
-        public bool IsValidObject => true;
 
         public TransactionStatus Start()
         {
@@ -227,20 +222,6 @@ namespace Autodesk.Revit.DB
         internal override bool Passes(Element element) => element.Category?.BuiltInCategory == _category;
     }
 
-    public partial class ElementClassFilter : ElementFilter
-    {
-        private readonly Type _type;
-        public ElementClassFilter(Type type) { _type = type; }
-        internal override bool Passes(Element element) => _type.IsInstanceOfType(element);
-    }
-
-    public partial class LogicalOrFilter : ElementFilter
-    {
-        private readonly ElementFilter _a, _b;
-        public LogicalOrFilter(ElementFilter a, ElementFilter b) { _a = a; _b = b; }
-        internal override bool Passes(Element element) => _a.Passes(element) || _b.Passes(element);
-    }
-
     public partial class FilteredElementCollector : IEnumerable<Element>
     {
         private readonly Document _document;
@@ -253,12 +234,6 @@ namespace Autodesk.Revit.DB
             _filters.Add(e => !(e is ElementType) && !(e is Family) && !(e is View));
         }
 
-        public FilteredElementCollector(Document document, ICollection<ElementId> elementIds) : this(document)
-        {
-            var ids = new HashSet<ElementId>(elementIds);
-            _filters.Add(e => ids.Contains(e.Id));
-        }
-
         private FilteredElementCollector Add(Func<Element, bool> filter)
         {
             _filters.Add(filter);
@@ -267,16 +242,10 @@ namespace Autodesk.Revit.DB
 
         public FilteredElementCollector OfClass(Type type) => Add(type.IsInstanceOfType);
         public FilteredElementCollector OfCategory(BuiltInCategory category) => Add(e => e.Category?.BuiltInCategory == category);
-        public FilteredElementCollector OfCategoryId(ElementId categoryId) => Add(e => e.Category?.Id == categoryId);
         public FilteredElementCollector WhereElementIsNotElementType() => Add(e => !(e is ElementType));
-        public FilteredElementCollector WhereElementIsElementType() => Add(e => e is ElementType);
-        public FilteredElementCollector WherePasses(ElementFilter filter) => Add(filter.Passes);
-        public FilteredElementCollector Excluding(ICollection<ElementId> ids) => Add(e => !ids.Contains(e.Id));
 
         public IList<Element> ToElements() => this.ToList();
         public ICollection<ElementId> ToElementIds() => this.Select(e => e.Id).ToList();
-        public Element FirstElement() => this.FirstOrDefault();
-        public ElementId FirstElementId() => FirstElement()?.Id ?? ElementId.InvalidElementId;
         public int GetElementCount() => this.Count();
 
         public IEnumerator<Element> GetEnumerator() => _document.Elements.Where(e => _filters.All(f => f(e))).GetEnumerator();
@@ -293,12 +262,6 @@ namespace Autodesk.Revit.Creation
     {
         private readonly DB.Document _document;
         internal Document(DB.Document document) { _document = document; }
-
-        public FamilyInstance NewFamilyInstance(XYZ location, FamilySymbol symbol, Level level, StructuralType structuralType) =>
-            Place(symbol, level, structuralType, new LocationPoint(location));
-
-        public FamilyInstance NewFamilyInstance(XYZ location, FamilySymbol symbol, StructuralType structuralType) =>
-            Place(symbol, null, structuralType, new LocationPoint(location));
 
         public FamilyInstance NewFamilyInstance(Curve curve, FamilySymbol symbol, Level level, StructuralType structuralType) =>
             Place(symbol, level, structuralType, new LocationCurve(curve));

@@ -42,8 +42,6 @@ namespace Autodesk.Revit.DB
         public string Name { get; }
         public BuiltInCategory BuiltInCategory { get; }
 
-        public static Category GetCategory(Document document, BuiltInCategory category) => document.Settings.Categories.get_Item(category);
-
         internal static string NameOf(BuiltInCategory category)
         {
             var name = category.ToString().Substring(4);
@@ -51,7 +49,7 @@ namespace Autodesk.Revit.DB
         }
     }
 
-    public partial class Categories : IEnumerable<Category>
+    public partial class Categories
     {
         private readonly Dictionary<BuiltInCategory, Category> _items = new Dictionary<BuiltInCategory, Category>();
 
@@ -63,14 +61,6 @@ namespace Autodesk.Revit.DB
                 _items[category] = result = new Category(category);
             return result;
         }
-
-        public Category get_Item(string name) =>
-            Enum.GetValues(typeof(BuiltInCategory)).Cast<BuiltInCategory>().Select(get_Item).FirstOrDefault(c => c != null && c.Name == name);
-
-        public IEnumerator<Category> GetEnumerator() =>
-            Enum.GetValues(typeof(BuiltInCategory)).Cast<BuiltInCategory>().Select(get_Item).Where(c => c != null).GetEnumerator();
-
-        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
     public partial class Settings
@@ -112,17 +102,6 @@ namespace Autodesk.Revit.DB
         public string AsString() => StorageType == StorageType.String ? (string)_value : null;
         public ElementId AsElementId() => _value as ElementId ?? ElementId.InvalidElementId;
 
-        public string AsValueString()
-        {
-            switch (StorageType)
-            {
-                case StorageType.Double: return AsDouble().ToString(System.Globalization.CultureInfo.InvariantCulture);
-                case StorageType.Integer: return AsInteger().ToString();
-                case StorageType.ElementId: return Element?.Document?.GetElement(AsElementId())?.Name;
-                default: return AsString();
-            }
-        }
-
         public bool Set(double value) => SetValue(StorageType.Double, value);
         public bool Set(int value) => SetValue(StorageType.Integer, value);
         public bool Set(string value) => SetValue(StorageType.String, value);
@@ -146,35 +125,17 @@ namespace Autodesk.Revit.DB
     {
         private readonly List<Parameter> _items;
         internal ParameterSet(IEnumerable<Parameter> items) { _items = items.ToList(); }
-        public int Size => _items.Count;
-        public bool IsEmpty => _items.Count == 0;
         public IEnumerator<Parameter> GetEnumerator() => _items.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
-    public partial class ElementSet : IEnumerable<Element>
+    public partial class ElementSet
     {
-        private readonly List<Element> _items = new List<Element>();
-        public int Size => _items.Count;
-        public bool IsEmpty => _items.Count == 0;
-        public bool Insert(Element element)
-        {
-            if (Contains(element))
-                return false;
-            _items.Add(element);
-            return true;
-        }
-        public bool Contains(Element element) => _items.Any(e => e.Id == element.Id);
-        public int Erase(Element element) => _items.RemoveAll(e => e.Id == element.Id);
-        public void Clear() => _items.Clear();
-        public IEnumerator<Element> GetEnumerator() => _items.GetEnumerator();
-        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
     public abstract partial class Location
     {
         public abstract bool Move(XYZ translation);
-        public abstract bool Rotate(Line axis, double angle);
         internal Element Owner { get; set; }
     }
 
@@ -196,13 +157,6 @@ namespace Autodesk.Revit.DB
             Point = Point + translation;
             return true;
         }
-
-        public override bool Rotate(Line axis, double angle)
-        {
-            Point = Transform.CreateRotationAtPoint(axis.Direction, angle, axis.Origin).OfPoint(Point);
-            Rotation += angle;
-            return true;
-        }
     }
 
     public partial class LocationCurve : Location
@@ -221,12 +175,6 @@ namespace Autodesk.Revit.DB
             Curve = Curve.CreateTransformed(Transform.CreateTranslation(translation));
             return true;
         }
-
-        public override bool Rotate(Line axis, double angle)
-        {
-            Curve = Curve.CreateTransformed(Transform.CreateRotationAtPoint(axis.Direction, angle, axis.Origin));
-            return true;
-        }
     }
 
     public partial class Reference
@@ -240,7 +188,6 @@ namespace Autodesk.Revit.DB
 
         public ElementId ElementId { get; }
         public XYZ GlobalPoint { get; }
-        public ElementId LinkedElementId => ElementId.InvalidElementId;
         internal int FaceIndex { get; }
 
         public string ConvertToStableRepresentation(Document document) =>
@@ -250,8 +197,6 @@ namespace Autodesk.Revit.DB
     public partial class Options
     {
         public bool ComputeReferences { get; set; }
-        public bool IncludeNonVisibleObjects { get; set; }
-        public View View { get; set; }
     }
 
     public partial class Solid : GeometryObject
@@ -264,9 +209,6 @@ namespace Autodesk.Revit.DB
     {
         private readonly List<Face> _items;
         internal FaceArray(IEnumerable<Face> faces) { _items = faces.ToList(); }
-        public int Size => _items.Count;
-        public bool IsEmpty => _items.Count == 0;
-        public Face get_Item(int index) => _items[index];
         public IEnumerator<Face> GetEnumerator() => _items.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
@@ -326,8 +268,6 @@ namespace Autodesk.Revit.DB
         public ParameterSet Parameters => new ParameterSet(_parameters);
 
         public Parameter LookupParameter(string name) => _parameters.FirstOrDefault(p => p.Definition.Name == name);
-
-        public IList<Parameter> GetParameters(string name) => _parameters.Where(p => p.Definition.Name == name).ToList();
 
         public Parameter get_Parameter(BuiltInParameter parameter) =>
             parameter == BuiltInParameter.INVALID ? null : _parameters.FirstOrDefault(p => p.BuiltInParameter == parameter);
@@ -411,8 +351,6 @@ namespace Autodesk.Revit.DB
     {
         internal readonly List<Parameter> _instanceParameters = new List<Parameter>();
 
-        public Category FamilyCategory => Category;
-
         public ISet<ElementId> GetFamilySymbolIds() =>
             new HashSet<ElementId>(Document.Elements.OfType<FamilySymbol>().Where(s => s.FamilyId == Id).Select(s => s.Id));
 
@@ -473,7 +411,6 @@ namespace Autodesk.Revit.DB
             set => ChangeTypeId(value.Id);
         }
 
-        public Element Host => Document.GetElement(HostId);
         internal ElementId HostId { get; set; } = ElementId.InvalidElementId;
         public StructuralType StructuralType { get; internal set; }
 
@@ -523,7 +460,7 @@ namespace Autodesk.Revit.DB
         internal override void WriteXml(XElement xml) => xml.SetAttributeValue("elevation", _elevation);
     }
 
-    public enum ViewType { Undefined = 0, FloorPlan = 1, CeilingPlan = 2, Elevation = 3, ThreeD = 4, Schedule = 5, DrawingSheet = 6, Section = 117 }
+    public enum ViewType { FloorPlan = 1, CeilingPlan = 2, Elevation = 3, ThreeD = 4, Schedule = 5, DrawingSheet = 6, Section = 117 }
 
     public partial class View : Element
     {
@@ -574,11 +511,7 @@ namespace Autodesk.Revit.DB
 
     public partial class CurveElement : Element
     {
-        public Curve GeometryCurve
-        {
-            get => (Location as LocationCurve)?.Curve;
-            set => ((LocationCurve)Location).Curve = value;
-        }
+        public Curve GeometryCurve => (Location as LocationCurve)?.Curve;
 
         protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Lines;
     }
@@ -594,5 +527,5 @@ namespace Autodesk.Revit.DB
 
 namespace Autodesk.Revit.DB.Structure
 {
-    public enum StructuralType { NonStructural = 0, Beam = 1, Brace = 2, Column = 3, Footing = 4, UnknownFraming = 5 }
+    public enum StructuralType { NonStructural = 0, Beam = 1 }
 }

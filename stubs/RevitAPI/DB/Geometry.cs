@@ -12,14 +12,6 @@ namespace Autodesk.Revit.DB
 
     public partial class Transform
     {
-        public Transform(Transform source)
-        {
-            Origin = source.Origin;
-            BasisX = source.BasisX;
-            BasisY = source.BasisY;
-            BasisZ = source.BasisZ;
-        }
-
         private Transform(XYZ origin, XYZ x, XYZ y, XYZ z)
         {
             Origin = origin;
@@ -37,25 +29,9 @@ namespace Autodesk.Revit.DB
 
         public static Transform CreateTranslation(XYZ vector) => new Transform(vector, XYZ.BasisX, XYZ.BasisY, XYZ.BasisZ);
 
-        public static Transform CreateRotation(XYZ axis, double angle) => CreateRotationAtPoint(axis, angle, XYZ.Zero);
-
-        public static Transform CreateRotationAtPoint(XYZ axis, double angle, XYZ origin)
-        {
-            var a = axis.Normalize();
-            XYZ Rotate(XYZ v) => v * Math.Cos(angle) + a.CrossProduct(v) * Math.Sin(angle) + a * a.DotProduct(v) * (1 - Math.Cos(angle));
-            var t = new Transform(XYZ.Zero, Rotate(XYZ.BasisX), Rotate(XYZ.BasisY), Rotate(XYZ.BasisZ));
-            t.Origin = origin - t.OfVector(origin);
-            return t;
-        }
-
         public XYZ OfPoint(XYZ p) => Origin + OfVector(p);
 
         public XYZ OfVector(XYZ v) => BasisX * v.X + BasisY * v.Y + BasisZ * v.Z;
-
-        public Transform Multiply(Transform right) =>
-            new Transform(OfPoint(right.Origin), OfVector(right.BasisX), OfVector(right.BasisY), OfVector(right.BasisZ));
-
-        public static Transform operator *(Transform left, Transform right) => left.Multiply(right);
 
         public Transform Inverse
         {
@@ -74,9 +50,6 @@ namespace Autodesk.Revit.DB
                 return t;
             }
         }
-
-        public bool IsIdentity => Origin.IsZeroLength() && BasisX.IsAlmostEqualTo(XYZ.BasisX)
-            && BasisY.IsAlmostEqualTo(XYZ.BasisY) && BasisZ.IsAlmostEqualTo(XYZ.BasisZ);
     }
 
     public partial class Plane : GeometryObject
@@ -100,27 +73,11 @@ namespace Autodesk.Revit.DB
             var helper = Math.Abs(n.Z) < 0.9 ? XYZ.BasisZ : XYZ.BasisX;
             return new Plane(origin, n, helper.CrossProduct(n));
         }
-
-        public static Plane CreateByOriginAndBasis(XYZ origin, XYZ basisX, XYZ basisY) =>
-            new Plane(origin, basisX.CrossProduct(basisY), basisX);
-
-        public static Plane CreateByThreePoints(XYZ p1, XYZ p2, XYZ p3) =>
-            new Plane(p1, (p2 - p1).CrossProduct(p3 - p1), p2 - p1);
-
-        /// <summary>Projects the point onto the plane: its UV in the plane's basis and its distance.</summary>
-        public void Project(XYZ point, out UV uv, out double distance)
-        {
-            var d = point - Origin;
-            uv = new UV(d.DotProduct(XVec), d.DotProduct(YVec));
-            distance = Math.Abs(d.DotProduct(Normal));
-        }
     }
 
     public partial class IntersectionResult
     {
         public XYZ XYZPoint { get; internal set; }
-        public UV UVPoint { get; internal set; }
-        public double Parameter { get; internal set; }
         public double Distance { get; internal set; }
     }
 
@@ -135,8 +92,6 @@ namespace Autodesk.Revit.DB
         public abstract Curve CreateReversed();
 
         public double Distance(XYZ point) => Project(point).Distance;
-
-        public Curve Clone() => CreateTransformed(Transform.Identity);
     }
 
     public partial class Line : Curve
@@ -181,7 +136,7 @@ namespace Autodesk.Revit.DB
             if (IsBound)
                 t = Math.Max(0, Math.Min(Length, t));
             var p = _start + Direction * t;
-            return new IntersectionResult { XYZPoint = p, Parameter = t, Distance = p.DistanceTo(point) };
+            return new IntersectionResult { XYZPoint = p, Distance = p.DistanceTo(point) };
         }
 
         public override Curve CreateTransformed(Transform transform) => IsBound
@@ -194,26 +149,7 @@ namespace Autodesk.Revit.DB
     public partial class CurveArray : IEnumerable<Curve>
     {
         private readonly List<Curve> _items = new List<Curve>();
-        public int Size => _items.Count;
-        public bool IsEmpty => _items.Count == 0;
-        public Curve get_Item(int index) => _items[index];
         public void Append(Curve curve) => _items.Add(curve);
-        public IEnumerator<Curve> GetEnumerator() => _items.GetEnumerator();
-        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
-    }
-
-    public partial class CurveLoop : IEnumerable<Curve>
-    {
-        private readonly List<Curve> _items = new List<Curve>();
-        public static CurveLoop Create(IList<Curve> curves)
-        {
-            var loop = new CurveLoop();
-            loop._items.AddRange(curves);
-            return loop;
-        }
-        public void Append(Curve curve) => _items.Add(curve);
-        public int NumberOfCurves() => _items.Count;
-        public double GetExactLength() => _items.Sum(c => c.Length);
         public IEnumerator<Curve> GetEnumerator() => _items.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
@@ -223,8 +159,6 @@ namespace Autodesk.Revit.DB
         private readonly Curve _curve;
         internal Edge(Curve curve) { _curve = curve; }
         public Curve AsCurve() => _curve;
-        public double ApproximateLength => _curve.Length;
-        public XYZ Evaluate(double parameter) => _curve.Evaluate(parameter, true);
     }
 
     public partial class EdgeArray : IEnumerable<Edge>
@@ -243,7 +177,6 @@ namespace Autodesk.Revit.DB
         private readonly List<EdgeArray> _items;
         internal EdgeArrayArray(IEnumerable<EdgeArray> loops) { _items = loops.ToList(); }
         public int Size => _items.Count;
-        public bool IsEmpty => _items.Count == 0;
         public EdgeArray get_Item(int index) => _items[index];
         public IEnumerator<EdgeArray> GetEnumerator() => _items.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
@@ -254,10 +187,6 @@ namespace Autodesk.Revit.DB
         public abstract EdgeArrayArray EdgeLoops { get; }
         public abstract double Area { get; }
         public Reference Reference { get; internal set; }
-        public abstract IntersectionResult Project(XYZ point);
-        public abstract XYZ ComputeNormal(UV point);
-        public IList<CurveLoop> GetEdgesAsCurveLoops() =>
-            EdgeLoops.Select(loop => CurveLoop.Create(loop.Select(e => e.AsCurve()).ToList())).ToList();
     }
 
     /// <summary>A flat face bounded by polygon loops (the first loop is the outer one).</summary>
@@ -306,47 +235,6 @@ namespace Autodesk.Revit.DB
                 }
                 return area;
             }
-        }
-
-        public override XYZ ComputeNormal(UV point) => FaceNormal;
-
-        /// <summary>Projects the point onto the face plane; null when it falls outside the outer loop or inside a hole.</summary>
-        public override IntersectionResult Project(XYZ point)
-        {
-            var d = point - Origin;
-            var uv = new UV(d.DotProduct(XVector), d.DotProduct(YVector));
-            var onPlane = Origin + XVector * uv.U + YVector * uv.V;
-            if (!Contains(onPlane))
-                return null;
-            return new IntersectionResult { XYZPoint = onPlane, UVPoint = uv, Distance = Math.Abs(d.DotProduct(FaceNormal)) };
-        }
-
-        private bool Contains(XYZ p)
-        {
-            var inside = false;
-            for (var l = 0; l < Loops.Count; l++)
-            {
-                var inLoop = InPolygon(Loops[l], p);
-                if (l == 0 && !inLoop)
-                    return false;
-                inside = l == 0 ? inLoop : inside && !inLoop;
-            }
-            return inside;
-        }
-
-        private bool InPolygon(IList<XYZ> loop, XYZ p)
-        {
-            double U(XYZ q) => (q - Origin).DotProduct(XVector);
-            double V(XYZ q) => (q - Origin).DotProduct(YVector);
-            var inside = false;
-            double pu = U(p), pv = V(p);
-            for (int i = 0, j = loop.Count - 1; i < loop.Count; j = i++)
-            {
-                double ui = U(loop[i]), vi = V(loop[i]), uj = U(loop[j]), vj = V(loop[j]);
-                if ((vi > pv) != (vj > pv) && pu < (uj - ui) * (pv - vi) / (vj - vi) + ui)
-                    inside = !inside;
-            }
-            return inside;
         }
     }
 }

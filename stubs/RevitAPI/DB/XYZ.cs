@@ -8,8 +8,6 @@ namespace Autodesk.Revit.DB
     {
         public const double Tolerance = 1e-9;
 
-        public XYZ() : this(0, 0, 0) { }
-
         public XYZ(double x, double y, double z)
         {
             X = x;
@@ -36,9 +34,6 @@ namespace Autodesk.Revit.DB
         public static XYZ operator /(XYZ a, double f) => new XYZ(a.X / f, a.Y / f, a.Z / f);
 
         public XYZ Add(XYZ other) => this + other;
-        public XYZ Subtract(XYZ other) => this - other;
-        public XYZ Multiply(double f) => this * f;
-        public XYZ Divide(double f) => this / f;
         public XYZ Negate() => -this;
 
         public double DotProduct(XYZ o) => X * o.X + Y * o.Y + Z * o.Z;
@@ -59,8 +54,6 @@ namespace Autodesk.Revit.DB
 
         public bool IsZeroLength() => GetLength() < Tolerance;
 
-        public bool IsUnitLength() => Math.Abs(GetLength() - 1) < Tolerance;
-
         public bool IsAlmostEqualTo(XYZ o) => IsAlmostEqualTo(o, Tolerance);
 
         public bool IsAlmostEqualTo(XYZ o, double tolerance) =>
@@ -71,13 +64,6 @@ namespace Autodesk.Revit.DB
         {
             var cos = DotProduct(o) / (GetLength() * o.GetLength());
             return Math.Acos(Math.Max(-1, Math.Min(1, cos)));
-        }
-
-        /// <summary>The angle to the other vector, 0 to 2 pi, counter-clockwise around the normal.</summary>
-        public double AngleOnPlaneTo(XYZ right, XYZ normal)
-        {
-            var angle = Math.Atan2(CrossProduct(right).DotProduct(normal.Normalize()), DotProduct(right));
-            return angle < 0 ? angle + 2 * Math.PI : angle;
         }
 
         public override string ToString() =>

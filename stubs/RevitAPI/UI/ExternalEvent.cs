@@ -9,16 +9,11 @@ namespace Autodesk.Revit.UI
         string GetName();
     }
 
-    public enum ExternalEventRequest { Accepted = 0, Pending = 1, Denied = 2, TimedOut = 3 }
+    public enum ExternalEventRequest { Accepted = 0, Pending = 1 }
 
     public partial class ExternalEvent
     {
-        private readonly IExternalEventHandler _handler;
         private bool _pending;
-
-        private ExternalEvent(IExternalEventHandler handler) { _handler = handler; }
-
-        public static ExternalEvent Create(IExternalEventHandler handler) => new ExternalEvent(handler);
 
         public ExternalEventRequest Raise()
         {

@@ -20,13 +20,6 @@ namespace Autodesk.Revit.UI
         /// <summary>The tabs in the order they were made, with their panels (the stand-in's view of the ribbon).</summary>
         public IEnumerable<KeyValuePair<string, List<RibbonPanel>>> RibbonTabs => _tabs;
 
-        public void CreateRibbonTab(string tabName)
-        {
-            if (_tabs.ContainsKey(tabName))
-                throw new Exceptions.ArgumentException("A tab with the name '" + tabName + "' already exists.");
-            _tabs[tabName] = new List<RibbonPanel>();
-        }
-
         public RibbonPanel CreateRibbonPanel(string panelName) => CreateRibbonPanel(AddInsTab, panelName);
 
         public RibbonPanel CreateRibbonPanel(string tabName, string panelName)
@@ -50,7 +43,7 @@ namespace Autodesk.Revit.UI
             _tabs.TryGetValue(tabName, out var panels) ? panels.ToList() : new List<RibbonPanel>();
     }
 
-    public enum ContextualHelpType { Url = 0, ChmFile = 1, ContextId = 2 }
+    public enum ContextualHelpType { ChmFile = 1 }
 
     public partial class ContextualHelp
     {
@@ -98,17 +91,11 @@ namespace Autodesk.Revit.UI
 
         public string AssemblyName { get; set; }
         public string ClassName { get; set; }
-        public string AvailabilityClassName { get; set; }
     }
 
     public partial class PulldownButtonData : ButtonData
     {
         public PulldownButtonData(string name, string text) : base(name, text) { }
-    }
-
-    public partial class SplitButtonData : PulldownButtonData
-    {
-        public SplitButtonData(string name, string text) : base(name, text) { }
     }
 
     public partial class RibbonItem
@@ -128,11 +115,8 @@ namespace Autodesk.Revit.UI
         public string ToolTip { get; set; }
         public string LongDescription { get; set; }
         public Image ToolTipImage { get; set; }
-        public bool Enabled { get; set; } = true;
-        public bool Visible { get; set; } = true;
         internal ContextualHelp ContextualHelp { get; private set; }
         public void SetContextualHelp(ContextualHelp help) => ContextualHelp = help;
-        public ContextualHelp GetContextualHelp() => ContextualHelp;
     }
 
     public partial class RibbonButton : RibbonItem
@@ -187,13 +171,6 @@ namespace Autodesk.Revit.UI
         internal IList<RibbonItem> Items => _items;
     }
 
-    public partial class SplitButton : PulldownButton
-    {
-        internal SplitButton(SplitButtonData data) : base(data) { }
-        public bool IsSynchronizedWithCurrentItem { get; set; } = true;
-        public PushButton CurrentButton { get; set; }
-    }
-
     public partial class RibbonPanel
     {
         private readonly List<RibbonItem> _items = new List<RibbonItem>();
@@ -206,8 +183,6 @@ namespace Autodesk.Revit.UI
 
         public string Name { get; }
         public string Title { get; set; }
-        public bool Enabled { get; set; } = true;
-        public bool Visible { get; set; } = true;
 
         public RibbonItem AddItem(RibbonItemData data)
         {
@@ -215,22 +190,6 @@ namespace Autodesk.Revit.UI
             _items.Add(item);
             return item;
         }
-
-        public IList<RibbonItem> AddStackedItems(RibbonItemData item1, RibbonItemData item2) => AddStackedItems(new[] { item1, item2 });
-
-        public IList<RibbonItem> AddStackedItems(RibbonItemData item1, RibbonItemData item2, RibbonItemData item3) =>
-            AddStackedItems(new[] { item1, item2, item3 });
-
-        private IList<RibbonItem> AddStackedItems(RibbonItemData[] data)
-        {
-            var items = data.Select(Create).ToList();
-            _items.AddRange(items);
-            return items;
-        }
-
-        public void AddSeparator() => _items.Add(new RibbonSeparator());
-
-        public void AddSlideOut() => _items.Add(new RibbonSeparator());
 
         public IList<RibbonItem> GetItems() => _items.ToList();
 
@@ -241,7 +200,6 @@ namespace Autodesk.Revit.UI
             switch (data)
             {
                 case PushButtonData push: return new PushButton(push);
-                case SplitButtonData split: return new SplitButton(split);
                 case PulldownButtonData pulldown: return new PulldownButton(pulldown);
                 default: throw new Exceptions.ArgumentException("Unsupported item data.");
             }

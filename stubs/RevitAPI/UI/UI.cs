@@ -25,8 +25,6 @@ namespace Autodesk.Revit.UI
     {
         public ExternalCommandData(UIApplication application) { Application = application; }
         public UIApplication Application { get; }
-        public IDictionary<string, string> JournalData { get; } = new Dictionary<string, string>();
-        public View View => Application.ActiveUIDocument?.ActiveView;
     }
 
     public partial class UIApplication
@@ -56,53 +54,12 @@ namespace Autodesk.Revit.UI
         public View ActiveView => Document.ActiveView;
         public void RefreshActiveView() { }
         public void ShowElements(ElementId elementId) { }
-        public void ShowElements(ICollection<ElementId> elementIds) { }
-    }
-
-    public enum TaskDialogResult { None = 0, Ok = 1, Cancel = 2, Retry = 4, Yes = 6, No = 7, Close = 8 }
-
-    [Flags]
-    public enum TaskDialogCommonButtons { None = 0, Ok = 1, Yes = 2, No = 4, Cancel = 8, Retry = 16, Close = 32 }
-
-    /// <summary>Writes the dialog to the console; a dialog with buttons answers with its default or first button.</summary>
-    public partial class TaskDialog
-    {
-        public TaskDialog(string title) { Title = title; }
-
-        public string Title { get; set; }
-        public string MainInstruction { get; set; }
-        public string MainContent { get; set; }
-        public TaskDialogCommonButtons CommonButtons { get; set; } = TaskDialogCommonButtons.Close;
-        public TaskDialogResult DefaultButton { get; set; } = TaskDialogResult.None;
-
-        public static TaskDialogResult Show(string title, string mainInstruction) =>
-            new TaskDialog(title) { MainInstruction = mainInstruction }.Show();
-
-        public static TaskDialogResult Show(string title, string mainInstruction, TaskDialogCommonButtons buttons) =>
-            new TaskDialog(title) { MainInstruction = mainInstruction, CommonButtons = buttons }.Show();
-
-        public TaskDialogResult Show()
-        {
-            Console.WriteLine("[TaskDialog] " + Title + ": " + MainInstruction + (string.IsNullOrEmpty(MainContent) ? "" : " " + MainContent));
-            if (DefaultButton != TaskDialogResult.None)
-                return DefaultButton;
-            foreach (var (button, result) in new[] {
-                (TaskDialogCommonButtons.Ok, TaskDialogResult.Ok), (TaskDialogCommonButtons.Yes, TaskDialogResult.Yes),
-                (TaskDialogCommonButtons.Retry, TaskDialogResult.Retry), (TaskDialogCommonButtons.No, TaskDialogResult.No),
-                (TaskDialogCommonButtons.Cancel, TaskDialogResult.Cancel) })
-                if (CommonButtons.HasFlag(button))
-                    return result;
-            return TaskDialogResult.Close;
-        }
     }
 }
 
 namespace Autodesk.Revit.UI.Selection
 {
-    public enum ObjectType { Nothing = 0, Element = 1, PointOnElement = 2, Edge = 3, Face = 4, LinkedElement = 5, Subelement = 6 }
-
-    [Flags]
-    public enum ObjectSnapTypes { None = 0, Endpoints = 1, Midpoints = 2, Nearest = 4, Intersections = 32 }
+    public enum ObjectType { Element = 1, Face = 4 }
 
     public interface ISelectionFilter
     {
@@ -125,15 +82,9 @@ namespace Autodesk.Revit.UI.Selection
 
         public void QueuePick(string answer) => _picks.Enqueue(answer);
 
-        public int PendingPicks => _picks.Count;
-
         public ICollection<ElementId> GetElementIds() => _selected.ToList();
 
         public void SetElementIds(ICollection<ElementId> elementIds) => _selected = elementIds.ToList();
-
-        public Reference PickObject(ObjectType objectType) => PickObject(objectType, null, "");
-        public Reference PickObject(ObjectType objectType, string statusPrompt) => PickObject(objectType, null, statusPrompt);
-        public Reference PickObject(ObjectType objectType, ISelectionFilter filter) => PickObject(objectType, filter, "");
 
         public Reference PickObject(ObjectType objectType, ISelectionFilter filter, string statusPrompt)
         {
@@ -146,15 +97,9 @@ namespace Autodesk.Revit.UI.Selection
             }
         }
 
-        public IList<Reference> PickObjects(ObjectType objectType) => PickObjects(objectType, null, "");
-        public IList<Reference> PickObjects(ObjectType objectType, string statusPrompt) => PickObjects(objectType, null, statusPrompt);
-        public IList<Reference> PickObjects(ObjectType objectType, ISelectionFilter filter) => PickObjects(objectType, filter, "");
-
         public IList<Reference> PickObjects(ObjectType objectType, ISelectionFilter filter, string statusPrompt) =>
             ReadReferences(Next(statusPrompt), objectType).Where(r => Allows(filter, r)).ToList();
 
-        public XYZ PickPoint() => PickPoint("");
-        public XYZ PickPoint(ObjectSnapTypes snapSettings, string statusPrompt) => PickPoint(statusPrompt);
         public XYZ PickPoint(string statusPrompt) => ReadPoint(Next(statusPrompt));
 
         private string Next(string prompt)
