@@ -1,5 +1,6 @@
 Imports Autodesk.Revit.DB
 Imports Autodesk.Revit.UI
+Imports GalvoLio.Truss.AssemblyTT.RT.Util
 Imports Tallenex.Revit.Libs
 
 Partial Friend Class Core
@@ -120,9 +121,9 @@ Partial Friend Class Core
         Dim key = CurrentPackage.Package.Definition.Id & "\" & CurrentComponent.Component.Definition.Id
         Dim gridType = grid.Symbol
         Dim config As New Dictionary(Of String, Object) From {
-            {"TrussSystemName", gridType.Name}, {"TopChordB", gridType.LookupParameter("Truss b").AsDouble()},
-            {"TopChordH", gridType.LookupParameter("Top Chord h").AsDouble()}, {"SetBack", gridType.LookupParameter("Set Back").AsDouble()},
-            {"Span", grid.LookupParameter("Width").AsDouble()}, {"CopingDistance", 0.0},
+            {"TrussSystemName", gridType.Name}, {"TopChordB", GuiUnits.FeetToUserUnits(gridType.LookupParameter("Truss b").AsDouble())},
+            {"TopChordH", GuiUnits.FeetToUserUnits(gridType.LookupParameter("Top Chord h").AsDouble())}, {"SetBack", GuiUnits.FeetToUserUnits(gridType.LookupParameter("Set Back").AsDouble())},
+            {"Span", GuiUnits.FeetToUserUnits(grid.LookupParameter("Width").AsDouble())}, {"CopingDistance", 0.0},
             {"Cantilever", MyConfigReg.LoadLastValue(key, "GenConfigCantilivered", CoreConst.Cantilivered_Truss)}, {"NoPitch", False},
             {"GenerateJacksOnLeft", True}, {"GenerateJacksOnRight", True},
             {"UpdateFromRoof", MyConfigReg.LoadLastValue(key, "GenConfigUpdateFromRoof", CoreConst.Update_From_Roof_Default)},

@@ -43,6 +43,8 @@ Public Class GridTests
         Dim uiApp = Model.Open()
         PickRoofAndEndLine(uiApp)
         Ui.When(Of DialogGenerateTrusses)(Sub(d)
+                                              Assert.Equal("45 x 145", d.LabelTopChordBH.Text)
+                                              Assert.Equal("1200", d.LabelSetBack.Text)
                                               Assert.False(d.CheckBoxGenerateHipEnd.Checked)
                                               Assert.True(d.CheckBoxGenerateJack.Checked)
                                               d.ButtonOK.PerformClick()
