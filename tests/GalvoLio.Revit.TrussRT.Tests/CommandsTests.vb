@@ -11,7 +11,8 @@ Public Class CommandsTests
             New UpdateGridFromRoofB(), New UpdateMultiPanelTruss(), New UpdateTrussConnections(), New SortTrusses(),
             New CopyTruss(), New AutoCopyOnlyTwoTruss(), New ReplaceTrussWithTrussTypeFromProject(), New ReplaceTrussWithTrussTypeFromOtherTrussType(),
             New TrimExtendTruss(), New FrameTwoBeams(), New FrameTwoBeamsBySize(),
-            New InsertTruss(), New ModifyGridB(), New ModifyTrussSystem(), New LoadFamilies(), New LoadFloorFamilies()}
+            New InsertTruss(), New ModifyGridB(), New ModifyTrussSystem(), New LoadFamilies(), New LoadFloorFamilies(),
+            New ModifyTrussReplaceWithNew(), New CreateTrussFromProfile()}
         For Each cmd In commands
             Dim message = ""
 

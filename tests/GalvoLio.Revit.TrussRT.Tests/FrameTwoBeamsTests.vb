@@ -1,6 +1,5 @@
 Imports Autodesk.Revit.DB
 Imports Autodesk.Revit.UI
-Imports GalvoLio.Revit.TrussRT.Commands
 
 ''' <summary>
 ''' Framing between the two parallel rafters of the sample house, 30 ft apart and 12.5 ft long.
@@ -33,7 +32,7 @@ Public Class FrameTwoBeamsTests
                                                 d.ButtonOK.PerformClick()
                                             End Sub)
 
-        Assert.Equal(Result.Succeeded, New FrameTwoBeams().Start(uiApp, Nothing, False))
+        Assert.Equal(Result.Succeeded, TrussModelTests.Run(uiApp, "FrameTwoBeams").Result)
 
         Assert.True(Ui.Done())
         Assert.Equal({New Object() {"75x200", 2.5, 30.0, "Outlooker"}, New Object() {"75x200", 7.5, 30.0, "Outlooker"}, New Object() {"75x200", 12.5, 30.0, "Outlooker"}},
@@ -56,7 +55,7 @@ Public Class FrameTwoBeamsTests
                                                   d.OK_Button.PerformClick()
                                               End Sub)
 
-        Assert.Equal(Result.Succeeded, New FrameTwoBeamsBySize().Start(uiApp, Nothing, False))
+        Assert.Equal(Result.Succeeded, TrussModelTests.Run(uiApp, "FrameTwoBeamsBySize").Result)
 
         Assert.True(Ui.Done())
         Assert.Equal({0.0, 5.0, 10.0}, SavedMembers(uiApp).Select(Function(m) CDbl(m(1))))

@@ -113,7 +113,7 @@ Public Class GridTests
         Ui.When(Of DialogGenerateTrusses)(Sub(d) d.ButtonCancel.PerformClick())
 
         Assert.Equal(Result.Cancelled, New InsertTruss().Start(uiApp, Nothing, False))
-        Assert.Equal(Result.Cancelled, New ModifyGridB().Start(uiApp, Nothing, False))
+        Assert.Equal(Result.Cancelled, TrussModelTests.Run(uiApp, "Modify3DGridB").Result)
 
         Assert.True(Ui.Done())
         Assert.Equal(Result.Failed, house.Result)
@@ -144,7 +144,7 @@ Public Class GridTests
                                                End Sub)
         Ui.When(Of DialogConfigGrid)(Sub(d) d.OK_Button.PerformClick())
 
-        Assert.Equal(Result.Succeeded, New ModifyGridB().Start(uiApp, Nothing, False))
+        Assert.Equal(Result.Succeeded, TrussModelTests.Run(uiApp, "Modify3DGridB").Result)
 
         Assert.True(Ui.Done())
         Dim saved = Grid(Model.Saved(uiApp))
@@ -171,7 +171,7 @@ Public Class GridTests
                                                 d.OK_Button.PerformClick()
                                             End Sub)
 
-        Assert.Equal(Result.Succeeded, New ModifyTrussSystem().Start(uiApp, Nothing, False))
+        Assert.Equal(Result.Succeeded, TrussModelTests.Run(uiApp, "ModifyTrussSystemB").Result)
 
         Assert.True(Ui.Done())
         Dim saved = Grid(Model.Saved(uiApp))
@@ -192,10 +192,9 @@ Public Class GridTests
         Ui.When(Of DialogLoadFloorFamilies)(Sub(d) d.ButtonOK.PerformClick())
         Ui.When(Of DialogLoadFamilies)(Sub(d) d.ButtonOK.PerformClick())
 
-        Assert.Equal(Result.Succeeded, New LoadFamilies().Start(uiApp, Nothing, False))
-        Assert.Equal(Result.Succeeded, New LoadFloorFamilies().Start(uiApp, Nothing, False))
-        Dim again As New Core With {.uiApp = uiApp, .action = "LoadFamilies"}
-        again.StartProtected()
+        Assert.Equal(Result.Succeeded, TrussModelTests.Run(uiApp, "LoadFamilies").Result)
+        Assert.Equal(Result.Succeeded, TrussModelTests.Run(uiApp, "LoadFloorFamilies").Result)
+        Dim again = TrussModelTests.Run(uiApp, "LoadFamilies")
 
         Assert.True(Ui.Done())
         Assert.Equal(Result.Cancelled, again.Result)

@@ -11,7 +11,7 @@ Public Class TrussModelTests
     Private Shared ReadOnly Mm As Double = 1 / 304.8
     Private Shared ReadOnly Z As Double = 9.84251968503937
 
-    Private Shared Function Run(uiApp As UIApplication, action As String) As Core
+    Friend Shared Function Run(uiApp As UIApplication, action As String) As Core
         Dim core As New Core With {.uiApp = uiApp, .action = action}
         core.StartProtected()
         Return core
@@ -305,16 +305,6 @@ Public Class TrussModelTests
         Assert.True(Ui.Done())
         Assert.Equal(Result.Cancelled, result)
         Assert.Equal(10 * Math.PI / 180, Value(Model.Saved(uiApp).GetElement(id), "PitchLeft"), 9)
-    End Sub
-
-    <Fact>
-    Public Sub LicenceCheckRefusesTheTrussEditorCommands()
-        Dim uiApp = Model.Open()
-        For Each cmd As IExternalCommand In {New ModifyTrussReplaceWithNew(), New CreateTrussFromProfile(), New TrimExtendTruss()}
-            Dim message = ""
-            Assert.Equal(Result.Failed, cmd.Execute(New ExternalCommandData(uiApp), message, New ElementSet()))
-            Assert.Contains("licence", message)
-        Next
     End Sub
 
 End Class

@@ -25,25 +25,5 @@ Public Class FrameTwoBeams
 
     End Function
 
-    Public Overloads Function Start(uiApp As UIApplication,
-                                    calledFromCLT As Action,
-                                    Optional checkForLicence As Boolean = True) As Result
-
-        Dim core As New Core
-        With core
-            .uiApp = uiApp
-            .action = System.Reflection.MethodInfo.GetCurrentMethod.DeclaringType.Name
-            .CalledFromCLT = calledFromCLT
-            If checkForLicence Then
-                .Start()
-            Else
-                .StartProtected()
-            End If
-
-            Return .Result
-        End With
-
-    End Function
-
 End Class
 End Namespace
