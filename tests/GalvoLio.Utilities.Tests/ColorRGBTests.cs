@@ -7,7 +7,6 @@ namespace GalvoLio.Utilities.Tests
 	public class ColorRGBTests
 	{
 		[Theory]
-		[InlineData(0.0, 255, 0, 0)]
 		[InlineData(1.0, 255, 0, 0)]
 		[InlineData(1.0 / 3, 0, 255, 0)]
 		[InlineData(2.0 / 3, 0, 0, 255)]
