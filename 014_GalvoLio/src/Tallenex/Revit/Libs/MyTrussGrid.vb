@@ -7,8 +7,8 @@ Imports Autodesk.Revit.DB
 Namespace Tallenex.Revit.Libs
     ''' <summary>
     ''' The 3D truss system grids. A grid type keeps its settings in its type parameters "System
-    ''' Type", "End Type", "Hip Girder", "Jack Truss", "Rotated", "Top Chord", "Set Back", "Truss b"
-    ''' and "Top Chord h".
+    ''' Type", "End Type", "Hip Girder", "Jack Truss", "Top Chord", "Set Back", "Truss b" and "Top
+    ''' Chord h".
     ''' </summary>
     Friend Class MyTrussGrid
 
