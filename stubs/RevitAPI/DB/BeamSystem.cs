@@ -4,7 +4,7 @@
 // spaced from the beginning or the end of the profile, centred in it, or from the direction line, which is the line
 // along the direction through the origin of the sketch plane; a beam on the boundary itself is not made. A system
 // made on a sloped sketch plane is a 3D one; its level is the one below the sketch plane's origin.
-// Changing the profile, direction, layout or beam type lays the beams out again; the new beams take the instance
+// Changing the profile, layout or beam type lays the beams out again; the new beams take the instance
 // parameter values of the first old beam. The stand-in keeps the beams as hosted by their system, so they go with it.
 // The model file keeps <beamSystem direction="x,y,z" origin="x,y,z" normal="x,y,z" beamType="11"
 // spacing="2" justify="Beginning" beams="60 61"/> and the profile as <profile start="..." end="..."/> lines.
@@ -88,16 +88,7 @@ namespace Autodesk.Revit.DB
             }
         }
 
-        public XYZ Direction
-        {
-            get => _direction;
-            set
-            {
-                Document.CheckModifiable();
-                _direction = InPlane(value, _normal);
-                Regenerate();
-            }
-        }
+        public XYZ Direction => _direction;
 
         public LayoutRule LayoutRule
         {
@@ -135,9 +126,6 @@ namespace Autodesk.Revit.DB
         }
 
         public ICollection<ElementId> GetBeamIds() => _beamIds.Where(id => Document.GetElement(id) != null).ToList();
-
-        public static BeamSystem BeamBelongsTo(FamilyInstance beam) =>
-            beam.Document.Elements.OfType<BeamSystem>().FirstOrDefault(s => s._beamIds.Contains(beam.Id));
 
         private void Regenerate()
         {

@@ -10,8 +10,6 @@ namespace Autodesk.Revit.DB
     {
         private XYZ _bubbleEnd, _freeEnd, _cutVec;
 
-        public XYZ BubbleEnd => _bubbleEnd;
-        public XYZ FreeEnd => _freeEnd;
         public XYZ Normal => (_freeEnd - _bubbleEnd).CrossProduct(_cutVec).Normalize();
 
         public Plane GetPlane() => Plane.CreateByNormalAndOrigin(Normal, _bubbleEnd);
