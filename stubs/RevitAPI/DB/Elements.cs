@@ -445,11 +445,7 @@ namespace Autodesk.Revit.DB
     {
         private double _elevation;
 
-        public double Elevation
-        {
-            get => _elevation;
-            set { Document?.CheckModifiable(); _elevation = value; }
-        }
+        public double Elevation => _elevation;
 
         /// <summary>The elevation above the project base point, which the stand-in keeps at zero.</summary>
         public double ProjectElevation => _elevation;
