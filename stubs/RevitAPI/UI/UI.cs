@@ -1,4 +1,4 @@
-// Stand-in for the Revit API: the user interface side (commands, documents, picks, dialogs).
+// Stand-in for the Revit API: the user interface side (commands, documents, picks).
 using System;
 using System.Collections.Generic;
 using System.Globalization;
