@@ -129,7 +129,7 @@ namespace Autodesk.Revit.DB
         }
     }
 
-    public enum TransactionStatus { Uninitialized = 0, Started = 1, RolledBack = 2, Committed = 3, Pending = 4, Error = 5, Proceed = 6 }
+    public enum TransactionStatus { Uninitialized = 0, Started = 1, RolledBack = 2, Committed = 3 }
 
     /// <summary>Common part of the three kinds of transaction: each keeps a snapshot of the model to return to.</summary>
     public abstract partial class TransactionBase : IDisposable
@@ -142,7 +142,6 @@ namespace Autodesk.Revit.DB
         protected abstract bool AllowsChanges { get; }
 
         public TransactionStatus GetStatus() => _status;
-        public bool IsValidObject => true;
 
         public TransactionStatus Start()
         {
@@ -235,12 +234,6 @@ namespace Autodesk.Revit.DB
             _filters.Add(e => !(e is ElementType) && !(e is Family) && !(e is View));
         }
 
-        public FilteredElementCollector(Document document, ICollection<ElementId> elementIds) : this(document)
-        {
-            var ids = new HashSet<ElementId>(elementIds);
-            _filters.Add(e => ids.Contains(e.Id));
-        }
-
         private FilteredElementCollector Add(Func<Element, bool> filter)
         {
             _filters.Add(filter);
@@ -269,12 +262,6 @@ namespace Autodesk.Revit.Creation
     {
         private readonly DB.Document _document;
         internal Document(DB.Document document) { _document = document; }
-
-        public FamilyInstance NewFamilyInstance(XYZ location, FamilySymbol symbol, Level level, StructuralType structuralType) =>
-            Place(symbol, level, structuralType, new LocationPoint(location));
-
-        public FamilyInstance NewFamilyInstance(XYZ location, FamilySymbol symbol, StructuralType structuralType) =>
-            Place(symbol, null, structuralType, new LocationPoint(location));
 
         public FamilyInstance NewFamilyInstance(Curve curve, FamilySymbol symbol, Level level, StructuralType structuralType) =>
             Place(symbol, level, structuralType, new LocationCurve(curve));

@@ -42,8 +42,6 @@ namespace Autodesk.Revit.DB
         public string Name { get; }
         public BuiltInCategory BuiltInCategory { get; }
 
-        public static Category GetCategory(Document document, BuiltInCategory category) => document.Settings.Categories.get_Item(category);
-
         internal static string NameOf(BuiltInCategory category)
         {
             var name = category.ToString().Substring(4);
@@ -51,7 +49,7 @@ namespace Autodesk.Revit.DB
         }
     }
 
-    public partial class Categories : IEnumerable<Category>
+    public partial class Categories
     {
         private readonly Dictionary<BuiltInCategory, Category> _items = new Dictionary<BuiltInCategory, Category>();
 
@@ -63,14 +61,6 @@ namespace Autodesk.Revit.DB
                 _items[category] = result = new Category(category);
             return result;
         }
-
-        public Category get_Item(string name) =>
-            Enum.GetValues(typeof(BuiltInCategory)).Cast<BuiltInCategory>().Select(get_Item).FirstOrDefault(c => c != null && c.Name == name);
-
-        public IEnumerator<Category> GetEnumerator() =>
-            Enum.GetValues(typeof(BuiltInCategory)).Cast<BuiltInCategory>().Select(get_Item).Where(c => c != null).GetEnumerator();
-
-        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
     public partial class Settings
@@ -135,28 +125,12 @@ namespace Autodesk.Revit.DB
     {
         private readonly List<Parameter> _items;
         internal ParameterSet(IEnumerable<Parameter> items) { _items = items.ToList(); }
-        public int Size => _items.Count;
-        public bool IsEmpty => _items.Count == 0;
         public IEnumerator<Parameter> GetEnumerator() => _items.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
-    public partial class ElementSet : IEnumerable<Element>
+    public partial class ElementSet
     {
-        private readonly List<Element> _items = new List<Element>();
-        public int Size => _items.Count;
-        public bool IsEmpty => _items.Count == 0;
-        public bool Insert(Element element)
-        {
-            if (Contains(element))
-                return false;
-            _items.Add(element);
-            return true;
-        }
-        public bool Contains(Element element) => _items.Any(e => e.Id == element.Id);
-        public void Clear() => _items.Clear();
-        public IEnumerator<Element> GetEnumerator() => _items.GetEnumerator();
-        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
     public abstract partial class Location
@@ -223,7 +197,6 @@ namespace Autodesk.Revit.DB
     public partial class Options
     {
         public bool ComputeReferences { get; set; }
-        public View View { get; set; }
     }
 
     public partial class Solid : GeometryObject
@@ -236,9 +209,6 @@ namespace Autodesk.Revit.DB
     {
         private readonly List<Face> _items;
         internal FaceArray(IEnumerable<Face> faces) { _items = faces.ToList(); }
-        public int Size => _items.Count;
-        public bool IsEmpty => _items.Count == 0;
-        public Face get_Item(int index) => _items[index];
         public IEnumerator<Face> GetEnumerator() => _items.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
@@ -441,7 +411,6 @@ namespace Autodesk.Revit.DB
             set => ChangeTypeId(value.Id);
         }
 
-        public Element Host => Document.GetElement(HostId);
         internal ElementId HostId { get; set; } = ElementId.InvalidElementId;
         public StructuralType StructuralType { get; internal set; }
 
@@ -476,11 +445,7 @@ namespace Autodesk.Revit.DB
     {
         private double _elevation;
 
-        public double Elevation
-        {
-            get => _elevation;
-            set { Document?.CheckModifiable(); _elevation = value; }
-        }
+        public double Elevation => _elevation;
 
         /// <summary>The elevation above the project base point, which the stand-in keeps at zero.</summary>
         public double ProjectElevation => _elevation;
@@ -491,7 +456,7 @@ namespace Autodesk.Revit.DB
         internal override void WriteXml(XElement xml) => xml.SetAttributeValue("elevation", _elevation);
     }
 
-    public enum ViewType { Undefined = 0, FloorPlan = 1, CeilingPlan = 2, Elevation = 3, ThreeD = 4, Schedule = 5, DrawingSheet = 6, Section = 117 }
+    public enum ViewType { FloorPlan = 1, CeilingPlan = 2, Elevation = 3, ThreeD = 4, Schedule = 5, DrawingSheet = 6, Section = 117 }
 
     public partial class View : Element
     {
@@ -542,11 +507,7 @@ namespace Autodesk.Revit.DB
 
     public partial class CurveElement : Element
     {
-        public Curve GeometryCurve
-        {
-            get => (Location as LocationCurve)?.Curve;
-            set => ((LocationCurve)Location).Curve = value;
-        }
+        public Curve GeometryCurve => (Location as LocationCurve)?.Curve;
 
         protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Lines;
     }
@@ -562,5 +523,5 @@ namespace Autodesk.Revit.DB
 
 namespace Autodesk.Revit.DB.Structure
 {
-    public enum StructuralType { NonStructural = 0, Beam = 1, Brace = 2, Column = 3, Footing = 4, UnknownFraming = 5 }
+    public enum StructuralType { NonStructural = 0, Beam = 1 }
 }

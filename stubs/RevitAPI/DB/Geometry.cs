@@ -33,11 +33,6 @@ namespace Autodesk.Revit.DB
 
         public XYZ OfVector(XYZ v) => BasisX * v.X + BasisY * v.Y + BasisZ * v.Z;
 
-        public Transform Multiply(Transform right) =>
-            new Transform(OfPoint(right.Origin), OfVector(right.BasisX), OfVector(right.BasisY), OfVector(right.BasisZ));
-
-        public static Transform operator *(Transform left, Transform right) => left.Multiply(right);
-
         public Transform Inverse
         {
             get
@@ -78,20 +73,11 @@ namespace Autodesk.Revit.DB
             var helper = Math.Abs(n.Z) < 0.9 ? XYZ.BasisZ : XYZ.BasisX;
             return new Plane(origin, n, helper.CrossProduct(n));
         }
-
-        /// <summary>Projects the point onto the plane: its UV in the plane's basis and its distance.</summary>
-        public void Project(XYZ point, out UV uv, out double distance)
-        {
-            var d = point - Origin;
-            uv = new UV(d.DotProduct(XVec), d.DotProduct(YVec));
-            distance = Math.Abs(d.DotProduct(Normal));
-        }
     }
 
     public partial class IntersectionResult
     {
         public XYZ XYZPoint { get; internal set; }
-        public double Parameter { get; internal set; }
         public double Distance { get; internal set; }
     }
 
@@ -106,8 +92,6 @@ namespace Autodesk.Revit.DB
         public abstract Curve CreateReversed();
 
         public double Distance(XYZ point) => Project(point).Distance;
-
-        public Curve Clone() => CreateTransformed(Transform.Identity);
     }
 
     public partial class Line : Curve
@@ -152,7 +136,7 @@ namespace Autodesk.Revit.DB
             if (IsBound)
                 t = Math.Max(0, Math.Min(Length, t));
             var p = _start + Direction * t;
-            return new IntersectionResult { XYZPoint = p, Parameter = t, Distance = p.DistanceTo(point) };
+            return new IntersectionResult { XYZPoint = p, Distance = p.DistanceTo(point) };
         }
 
         public override Curve CreateTransformed(Transform transform) => IsBound
@@ -165,9 +149,6 @@ namespace Autodesk.Revit.DB
     public partial class CurveArray : IEnumerable<Curve>
     {
         private readonly List<Curve> _items = new List<Curve>();
-        public int Size => _items.Count;
-        public bool IsEmpty => _items.Count == 0;
-        public Curve get_Item(int index) => _items[index];
         public void Append(Curve curve) => _items.Add(curve);
         public IEnumerator<Curve> GetEnumerator() => _items.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
@@ -178,7 +159,6 @@ namespace Autodesk.Revit.DB
         private readonly Curve _curve;
         internal Edge(Curve curve) { _curve = curve; }
         public Curve AsCurve() => _curve;
-        public XYZ Evaluate(double parameter) => _curve.Evaluate(parameter, true);
     }
 
     public partial class EdgeArray : IEnumerable<Edge>
@@ -197,7 +177,6 @@ namespace Autodesk.Revit.DB
         private readonly List<EdgeArray> _items;
         internal EdgeArrayArray(IEnumerable<EdgeArray> loops) { _items = loops.ToList(); }
         public int Size => _items.Count;
-        public bool IsEmpty => _items.Count == 0;
         public EdgeArray get_Item(int index) => _items[index];
         public IEnumerator<EdgeArray> GetEnumerator() => _items.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
@@ -208,7 +187,6 @@ namespace Autodesk.Revit.DB
         public abstract EdgeArrayArray EdgeLoops { get; }
         public abstract double Area { get; }
         public Reference Reference { get; internal set; }
-        public abstract IntersectionResult Project(XYZ point);
     }
 
     /// <summary>A flat face bounded by polygon loops (the first loop is the outer one).</summary>
@@ -257,45 +235,6 @@ namespace Autodesk.Revit.DB
                 }
                 return area;
             }
-        }
-
-        /// <summary>Projects the point onto the face plane; null when it falls outside the outer loop or inside a hole.</summary>
-        public override IntersectionResult Project(XYZ point)
-        {
-            var d = point - Origin;
-            var uv = new UV(d.DotProduct(XVector), d.DotProduct(YVector));
-            var onPlane = Origin + XVector * uv.U + YVector * uv.V;
-            if (!Contains(onPlane))
-                return null;
-            return new IntersectionResult { XYZPoint = onPlane, Distance = Math.Abs(d.DotProduct(FaceNormal)) };
-        }
-
-        private bool Contains(XYZ p)
-        {
-            var inside = false;
-            for (var l = 0; l < Loops.Count; l++)
-            {
-                var inLoop = InPolygon(Loops[l], p);
-                if (l == 0 && !inLoop)
-                    return false;
-                inside = l == 0 ? inLoop : inside && !inLoop;
-            }
-            return inside;
-        }
-
-        private bool InPolygon(IList<XYZ> loop, XYZ p)
-        {
-            double U(XYZ q) => (q - Origin).DotProduct(XVector);
-            double V(XYZ q) => (q - Origin).DotProduct(YVector);
-            var inside = false;
-            double pu = U(p), pv = V(p);
-            for (int i = 0, j = loop.Count - 1; i < loop.Count; j = i++)
-            {
-                double ui = U(loop[i]), vi = V(loop[i]), uj = U(loop[j]), vj = V(loop[j]);
-                if ((vi > pv) != (vj > pv) && pu < (uj - ui) * (pv - vi) / (vj - vi) + ui)
-                    inside = !inside;
-            }
-            return inside;
         }
     }
 }

@@ -8,8 +8,6 @@ namespace Autodesk.Revit.DB
     {
         public const double Tolerance = 1e-9;
 
-        public XYZ() : this(0, 0, 0) { }
-
         public XYZ(double x, double y, double z)
         {
             X = x;

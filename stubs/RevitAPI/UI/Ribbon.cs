@@ -50,7 +50,7 @@ namespace Autodesk.Revit.UI
             _tabs.TryGetValue(tabName, out var panels) ? panels.ToList() : new List<RibbonPanel>();
     }
 
-    public enum ContextualHelpType { Url = 0, ChmFile = 1, ContextId = 2 }
+    public enum ContextualHelpType { ChmFile = 1 }
 
     public partial class ContextualHelp
     {
@@ -122,8 +122,6 @@ namespace Autodesk.Revit.UI
         public string ToolTip { get; set; }
         public string LongDescription { get; set; }
         public Image ToolTipImage { get; set; }
-        public bool Enabled { get; set; } = true;
-        public bool Visible { get; set; } = true;
         internal ContextualHelp ContextualHelp { get; private set; }
         public void SetContextualHelp(ContextualHelp help) => ContextualHelp = help;
     }
@@ -192,8 +190,6 @@ namespace Autodesk.Revit.UI
 
         public string Name { get; }
         public string Title { get; set; }
-        public bool Enabled { get; set; } = true;
-        public bool Visible { get; set; } = true;
 
         public RibbonItem AddItem(RibbonItemData data)
         {
@@ -213,8 +209,6 @@ namespace Autodesk.Revit.UI
             _items.AddRange(items);
             return items;
         }
-
-        public void AddSeparator() => _items.Add(new RibbonSeparator());
 
         public IList<RibbonItem> GetItems() => _items.ToList();
 

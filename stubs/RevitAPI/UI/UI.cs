@@ -1,4 +1,4 @@
-// Stand-in for the Revit API: the user interface side (commands, documents, picks, dialogs).
+// Stand-in for the Revit API: the user interface side (commands, documents, picks).
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -25,7 +25,6 @@ namespace Autodesk.Revit.UI
     {
         public ExternalCommandData(UIApplication application) { Application = application; }
         public UIApplication Application { get; }
-        public View View => Application.ActiveUIDocument?.ActiveView;
     }
 
     public partial class UIApplication
@@ -56,7 +55,6 @@ namespace Autodesk.Revit.UI
         public void RefreshActiveView() { }
         public void ShowElements(ElementId elementId) { }
     }
-
     public enum TaskDialogResult { None = 0, Ok = 1, Cancel = 2, Yes = 6, No = 7, Close = 8 }
 
     /// <summary>Writes the dialog to the console, where nobody can answer it: it closes.</summary>
@@ -72,7 +70,7 @@ namespace Autodesk.Revit.UI
 
 namespace Autodesk.Revit.UI.Selection
 {
-    public enum ObjectType { Nothing = 0, Element = 1, PointOnElement = 2, Edge = 3, Face = 4, LinkedElement = 5, Subelement = 6 }
+    public enum ObjectType { Element = 1, Face = 4 }
 
     public interface ISelectionFilter
     {
