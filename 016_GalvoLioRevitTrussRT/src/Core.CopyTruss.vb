@@ -229,12 +229,6 @@ Partial Friend Class Core
         Return False
     End Function
 
-    Private Shared ReadOnly Property LastValuesKey As String
-        Get
-            Return CurrentPackage.Package.Definition.Id & "\" & CurrentComponent.Component.Definition.Id
-        End Get
-    End Property
-
     ''' <summary>
     ''' A dialog's values as last confirmed, each kept under its key with the prefix, else the
     ''' default.

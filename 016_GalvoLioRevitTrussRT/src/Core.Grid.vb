@@ -118,7 +118,7 @@ Partial Friend Class Core
         Dim groups = GridLayout(grid).Select(Function(t) t.Group).Distinct().ToList()
         Dim chosen = LayoutTrussTypes(grid)
 
-        Dim key = CurrentPackage.Package.Definition.Id & "\" & CurrentComponent.Component.Definition.Id
+        Dim key = LastValuesKey
         Dim gridType = grid.Symbol
         Dim config As New Dictionary(Of String, Object) From {
             {"TrussSystemName", gridType.Name}, {"TopChordB", GuiUnits.FeetToUserUnits(gridType.LookupParameter("Truss b").AsDouble())},
@@ -161,7 +161,7 @@ Partial Friend Class Core
     ''' </summary>
     Private Sub RegenerateGridTrusses(grid As FamilyInstance)
         Dim generated = GenerateGridTrusses(grid, LayoutTrussTypes(grid))
-        If CBool(MyConfigReg.LoadLastValue(CurrentPackage.Package.Definition.Id & "\" & CurrentComponent.Component.Definition.Id, "GenConfigUpdateConnections", CoreConst.Update_Truss_Connections)) Then
+        If CBool(MyConfigReg.LoadLastValue(LastValuesKey, "GenConfigUpdateConnections", CoreConst.Update_Truss_Connections)) Then
             ConnectTrusses(generated)
         End If
     End Sub

@@ -22,7 +22,7 @@ Partial Friend Class Core
             WriteGrid(grid, config)
             Dim types = GridTrusses(grid).GroupBy(AddressOf TrussGroup).ToDictionary(Function(g) g.Key, Function(g) g.First().Symbol)
             Dim generated = GenerateGridTrusses(grid, types)
-            If CBool(MyConfigReg.LoadLastValue(CurrentPackage.Package.Definition.Id & "\" & CurrentComponent.Component.Definition.Id, "GenConfigUpdateConnections", CoreConst.Update_Truss_Connections)) Then
+            If CBool(MyConfigReg.LoadLastValue(LastValuesKey, "GenConfigUpdateConnections", CoreConst.Update_Truss_Connections)) Then
                 ConnectTrusses(generated)
             End If
         Next

@@ -23,6 +23,15 @@ Partial Friend Class Core
     Private m_transaction As Transaction
 
     ''' <summary>
+    ''' The key the last values of this component are kept under.
+    ''' </summary>
+    Private Shared ReadOnly Property LastValuesKey As String
+        Get
+            Return CurrentPackage.Package.Definition.Id & "\" & CurrentComponent.Component.Definition.Id
+        End Get
+    End Property
+
+    ''' <summary>
     ''' StartProtected runs only if the TrussRT licence check passes.
     ''' </summary>
     Public Sub Start()
@@ -50,7 +59,7 @@ Partial Friend Class Core
             Tallenex.Gui.GuiUnits.UnitSystem = If(metric, Tallenex.Gui.MyUnitSystem.Metric, Tallenex.Gui.MyUnitSystem.Imperial)
             GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.UnitSystem = If(metric, GalvoLio.Truss.AssemblyTT.RT.Util.MyUnitSystem.Metric, GalvoLio.Truss.AssemblyTT.RT.Util.MyUnitSystem.US_UNITS)
             GalvoLio.Truss.AssemblyTT.GLOBAL_SETTINGS.RECALCULATE_BOTTOM_CHORDS = CBool(Tallenex.Revit.Libs.MyConfigReg.LoadLastValue(
-                CurrentPackage.Package.Definition.Id & "\" & CurrentComponent.Component.Definition.Id, "CheckBoxRecalculateBottomChord", False))
+                LastValuesKey, "CheckBoxRecalculateBottomChord", False))
 
             m_transactionGroup = New TransactionGroup(m_doc, action)
             m_transactionGroup.Start()
