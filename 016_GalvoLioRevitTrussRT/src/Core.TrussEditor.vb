@@ -107,11 +107,8 @@ Partial Friend Class Core
             If line Is Nothing Then Continue Do
             Dim a = Plan(start)
             Dim direction = (Plan([end]) - a).Normalize()
-            Dim p = Plan(line.GeometryCurve.GetEndPoint(0))
-            Dim q = Plan(line.GeometryCurve.GetEndPoint(1))
-            Dim denominator = direction.X * (q.Y - p.Y) - direction.Y * (q.X - p.X)
-            If Math.Abs(denominator) < 0.000001 Then Continue Do
-            Dim along = ((p.X - a.X) * (q.Y - p.Y) - (p.Y - a.Y) * (q.X - p.X)) / denominator
+            Dim along, onLine As Double
+            If Not PlanCrossing(start, direction, line.GeometryCurve.GetEndPoint(0), line.GeometryCurve.GetEndPoint(1), along, onLine) Then Continue Do
             Select Case form.ExitCode
                 Case FormModifyTruss.ExitCodes.UpdateRidgeFromLine
                     form.m_config("SetRidgeDist") = True

@@ -123,13 +123,8 @@ Partial Friend Class Core
             Dim best As FamilyInstance = Nothing
             Dim bestAt = 0.0
             For Each other In all.Where(Function(t) t.Id <> item.Id)
-                Dim a = Plan(SpanLine(other).GetEndPoint(0))
-                Dim b = Plan(SpanLine(other).GetEndPoint(1))
-                Dim denominator = direction.X * (b.Y - a.Y) - direction.Y * (b.X - a.X)
-                If Math.Abs(denominator) < 0.000001 Then Continue For
-                Dim w = a - Plan(start)
-                Dim along = (w.X * (b.Y - a.Y) - w.Y * (b.X - a.X)) / denominator
-                Dim onOther = (w.X * direction.Y - w.Y * direction.X) / denominator
+                Dim along, onOther As Double
+                If Not PlanCrossing(start, direction, SpanLine(other).GetEndPoint(0), SpanLine(other).GetEndPoint(1), along, onOther) Then Continue For
                 If along > 0.001 AndAlso onOther >= -0.000001 AndAlso onOther <= 1.000001 AndAlso Math.Abs(along - line.Length) <= search AndAlso
                     (best Is Nothing OrElse Math.Abs(along - line.Length) < Math.Abs(bestAt - line.Length)) Then
                     best = other
@@ -236,6 +231,21 @@ Partial Friend Class Core
 
     Private Shared Function Plan(point As XYZ) As XYZ
         Return New XYZ(point.X, point.Y, 0)
+    End Function
+
+    ''' <summary>
+    ''' Where the ray from origin along direction (a unit vector in plan) crosses the line through a
+    ''' and b, in plan: how far along the ray, and where on a to b (0 at a, 1 at b). False when the
+    ''' two are parallel.
+    ''' </summary>
+    Private Shared Function PlanCrossing(origin As XYZ, direction As XYZ, a As XYZ, b As XYZ, ByRef along As Double, ByRef onSegment As Double) As Boolean
+        Dim s = Plan(b) - Plan(a)
+        Dim across = direction.X * s.Y - direction.Y * s.X
+        If Math.Abs(across) < 0.000001 Then Return False
+        Dim w = Plan(a) - Plan(origin)
+        along = (w.X * s.Y - w.Y * s.X) / across
+        onSegment = (w.X * direction.Y - w.Y * direction.X) / across
+        Return True
     End Function
 
     ''' <summary>
