@@ -9,5 +9,10 @@ namespace GalvoLio.Utilities
 		{
 			return collection == null || !collection.Any();
 		}
+
+		public static bool IsNullOrEmptyIList(System.Collections.IList list)
+		{
+			return list == null || list.Count == 0;
+		}
 	}
 }

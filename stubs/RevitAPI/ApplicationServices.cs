@@ -9,6 +9,8 @@ namespace Autodesk.Revit.ApplicationServices
     {
         public string VersionNumber => "2024";
 
+        public string LoginUserId => System.Environment.UserName;
+
         /// <summary>Opens a model from the stand-in's plain XML model file.</summary>
         public Document OpenDocumentFile(string path)
         {

@@ -9,6 +9,11 @@ namespace GalvoLio.Utilities.AppDomainUtils
     public class ApplicationData
     {		
 		
+		public static string GetFileName(string FileName)
+		{
+			return GetFileName(FileName, FileExistsAction.None);
+		}
+
 		public static string GetFileName(string FileName, bool DeleteIfExist)
 		{
 			return GetFileName(FileName, (DeleteIfExist) ? FileExistsAction.Delete : FileExistsAction.None);

@@ -1,6 +1,6 @@
 using System.IO;
 
-namespace GalvoLio.Utilities.FileUtils
+namespace GalvoLio.Utilities
 {
 	public static class InputOutputUtilities
 	{
@@ -35,6 +35,21 @@ namespace GalvoLio.Utilities.FileUtils
 		public static void CopyFile(string source, string destination)
 		{
 			File.Copy(source, destination, true);
+		}
+
+		/// <summary>
+		/// Copies the files of the folder that fit the pattern, with those of its sub-folders, keeping
+		/// the sub-folders; existing files are replaced only with overwrite.
+		/// </summary>
+		public static void CopyDirectoryAndSubDirectories(string source, string destination, bool overwrite, string searchPattern)
+		{
+			foreach (var file in Directory.GetFiles(source, searchPattern, SearchOption.AllDirectories))
+			{
+				var target = Path.Combine(destination, file.Substring(source.Length).TrimStart(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar));
+				Directory.CreateDirectory(Path.GetDirectoryName(target));
+				if (overwrite || !File.Exists(target))
+					File.Copy(file, target, true);
+			}
 		}
 	}
 }

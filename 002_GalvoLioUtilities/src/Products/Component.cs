@@ -4,6 +4,8 @@ namespace Ac.Products
 {
 	public class Component
 	{
+		public string DisplayName { get; set; }
+
 		public Definition Definition { get; set; } = new Definition();
 
 		public ComponentParameters Parameters { get; } = new ComponentParameters();
@@ -15,6 +17,7 @@ namespace Ac.Products
 	public class Definition
 	{
 		public string Id { get; set; }
+		public string Name { get; set; }
 		public int VersionMajor { get; set; }
 	}
 
@@ -33,5 +36,15 @@ namespace Ac.Products
 		{
 			return Find(x => x.Key == key)?.Value;
 		}
+	}
+
+	/// <summary>
+	/// A component as it is installed on this machine: where its library files are, and its package.
+	/// </summary>
+	public class InstalledComponent
+	{
+		public string LibraryLocation { get; set; }
+
+		public InstalledPackage Package { get; set; } = new InstalledPackage();
 	}
 }

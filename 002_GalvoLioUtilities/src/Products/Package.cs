@@ -6,6 +6,8 @@ namespace Ac.Products
 		public Definition Definition { get; set; } = new Definition();
 		public int VersionMinor { get; set; }
 		public int VersionBuild { get; set; }
+		public ComponentParameters Parameters { get; } = new ComponentParameters();
+		public System.Collections.Generic.List<Component> Components { get; } = new System.Collections.Generic.List<Component>();
 	}
 
 	/// <summary>
@@ -13,6 +15,7 @@ namespace Ac.Products
 	/// </summary>
 	public class InstalledPackage
 	{
+		public string Name { get; set; }
 		public string Language { get; set; }
 	}
 }

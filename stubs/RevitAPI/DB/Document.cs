@@ -33,6 +33,9 @@ namespace Autodesk.Revit.DB
 
         public View ActiveView => Elements.OfType<View>().FirstOrDefault();
 
+        /// <summary>The model's project location, or the shared coordinates' own origin when the model names none.</summary>
+        public ProjectLocation ActiveProjectLocation => Elements.OfType<ProjectLocation>().FirstOrDefault() ?? new ProjectLocation();
+
         internal IEnumerable<Element> Elements => _elements.Values.ToList();
 
         internal bool Contains(Element element) => _elements.TryGetValue(element.Id.Value, out var e) && ReferenceEquals(e, element);

@@ -290,6 +290,23 @@ namespace Autodesk.Revit.DB
             return new GeometryElement(new GeometryObject[] { new Solid(GetFaces()) });
         }
 
+        /// <summary>The box around the element's faces and location; null when it has neither.</summary>
+        public BoundingBoxXYZ get_BoundingBox(View view)
+        {
+            var points = _faces.SelectMany(f => f.SelectMany(loop => loop)).ToList();
+            if (Location is LocationPoint point)
+                points.Add(point.Point);
+            if (Location is LocationCurve curve && curve.Curve.IsBound)
+                points.AddRange(new[] { curve.Curve.GetEndPoint(0), curve.Curve.GetEndPoint(1) });
+            if (points.Count == 0)
+                return null;
+            return new BoundingBoxXYZ
+            {
+                Min = new XYZ(points.Min(p => p.X), points.Min(p => p.Y), points.Min(p => p.Z)),
+                Max = new XYZ(points.Max(p => p.X), points.Max(p => p.Y), points.Max(p => p.Z)),
+            };
+        }
+
         public GeometryObject GetGeometryObjectFromReference(Reference reference) =>
             reference.FaceIndex >= 0 && reference.FaceIndex < _faces.Count ? GetFaces()[reference.FaceIndex] : null;
 
@@ -413,6 +430,21 @@ namespace Autodesk.Revit.DB
 
         internal ElementId HostId { get; set; } = ElementId.InvalidElementId;
         public StructuralType StructuralType { get; internal set; }
+        public bool HandFlipped { get; internal set; }
+        public bool FacingFlipped { get; internal set; }
+        public bool Mirrored { get; internal set; }
+
+        /// <summary>The instance's x axis turned by its rotation, reversed when its hand is flipped.</summary>
+        public XYZ HandOrientation => Turned(1, 0) * (HandFlipped ? -1 : 1);
+
+        /// <summary>The instance's y axis turned by its rotation, reversed when its facing is flipped.</summary>
+        public XYZ FacingOrientation => Turned(0, 1) * (FacingFlipped ? -1 : 1);
+
+        private XYZ Turned(double x, double y)
+        {
+            var angle = (Location as LocationPoint)?.Rotation ?? 0;
+            return new XYZ(x * Math.Cos(angle) - y * Math.Sin(angle), x * Math.Sin(angle) + y * Math.Cos(angle), 0);
+        }
 
         protected override BuiltInCategory DefaultCategory => Symbol?.Category?.BuiltInCategory ?? BuiltInCategory.INVALID;
 
@@ -421,12 +453,18 @@ namespace Autodesk.Revit.DB
             base.CopyFrom(source);
             HostId = ((FamilyInstance)source).HostId;
             StructuralType = ((FamilyInstance)source).StructuralType;
+            HandFlipped = ((FamilyInstance)source).HandFlipped;
+            FacingFlipped = ((FamilyInstance)source).FacingFlipped;
+            Mirrored = ((FamilyInstance)source).Mirrored;
         }
 
         internal override void ReadXml(XElement xml)
         {
             HostId = new ElementId(int.Parse((string)xml.Attribute("host") ?? "-1"));
             StructuralType = (StructuralType)Enum.Parse(typeof(StructuralType), (string)xml.Attribute("structuralType") ?? "NonStructural");
+            HandFlipped = (bool?)xml.Attribute("handFlipped") ?? false;
+            FacingFlipped = (bool?)xml.Attribute("facingFlipped") ?? false;
+            Mirrored = (bool?)xml.Attribute("mirrored") ?? false;
             ReadEndReferences(xml);
             if (StructuralType == StructuralType.Beam)
                 AddFramingParameters();
@@ -437,6 +475,12 @@ namespace Autodesk.Revit.DB
             if (HostId != ElementId.InvalidElementId)
                 xml.SetAttributeValue("host", HostId.Value);
             xml.SetAttributeValue("structuralType", StructuralType);
+            if (HandFlipped)
+                xml.SetAttributeValue("handFlipped", true);
+            if (FacingFlipped)
+                xml.SetAttributeValue("facingFlipped", true);
+            if (Mirrored)
+                xml.SetAttributeValue("mirrored", true);
             WriteEndReferences(xml);
         }
     }
@@ -475,6 +519,25 @@ namespace Autodesk.Revit.DB
         protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_ProjectInformation;
     }
 
+    /// <summary>
+    /// Where the project stands in the shared coordinates: its point is the shared position of the model's
+    /// origin, its rotation the angle from the model's north to true north.
+    /// </summary>
+    public partial class ProjectLocation : Element
+    {
+        /// <summary>Takes shared coordinates into the model's; its inverse gives a model point's shared coordinates.</summary>
+        public Transform GetTotalTransform()
+        {
+            var point = Location as LocationPoint;
+            var angle = point?.Rotation ?? 0;
+            var shared = Transform.Identity;
+            shared.BasisX = new XYZ(Math.Cos(angle), Math.Sin(angle), 0);
+            shared.BasisY = new XYZ(-Math.Sin(angle), Math.Cos(angle), 0);
+            shared.Origin = point?.Point ?? XYZ.Zero;
+            return shared.Inverse;
+        }
+    }
+
     public partial class HostObject : Element
     {
     }
@@ -485,6 +548,9 @@ namespace Autodesk.Revit.DB
 
         /// <summary>The wall's thickness, read from its "Width" parameter.</summary>
         public double Width => LookupParameter("Width")?.AsDouble() ?? 0;
+
+        /// <summary>The side its exterior faces: square to its line, to the left of the way it was drawn.</summary>
+        public XYZ Orientation => (Location as LocationCurve)?.Curve is Line line ? XYZ.BasisZ.CrossProduct(line.Direction) : XYZ.BasisY;
     }
 
     public partial class CeilingAndFloor : HostObject

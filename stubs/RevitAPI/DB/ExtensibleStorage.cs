@@ -89,6 +89,12 @@ namespace Autodesk.Revit.DB
             _entities[entity.Schema.GUID] = new Dictionary<string, string>(entity._values);
         }
 
+        public bool DeleteEntity(Schema schema)
+        {
+            Document?.CheckModifiable();
+            return _entities.Remove(schema.GUID);
+        }
+
         internal void ReadEntities(XElement xml)
         {
             foreach (var entity in xml.Elements("entity"))

@@ -34,9 +34,13 @@ namespace Autodesk.Revit.UI
         public ApplicationServices.Application Application { get; }
         public UIDocument ActiveUIDocument { get; private set; }
 
+        /// <summary>Raised when a view of another document, or of the same, becomes the active one.</summary>
+        public event EventHandler<Events.ViewActivatedEventArgs> ViewActivated;
+
         public UIDocument OpenAndActivateDocument(string path)
         {
             ActiveUIDocument = new UIDocument(Application.OpenDocumentFile(path));
+            ViewActivated?.Invoke(this, new Events.ViewActivatedEventArgs(ActiveUIDocument.Document));
             return ActiveUIDocument;
         }
     }
@@ -65,6 +69,15 @@ namespace Autodesk.Revit.UI
             Console.WriteLine("[TaskDialog] " + title + ": " + mainInstruction);
             return TaskDialogResult.Close;
         }
+    }
+}
+
+namespace Autodesk.Revit.UI.Events
+{
+    public partial class ViewActivatedEventArgs : EventArgs
+    {
+        internal ViewActivatedEventArgs(Document document) { Document = document; }
+        public Document Document { get; }
     }
 }
 

@@ -1,0 +1,39 @@
+using System;
+using System.IO;
+using Autodesk.Revit.DB;
+using Autodesk.Revit.UI;
+
+namespace GalvoLio.Revit.SortMark.Tests
+{
+    /// <summary>
+    /// The sample model of the sort-mark tools, opened in the Revit stand-in.
+    /// </summary>
+    internal static class Model
+    {
+        public static UIApplication Open()
+        {
+            var uiApp = new UIApplication(new Autodesk.Revit.ApplicationServices.Application());
+            uiApp.OpenAndActivateDocument(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SortMark.xml"));
+            return uiApp;
+        }
+
+        public static string Text(Document document, int id, string parameter) =>
+            document.GetElement(new ElementId(id)).LookupParameter(parameter).AsString();
+
+        public static double Number(Document document, int id, string parameter) =>
+            document.GetElement(new ElementId(id)).LookupParameter(parameter).AsDouble();
+
+        /// <summary>
+        /// Runs the change in a transaction, as a command's Core does.
+        /// </summary>
+        public static void Change(Document document, Action change)
+        {
+            using (var transaction = new Transaction(document, "Test"))
+            {
+                transaction.Start();
+                change();
+                transaction.Commit();
+            }
+        }
+    }
+}
