@@ -12,4 +12,15 @@ namespace GalvoLio.Utilities.Extensions
 			return id.Value;
 		}
 	}
+
+	public static class ElementIdWrapper
+	{
+		/// <summary>
+		/// An element id from its number.
+		/// </summary>
+		public static ElementId Create(long id)
+		{
+			return new ElementId(id);
+		}
+	}
 }
