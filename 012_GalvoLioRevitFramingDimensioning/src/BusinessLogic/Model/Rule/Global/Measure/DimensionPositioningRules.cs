@@ -1,0 +1,11 @@
+namespace GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure
+{
+    /// <summary>
+    /// Where a main element's dimensions start: every one from the intersections, or not all of them.
+    /// </summary>
+    public enum DimensionPositioningRules
+    {
+        AllFromIntersections,
+        NotAllFromIntersections
+    }
+}

@@ -1,0 +1,167 @@
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Linq;
+using System.Runtime.CompilerServices;
+using System.Xml.Serialization;
+using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Enumerations;
+using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure;
+using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.Priority;
+using GalvoLio.Wpf.Extensions.ObservableCollections;
+using Prism.Events;
+
+namespace GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.DimensioningConfig
+{
+    public abstract class SettingsVMBase : INotifyPropertyChanged
+    {
+        public event PropertyChangedEventHandler PropertyChanged;
+
+        protected void Set<T>(ref T field, T value, [CallerMemberName] string propertyName = null)
+        {
+            field = value;
+            PropertyChanged?.Invoke(this, new PropertyChangedEventArgs(propertyName));
+        }
+    }
+
+    /// <summary>
+    /// The SmartAssemblies dimensioning settings: how the main element is measured in its views, which
+    /// cuts and openings are joined, and the priorities and notes of the dimensions.
+    /// </summary>
+    public class SmartAssembliesSettingsVM : SettingsVMBase
+    {
+        private DimensionPositioningRules _positioningRule = DimensionPositioningRules.AllFromIntersections;
+        private bool _joinNonStandartCuts;
+        private bool _joinStandartCuts;
+        private bool _joinStandartAndNonStandartCuts;
+        private bool _joinOpeningsInOneLine;
+        private double _cutIsOpeningIfBiggerThen;
+
+        [XmlIgnore]
+        public IEventAggregator _eventAggregator;
+
+        public ElementMeasureInViewPriorities MainElementPriorities { get; set; } = new ElementMeasureInViewPriorities();
+        public VisibilityVM VisibilityMainElement { get; set; } = new VisibilityVM();
+        public SplitOnEqualityVM MainElementSplitOnEquality { get; set; } = new SplitOnEqualityVM();
+        public DimensionPrioritysVM DimesnionPrioritys { get; set; } = new DimensionPrioritysVM();
+
+        public DimensionPositioningRules PositioningRule { get => _positioningRule; set => Set(ref _positioningRule, value); }
+        public bool JoinNonStandartCuts { get => _joinNonStandartCuts; set => Set(ref _joinNonStandartCuts, value); }
+        public bool JoinStandartCuts { get => _joinStandartCuts; set => Set(ref _joinStandartCuts, value); }
+        public bool JoinStandartAndNonStandartCuts { get => _joinStandartAndNonStandartCuts; set => Set(ref _joinStandartAndNonStandartCuts, value); }
+        public bool JoinOpeningsInOneLine { get => _joinOpeningsInOneLine; set => Set(ref _joinOpeningsInOneLine, value); }
+
+        /// <summary>
+        /// A cut larger than this is taken as an opening.
+        /// </summary>
+        public double CutIsOpeningIfBiggerThen { get => _cutIsOpeningIfBiggerThen; set => Set(ref _cutIsOpeningIfBiggerThen, value); }
+    }
+
+    /// <summary>
+    /// The views of an element, by which its measuring priorities are listed.
+    /// </summary>
+    public enum MeasureInViewSide
+    {
+        Front,
+        Side,
+        Back
+    }
+
+    /// <summary>
+    /// In which views the main element is measured, in the order of their priority.
+    /// </summary>
+    public class ElementMeasureInViewPriorities
+    {
+        public ObservableCollectionEx<PriorityItemOnOff<MeasureInViewSide>> Priorities { get; set; } = new ObservableCollectionEx<PriorityItemOnOff<MeasureInViewSide>>
+        {
+            new PriorityItemOnOff<MeasureInViewSide>(1, MeasureInViewSide.Front, true),
+            new PriorityItemOnOff<MeasureInViewSide>(2, MeasureInViewSide.Side, true),
+            new PriorityItemOnOff<MeasureInViewSide>(3, MeasureInViewSide.Back, true)
+        };
+
+        public bool Front()
+        {
+            return IsOn(MeasureInViewSide.Front);
+        }
+
+        public bool Side()
+        {
+            return IsOn(MeasureInViewSide.Side);
+        }
+
+        public bool Back()
+        {
+            return IsOn(MeasureInViewSide.Back);
+        }
+
+        private bool IsOn(MeasureInViewSide side)
+        {
+            return Priorities.Any(x => x.Item == side && x.IsOn);
+        }
+    }
+
+    /// <summary>
+    /// In which views the main element is shown.
+    /// </summary>
+    public class VisibilityVM : SettingsVMBase
+    {
+        private bool _front = true;
+        private bool _side = true;
+        private bool _back = true;
+
+        public bool Front { get => _front; set => Set(ref _front, value); }
+        public bool Side { get => _side; set => Set(ref _side, value); }
+        public bool Back { get => _back; set => Set(ref _back, value); }
+
+        public void SettingsChangeed(object sender, PropertyChangedEventArgs e)
+        {
+        }
+    }
+
+    public class SplitOnEqualityVM : SettingsVMBase
+    {
+        private bool _splitDimensionsOnEquality;
+
+        public bool SplitDimensionsOnEquality { get => _splitDimensionsOnEquality; set => Set(ref _splitDimensionsOnEquality, value); }
+    }
+
+    /// <summary>
+    /// The order in which the kinds of item are dimensioned, and where the dimensions' notes go.
+    /// </summary>
+    public class DimensionPrioritysVM
+    {
+        public List<PriorityItemOnOff<DimensionableItemType>> Priority { get; set; } = new List<PriorityItemOnOff<DimensionableItemType>>
+        {
+            new PriorityItemOnOff<DimensionableItemType>(1, DimensionableItemType.HorisontalElement, true),
+            new PriorityItemOnOff<DimensionableItemType>(2, DimensionableItemType.OtherHorisontalElement, true),
+            new PriorityItemOnOff<DimensionableItemType>(3, DimensionableItemType.OtherOpenings, true),
+            new PriorityItemOnOff<DimensionableItemType>(4, DimensionableItemType.HorizontalHoleyElement, true),
+            new PriorityItemOnOff<DimensionableItemType>(5, DimensionableItemType.Intersections, true),
+            new PriorityItemOnOff<DimensionableItemType>(6, DimensionableItemType.StandartCut, true),
+            new PriorityItemOnOff<DimensionableItemType>(7, DimensionableItemType.NonStandartCut, true),
+            new PriorityItemOnOff<DimensionableItemType>(8, DimensionableItemType.Reinforcement_Backing, true),
+            new PriorityItemOnOff<DimensionableItemType>(9, DimensionableItemType.WorkingStep, true),
+            new PriorityItemOnOff<DimensionableItemType>(10, DimensionableItemType.PositionCode, true)
+        };
+
+        public NotePositioningSettingsVM NotePositioningSettings { get; set; } = new NotePositioningSettingsVM();
+    }
+
+    /// <summary>
+    /// Which sides of the dimension notes are underlined, and whether the dimensions' corners are joined.
+    /// </summary>
+    public class NotePositioningSettingsVM : SettingsVMBase
+    {
+        private bool _putNoteUnderlines;
+        private bool _noteUnderlineTop;
+        private bool _noteUnderlineBottom;
+        private bool _noteUnderlineLeft;
+        private bool _noteUnderlineRight;
+        private bool _joinDimensionCorners;
+
+        public bool PutNoteUnderlines { get => _putNoteUnderlines; set => Set(ref _putNoteUnderlines, value); }
+        public bool NoteUnderlineTop { get => _noteUnderlineTop; set => Set(ref _noteUnderlineTop, value); }
+        public bool NoteUnderlineBottom { get => _noteUnderlineBottom; set => Set(ref _noteUnderlineBottom, value); }
+        public bool NoteUnderlineLeft { get => _noteUnderlineLeft; set => Set(ref _noteUnderlineLeft, value); }
+        public bool NoteUnderlineRight { get => _noteUnderlineRight; set => Set(ref _noteUnderlineRight, value); }
+        public bool JoinDimensionCorners { get => _joinDimensionCorners; set => Set(ref _joinDimensionCorners, value); }
+    }
+}

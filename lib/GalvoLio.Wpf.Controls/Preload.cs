@@ -1,0 +1,8 @@
+namespace GalvoLio.Wpf.Controls;
+
+/// <summary>
+/// Marks this assembly for the preloader.
+/// </summary>
+public class Preload
+{
+}
