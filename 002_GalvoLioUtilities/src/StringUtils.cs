@@ -31,5 +31,13 @@ namespace GalvoLio.Utilities
 		{
 			return text != null && text.EndsWith(part, System.StringComparison.Ordinal);
 		}
+
+		/// <summary>
+		/// True when the text can name an element: not empty and none of the characters that names can't hold.
+		/// </summary>
+		public static bool CheckForValidName(string name)
+		{
+			return !string.IsNullOrWhiteSpace(name) && name.IndexOfAny(new[] { '\\', ':', '{', '}', '[', ']', '|', ';', '<', '>', '?', '`', '~' }) < 0;
+		}
 	}
 }

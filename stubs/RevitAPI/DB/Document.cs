@@ -31,7 +31,9 @@ namespace Autodesk.Revit.DB
 
         public ProjectInfo ProjectInformation => Elements.OfType<ProjectInfo>().FirstOrDefault();
 
-        public View ActiveView => Elements.OfType<View>().FirstOrDefault();
+        internal View _activeView;
+
+        public View ActiveView => _activeView != null && Contains(_activeView) ? _activeView : Elements.OfType<View>().FirstOrDefault();
 
         internal IEnumerable<Element> Elements => _elements.Values.ToList();
 
@@ -92,6 +94,7 @@ namespace Autodesk.Revit.DB
             element.GetTypeId() == id
             || (element is FamilySymbol s && s.FamilyId == id)
             || (element is FamilyInstance f && f.HostId == id)
+            || OnView(element, id)
             || Dependents.Any(rule => rule(element, id));
 
         /// <summary>More rules by which an element goes with the one it depends on.</summary>

@@ -74,16 +74,80 @@ namespace Autodesk.Revit.DB
     {
         internal Definition(string name) { Name = name; }
         public string Name { get; }
+        internal ForgeTypeId DataType { get; set; }
+        public ForgeTypeId GetDataType() => DataType;
+    }
+
+    /// <summary>Names a kind of data (a parameter's spec, a unit) by its type id.</summary>
+    public partial class ForgeTypeId : IEquatable<ForgeTypeId>
+    {
+        public ForgeTypeId() : this("") { }
+        public ForgeTypeId(string typeId) { TypeId = typeId; }
+
+        public string TypeId { get; set; }
+
+        public bool Equals(ForgeTypeId other) => other is object && other.TypeId == TypeId;
+        public override bool Equals(object obj) => Equals(obj as ForgeTypeId);
+        public override int GetHashCode() => (TypeId ?? "").GetHashCode();
+        public static bool operator ==(ForgeTypeId a, ForgeTypeId b) => a is null ? b is null : a.Equals(b);
+        public static bool operator !=(ForgeTypeId a, ForgeTypeId b) => !(a == b);
+        public override string ToString() => TypeId;
+    }
+
+    public static partial class SpecTypeId
+    {
+        public static ForgeTypeId Length => new ForgeTypeId("autodesk.spec.aec:length-2.0.0");
+
+        public static class Boolean
+        {
+            public static ForgeTypeId YesNo => new ForgeTypeId("autodesk.spec:spec.bool-1.0.0");
+        }
+
+        public static class String
+        {
+            public static ForgeTypeId Text => new ForgeTypeId("autodesk.spec:spec.string-2.0.0");
+        }
+
+        public static class Reference
+        {
+            public static ForgeTypeId Image => new ForgeTypeId("autodesk.spec:spec.reference.image-1.0.0");
+        }
+    }
+
+    /// <summary>The names Revit shows for its built-in parameters; a parameter the stand-in doesn't name shows its enum name.</summary>
+    public static partial class LabelUtils
+    {
+        private static readonly Dictionary<BuiltInParameter, string> Labels = new Dictionary<BuiltInParameter, string>
+        {
+            { BuiltInParameter.VIEW_DISCIPLINE, "Discipline" },
+            { BuiltInParameter.VIEW_TYPE_SCHEDULES, "View Type" },
+            { BuiltInParameter.VIEW_DESCRIPTION, "Title on Sheet" },
+            { BuiltInParameter.MODEL_GRAPHICS_STYLE, "Visual Style" },
+            { BuiltInParameter.SHEET_NAME, "Sheet Name" },
+            { BuiltInParameter.SHEET_NUMBER, "Sheet Number" },
+            { BuiltInParameter.VIEWPORT_VIEW_NAME, "View Name" },
+            { BuiltInParameter.VIEWPORT_SHEET_NAME, "Sheet Name" },
+            { BuiltInParameter.VIEWPORT_SHEET_NUMBER, "Sheet Number" },
+        };
+
+        public static string GetLabelFor(BuiltInParameter parameter) =>
+            Labels.TryGetValue(parameter, out var label) ? label : parameter.ToString();
     }
 
     public partial class Parameter
     {
         internal object _value;
 
+        /// <summary>Where a parameter that stands for a property of its element reads and writes its value.</summary>
+        internal Func<object> _get;
+        internal Action<object> _set;
+
+        private object Value => _get != null ? _get() : _value;
+
         internal Parameter(Element element, string name, StorageType storageType, object value, BuiltInParameter builtIn = BuiltInParameter.INVALID, bool isReadOnly = false)
         {
             Element = element;
-            Definition = new Definition(name);
+            Definition = new Definition(name) { DataType = storageType == StorageType.String ? SpecTypeId.String.Text : new ForgeTypeId() };
             StorageType = storageType;
             _value = value;
             BuiltInParameter = builtIn;
@@ -94,13 +158,13 @@ namespace Autodesk.Revit.DB
         public Definition Definition { get; }
         public StorageType StorageType { get; }
         public bool IsReadOnly { get; }
-        public bool HasValue => _value != null;
+        public bool HasValue => Value != null;
         internal BuiltInParameter BuiltInParameter { get; }
 
-        public double AsDouble() => _value is double d ? d : Convert.ToDouble(_value ?? 0.0);
-        public int AsInteger() => _value is int i ? i : Convert.ToInt32(_value ?? 0);
-        public string AsString() => StorageType == StorageType.String ? (string)_value : null;
-        public ElementId AsElementId() => _value as ElementId ?? ElementId.InvalidElementId;
+        public double AsDouble() => Value is double d ? d : Convert.ToDouble(Value ?? 0.0);
+        public int AsInteger() => Value is int i ? i : Convert.ToInt32(Value ?? 0);
+        public string AsString() => StorageType == StorageType.String ? (string)Value : null;
+        public ElementId AsElementId() => Value as ElementId ?? ElementId.InvalidElementId;
 
         public bool Set(double value) => SetValue(StorageType.Double, value);
         public bool Set(int value) => SetValue(StorageType.Integer, value);
@@ -114,11 +178,15 @@ namespace Autodesk.Revit.DB
             if (storageType != StorageType)
                 throw new Exceptions.ArgumentException("The parameter's storage type is not " + storageType + ".");
             Element?.Document?.CheckModifiable();
-            _value = value;
+            if (_set != null)
+                _set(value);
+            else
+                _value = value;
             return true;
         }
 
-        internal Parameter CopyTo(Element element) => new Parameter(element, Definition.Name, StorageType, _value, BuiltInParameter, IsReadOnly);
+        internal Parameter CopyTo(Element element) =>
+            new Parameter(element, Definition.Name, StorageType, _value, BuiltInParameter, IsReadOnly) { Definition = { DataType = Definition.DataType } };
     }
 
     public partial class ParameterSet : IEnumerable<Parameter>
@@ -304,13 +372,22 @@ namespace Autodesk.Revit.DB
             return parameter;
         }
 
+        /// <summary>Adds a built-in parameter whose value is a property of the element; without a setter it is read only.</summary>
+        internal Parameter AddComputedParameter(BuiltInParameter builtIn, StorageType storageType, Func<object> get, Action<object> set = null)
+        {
+            var parameter = AddParameter(LabelUtils.GetLabelFor(builtIn), storageType, null, builtIn, set == null);
+            parameter._get = get;
+            parameter._set = set;
+            return parameter;
+        }
+
         internal virtual void CopyFrom(Element source)
         {
             _name = source._name;
             CategoryValue = source.CategoryValue;
             _levelId = source._levelId;
             _typeId = source._typeId;
-            _parameters.AddRange(source._parameters.Select(p => p.CopyTo(this)));
+            _parameters.AddRange(source._parameters.Where(p => p._get == null).Select(p => p.CopyTo(this)));
             _faces.AddRange(source._faces);
         }
 
@@ -454,20 +531,6 @@ namespace Autodesk.Revit.DB
 
         internal override void ReadXml(XElement xml) => _elevation = (double)xml.Attribute("elevation");
         internal override void WriteXml(XElement xml) => xml.SetAttributeValue("elevation", _elevation);
-    }
-
-    public enum ViewType { FloorPlan = 1, CeilingPlan = 2, Elevation = 3, ThreeD = 4, Schedule = 5, DrawingSheet = 6, Section = 117 }
-
-    public partial class View : Element
-    {
-        public ViewType ViewType { get; internal set; } = ViewType.ThreeD;
-
-        protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Views;
-
-        internal override void ReadXml(XElement xml) =>
-            ViewType = (ViewType)Enum.Parse(typeof(ViewType), (string)xml.Attribute("viewType") ?? "ThreeD");
-
-        internal override void WriteXml(XElement xml) => xml.SetAttributeValue("viewType", ViewType);
     }
 
     public partial class ProjectInfo : Element

@@ -17,6 +17,9 @@ namespace Autodesk.Revit.DB
         OST_Levels = -2000240,
         OST_Assemblies = -2000267,
         OST_Views = -2000279,
+        OST_TitleBlocks = -2000280,
+        OST_Viewports = -2000510,
+        OST_ScheduleGraphics = -2000570,
         OST_StructuralFraming = -2001320,
         OST_StructuralFramingSystem = -2001327,
         OST_StructuralTruss = -2001336,
@@ -44,6 +47,15 @@ namespace Autodesk.Revit.DB
         ROOF_SLOPE,
         Z_JUSTIFICATION,
         STRUCTURAL_BEND_DIR_ANGLE,
+        VIEW_DISCIPLINE,
+        VIEW_TYPE_SCHEDULES,
+        VIEW_DESCRIPTION,
+        MODEL_GRAPHICS_STYLE,
+        SHEET_NAME,
+        SHEET_NUMBER,
+        VIEWPORT_VIEW_NAME,
+        VIEWPORT_SHEET_NAME,
+        VIEWPORT_SHEET_NUMBER,
     }
 
     public enum DisplayUnit { IMPERIAL = 0, METRIC = 1 }

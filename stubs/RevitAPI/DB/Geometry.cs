@@ -81,6 +81,49 @@ namespace Autodesk.Revit.DB
         public double Distance { get; internal set; }
     }
 
+    public enum SetComparisonResult { Disjoint = 2, Overlap = 4, Subset = 8, Superset = 16, Equal = 64 }
+
+    public partial class IntersectionResultArray : IEnumerable<IntersectionResult>
+    {
+        private readonly List<IntersectionResult> _items;
+        internal IntersectionResultArray(IEnumerable<IntersectionResult> items) { _items = items.ToList(); }
+        public int Size => _items.Count;
+        public IEnumerator<IntersectionResult> GetEnumerator() => _items.GetEnumerator();
+        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+    }
+
+    /// <summary>A box in the coordinates of its transform (a view's crop box: along the view's right and up directions from its origin).</summary>
+    public partial class BoundingBoxXYZ
+    {
+        public XYZ Min { get; set; } = XYZ.Zero;
+        public XYZ Max { get; set; } = XYZ.Zero;
+        public Transform Transform { get; set; } = Transform.Identity;
+    }
+
+    public partial class BoundingBoxUV
+    {
+        public BoundingBoxUV(double minU, double minV, double maxU, double maxV)
+        {
+            Min = new UV(minU, minV);
+            Max = new UV(maxU, maxV);
+        }
+
+        public UV Min { get; }
+        public UV Max { get; }
+    }
+
+    public partial class Outline
+    {
+        public Outline(XYZ minimumPoint, XYZ maximumPoint)
+        {
+            MinimumPoint = minimumPoint;
+            MaximumPoint = maximumPoint;
+        }
+
+        public XYZ MinimumPoint { get; }
+        public XYZ MaximumPoint { get; }
+    }
+
     public abstract partial class Curve : GeometryObject
     {
         public abstract bool IsBound { get; }
@@ -144,6 +187,25 @@ namespace Autodesk.Revit.DB
             : new Line(transform.OfPoint(_start), transform.OfVector(Direction).Normalize(), null);
 
         public override Curve CreateReversed() => IsBound ? CreateBound(_end, _start) : CreateUnbound(_start, -Direction);
+
+        /// <summary>Where two lines meet: one point, the same line, or none (parallel, skew, or past a bound end).</summary>
+        public SetComparisonResult Intersect(Curve curve, out IntersectionResultArray resultArray)
+        {
+            resultArray = null;
+            var other = (Line)curve;
+            var cross = Direction.CrossProduct(other.Direction);
+            var between = other.Origin - Origin;
+            if (cross.IsZeroLength())
+                return between.CrossProduct(Direction).IsZeroLength() ? SetComparisonResult.Equal : SetComparisonResult.Disjoint;
+            if (Math.Abs(between.DotProduct(cross)) > 1e-6)
+                return SetComparisonResult.Disjoint;
+            var t = between.CrossProduct(other.Direction).DotProduct(cross) / cross.DotProduct(cross);
+            var point = Origin + Direction * t;
+            if (Project(point).Distance > 1e-6 || other.Project(point).Distance > 1e-6)
+                return SetComparisonResult.Disjoint;
+            resultArray = new IntersectionResultArray(new[] { new IntersectionResult { XYZPoint = point } });
+            return SetComparisonResult.Overlap;
+        }
     }
 
     public partial class CurveArray : IEnumerable<Curve>

@@ -56,6 +56,7 @@ namespace Autodesk.Revit.DB
                 element.CategoryValue = (BuiltInCategory)Enum.Parse(typeof(BuiltInCategory), (string)xml.Attribute("category"));
             element.LevelId = new ElementId(int.Parse((string)xml.Attribute("level") ?? "-1"));
             element.SetTypeId(new ElementId(int.Parse((string)xml.Attribute("type") ?? "-1")));
+            element.OwnerViewId = new ElementId(int.Parse((string)xml.Attribute("ownerView") ?? "-1"));
             foreach (var p in xml.Elements("param"))
                 element._parameters.Add(ReadParameter(element, p));
             if (element is Family family)
@@ -91,10 +92,12 @@ namespace Autodesk.Revit.DB
                 xml.SetAttributeValue("level", element.LevelId.Value);
             if (element.GetTypeId() != ElementId.InvalidElementId)
                 xml.SetAttributeValue("type", element.GetTypeId().Value);
+            if (element.OwnerViewId != ElementId.InvalidElementId)
+                xml.SetAttributeValue("ownerView", element.OwnerViewId.Value);
             element.WriteXml(xml);
             element.WriteEntities(xml);
             element.WriteJoins(xml);
-            foreach (var p in element._parameters)
+            foreach (var p in element._parameters.Where(p => p._get == null))
                 xml.Add(WriteParameter("param", p));
             if (element is Family family)
                 foreach (var p in family._instanceParameters)
@@ -129,7 +132,10 @@ namespace Autodesk.Revit.DB
                     default: value = text; break;
                 }
             var builtIn = (BuiltInParameter)Enum.Parse(typeof(BuiltInParameter), (string)xml.Attribute("bip") ?? "INVALID");
-            return new Parameter(element, (string)xml.Attribute("name"), storage, value, builtIn, (bool?)xml.Attribute("readonly") ?? false);
+            var parameter = new Parameter(element, (string)xml.Attribute("name"), storage, value, builtIn, (bool?)xml.Attribute("readonly") ?? false);
+            if (xml.Attribute("spec") != null)
+                parameter.Definition.DataType = new ForgeTypeId((string)xml.Attribute("spec"));
+            return parameter;
         }
 
         private static XElement WriteParameter(string tag, Parameter p)
@@ -142,6 +148,8 @@ namespace Autodesk.Revit.DB
                 xml.SetAttributeValue("bip", p.BuiltInParameter);
             if (p.IsReadOnly)
                 xml.SetAttributeValue("readonly", true);
+            if (p.Definition.DataType != (p.StorageType == StorageType.String ? SpecTypeId.String.Text : new ForgeTypeId()))
+                xml.SetAttributeValue("spec", p.Definition.DataType.TypeId);
             return xml;
         }
     }

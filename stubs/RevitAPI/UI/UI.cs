@@ -51,7 +51,11 @@ namespace Autodesk.Revit.UI
 
         public Document Document { get; }
         public Selection.Selection Selection { get; }
-        public View ActiveView => Document.ActiveView;
+        public View ActiveView
+        {
+            get => Document.ActiveView;
+            set => Document._activeView = value;
+        }
         public void RefreshActiveView() { }
         public void ShowElements(ElementId elementId) { }
     }
