@@ -246,7 +246,8 @@ namespace Autodesk.Revit.DB
         internal BuiltInCategory CategoryValue { get; set; } = BuiltInCategory.INVALID;
         protected virtual BuiltInCategory DefaultCategory => BuiltInCategory.INVALID;
 
-        public Category Category => Document?.Settings.Categories.get_Item(CategoryValue == BuiltInCategory.INVALID ? DefaultCategory : CategoryValue);
+        /// <summary>As in Revit, a family has none; its symbols and instances have the family's.</summary>
+        public Category Category => this is Family ? null : Document?.Settings.Categories.get_Item(CategoryValue == BuiltInCategory.INVALID ? DefaultCategory : CategoryValue);
 
         public ElementId LevelId
         {
@@ -412,6 +413,7 @@ namespace Autodesk.Revit.DB
         }
 
         internal ElementId HostId { get; set; } = ElementId.InvalidElementId;
+        public Element Host => Document?.GetElement(HostId);
         public StructuralType StructuralType { get; internal set; }
 
         protected override BuiltInCategory DefaultCategory => Symbol?.Category?.BuiltInCategory ?? BuiltInCategory.INVALID;
