@@ -5,7 +5,6 @@ using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure
 using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.DimensioningConfig;
 using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.Priority;
 using GalvoLio.Revit.FramingExtensions4D.FramingJoins;
-using GalvoLio.Revit.FramingExtensions4D.ModelHandler;
 using GalvoLio.Wpf.Extensions.ObservableCollections;
 using Autodesk.Revit.DB;
 using Autodesk.Revit.UI;
@@ -15,7 +14,6 @@ using System.Text;
 using System.Windows;
 using System.Windows.Controls;
 using GalvoLio.Revit.FramingExtensions4D.Forms;
-using GalvoLio.Revit.FramingExtensions4D.Forms.DnD;
 using Prism.Events;
 
 namespace GalvoLio.Revit.FramingExtensions4D.Forms

@@ -1,7 +1,6 @@
 using System;
 using System.Linq;
 using System.Text;
-using GalvoLio.Common.Classes;
 using GalvoLio.Revit.FramingExtensions4D.Classes;
 using GalvoLio.Revit.FramingExtensions4D.Classes.DataClasses.DefaultConfig;
 using System.ComponentModel;

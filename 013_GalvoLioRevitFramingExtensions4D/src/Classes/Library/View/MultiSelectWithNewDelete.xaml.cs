@@ -1,4 +1,3 @@
-using GalvoLio.Revit.FramingExtensions4D.Classes.Library.ViewModel;
 using System.Windows;
 
 namespace GalvoLio.Revit.FramingExtensions4D.Classes.Library.View;
