@@ -17,4 +17,12 @@ public static class LineUtils
         return CurveUtils.GetEndPoint(x, 0).ToString() == CurveUtils.GetEndPoint(y, 0).ToString()
             && CurveUtils.GetEndPoint(x, 1).ToString() == CurveUtils.GetEndPoint(y, 1).ToString();
     }
+
+    /// <summary>
+    /// The unbound line through the point in the direction.
+    /// </summary>
+    public static Line NewLineUnbound(XYZ origin, XYZ direction)
+    {
+        return Line.CreateUnbound(origin, direction);
+    }
 }

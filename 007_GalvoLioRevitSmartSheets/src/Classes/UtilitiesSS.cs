@@ -5,7 +5,6 @@ using Autodesk.Revit.DB;
 using GalvoLio.ElementExtentions;
 using GalvoLio.ProgressBar;
 using GalvoLio.Revit.Extentions.Common.Forms;
-using Autodesk.Revit.DB.Plumbing;
 using GalvoLio.ElementUtils;
 using GalvoLio.Revit.Extentions.Common.Serializations.RuleParameters;
 using GalvoLio.Revit.Extentions.Utilities;

@@ -16,8 +16,6 @@ using ElementExtentions = GalvoLio.ElementExtentions;
 using RevitUtilitiesAc = GalvoLio.ElementUtils;
 using RevitExtentionsAc = GalvoLio.Revit.Extentions;
 using SheetsSmartAc = GalvoLio.Revit.SmartSheets;
-using GalvoLio.Survey;
-using GalvoLio.Wpf.Extensions;
 using Tallenex.Mui;
 
 namespace GalvoLio.Revit.SmartSheets.Controllers

@@ -11,7 +11,6 @@ using GalvoLio.ElementUtils;
 using GalvoLio.Global;
 using GalvoLio.Revit.Extentions.Common;
 using GalvoLio.Revit.Extentions.Common.Controls;
-using GalvoLio.Revit.Extentions.Common.Selections;
 using GalvoLio.Revit.SmartSheets.Classes;
 using GalvoLio.Utilities;
 using GalvoLio.Utilities.Comparers;

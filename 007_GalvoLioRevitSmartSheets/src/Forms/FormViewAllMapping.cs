@@ -1,4 +1,3 @@
-using GalvoLio.GlobalConstants;
 using GalvoLio.Revit.Extentions.Common.Controls;
 using GalvoLio.Revit.SmartSheets.Classes;
 using Tallenex.Mui;

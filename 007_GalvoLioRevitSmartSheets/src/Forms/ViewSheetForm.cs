@@ -10,6 +10,7 @@ using GalvoLio.Revit.SmartSheets.Classes;
 using GalvoLio.ElementUtils;
 using GalvoLio.Utilities;
 using GalvoLio.Utilities.Extensions;
+using View = Autodesk.Revit.DB.View;
 
 namespace GalvoLio.Revit.SmartSheets.Forms;
 

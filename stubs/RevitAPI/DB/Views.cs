@@ -285,6 +285,31 @@ namespace Autodesk.Revit.DB
         }
     }
 
+    public partial class View3D : View
+    {
+        public bool IsPerspective { get; internal set; }
+
+        internal override void CopyFrom(Element source)
+        {
+            base.CopyFrom(source);
+            IsPerspective = ((View3D)source).IsPerspective;
+        }
+
+        internal override void ReadXml(XElement xml)
+        {
+            base.ReadXml(xml);
+            ViewType = ViewType.ThreeD;
+            IsPerspective = (bool?)xml.Attribute("perspective") ?? false;
+        }
+
+        internal override void WriteXml(XElement xml)
+        {
+            base.WriteXml(xml);
+            if (IsPerspective)
+                xml.SetAttributeValue("perspective", true);
+        }
+    }
+
     public partial class ViewSchedule : View
     {
         internal ViewSchedule()
@@ -328,6 +353,11 @@ namespace Autodesk.Revit.DB
             while (numbers.Contains(number.ToString(CultureInfo.InvariantCulture)))
                 number++;
             sheet._sheetNumber = number.ToString(CultureInfo.InvariantCulture);
+            // The project parameters of the sheets are on the new sheet too, without values.
+            var other = document.Elements.OfType<ViewSheet>().FirstOrDefault();
+            if (other != null)
+                foreach (var p in other._parameters.Where(p => p._get == null && p.BuiltInParameter == BuiltInParameter.INVALID))
+                    sheet.AddParameter(p.Definition.Name, p.StorageType, null).Definition.DataType = p.Definition.DataType;
             document.AddElement(sheet);
             if (titleBlockTypeId != ElementId.InvalidElementId)
             {

@@ -10,10 +10,8 @@ using System.Windows.Forms;
 using Autodesk.Revit.DB;
 using Autodesk.Revit.UI;
 
-using Ac.AppApi;
 using Tallenex.Mui;
 using GalvoLio.Global;
-using GalvoLio.Wpf.Extensions;
 using GalvoLio.ElementUtils;
 using GalvoLio.ElementExtentions;
 using GalvoLio.Utilities.Extensions;

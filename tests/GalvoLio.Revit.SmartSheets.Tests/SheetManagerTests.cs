@@ -1,0 +1,108 @@
+using System.Linq;
+using System.Windows.Forms;
+using Autodesk.Revit.DB;
+using GalvoLio.Revit.Extentions.Common.Forms;
+using GalvoLio.Revit.SmartSheets.Classes;
+using GalvoLio.Revit.SmartSheets.Forms;
+using Xunit;
+using static GalvoLio.Revit.SmartSheets.Tests.Ui;
+
+namespace GalvoLio.Revit.SmartSheets.Tests;
+
+/// <summary>
+/// The sheet manager (Manage sheets): its buttons on the sheets selected in its browser.
+/// </summary>
+public class SheetManagerTests
+{
+    private static void SelectViews(FormShowData form, params string[] names)
+    {
+        form.dataGrid.ClearSelection();
+        foreach (DataGridViewRow row in form.dataGrid.Rows)
+            row.Selected = names.Contains(((ViewInfo)row.Cells[GlobalConstantsSS.ColumnName_ViewInfo].Value).DisplayName);
+    }
+
+    [Fact]
+    public void CreateNewSheetsPlacesTheMappedViewsWhereTheTemplateViewportsStand()
+    {
+        var uiApp = OpenModel();
+        Run(uiApp, Core.Core.ActionManageSheets,
+            On<FormManageSheeets>(f =>
+            {
+                f.Grid("dataGridView").Select(20);
+                f.Press("buttonCreateNewSheets");
+            }),
+            On<FormRuleParameters>(f => f.Press("buttonOK")),
+            On<FormShowData>(f =>
+            {
+                SelectViews(f, "Floor Plan (1:50) : Level 2", "Ceiling Plan (1:100) : Level 1");
+                f.Press("buttonOK");
+            }),
+            On<FormViewMapping>(f => f.Press("buttonOK")),
+            On<FormManageSheeets>(f => f.Close()));
+
+        var sheets = uiApp.Sheets();
+        Assert.Equal(new[] { "A101", "A102", "A103", "A104" }, sheets.Select(s => s.SheetNumber));
+        foreach (var sheet in sheets.Skip(2))
+        {
+            var viewports = sheet.Viewports();
+            Assert.Equal(new XYZ(1, 0.8, 0).ToString(), viewports[0].GetBoxCenter().ToString());
+            Assert.Equal("Legend 1", viewports[1].ViewOf().Name);
+            Assert.Equal(sheet.Name, viewports[0].ViewOf().Name);
+            Assert.Equal(new ElementId(5), viewports[0].GetTypeId());
+        }
+        Assert.Equal("FloorPlan CeilingPlan", string.Join(" ", sheets.Skip(2).Select(s => s.Viewports()[0].ViewOf().ViewType).OrderBy(t => t)));
+    }
+
+    [Fact]
+    public void DuplicateSheetCopiesTheSheetWithCopiesOfItsViewsItsLegendAndSchedule()
+    {
+        var uiApp = OpenModel();
+        Run(uiApp, Core.Core.ActionManageSheets,
+            On<FormManageSheeets>(f =>
+            {
+                f.Grid("dataGridView").Select(20);
+                f.Press("buttonDuplicateSheet");
+            }),
+            On<FormManageSheeets>(f => f.Close()));
+
+        var copy = uiApp.Sheets().Single(s => s.SheetNumber == "A103");
+        Assert.Equal("Plans", copy.Name);
+        Assert.Equal(new[] { "Level 1 Copy 1", "Legend 1" }, copy.Viewports().Select(v => v.ViewOf().Name));
+        Assert.Equal(new XYZ(1, 0.8, 0).ToString(), copy.Viewports()[0].GetBoxCenter().ToString());
+        Assert.Single(new FilteredElementCollector(uiApp.Doc()).OfClass(typeof(ScheduleSheetInstance)), i => i.OwnerViewId == copy.Id);
+        Assert.Single(new FilteredElementCollector(uiApp.Doc()).OfCategory(BuiltInCategory.OST_TitleBlocks).WhereElementIsNotElementType(), e => e.OwnerViewId == copy.Id);
+    }
+
+    [Fact]
+    public void RenameByViewNamesEachSheetAfterItsTitleItsMainViewOrItsView()
+    {
+        var uiApp = OpenModel();
+        Run(uiApp, Core.Core.ActionManageSheets,
+            On<FormManageSheeets>(f =>
+            {
+                f.Grid("dataGridView").Select(20, 30);
+                f.Press("buttonRenameByView");
+            }),
+            On<FormManageSheeets>(f => f.Close()));
+
+        Assert.Equal(new[] { "Level 1", "Section 1" }, uiApp.Sheets().Select(s => s.Name));
+    }
+
+    [Fact]
+    public void UpdateSheetScaleParameterWritesTheScalesOfTheSheetsViewsToTheSheet()
+    {
+        var uiApp = OpenModel();
+        Run(uiApp, Core.Core.ActionManageSheets,
+            On<FormManageSheeets>(f =>
+            {
+                var grid = f.Grid("dataGridView");
+                grid.ClearSelection();
+                foreach (DataGridViewRow row in grid.Rows)
+                    row.Cells["Scale"].Selected = true;
+                f.Press("buttonUpdateSheetsScaleParameters");
+                f.BeginInvoke(new System.Action(f.Close));
+            }));
+
+        Assert.Equal(new[] { "1:100, 1:50", "1:50" }, uiApp.Sheets().Select(s => s.LookupParameter("Scale").AsString()));
+    }
+}
