@@ -9,6 +9,8 @@ namespace GalvoLio.Licensing
 
         public static bool CheckForTrussRTLicense() => Refuse("TrussRT");
 
+        public static bool CheckForSmartDetailsLicense() => Refuse("SmartDetails");
+
         private static bool Refuse(string product)
         {
             LicencingValidation.Message = "No valid licence for " + product + " was found.";

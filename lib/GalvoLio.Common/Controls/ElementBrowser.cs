@@ -28,7 +28,6 @@ namespace GalvoLio.Revit.Extentions.Common.Controls
 
         private Dictionary<string, ParameterInfo> _parameters = new Dictionary<string, ParameterInfo>();
         private ElementInfoControler4SelectedParameters _controller;
-        private List<ElementInfoCS> _elements = new List<ElementInfoCS>();
         private bool _filling;
 
         public ElementBrowser()
@@ -51,7 +50,6 @@ namespace GalvoLio.Revit.Extentions.Common.Controls
         /// </summary>
         public void FillData(List<ElementInfoCS> elements, ElementInfoControler4SelectedParameters controller)
         {
-            _elements = elements;
             _controller = controller;
             DataTable dataTable = controller.CreateDataTable(elements, out Dictionary<string, ParameterInfo> allParameters);
             (controller as IBidBrowserDataProceeder)?.PrepareBidBrowserData(dataTable, ref allParameters);
@@ -59,15 +57,6 @@ namespace GalvoLio.Revit.Extentions.Common.Controls
             _filling = true;
             bidBrowser.dataGridView.DataSource = dataTable;
             _filling = false;
-        }
-
-        /// <summary>
-        /// Reads the shown elements' values again.
-        /// </summary>
-        public void RefreshData()
-        {
-            if (_controller != null)
-                FillData(_elements.Where(x => x.Element.IsValidObject).ToList(), _controller);
         }
 
         private void dataGridView_DataBindingComplete(object sender, DataGridViewBindingCompleteEventArgs e)
@@ -194,10 +183,7 @@ namespace GalvoLio.Revit.Extentions.Common.Controls
         private void menuItemDeleteRows_Click(object sender, EventArgs e)
         {
             foreach (DataGridViewRow row in GetSelectedRows().ToList())
-            {
-                _elements.Remove(GetElementInfo(row));
                 bidBrowser.dataGridView.Rows.Remove(row);
-            }
         }
 
         private static ElementInfoCS GetElementInfo(DataGridViewRow row)

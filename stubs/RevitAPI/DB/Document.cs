@@ -269,6 +269,9 @@ namespace Autodesk.Revit.Creation
         public FamilyInstance NewFamilyInstance(Curve curve, FamilySymbol symbol, Level level, StructuralType structuralType) =>
             Place(symbol, level, structuralType, new LocationCurve(curve));
 
+        public FamilyInstance NewFamilyInstance(XYZ location, FamilySymbol symbol, StructuralType structuralType) =>
+            Place(symbol, null, structuralType, new LocationPoint(location));
+
         private FamilyInstance Place(FamilySymbol symbol, Level level, StructuralType structuralType, Location location)
         {
             if (!symbol.IsActive)

@@ -20,6 +20,7 @@ namespace Autodesk.Revit.DB
         OST_TitleBlocks = -2000280,
         OST_Viewports = -2000510,
         OST_ScheduleGraphics = -2000570,
+        OST_Parts = -2001270,
         OST_StructuralFraming = -2001320,
         OST_StructuralFramingSystem = -2001327,
         OST_StructuralTruss = -2001336,
@@ -56,6 +57,7 @@ namespace Autodesk.Revit.DB
         VIEWPORT_VIEW_NAME,
         VIEWPORT_SHEET_NAME,
         VIEWPORT_SHEET_NUMBER,
+        WALL_USER_HEIGHT_PARAM,
     }
 
     public enum DisplayUnit { IMPERIAL = 0, METRIC = 1 }

@@ -56,6 +56,7 @@ namespace Autodesk.Revit.DB
                 element.CategoryValue = (BuiltInCategory)Enum.Parse(typeof(BuiltInCategory), (string)xml.Attribute("category"));
             element.LevelId = new ElementId(int.Parse((string)xml.Attribute("level") ?? "-1"));
             element.SetTypeId(new ElementId(int.Parse((string)xml.Attribute("type") ?? "-1")));
+            element.AssemblyInstanceId = new ElementId(int.Parse((string)xml.Attribute("assemblyInstance") ?? "-1"));
             element.OwnerViewId = new ElementId(int.Parse((string)xml.Attribute("ownerView") ?? "-1"));
             foreach (var p in xml.Elements("param"))
                 element._parameters.Add(ReadParameter(element, p));
@@ -92,6 +93,8 @@ namespace Autodesk.Revit.DB
                 xml.SetAttributeValue("level", element.LevelId.Value);
             if (element.GetTypeId() != ElementId.InvalidElementId)
                 xml.SetAttributeValue("type", element.GetTypeId().Value);
+            if (element.AssemblyInstanceId != ElementId.InvalidElementId)
+                xml.SetAttributeValue("assemblyInstance", element.AssemblyInstanceId.Value);
             if (element.OwnerViewId != ElementId.InvalidElementId)
                 xml.SetAttributeValue("ownerView", element.OwnerViewId.Value);
             element.WriteXml(xml);

@@ -21,6 +21,11 @@ namespace GalvoLio.Revit.Extentions.Common.Controls
         public ElementBrowserModify2 elementBrowser;
         public Button buttonAdjustView;
         public Button buttonCancel;
+
+        /// <summary>
+        /// Lists the elements (again), as the window's Runner collects them.
+        /// </summary>
+        internal Action LoadData;
         private readonly Timer _timerTasks = new Timer { Interval = 100 };
 
         public MODIFY2_TEST()
@@ -39,6 +44,7 @@ namespace GalvoLio.Revit.Extentions.Common.Controls
             ShowIcon = false;
 
             buttonAdjustView.Click += buttonAdjustView_Click;
+            Load += (sender, e) => LoadData?.Invoke();
             _timerTasks.Tick += (sender, e) => Runner.ProceedTasks();
             Shown += (sender, e) => _timerTasks.Enabled = ModalFormAsModeless || !Modal;
             FormClosed += (sender, e) =>
@@ -49,11 +55,11 @@ namespace GalvoLio.Revit.Extentions.Common.Controls
         }
 
         /// <summary>
-        /// Reads the listed elements again; the actions of the window's panels call it when they are done.
+        /// Lists the elements again; the actions of the window's panels call it when they are done.
         /// </summary>
         public void buttonAdjustView_Click(object sender, EventArgs e)
         {
-            elementBrowser.RefreshData();
+            LoadData?.Invoke();
         }
     }
 }

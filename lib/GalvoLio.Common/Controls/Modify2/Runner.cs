@@ -11,7 +11,7 @@ namespace GalvoLio.Revit.Extentions.Common.Controls.Modify2.Controllers.ModifyMo
     /// <summary>
     /// Opens MODIFY2_TEST on the elements of the given categories: every element, or the selected ones, that
     /// FilterElementFunction accepts, each with the data CollectAdditionalInfoForElement adds. The window lists them
-    /// when it loads, after BeforeShowModal has set it up.
+    /// when it loads, after BeforeShowModal has set it up, and again on its buttonAdjustView.
     /// </summary>
     public class Runner
     {
@@ -76,8 +76,21 @@ namespace GalvoLio.Revit.Extentions.Common.Controls.Modify2.Controllers.ModifyMo
         {
             Document document = uiApp.ActiveUIDocument.Document;
             List<long> categories = enableMultipleCategories ? categoryIds.ToList() : categoryIds.Take(1).ToList();
+            Category category = document.Settings.Categories.get_Item((BuiltInCategory)categories.FirstOrDefault());
+            controller.LoadSelectedParameters(category?.Name, configurationName);
+
+            var form = new MODIFY2_TEST { Text = _title };
+            form.elementBrowser.uiApp = uiApp;
+            if (CellFormatting != null)
+                form.elementBrowser.bidBrowser.dataGridView.CellFormatting += CellFormatting;
+            form.LoadData = () => form.elementBrowser.FillData(CollectElements(document, categories, onlySelectedElements), controller);
+            return form;
+        }
+
+        private List<ElementInfoCS> CollectElements(Document document, List<long> categories, bool onlySelectedElements)
+        {
             IEnumerable<Element> elements = onlySelectedElements
-                ? uiApp.ActiveUIDocument.Selection.GetElementIds().Select(document.GetElement)
+                ? uiApp.ActiveUIDocument.Selection.GetElementIds().Select(document.GetElement).Where(x => x != null)
                 : new FilteredElementCollector(document).WhereElementIsNotElementType();
             var elementInfos = new List<ElementInfoCS>();
             foreach (Element element in elements)
@@ -90,15 +103,7 @@ namespace GalvoLio.Revit.Extentions.Common.Controls.Modify2.Controllers.ModifyMo
                 CollectAdditionalInfoForElement?.Invoke(info);
                 elementInfos.Add(info);
             }
-            Category category = document.Settings.Categories.get_Item((BuiltInCategory)categories.FirstOrDefault());
-            controller.LoadSelectedParameters(category?.Name, configurationName);
-
-            var form = new MODIFY2_TEST { Text = _title };
-            form.elementBrowser.uiApp = uiApp;
-            if (CellFormatting != null)
-                form.elementBrowser.bidBrowser.dataGridView.CellFormatting += CellFormatting;
-            form.Load += (sender, e) => form.elementBrowser.FillData(elementInfos, controller);
-            return form;
+            return elementInfos;
         }
     }
 }
