@@ -11,6 +11,8 @@ namespace GalvoLio.Licensing
 
         public static bool CheckForSmartDetailsLicense() => Refuse("SmartDetails");
 
+        public static bool CheckForSmartSheetsLicense() => Refuse("SmartSheets");
+
         private static bool Refuse(string product)
         {
             LicencingValidation.Message = "No valid licence for " + product + " was found.";
