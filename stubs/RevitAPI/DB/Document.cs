@@ -31,7 +31,9 @@ namespace Autodesk.Revit.DB
 
         public ProjectInfo ProjectInformation => Elements.OfType<ProjectInfo>().FirstOrDefault();
 
-        public View ActiveView => Elements.OfType<View>().FirstOrDefault();
+        internal View _activeView;
+
+        public View ActiveView => _activeView != null && Contains(_activeView) ? _activeView : Elements.OfType<View>().FirstOrDefault();
 
         /// <summary>The model's project location, or the shared coordinates' own origin when the model names none.</summary>
         public ProjectLocation ActiveProjectLocation => Elements.OfType<ProjectLocation>().FirstOrDefault() ?? new ProjectLocation();
@@ -95,6 +97,7 @@ namespace Autodesk.Revit.DB
             element.GetTypeId() == id
             || (element is FamilySymbol s && s.FamilyId == id)
             || (element is FamilyInstance f && f.HostId == id)
+            || OnView(element, id)
             || Dependents.Any(rule => rule(element, id));
 
         /// <summary>More rules by which an element goes with the one it depends on.</summary>
@@ -268,6 +271,9 @@ namespace Autodesk.Revit.Creation
 
         public FamilyInstance NewFamilyInstance(Curve curve, FamilySymbol symbol, Level level, StructuralType structuralType) =>
             Place(symbol, level, structuralType, new LocationCurve(curve));
+
+        public FamilyInstance NewFamilyInstance(XYZ location, FamilySymbol symbol, StructuralType structuralType) =>
+            Place(symbol, null, structuralType, new LocationPoint(location));
 
         private FamilyInstance Place(FamilySymbol symbol, Level level, StructuralType structuralType, Location location)
         {
