@@ -359,23 +359,6 @@ namespace Autodesk.Revit.DB
             return new GeometryElement(new GeometryObject[] { new Solid(GetFaces()) });
         }
 
-        /// <summary>The box around the element's faces and location; null when it has neither.</summary>
-        public BoundingBoxXYZ get_BoundingBox(View view)
-        {
-            var points = _faces.SelectMany(f => f.SelectMany(loop => loop)).ToList();
-            if (Location is LocationPoint point)
-                points.Add(point.Point);
-            if (Location is LocationCurve curve && curve.Curve.IsBound)
-                points.AddRange(new[] { curve.Curve.GetEndPoint(0), curve.Curve.GetEndPoint(1) });
-            if (points.Count == 0)
-                return null;
-            return new BoundingBoxXYZ
-            {
-                Min = new XYZ(points.Min(p => p.X), points.Min(p => p.Y), points.Min(p => p.Z)),
-                Max = new XYZ(points.Max(p => p.X), points.Max(p => p.Y), points.Max(p => p.Z)),
-            };
-        }
-
         public GeometryObject GetGeometryObjectFromReference(Reference reference) =>
             reference.FaceIndex >= 0 && reference.FaceIndex < _faces.Count ? GetFaces()[reference.FaceIndex] : null;
 

@@ -52,12 +52,6 @@ namespace Autodesk.Revit.DB
         }
     }
 
-    public partial class BoundingBoxXYZ
-    {
-        public XYZ Min { get; set; }
-        public XYZ Max { get; set; }
-    }
-
     public partial class Plane : GeometryObject
     {
         private Plane(XYZ origin, XYZ normal, XYZ xVec)
