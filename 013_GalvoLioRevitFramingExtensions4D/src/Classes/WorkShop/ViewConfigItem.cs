@@ -54,7 +54,7 @@ namespace GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop
           }
         }
       }
-      catch { }
+      catch { return false; }
 
       return true;
     }
