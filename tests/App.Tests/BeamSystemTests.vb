@@ -32,15 +32,18 @@ Public Class BeamSystemTests
     ''' <summary>
     ''' Runs the command, answering FormRafterCreate with the given settings (user units) and OK.
     ''' </summary>
-    Private Shared Function RunCreate(command As IExternalCommand, uiApp As UIApplication, b As String, spacing As String, setUp As Action(Of FormRafterCreate)) As Result
+    Private Shared Function RunCreate(command As IExternalCommand, uiApp As UIApplication, b As String, spacing As String, setUp As Action(Of FormRafterCreate),
+                                      Optional ByRef message As String = Nothing) As Result
         Dim result As Result
+        Dim returned As String = Nothing
         Ui.Answer(Of FormRafterCreate)(Sub(form)
                                            form.ComboBoxBeamType.SelectedIndex = 0
                                            form.TextBoxB.Text = b
                                            form.TextBoxSpacing.Text = spacing
                                            setUp(form)
                                            form.ButtonOK.PerformClick()
-                                       End Sub, Sub() result = Runs.Run(command, uiApp, Nothing))
+                                       End Sub, Sub() result = Runs.Run(command, uiApp, returned))
+        message = returned
         Return result
     End Function
 
@@ -55,6 +58,9 @@ Public Class BeamSystemTests
     <Fact>
     Public Sub RoofRaftersLieDownTheSlopeUnderTheRoofWithTheirEndTypeAndAreSaved()
         Dim uiApp = OpenModel()
+        ' As in Revit, a face is refused by a filter that takes whole elements only; the command picks without it.
+        uiApp.ActiveUIDocument.Selection.QueuePick("40/0")
+        Assert.Empty(uiApp.ActiveUIDocument.Selection.PickObjects(Selection.ObjectType.Face, New GalvoLio.Revit.Rafter.ElementCategorySelectionFilter({BuiltInCategory.OST_Roofs}), ""))
         uiApp.ActiveUIDocument.Selection.QueuePick("40/0")
         Assert.Equal(Result.Succeeded, RunCreate(New CreateRoofRafterSystems(), uiApp, "60", "600",
             Sub(form)
@@ -181,8 +187,8 @@ Public Class BeamSystemTests
     Public Sub ErrorsAndCancelLeaveTheModelAsItWas()
         Dim message As String = Nothing
         Dim uiApp = OpenModel(framing:="")
-        Assert.Equal({"Error: No structural framing type is loaded in the project. Load the framing families first."},
-                     Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Runs.Run(New CreateRoofRafterSystems(), uiApp, message))))
+        ' The failure is shown once, by Revit, from the command's message.
+        Assert.Empty(Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Runs.Run(New CreateRoofRafterSystems(), uiApp, message))))
         Assert.Equal("No structural framing type is loaded in the project. Load the framing families first.", message)
 
         uiApp = OpenModel()
@@ -190,7 +196,8 @@ Public Class BeamSystemTests
         Dim selection = uiApp.ActiveUIDocument.Selection
         ' A floor where a roof face is asked for, then the form cancelled, showing the last values.
         selection.QueuePick("30")
-        Assert.Equal({"Error: Pick planar faces of roofs."}, Ui.MessagesOf(Sub() RunCreate(New CreateRoofRafterSystems(), uiApp, "60", "650", Sub(form) Return)))
+        Assert.Equal(Result.Failed, RunCreate(New CreateRoofRafterSystems(), uiApp, "60", "650", Sub(form) Return, message))
+        Assert.Equal("Pick planar faces of roofs.", message)
         Dim shown As String = Nothing
         Ui.Answer(Of FormRafterCreate)(Sub(form)
                                            shown = form.TextBoxSpacing.Text
@@ -200,7 +207,8 @@ Public Class BeamSystemTests
         ' Esc during the pick; a roof with no rafter systems at its opening.
         Assert.Equal(Result.Cancelled, RunCreate(New CreateRoofRafterSystemsFloor(), uiApp, "60", "600", Sub(form) Return))
         selection.QueuePick("40")
-        Assert.Equal({"Error: The picked roof has no openings in faces with rafter systems."}, Ui.MessagesOf(Sub() Runs.Run(New CreateOpeningsInRoofRafterSystems(), uiApp, Nothing)))
+        Assert.Equal(Result.Failed, Runs.Run(New CreateOpeningsInRoofRafterSystems(), uiApp, message))
+        Assert.Equal("The picked roof has no openings in faces with rafter systems.", message)
         Assert.Equal(before, ModelText(uiApp))
 
         ' A beam across the beam system, and beams that cannot meet.
@@ -209,10 +217,11 @@ Public Class BeamSystemTests
         before = ModelText(uiApp)
         selection.QueuePick(Systems(uiApp.ActiveUIDocument.Document).Single().Id.ToString())
         selection.QueuePick("51")
-        Assert.Equal({"Error: The picked beam is not parallel to the beams of the beam system."},
-                     Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Runs.Run(New AllignBeamSystemBySelectedBeam(), uiApp, Nothing))))
+        Assert.Equal(Result.Failed, Runs.Run(New AllignBeamSystemBySelectedBeam(), uiApp, message))
+        Assert.Equal("The picked beam is not parallel to the beams of the beam system.", message)
         selection.QueuePick("50")
-        Assert.Equal({"Error: Pick at least two beams that are not parallel."}, Ui.MessagesOf(Sub() Runs.Run(New ConnectBeams(), uiApp, Nothing)))
+        Assert.Equal(Result.Failed, Runs.Run(New ConnectBeams(), uiApp, message))
+        Assert.Equal("Pick at least two beams that are not parallel.", message)
         Assert.Equal(before, ModelText(uiApp))
     End Sub
 

@@ -17,8 +17,9 @@ Public Class CollarGirderRidgeTests
         data("CollarHLevel") = Nothing
         Dim form As New FormCollar(data) With {.beamTypes = Ui.BeamTypes(uiApp), .beamTypesDouble = Ui.BeamTypes(uiApp)}
         form.Show()
-        Assert.Equal({"Collar beams", "1500", "(Ridge elevation: 6000)", "Dimensions: 50x200", "Level 2 (3048)"},
-                     {form.Text, form.TextBoxHFromTop.Text, form.LabelRidgeElevation.Text, form.LabelSourceBeamDimensions.Text, form.ComboBoxLevels.Items(1).ToString()})
+        Assert.Equal({"Collar beams", "1500", "(Ridge elevation: 6000)", "Dimensions: 50x200", "Level 2 (3048)", "Pick...", "Pick girder..."},
+                     {form.Text, form.TextBoxHFromTop.Text, form.LabelRidgeElevation.Text, form.LabelSourceBeamDimensions.Text, form.ComboBoxLevels.Items(1).ToString(),
+                      form.ButtonPickBeamZ.Text, form.ButtonPickGirder.Text})
 
         form.TextBoxB.Text = "0"
         Assert.Equal({"Error: Value must be between 1.000 and 3050.000."}, Ui.MessagesOf(Sub() form.ButtonOK.PerformClick()))

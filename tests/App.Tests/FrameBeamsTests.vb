@@ -69,13 +69,15 @@ Public Class FrameBeamsTests
     Public Sub WrongPicksEndFailedWithTheirMessage()
         Dim uiApp = FramingModel.Open("60", "60", "20/0")
         Dim ran As Result
-        Assert.Equal({"Error: Pick two different straight beams."}, Ui.MessagesOf(Sub() ran = FramingModel.Run(Of FormFrameTwoBeams)(New FrameTwoBeams(), uiApp)))
+        Dim message As String = Nothing
+        Assert.Empty(Ui.MessagesOf(Sub() ran = FramingModel.Run(Of FormFrameTwoBeams)(New FrameTwoBeams(), uiApp, message)))
         Assert.Equal(Result.Failed, ran)
+        Assert.Equal("Pick two different straight beams.", message)
 
         ' A wall is no roof or floor: the pick takes nothing.
-        Assert.Equal({"Error: Pick faces of openings in roofs or floors."},
-                     Ui.MessagesOf(Sub() ran = FramingModel.Run(Of FormFrameTwoBeams)(New FrameOpeningsByFace(), uiApp, Sub(f) f.ButtonOK.PerformClick())))
+        ran = FramingModel.Run(Of FormFrameTwoBeams)(New FrameOpeningsByFace(), uiApp, message, Sub(f) f.ButtonOK.PerformClick())
         Assert.Equal(Result.Failed, ran)
+        Assert.Equal("Pick faces of openings in roofs or floors.", message)
         Assert.Empty(FramingModel.Beams(uiApp))
     End Sub
 

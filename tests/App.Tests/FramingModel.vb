@@ -48,6 +48,13 @@ Friend Module FramingModel
     ''' answers is closed).
     ''' </summary>
     Function Run(Of T As Form)(command As IExternalCommand, uiApp As UIApplication, ParamArray answers As Action(Of T)()) As Result
+        Return Run(command, uiApp, Nothing, answers)
+    End Function
+
+    ''' <summary>
+    ''' Runs the command as Run does and hands back its message.
+    ''' </summary>
+    Function Run(Of T As Form)(command As IExternalCommand, uiApp As UIApplication, ByRef message As String, ParamArray answers As Action(Of T)()) As Result
         Dim answered As New List(Of Form)
         Using timer As New Timer With {.Interval = 20}
             AddHandler timer.Tick, Sub()
@@ -57,7 +64,7 @@ Friend Module FramingModel
                                        If answered.Count > answers.Length Then dialog.Close() Else answers(answered.Count - 1)(dialog)
                                    End Sub
             timer.Start()
-            Return command.Execute(New ExternalCommandData(uiApp), "", New ElementSet())
+            Return command.Execute(New ExternalCommandData(uiApp), message, New ElementSet())
         End Using
     End Function
 

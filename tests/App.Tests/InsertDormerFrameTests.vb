@@ -94,7 +94,7 @@ Public Class InsertDormerFrameTests
     <Fact>
     Public Sub WithoutTheFamiliesTheCommandFails()
         Dim message As String = Nothing
-        Assert.Equal({"Error: Load the dormer frame families first."}, Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Runs.Run(New InsertDormerFrame(), OpenModel(Beams), message))))
+        Assert.Empty(Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Runs.Run(New InsertDormerFrame(), OpenModel(Beams), message))))
         Assert.Equal("Load the dormer frame families first.", message)
     End Sub
 

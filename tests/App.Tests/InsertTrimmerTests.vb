@@ -96,7 +96,7 @@ Public Class InsertTrimmerTests
         uiApp.ActiveUIDocument.Selection.QueuePick("50")
         uiApp.ActiveUIDocument.Selection.QueuePick("50")
         Dim message As String = Nothing
-        Assert.Equal({"Error: Pick two different beams for the trimmer to run between."}, Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Runs.Run(New InsertTrimmer(), uiApp, message))))
+        Assert.Empty(Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Runs.Run(New InsertTrimmer(), uiApp, message))))
         Assert.Equal("Pick two different beams for the trimmer to run between.", message)
 
         uiApp.ActiveUIDocument.Selection.QueuePick("50")

@@ -44,6 +44,13 @@ Public Class RidgeGirderHipSleeperTests
     ''' answer is given to it. Returns the command's result.
     ''' </summary>
     Private Shared Function Run(Of T As Form)(uiApp As UIApplication, command As IExternalCommand, picks As String, ParamArray answers As Action(Of T)()) As Result
+        Return Run(uiApp, command, picks, Nothing, answers)
+    End Function
+
+    ''' <summary>
+    ''' Runs the command as Run does and hands back its message.
+    ''' </summary>
+    Private Shared Function Run(Of T As Form)(uiApp As UIApplication, command As IExternalCommand, picks As String, ByRef message As String, ParamArray answers As Action(Of T)()) As Result
         For Each pick In picks.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
             uiApp.ActiveUIDocument.Selection.QueuePick(pick)
         Next
@@ -72,7 +79,7 @@ Public Class RidgeGirderHipSleeperTests
                                        busy = False
                                    End Sub
             timer.Start()
-            result = command.Execute(New ExternalCommandData(uiApp), "", New ElementSet())
+            result = command.Execute(New ExternalCommandData(uiApp), message, New ElementSet())
         End Using
         Assert.Null(failure)
         Assert.Equal(answers.Length, given)
@@ -259,14 +266,16 @@ Public Class RidgeGirderHipSleeperTests
 
     <Fact>
     Public Sub WrongPicksEndInTheirErrors()
-        For Each item In {(Command:=CType(New CreateRidge(), IExternalCommand), Picks:="60 61", Message:="Error: Pick two rafters of opposite slopes that meet at a ridge."),
-                         (Command:=CType(New CreateGirder(), IExternalCommand), Picks:="66", Message:="Error: Pick a sloped rafter."),
-                         (Command:=CType(New CreateHipValleyBeams(), IExternalCommand), Picks:="40", Message:="Error: The picked roof has no hips or valleys."),
-                         (Command:=CType(New InsertUpdateSleeper(), IExternalCommand), Picks:="1:1:0 1:1:5", Message:="Error: Pick two points apart in plan for the sleeper.")}
+        For Each item In {(Command:=CType(New CreateRidge(), IExternalCommand), Picks:="60 61", Message:="Pick two rafters of opposite slopes that meet at a ridge."),
+                         (Command:=CType(New CreateGirder(), IExternalCommand), Picks:="66", Message:="Pick a sloped rafter."),
+                         (Command:=CType(New CreateHipValleyBeams(), IExternalCommand), Picks:="40", Message:="The picked roof has no hips or valleys."),
+                         (Command:=CType(New InsertUpdateSleeper(), IExternalCommand), Picks:="1:1:0 1:1:5", Message:="Pick two points apart in plan for the sleeper.")}
             Dim uiApp = Open()
             Dim result As Result
-            Assert.Equal({item.Message}, Ui.MessagesOf(Sub() result = Run(Of MuiForm)(uiApp, item.Command, item.Picks)))
+            Dim message As String = Nothing
+            Assert.Empty(Ui.MessagesOf(Sub() result = Run(Of MuiForm)(uiApp, item.Command, item.Picks, message)))
             Assert.Equal(Result.Failed, result)
+            Assert.Equal(item.Message, message)
             Assert.Equal(7, Beams(uiApp).Count)
         Next
     End Sub

@@ -75,7 +75,9 @@ Public Class SplitAndUpdateBeamSystemTests
         Dim doc = uiApp.ActiveUIDocument.Document
         uiApp.ActiveUIDocument.Selection.QueuePick("70")
         uiApp.ActiveUIDocument.Selection.QueuePick("12:3:10")
-        Assert.Equal({"Error: Pick a point inside the beam system to split it at."}, Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Runs.Run(New SplitBeamSystem(), uiApp))))
+        Dim message As String = Nothing
+        Assert.Equal(Result.Failed, Runs.Run(New SplitBeamSystem(), uiApp, message))
+        Assert.Equal("Pick a point inside the beam system to split it at.", message)
 
         uiApp.ActiveUIDocument.Selection.QueuePick("70")
         uiApp.ActiveUIDocument.Selection.QueuePick("5:3:10")
@@ -134,7 +136,9 @@ Public Class SplitAndUpdateBeamSystemTests
 
         uiApp.ActiveUIDocument.Selection.SetElementIds(New List(Of ElementId))
         uiApp.ActiveUIDocument.Selection.QueuePick("80")
-        Assert.Equal({"Error: Select or pick the rafter systems to update."}, Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Runs.Run(New UpdateRoofRafterSystems(), uiApp))))
+        Dim message As String = Nothing
+        Assert.Equal(Result.Failed, Runs.Run(New UpdateRoofRafterSystems(), uiApp, message))
+        Assert.Equal("Select or pick the rafter systems to update.", message)
     End Sub
 
 End Class

@@ -111,6 +111,8 @@ namespace Autodesk.Revit.UI.Selection
         public IList<Reference> PickObjects(ObjectType objectType, ISelectionFilter filter, string statusPrompt) =>
             ReadReferences(Next(statusPrompt), objectType).Where(r => Allows(filter, r)).ToList();
 
+        public IList<Reference> PickObjects(ObjectType objectType, string statusPrompt) => PickObjects(objectType, null, statusPrompt);
+
         public XYZ PickPoint(string statusPrompt) => ReadPoint(Next(statusPrompt));
 
         private string Next(string prompt)
@@ -126,7 +128,8 @@ namespace Autodesk.Revit.UI.Selection
             if (filter == null)
                 return true;
             var element = _document.GetElement(reference.ElementId);
-            var allowed = reference.FaceIndex >= 0 ? filter.AllowReference(reference, reference.GlobalPoint) || filter.AllowElement(element) : filter.AllowElement(element);
+            // As in Revit, a picked face must pass both the element and the reference check.
+            var allowed = filter.AllowElement(element) && (reference.FaceIndex < 0 || filter.AllowReference(reference, reference.GlobalPoint));
             if (!allowed)
                 Console.WriteLine("[Pick] element " + reference.ElementId + " is not allowed here");
             return allowed;

@@ -123,10 +123,13 @@ Partial Friend Class Core
             faces.AddRange(PlanarFaces(roof).Where(Function(f) f.FaceNormal.Z > 0).Select(Function(f) New KeyValuePair(Of Element, PlanarFace)(roof, f)))
         Next
         If faces.Count > 0 Then Return faces
-        For Each ref In uiDoc.Selection.PickObjects(ObjectType.Face, filter, Mui.GetMuiText("Prompt_PickRoofFaces"))
-            Dim roof = uiDoc.Document.GetElement(ref)
-            Dim face = TryCast(roof.GetGeometryObjectFromReference(ref), PlanarFace)
-            If face IsNot Nothing Then faces.Add(New KeyValuePair(Of Element, PlanarFace)(roof, face))
+        ' The filter takes whole elements only, so the picked faces' roofs are checked here.
+        For Each oRef As Reference In uiDoc.Selection.PickObjects(ObjectType.Face, Mui.GetMuiText("Prompt_PickRoofFaces"))
+            Dim oRoof As Element = uiDoc.Document.GetElement(oRef)
+            If IsOfCategory(oRoof, {BuiltInCategory.OST_Roofs}) Then
+                Dim oFace As PlanarFace = TryCast(oRoof.GetGeometryObjectFromReference(oRef), PlanarFace)
+                If oFace IsNot Nothing Then faces.Add(New KeyValuePair(Of Element, PlanarFace)(oRoof, oFace))
+            End If
         Next
         Return faces
     End Function

@@ -10,11 +10,11 @@ Namespace GalvoLio.Revit.Rafter
 Partial Friend Class Core
 
     ''' <summary>
-    ''' Ends the action as failed with the product text, shown in an error box and handed back as the command's message.
+    ''' Ends the action as failed with the product text, handed back as the command's message.
     ''' </summary>
     Public Sub Fail(ByVal name As String)
+        ' Revit shows the message of a failed command, so no box of its own is shown.
         message = Mui.GetMuiText(name)
-        MuiMessageBox.ShowError(name)
         Result = Result.Failed
     End Sub
 
@@ -91,6 +91,17 @@ Partial Friend Class Core
         Dim beam = doc.Create.NewFamilyInstance(curve, symbol, level, StructuralType.Beam)
         beam.get_Parameter(BuiltInParameter.Z_JUSTIFICATION).Set(CInt(justification))
         Return beam
+    End Function
+
+    ''' <summary>
+    ''' True when the element is of one of the categories.
+    ''' </summary>
+    Public Shared Function IsOfCategory(ByVal elem As Element, ByVal categories As BuiltInCategory()) As Boolean
+        If elem Is Nothing OrElse elem.Category Is Nothing Then Return False
+        For Each category As BuiltInCategory In categories
+            If elem.Category.Id.IntegerValue = category Then Return True
+        Next
+        Return False
     End Function
 
     ''' <summary>

@@ -35,8 +35,11 @@ Partial Friend Class Core
         End Using
         SaveLastValues(action, config)
 
-        Dim filter As New ElementCategorySelectionFilter({BuiltInCategory.OST_Roofs, BuiltInCategory.OST_Floors})
-        Dim faces = uiDoc.Selection.PickObjects(ObjectType.Face, filter, Mui.GetMuiText("Prompt_PickOpeningFaces"))
+        ' Only faces of roofs and floors are framed.
+        Dim faces As New List(Of Reference)
+        For Each oRef As Reference In uiDoc.Selection.PickObjects(ObjectType.Face, Mui.GetMuiText("Prompt_PickOpeningFaces"))
+            If IsOfCategory(doc.GetElement(oRef), {BuiltInCategory.OST_Roofs, BuiltInCategory.OST_Floors}) Then faces.Add(oRef)
+        Next
         If faces.Count = 0 Then
             Fail("Error_PickOpeningFaces")
             Return
