@@ -124,9 +124,13 @@ Public Class RidgeGirderHipSleeperTests
     Public Sub BearingRidgeLiesUnderTheRaftersAndTakesThePickedRidgesSize()
         Dim uiApp = Open()
         Dim doc = uiApp.ActiveUIDocument.Document
-        ' A source ridge of the second type, 150 mm under the ridge line.
+        ' Hips from the corners to the ridge line's ends at x = 5 and 25, and a source ridge of the second type, 150 mm
+        ' under the ridge line.
         Using t As New Transaction(doc, "source")
             t.Start()
+            For Each corner In {New XYZ(-5, 0, 10), New XYZ(-5, 20, 10), New XYZ(35, 0, 10), New XYZ(35, 20, 10)}
+                doc.Create.NewFamilyInstance(Line.CreateBound(corner, New XYZ(If(corner.X < 0, 5, 25), 10, 17.5)), CType(doc.GetElement(New ElementId(11)), FamilySymbol), Nothing, StructuralType.Beam)
+            Next
             Dim type = CType(doc.GetElement(New ElementId(12)), FamilySymbol)
             type.Activate()
             doc.Create.NewFamilyInstance(Line.CreateBound(New XYZ(40, 10, 17.5 - 150 * Mm), New XYZ(50, 10, 17.5 - 150 * Mm)), type, Nothing, StructuralType.Beam)
@@ -134,6 +138,7 @@ Public Class RidgeGirderHipSleeperTests
         End Using
         Dim sourceId = Beams(uiApp).Max(Function(b) b.Id.IntegerValue)
         Dim shown As String = Nothing
+        Dim corners As New List(Of Object)
         Dim result As Result
         Dim messages = Ui.MessagesOf(Sub() result = Run(Of FormRidge)(uiApp, New CreateRidge(), "60 63 " & sourceId,
                                                                          Sub(form)
@@ -142,12 +147,17 @@ Public Class RidgeGirderHipSleeperTests
                                                                          End Sub,
                                                                          Sub(form)
                                                                              shown = form.LabelSourceRidgeDimensions.Text
+                                                                             corners.AddRange({form.m_CLS_type, form.m_CRS_type, form.m_CLE_type, form.m_CRE_type, form.LabelStartLeftHipValley.Text,
+                                                                                               Math.Round(form.m_CLS_b, 6), Math.Round(form.m_CRE_h, 6), Math.Round(form.m_CLS_Angle_To_Ho, 6), Math.Round(form.m_CRS_Slope, 2), form.m_Angle_TLS,
+                                                                                               form.TextBoxEndCutCLS.Text, form.TextBoxHCutCLS.Text})
                                                                              form.ButtonOK.PerformClick()
                                                                          End Sub))
 
         Assert.Equal(Result.Succeeded, result)
         Assert.Equal({"Information: 'h Cut' recalculated to fit to selected Ridge beam z-direction offset."}, messages)
         Assert.Equal("Dimensions: 75x200", shown)
+        ' The hips' corner data: their type, size, 45° to the ridge, their slope, and the cuts worked out from them.
+        Assert.Equal(New Object() {"Hip", "Hip", "Hip", "Hip", "Left hip", 50.0, 150.0, 45.0, 27.94, 0.0, "25", "-4"}, corners.ToArray())
         Dim ridge = Beams(uiApp).Single(Function(b) b.Id.IntegerValue > sourceId)
         Assert.Equal("75x200", ridge.Symbol.Name)
         AssertPoint(25 + 25 * Mm, 10, 17.5 - 150 * Mm, Axis(ridge).GetEndPoint(0), 0.005)
@@ -156,11 +166,25 @@ Public Class RidgeGirderHipSleeperTests
     <Fact>
     Public Sub GirderPicksTheWallAndLiesUnderTheRaftersBesideIt()
         Dim uiApp = Open()
+        Dim doc = uiApp.ActiveUIDocument.Document
+        ' A deeper hip at the slope's left (west) end, and a rafter of the west slope beside it.
+        Using t As New Transaction(doc, "hip")
+            t.Start()
+            Dim hipType = CType(doc.GetElement(New ElementId(12)), FamilySymbol)
+            hipType.Activate()
+            doc.Create.NewFamilyInstance(Line.CreateBound(New XYZ(0, 0, 10), New XYZ(10, 10, 17.5)), hipType, Nothing, StructuralType.Beam)
+            doc.Create.NewFamilyInstance(Line.CreateBound(New XYZ(0, 5, 10), New XYZ(5, 5, 13.75)), CType(doc.GetElement(New ElementId(11)), FamilySymbol), Nothing, StructuralType.Beam)
+            t.Commit()
+        End Using
         Dim shown As String = Nothing
+        Dim corners As New List(Of Object)
         Dim result = Run(Of FormGirder)(uiApp, New CreateGirder(), "61 20",
                                         Sub(form) form.ButtonPickWallOrBeam.PerformClick(),
                                         Sub(form)
                                             shown = form.LabelWallOrBeamWidth.Text
+                                            corners.AddRange({form.m_CornerBeamLeftType, form.GroupBoxLeftBeam.Text, Math.Round(form.m_CornerBeamLeftSBSAngle * 180 / Math.PI, 6),
+                                                              Math.Round(form.m_CornerBeamLeftOtherSBSH, 6), Math.Round(form.m_CornerBeamLeftOtherSBSSlopeAngle * 180 / Math.PI, 2),
+                                                              Math.Round(form.m_CornerBeamLeftOtherSBSAngle * 180 / Math.PI, 6), form.m_CornerBeamRightType})
                                             form.ComboBoxBeamType.SelectedIndex = 0
                                             form.RadioButtonCutByHCut.Checked = True
                                             form.TextBoxRafterHCut.Text = "0"
@@ -173,9 +197,11 @@ Public Class RidgeGirderHipSleeperTests
 
         Assert.Equal(Result.Succeeded, result)
         Assert.Equal("Width: 152", shown)
+        ' The left end meets the hip, 45° to the girder, with the west slope's rafter beside it; the right end a common rafter.
+        Assert.Equal(New Object() {"Hip", "Left hip/valley", 45.0, 150.0, 36.87, 45.0, "Common"}, corners.ToArray())
         ' The rafters' top is 3962.4 above the wall; their underside 250 along the slope lower, the girder's
         ' side on the wall's axis: top 3756.15 (12.3233 ft), 25 short of the wall.
-        Dim girder = Beams(uiApp).Single(Function(b) b.Id.IntegerValue > 66)
+        Dim girder = Beams(uiApp).Single(Function(b) b.Id.IntegerValue > 68)
         AssertPoint(5, 4 - 25 * Mm, 3756.15 * Mm, Axis(girder).GetEndPoint(0))
         AssertPoint(25 + 25 * Mm, 4 - 25 * Mm, 3756.15 * Mm, Axis(girder).GetEndPoint(1))
         Assert.Equal(0, girder.get_Parameter(BuiltInParameter.STRUCTURAL_BEND_DIR_ANGLE).AsDouble())

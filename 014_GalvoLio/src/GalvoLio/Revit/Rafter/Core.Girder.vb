@@ -54,8 +54,7 @@ Partial Friend Class Core
         data("RafterSlopeAngle") = slope.Angle
         ' Half way up the rafter, under it.
         data("GirderBeamZ") = GuiUnits.FeetToUserUnits((slope.Low.Z + slope.High.Z) / 2) - (rafterH - data("RafterHCut")) / Math.Cos(slope.Angle)
-        SetGirderCornerBeam(data, "Left", rafters.Last())
-        SetGirderCornerBeam(data, "Right", rafters.First())
+        SetGirderCornerBeams(data, rafter, rafters, left)
 
         Dim current = beamTypes.Find(Function(t) t.ToString() = data("BeamType"))
         Dim controlData As Dictionary(Of String, Object) = Nothing
@@ -110,23 +109,121 @@ Partial Friend Class Core
     End Sub
 
     ''' <summary>
-    ''' An outermost rafter as the corner beam at that end of the girder: a common rafter across it.
+    ''' The beam at each end of the girder, as FormGirder reads it: the hip or valley beam that bounds the slope on
+    ''' that side, with the rafter of the other slope beside it, or else the outermost rafter, a common one.
     ''' </summary>
-    Private Shared Sub SetGirderCornerBeam(ByVal data As Dictionary(Of String, Object), ByVal side As String, ByVal rafter As FamilyInstance)
-        Dim slope = SlopeOf(rafter)
-        Dim key = "CornerBeam" & side
+    Private Shared Sub SetGirderCornerBeams(ByVal data As Dictionary(Of String, Object), ByVal rafter As FamilyInstance,
+                                            ByVal rafters As List(Of FamilyInstance), ByVal left As XYZ)
+        Dim oTop As Line = TopLine(rafter)
+        Dim oNormal As XYZ = oTop.Direction.CrossProduct(XYZ.BasisZ).CrossProduct(oTop.Direction).Normalize()
+        Dim dCentre As Double = (TopLine(rafters.First()).Origin.DotProduct(left) + TopLine(rafters.Last()).Origin.DotProduct(left)) / 2
+        Dim oLeftBeam As FamilyInstance = Nothing
+        Dim oRightBeam As FamilyInstance = Nothing
+        Dim lstBeams As New List(Of FamilyInstance)
+        For Each oBeam As FamilyInstance In New FilteredElementCollector(rafter.Document).OfClass(GetType(FamilyInstance)).OfCategory(BuiltInCategory.OST_StructuralFraming)
+            Dim oLocation As LocationCurve = TryCast(oBeam.Location, LocationCurve)
+            If oLocation Is Nothing OrElse Not TypeOf oLocation.Curve Is Line Then Continue For
+            If SlopeOf(oBeam).Uphill Is Nothing Then Continue For
+            lstBeams.Add(oBeam)
+            ' A hip or valley lies with its top in the slope, at an angle to the rafters.
+            Dim oBeamTop As Line = TopLine(oBeam)
+            If Math.Abs(oBeamTop.Direction.DotProduct(oTop.Direction)) > 0.999999 Then Continue For
+            If Math.Abs((oBeamTop.GetEndPoint(0) - oTop.Origin).DotProduct(oNormal)) > 0.01 OrElse Math.Abs((oBeamTop.GetEndPoint(1) - oTop.Origin).DotProduct(oNormal)) > 0.01 Then Continue For
+            Dim dAt As Double = oBeamTop.Evaluate(0.5, True).DotProduct(left)
+            If dAt > dCentre AndAlso (oLeftBeam Is Nothing OrElse dAt > TopLine(oLeftBeam).Evaluate(0.5, True).DotProduct(left)) Then oLeftBeam = oBeam
+            If dAt < dCentre AndAlso (oRightBeam Is Nothing OrElse dAt < TopLine(oRightBeam).Evaluate(0.5, True).DotProduct(left)) Then oRightBeam = oBeam
+        Next
+        If oLeftBeam Is Nothing Then
+            SetGirderCornerBeam(data, "Left", rafters.Last(), False, left, lstBeams)
+        Else
+            SetGirderCornerBeam(data, "Left", oLeftBeam, True, left, lstBeams)
+        End If
+        If oRightBeam Is Nothing Then
+            SetGirderCornerBeam(data, "Right", rafters.First(), False, -left, lstBeams)
+        Else
+            SetGirderCornerBeam(data, "Right", oRightBeam, True, -left, lstBeams)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The corner beam at one end of the girder; outward is the direction of that end along the girder.
+    ''' </summary>
+    Private Shared Sub SetGirderCornerBeam(ByVal data As Dictionary(Of String, Object), ByVal side As String, ByVal beam As FamilyInstance,
+                                           ByVal isCorner As Boolean, ByVal outward As XYZ, ByVal beams As List(Of FamilyInstance))
+        Dim slope As (Low As XYZ, High As XYZ, Uphill As XYZ, Angle As Double) = SlopeOf(beam)
+        Dim key As String = "CornerBeam" & side
         data(key & "BottomZ") = GuiUnits.FeetToUserUnits(slope.Low.Z)
         data(key & "TopZ") = GuiUnits.FeetToUserUnits(slope.High.Z)
-        data(key & "B") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(rafter.Symbol, "b"))
-        data(key & "H") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(rafter.Symbol, "h", "d"))
+        data(key & "B") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(beam.Symbol, "b"))
+        data(key & "H") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(beam.Symbol, "h", "d"))
         data(key & "SlopeAngle") = slope.Angle
-        data(key & "SBSAngle") = Math.PI / 2
-        data(key & "Type") = "Common"
-        For Each name In {"OtherSBSH", "OtherSBSSlopeAngle", "OtherSBSAngle", "_B_Start", "_B_Left_Start", "_B_Right_Start", "_B_End", "_B_Left_End",
-                          "_B_Right_End", "_Horizontal_Start_Cut_From_Top"}
-            data(key & name) = 0.0
-        Next
+        ' The angle in plan between the beam and the girder.
+        data(key & "SBSAngle") = Math.Acos(Math.Abs(slope.Uphill.DotProduct(outward)))
+        data(key & "OtherSBSH") = 0.0
+        data(key & "OtherSBSSlopeAngle") = 0.0
+        data(key & "OtherSBSAngle") = 0.0
+        If Not isCorner Then
+            data(key & "Type") = "Common"
+        Else
+            ' Up the slope a hip turns in over the slope, a valley out of it.
+            If slope.Uphill.DotProduct(outward) < 0 Then
+                data(key & "Type") = "Hip"
+            Else
+                data(key & "Type") = "Valley"
+            End If
+            ' The rafter of the other slope beside it: its top plane holds the beam's top.
+            Dim oTop As Line = TopLine(beam)
+            For Each oOther As FamilyInstance In beams
+                Dim oOtherTop As Line = TopLine(oOther)
+                Dim oOtherSlope As (Low As XYZ, High As XYZ, Uphill As XYZ, Angle As Double) = SlopeOf(oOther)
+                Dim oNormal As XYZ = oOtherTop.Direction.CrossProduct(XYZ.BasisZ).CrossProduct(oOtherTop.Direction).Normalize()
+                If oOther.Id = beam.Id OrElse Math.Abs(oOtherTop.Direction.DotProduct(oTop.Direction)) > 0.999999 Then Continue For
+                If Math.Abs(oOtherSlope.Uphill.DotProduct(outward)) < 0.000001 Then Continue For
+                If Math.Abs((oTop.GetEndPoint(0) - oOtherTop.Origin).DotProduct(oNormal)) < 0.01 AndAlso Math.Abs((oTop.GetEndPoint(1) - oOtherTop.Origin).DotProduct(oNormal)) < 0.01 Then
+                    data(key & "OtherSBSH") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(oOther.Symbol, "h", "d"))
+                    data(key & "OtherSBSSlopeAngle") = oOtherSlope.Angle
+                    data(key & "OtherSBSAngle") = Math.Acos(Math.Abs(slope.Uphill.DotProduct(XYZ.BasisZ.CrossProduct(oOtherSlope.Uphill))))
+                    Exit For
+                End If
+            Next
+        End If
+
+        ' The start is the beam's lower end.
+        Dim oAxis As Curve = CType(beam.Location, LocationCurve).Curve
+        Dim iStart As Integer = 0
+        If oAxis.GetEndPoint(1).Z < oAxis.GetEndPoint(0).Z Then iStart = 1
+        Dim dStart As Double() = EndCutLengths(beam, iStart)
+        Dim dEnd As Double() = EndCutLengths(beam, 1 - iStart)
+        data(key & "_B_Start") = GuiUnits.FeetToUserUnits(dStart(0))
+        data(key & "_B_Left_Start") = GuiUnits.FeetToUserUnits(dStart(1))
+        data(key & "_B_Right_Start") = GuiUnits.FeetToUserUnits(dStart(2))
+        data(key & "_B_End") = GuiUnits.FeetToUserUnits(dEnd(0))
+        data(key & "_B_Left_End") = GuiUnits.FeetToUserUnits(dEnd(1))
+        data(key & "_B_Right_End") = GuiUnits.FeetToUserUnits(dEnd(2))
+        data(key & "_Horizontal_Start_Cut_From_Top") = GuiUnits.FeetToUserUnits(dStart(3))
     End Sub
+
+    ''' <summary>
+    ''' How far in from the end of the beam's axis, in plan, the cut at that end reaches: at the axis, at the left
+    ''' and the right side (looking along the beam) and at the middle of its top; all 0 where the end is not cut.
+    ''' </summary>
+    Private Shared Function EndCutLengths(ByVal beam As FamilyInstance, ByVal iEnd As Integer) As Double()
+        Dim dLengths As Double() = {0, 0, 0, 0}
+        Dim oRef As Reference = StructuralFramingUtils.GetEndReference(beam, iEnd)
+        If oRef Is Nothing Then Return dLengths
+        Dim oPlane As Plane = CType(beam.Document.GetElement(oRef), ReferencePlane).GetPlane()
+        Dim oAxis As Curve = CType(beam.Location, LocationCurve).Curve
+        Dim oEnd As XYZ = oAxis.GetEndPoint(iEnd)
+        Dim oInward As XYZ = oAxis.GetEndPoint(1 - iEnd) - oEnd
+        oInward = New XYZ(oInward.X, oInward.Y, 0).Normalize()
+        If Math.Abs(oInward.DotProduct(oPlane.Normal)) < 0.000001 Then Return dLengths
+        Dim oLeft As XYZ = XYZ.BasisZ.CrossProduct(oAxis.GetEndPoint(1) - oAxis.GetEndPoint(0)).Normalize() * (MyParameter.GetValue(beam.Symbol, "b") / 2)
+        Dim oPoints As XYZ() = {oEnd, oEnd + oLeft, oEnd - oLeft, TopLine(beam).GetEndPoint(iEnd)}
+        For i As Integer = 0 To 3
+            dLengths(i) = Math.Max(0, (oPlane.Origin - oPoints(i)).DotProduct(oPlane.Normal) / oInward.DotProduct(oPlane.Normal))
+        Next
+        Return dLengths
+    End Function
 
     ''' <summary>
     ''' The wall or beam the rafters rest on: its width, and the height of the rafters' top above its axis.

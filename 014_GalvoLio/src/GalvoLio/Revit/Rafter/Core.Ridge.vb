@@ -66,17 +66,7 @@ Partial Friend Class Core
         data("h_Right") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(rightRafter.Symbol, "h", "d"))
         data("Slope_Left") = GuiUnits.RadiansToDegrees(leftSlope.Angle)
         data("Slope_Right") = GuiUnits.RadiansToDegrees(rightSlope.Angle)
-        ' No hip or valley beams meet the ridge's ends.
-        For Each corner In {"CLE", "CRE", "CLS", "CRS"}
-            data(corner & "_b") = 0.0
-            data(corner & "_h") = 0.0
-            data(corner & "_Slope") = 0.0
-            data(corner & "_Angle_To_Ho") = 0.0
-            data(corner & "_type") = ""
-        Next
-        For Each angle In {"Angle_TLS", "Angle_TRS", "Angle_TLE", "Angle_TRE"}
-            data(angle) = 0.0
-        Next
+        SetRidgeCorners(data, doc, u, s, z, along, (reach.Min() + reach.Max()) / 2)
 
         Dim controlData As Dictionary(Of String, Object) = Nothing
         Dim form As FormRidge
@@ -133,6 +123,61 @@ Partial Friend Class Core
         End Using
         form.Dispose()
         Result = Result.Succeeded
+    End Sub
+
+    ''' <summary>
+    ''' The hip and valley beams whose tops meet the ridge line (across it at s, at the height z), as FormRidge reads
+    ''' them: C, the side (L left, R right) and the end (S start, E end; the start is the end before middle along the
+    ''' ridge) name each one, with its size, slope and angle to the ridge (degrees) and its type. Angle_T with the
+    ''' side and end is the angle between it and a level beam that the ridge's end meets across; 0 where there is none.
+    ''' </summary>
+    Private Shared Sub SetRidgeCorners(ByVal data As Dictionary(Of String, Object), ByVal doc As Document, ByVal u As XYZ, ByVal s As Double,
+                                       ByVal z As Double, ByVal along As XYZ, ByVal middle As Double)
+        For Each sCorner As String In {"LE", "RE", "LS", "RS"}
+            data("C" & sCorner & "_b") = 0.0
+            data("C" & sCorner & "_h") = 0.0
+            data("C" & sCorner & "_Slope") = 0.0
+            data("C" & sCorner & "_Angle_To_Ho") = 0.0
+            data("C" & sCorner & "_type") = ""
+            data("Angle_T" & sCorner) = 0.0
+        Next
+
+        Dim lstBeams As New List(Of FamilyInstance)
+        For Each oBeam As FamilyInstance In New FilteredElementCollector(doc).OfClass(GetType(FamilyInstance)).OfCategory(BuiltInCategory.OST_StructuralFraming)
+            Dim oLocation As LocationCurve = TryCast(oBeam.Location, LocationCurve)
+            If oLocation IsNot Nothing AndAlso TypeOf oLocation.Curve Is Line Then lstBeams.Add(oBeam)
+        Next
+
+        For Each oBeam As FamilyInstance In lstBeams
+            Dim oSlope As (Low As XYZ, High As XYZ, Uphill As XYZ, Angle As Double) = SlopeOf(oBeam)
+            ' Rafters run square to the ridge; a hip or valley runs across it at an angle.
+            If oSlope.Uphill Is Nothing OrElse Math.Abs(oSlope.Uphill.DotProduct(along)) < 0.001 Then Continue For
+            If Math.Abs(oSlope.High.DotProduct(u) - s) > 0.01 OrElse Math.Abs(oSlope.High.Z - z) > 0.05 Then Continue For
+
+            Dim sSide As String = "R"
+            If oSlope.Low.DotProduct(u) < s Then sSide = "L"
+            Dim sEnd As String = "E"
+            If oSlope.High.DotProduct(along) < middle Then sEnd = "S"
+            ' A hip runs down out beyond the ridge's end, a valley back along the ridge.
+            Dim bOutward As Boolean = (oSlope.Low.DotProduct(along) < oSlope.High.DotProduct(along)) = (sEnd = "S")
+            Dim sKey As String = "C" & sSide & sEnd
+            data(sKey & "_b") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(oBeam.Symbol, "b"))
+            data(sKey & "_h") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(oBeam.Symbol, "h", "d"))
+            data(sKey & "_Slope") = GuiUnits.RadiansToDegrees(oSlope.Angle)
+            data(sKey & "_Angle_To_Ho") = GuiUnits.RadiansToDegrees(Math.Acos(Math.Abs(oSlope.Uphill.DotProduct(along))))
+            If bOutward Then
+                data(sKey & "_type") = "Hip"
+            Else
+                data(sKey & "_type") = "Valley"
+            End If
+
+            For Each oOther As FamilyInstance In lstBeams
+                Dim oTop As Line = TopLine(oOther)
+                If Math.Abs(oTop.Direction.Z) < 0.000001 AndAlso Math.Abs(oTop.Direction.DotProduct(along)) < 0.999999 AndAlso oTop.Distance(oSlope.High) < 0.05 Then
+                    data("Angle_T" & sSide & sEnd) = GuiUnits.RadiansToDegrees(Math.Acos(Math.Abs(oTop.Direction.DotProduct(oSlope.Uphill))))
+                End If
+            Next
+        Next
     End Sub
 
     ''' <summary>
