@@ -60,6 +60,26 @@ Public Class InsertDormerFrameTests
         Assert.Equal(3000 / 304.8, frame.LookupParameter("FrameLength").AsDouble(), 6)
         Assert.Equal(Math.PI / 4, frame.LookupParameter("FramePitchTopLeft").AsDouble(), 6)
         Assert.Equal({"Center", "1"}, {frame.LookupParameter("FrameJustification").AsString(), frame.LookupParameter("OpeningTypeNone").AsInteger().ToString()})
+
+        ' The frame selected is updated: its family and type stay, it keeps its place and takes the new length.
+        uiApp.ActiveUIDocument.Selection.SetElementIds({frame.Id})
+        Dim shown As New List(Of Object)
+        AnswerEach(Of FormDormerFrame)(Sub() outcome = Runs.Run(New InsertDormerFrame(), uiApp),
+            Sub(form)
+                shown.AddRange({form.ComboBoxFrameFamily.Enabled, form.CheckBoxFramePositionManual.Checked, form.ComboBoxFrameType.Items.Count, form.TextBoxFrameLength.Text})
+                form.CheckBoxFrameLengthManual.Checked = True
+                form.TextBoxFrameLength.Text = "2000"
+                form.ButtonOK.PerformClick()
+            End Sub)
+        Assert.Equal(Result.Succeeded, outcome)
+        Assert.Equal(New Object() {False, True, 1, "3000"}, shown.ToArray())
+        ' Updating lists only the types frames use; inserting, all of them.
+        Dim families = {"Dormer Front Double", "Dormer Side Mono", "Dormer Side Double"}.Select(Function(name) New FilteredElementCollector(doc).OfClass(GetType(Family)).Cast(Of Family)().Single(Function(f) f.Name = name)).ToArray()
+        Assert.Equal({0, 2}, {False, True}.Select(Function(insert) GalvoLio.Revit.Rafter.Core.DormerFrameLoadTypes(families(0), families(1), families(2), insert)("Dormer Side Mono").Count))
+        doc = Saved(uiApp.ActiveUIDocument.Document)
+        frame = New FilteredElementCollector(doc).OfClass(GetType(FamilyInstance)).Cast(Of FamilyInstance)().Single(Function(f) f.Symbol.FamilyName = "Dormer Front Double")
+        Assert.Equal(2000 / 304.8, frame.LookupParameter("FrameLength").AsDouble(), 6)
+        Assert.True(Axis(frame).GetEndPoint(0).IsAlmostEqualTo(New XYZ(0, 0, 10)) AndAlso Axis(frame).GetEndPoint(1).IsAlmostEqualTo(New XYZ(2000 / 304.8, 0, 10), 0.000001))
     End Sub
 
     <Fact>

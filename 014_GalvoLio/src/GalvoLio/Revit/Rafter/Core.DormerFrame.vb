@@ -22,7 +22,8 @@ Partial Friend Class Core
 
     ''' <summary>
     ''' Inserts a dormer frame of the chosen type on the beam or wall picked for its position, with the
-    ''' values of FormDormerFrame as the frame's parameters.
+    ''' values of FormDormerFrame as the frame's parameters; a dormer frame selected is updated instead, and
+    ''' keeps its type and, unless a beam is picked for it, its place.
     ''' </summary>
     Private Sub InsertDormerFrame()
         Dim doc = uiApp.ActiveUIDocument.Document
@@ -32,11 +33,27 @@ Partial Friend Class Core
             Return
         End If
         Dim levels = MyLevel.LevelList2(doc)
+        Dim oFrame As FamilyInstance = Nothing
+        For Each id As ElementId In uiApp.ActiveUIDocument.Selection.GetElementIds()
+            Dim oSelected As FamilyInstance = TryCast(doc.GetElement(id), FamilyInstance)
+            If oSelected IsNot Nothing AndAlso DormerFrameFamilyNames.Contains(oSelected.Symbol.Family.Name) Then oFrame = oSelected
+        Next
+        Dim insertMode As Boolean = (oFrame Is Nothing)
 
         Dim remembered = DormerFrameConfig()
         LoadLastValues("FormDormerFrame", remembered)
+        If Not insertMode Then
+            ' The frame's own values, family, type and level; it stays where it is unless a beam is picked.
+            LoadConfigFromParameters(oFrame, remembered)
+            remembered("FrameFamily") = oFrame.Symbol.Family.Name
+            remembered("FrameType") = oFrame.Symbol.Name
+            remembered("FrameLevel") = MyLevel.Title(CType(doc.GetElement(oFrame.LevelId), Level))
+            remembered("FramePositionManual") = True
+            remembered("FramePositionByPickBeam1") = False
+            remembered("FramePositionByPickBeam2") = False
+        End If
         ' The family, type and level last used may not be in this model.
-        Dim types = DormerFrameLoadTypes(families(0), families(1), families(2), True)
+        Dim types = DormerFrameLoadTypes(families(0), families(1), families(2), insertMode)
         If Not types.ContainsKey(remembered("FrameFamily")) Then remembered("FrameFamily") = families(0).Name
         If Not types(remembered("FrameFamily")).ContainsKey(remembered("FrameType")) Then remembered("FrameType") = types(remembered("FrameFamily")).Keys.First()
         If Not levels.ContainsKey(remembered("FrameLevel")) Then remembered("FrameLevel") = levels.Keys.First()
@@ -61,7 +78,7 @@ Partial Friend Class Core
 
         ' The elements picked so far, by pick; the frame's place is taken from them.
         Dim picked As New Dictionary(Of String, Element)
-        Dim form As New FormDormerFrame(True, config, levels, families(0), families(1), families(2))
+        Dim form As New FormDormerFrame(insertMode, config, levels, families(0), families(1), families(2))
         Do
             Select Case form.ShowDialog()
                 Case DialogResult.Retry
@@ -85,9 +102,19 @@ Partial Friend Class Core
 
         Using t As New Transaction(doc, "Insert dormer frame")
             t.Start()
-            If Not form.SourceSymbol.IsActive Then form.SourceSymbol.Activate()
-            Dim frame = doc.Create.NewFamilyInstance(DormerFrameLine(config, picked, levels), form.SourceSymbol, levels(CStr(config("FrameLevel"))), StructuralType.NonStructural)
-            SetParametersFromConfig(frame, config)
+            If insertMode Then
+                If Not form.SourceSymbol.IsActive Then form.SourceSymbol.Activate()
+                oFrame = doc.Create.NewFamilyInstance(DormerFrameLine(config, picked, levels), form.SourceSymbol, levels(CStr(config("FrameLevel"))), StructuralType.NonStructural)
+            ElseIf CBool(config("FramePositionManual")) Then
+                ' Placed by hand, the frame keeps its start and direction and takes its length, level and offset.
+                Dim oLine As Curve = CType(oFrame.Location, LocationCurve).Curve
+                Dim oDirection As XYZ = (oLine.GetEndPoint(1) - oLine.GetEndPoint(0)).Normalize()
+                Dim oStart As New XYZ(oLine.GetEndPoint(0).X, oLine.GetEndPoint(0).Y, levels(CStr(config("FrameLevel"))).ProjectElevation + CDbl(config("FrameOffset")))
+                CType(oFrame.Location, LocationCurve).Curve = Line.CreateBound(oStart, oStart + oDirection * CDbl(config("FrameLength")))
+            Else
+                CType(oFrame.Location, LocationCurve).Curve = DormerFrameLine(config, picked, levels)
+            End If
+            SetParametersFromConfig(oFrame, config)
             t.Commit()
         End Using
         Result = Result.Succeeded
@@ -258,16 +285,21 @@ Partial Friend Class Core
     End Sub
 
     ''' <summary>
-    ''' The types of the three dormer frame families: family name, then type name.
+    ''' The types of the three dormer frame families: family name, then type name. A frame being updated keeps
+    ''' its type, so then only the types that frames use are listed.
     ''' </summary>
     Public Shared Function DormerFrameLoadTypes(ByVal familyFrontDouble As Family, ByVal familySideMono As Family, ByVal familySideDouble As Family,
                                                 ByVal insertMode As Boolean) As Dictionary(Of String, Dictionary(Of String, FamilySymbol))
         Dim types As New Dictionary(Of String, Dictionary(Of String, FamilySymbol))
+        Dim lstUsed As New List(Of ElementId)
+        For Each oInstance As FamilyInstance In New FilteredElementCollector(familyFrontDouble.Document).OfClass(GetType(FamilyInstance))
+            lstUsed.Add(oInstance.GetTypeId())
+        Next
         For Each family As Family In {familyFrontDouble, familySideMono, familySideDouble}
             types(family.Name) = New Dictionary(Of String, FamilySymbol)
             For Each id As ElementId In family.GetFamilySymbolIds()
                 Dim symbol = CType(family.Document.GetElement(id), FamilySymbol)
-                types(family.Name)(symbol.Name) = symbol
+                If insertMode OrElse lstUsed.Contains(id) Then types(family.Name)(symbol.Name) = symbol
             Next
         Next
         Return types
@@ -277,8 +309,15 @@ Partial Friend Class Core
     ''' Copies the type's parameters into the config values of the same name.
     ''' </summary>
     Public Shared Sub DormerFrameLoadConfigFromType(ByVal frameType As FamilySymbol, ByVal config As Dictionary(Of String, Object))
+        LoadConfigFromParameters(frameType, config)
+    End Sub
+
+    ''' <summary>
+    ''' Copies the element's parameters into the config values of the same name.
+    ''' </summary>
+    Private Shared Sub LoadConfigFromParameters(ByVal elem As Element, ByVal config As Dictionary(Of String, Object))
         For Each key As String In config.Keys.ToList()
-            Dim value As Object = Tallenex.Revit.Libs.MyParameter.GetValue(frameType, key)
+            Dim value As Object = Tallenex.Revit.Libs.MyParameter.GetValue(elem, key)
             If value Is Nothing Then Continue For
             If TypeOf config(key) Is Boolean Then value = CInt(value) <> 0
             config(key) = value
