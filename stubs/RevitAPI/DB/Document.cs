@@ -228,6 +228,27 @@ namespace Autodesk.Revit.DB
         internal override bool Passes(Element element) => element.Category?.BuiltInCategory == _category;
     }
 
+    public partial class ElementMulticategoryFilter : ElementFilter
+    {
+        private readonly ICollection<BuiltInCategory> _categories;
+        public ElementMulticategoryFilter(ICollection<BuiltInCategory> categories) { _categories = categories.ToList(); }
+        internal override bool Passes(Element element) => element.Category != null && _categories.Contains(element.Category.BuiltInCategory);
+    }
+
+    public partial class ElementIsElementTypeFilter : ElementFilter
+    {
+        private readonly bool _inverted;
+        public ElementIsElementTypeFilter(bool inverted) { _inverted = inverted; }
+        internal override bool Passes(Element element) => element is ElementType != _inverted;
+    }
+
+    public partial class LogicalAndFilter : ElementFilter
+    {
+        private readonly ElementFilter _first, _second;
+        public LogicalAndFilter(ElementFilter first, ElementFilter second) { _first = first; _second = second; }
+        internal override bool Passes(Element element) => _first.Passes(element) && _second.Passes(element);
+    }
+
     public partial class FilteredElementCollector : IEnumerable<Element>
     {
         private readonly Document _document;
@@ -249,6 +270,7 @@ namespace Autodesk.Revit.DB
         public FilteredElementCollector OfClass(Type type) => Add(type.IsInstanceOfType);
         public FilteredElementCollector OfCategory(BuiltInCategory category) => Add(e => e.Category?.BuiltInCategory == category);
         public FilteredElementCollector WhereElementIsNotElementType() => Add(e => !(e is ElementType));
+        public FilteredElementCollector WherePasses(ElementFilter filter) => Add(filter.Passes);
 
         public IList<Element> ToElements() => this.ToList();
         public ICollection<ElementId> ToElementIds() => this.Select(e => e.Id).ToList();

@@ -14,6 +14,9 @@ namespace Autodesk.Revit.UI
     public partial class ExternalEvent
     {
         private bool _pending;
+        private IExternalEventHandler _handler;
+
+        public static ExternalEvent Create(IExternalEventHandler handler) => new ExternalEvent { _handler = handler };
 
         public ExternalEventRequest Raise()
         {
