@@ -9,6 +9,8 @@ namespace GalvoLio.Licensing
 
         public static bool CheckForTrussRTLicense() => Refuse("TrussRT");
 
+        public static bool CheckForSortMarkLicense() => Refuse("SortMark");
+
         public static bool CheckForSmartDetailsLicense() => Refuse("SmartDetails");
 
         public static bool CheckForSmartSheetsLicense() => Refuse("SmartSheets");

@@ -1,5 +1,6 @@
 using System;
 using System.IO;
+using System.Linq;
 using Autodesk.Revit.DB;
 using Autodesk.Revit.UI;
 
@@ -22,6 +23,26 @@ namespace GalvoLio.Revit.SortMark.Tests
 
         public static double Number(Document document, int id, string parameter) =>
             document.GetElement(new ElementId(id)).LookupParameter(parameter).AsDouble();
+
+        /// <summary>
+        /// The model as saved and read back.
+        /// </summary>
+        public static Document Saved(UIApplication uiApp)
+        {
+            var path = Path.GetTempFileName();
+            uiApp.ActiveUIDocument.Document.SaveAs(path);
+            return uiApp.Application.OpenDocumentFile(path);
+        }
+
+        public static string TempFolder()
+        {
+            var folder = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName());
+            Directory.CreateDirectory(folder);
+            return folder;
+        }
+
+        public static void Select(UIApplication uiApp, params int[] ids) =>
+            uiApp.ActiveUIDocument.Selection.SetElementIds(ids.Select(id => new ElementId(id)).ToList());
 
         /// <summary>
         /// Runs the change in a transaction, as a command's Core does.

@@ -3,7 +3,6 @@ using System.Reflection;
 using Ac.AppApi.Controllers;
 using Tallenex.Mui;
 using Tallenex.Mui.Utils;
-using GalvoLio.CommonControls.MessageBoxes;
 using GalvoLio.Revit.Extentions.AppVerCheckUtils;
 using GalvoLio.Revit.MenuBuilder;
 using GalvoLio.Revit.SortMark.Commands;

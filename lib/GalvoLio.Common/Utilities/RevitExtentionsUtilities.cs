@@ -29,7 +29,7 @@ namespace GalvoLio.Revit.Extentions.Utilities
             MessageBox.Show(text, ConfigAppDomain.GetComponentDisplayName(), MessageBoxButtons.OK, icon);
         }
 
-        public static void ShowMessage1(string text, MessageBoxIcon icon)
+        public static void ShowMessage1(string text, MessageBoxIcon icon = MessageBoxIcon.Information)
         {
             ShowText(text, icon);
         }

@@ -214,6 +214,11 @@ namespace Autodesk.Revit.DB
         public string Name { get; set; }
         protected override bool AllowsChanges => false;
         public TransactionStatus Assimilate() => Commit();
+        public TransactionStatus Start(string name)
+        {
+            Name = name;
+            return Start();
+        }
     }
 
     public abstract partial class ElementFilter

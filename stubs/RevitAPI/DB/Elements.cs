@@ -201,6 +201,10 @@ namespace Autodesk.Revit.DB
     {
     }
 
+    public partial class CategorySet
+    {
+    }
+
     public abstract partial class Location
     {
         public abstract bool Move(XYZ translation);

@@ -1,0 +1,97 @@
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using Autodesk.Revit.DB;
+using GalvoLio.ElementExtentions;
+using GalvoLio.Global;
+using GalvoLio.Revit.Extentions.Common.Controls.SortMarkClasses.Controllers;
+using GalvoLio.Revit.Extentions.Common.Controls.SortMarkClasses.ElementData;
+using Xunit;
+
+namespace GalvoLio.Revit.SortMark.Tests
+{
+    /// <summary>
+    /// Sorting rooms, spaces, sheets and chosen elements: what to mark is asked for, then the sort
+    /// dialog numbers the elements and each keeps its sort data.
+    /// </summary>
+    public class MarkingTests
+    {
+        [Fact]
+        public void SortRoomsNumbersThemInOrderIntoTheParameterAndKeepsTheirSortData()
+        {
+            var uiApp = Model.Open();
+            var document = uiApp.ActiveUIDocument.Document;
+            var rooms = document.Settings.Categories.get_Item(BuiltInCategory.OST_Rooms);
+            var configurations = Model.TempFolder();
+
+            Ui.Pick("Number");
+            var data = MarkingController.Init(new DocumentContainer(uiApp)).SetAnalysisCategory(rooms).InitializeDataForMarking();
+            Assert.True(Ui.Done());
+            Ui.When("FormSortMark", f =>
+            {
+                Ui.Find<TextBox>(f, "textBoxPrefix").Text = "R-";
+                Ui.Find<NumericUpDown>(f, "numericUpDownDigits").Value = 2;
+                Ui.Click(f, "buttonSort");
+            });
+            var parameter = "";
+            List<Element> processed = null;
+            var exitCode = FormExitCodes.Cancel;
+            Model.Change(document, () => exitCode = MarkingController.SortNew(uiApp, data, ref parameter, ref processed, Model.TempFolder(), configurations, false));
+            Assert.True(Ui.Done());
+
+            Assert.Equal(FormExitCodes.SortElements, exitCode);
+            Assert.Equal("Number", parameter);
+            Assert.Equal(new long[] { 41, 42, 40 }, processed.Select(e => e.Id.Value));
+            var saved = Model.Saved(uiApp);
+            Assert.Equal("R-01", Model.Text(saved, 41, "Number"));
+            Assert.Equal("R-03", Model.Text(saved, 40, "Number"));
+            var sortData = SMElementData.Load(saved.GetElement(new ElementId(40)));
+            Assert.Equal(3, sortData.Number);
+            Assert.Equal("R-03", sortData.Mark);
+            Assert.True(File.Exists(Path.Combine(configurations, "OST_Rooms", "Default.xml")));
+        }
+
+        [Fact]
+        public void SortElementsTakesTheSelectionsCategoryAndTheConfigurationsParameter()
+        {
+            var uiApp = Model.Open();
+            var document = uiApp.ActiveUIDocument.Document;
+            Model.Select(uiApp, 40, 42);
+
+            Ui.Pick("<By configuration>");
+            var data = MarkingController.Init(new DocumentContainer(uiApp)).InitializeDataForMarking();
+            Ui.When("FormSortMark", f =>
+            {
+                Ui.Find<ComboBox>(f, "comboBoxConfiguration").Text = "Rooms by floor";
+                Ui.Find<ComboBox>(f, "comboBoxParameter").SelectedItem = "Number";
+                Ui.Find<ComboBox>(f, "comboBoxOrder").SelectedIndex = 1;
+                Ui.Click(f, "buttonSort");
+            });
+            var parameter = "";
+            List<Element> processed = null;
+            var configurations = Model.TempFolder();
+            Model.Change(document, () => MarkingController.SortNew(uiApp, data, ref parameter, ref processed, Model.TempFolder(), configurations, false));
+            Assert.True(Ui.Done());
+
+            Assert.Equal("1", Model.Text(document, 42, "Number"));
+            Assert.Equal("2", Model.Text(document, 40, "Number"));
+            Assert.Equal("", Model.Text(document, 41, "Number"));
+            Assert.True(File.Exists(Path.Combine(configurations, "OST_Rooms", "Rooms by floor.xml")));
+        }
+
+        [Fact]
+        public void NothingIsMarkedInACategoryWithoutElementsOrWhenThePickIsCancelled()
+        {
+            var uiApp = Model.Open();
+            var document = uiApp.ActiveUIDocument.Document;
+            var container = new DocumentContainer(uiApp);
+
+            Assert.Null(MarkingController.Init(container).SetAnalysisCategory(document.Settings.Categories.get_Item(BuiltInCategory.OST_Ceilings)).InitializeDataForMarking());
+
+            Ui.When("SelectItemWithListView", f => Ui.Click(f, "buttonCancel"));
+            Assert.Null(MarkingController.Init(container).SetAnalysisCategory(document.Settings.Categories.get_Item(BuiltInCategory.OST_Rooms)).InitializeDataForMarking());
+            Assert.True(Ui.Done());
+        }
+    }
+}
