@@ -129,7 +129,7 @@ Partial Friend Class Core
             {"UpdateFromRoof", MyConfigReg.LoadLastValue(key, "GenConfigUpdateFromRoof", CoreConst.Update_From_Roof_Default)},
             {"UpdateConnections", MyConfigReg.LoadLastValue(key, "GenConfigUpdateConnections", CoreConst.Update_Truss_Connections)},
             {"CopeTrusses", DialogTrussDesignSettings.GetCopeTrussesByParams() <> 0}, {"CutTrussElements", CoreConst.Update_Truss_Elements},
-            {"LengthenTrusses", MyConfigReg.LoadLastValue(key, "GenConfigLengthenTrusses", False)}}
+            {"LengthenTrusses", MyConfigReg.LoadLastValue(key, "GenConfigLengthenTrusses", CoreConst.Update_Truss_Elements)}}
         For Each group In GenerateGroups
             config("Generate" & group) = chosen.ContainsKey(group)
             config("TrussType" & group) = If(chosen.ContainsKey(group), chosen(group).FamilyName & ": " & chosen(group).Name, "")
@@ -151,18 +151,41 @@ Partial Friend Class Core
         For Each item In generated
             item.LookupParameter("Cantilever")?.Set(If(CBool(config("Cantilever")), 1, 0))
         Next
-        If CBool(config("UpdateConnections")) Then ConnectTrusses(generated)
+        ' Each truss takes the roof's values over it, then the pitch 0 and the coping asked for; the
+        ' coping distance comes back from the dialog in feet.
+        For Each oTruss As FamilyInstance In generated
+            If CBool(config("UpdateFromRoof")) Then UpdateFromRoofOver(oTruss)
+            Dim dicValues As New Dictionary(Of String, Object)
+            If CBool(config("NoPitch")) Then
+                dicValues("PitchLeft") = 0.0
+                dicValues("PitchRight") = 0.0
+            End If
+            If CBool(config("CopeTrusses")) Then
+                dicValues("CopeTruss") = True
+                dicValues("CopingDistance") = config("CopingDistance")
+            End If
+            WriteParameters(oTruss, dicValues)
+        Next
+        If CBool(config("UpdateConnections")) Then
+            ConnectTrusses(generated, CBool(config("CutTrussElements")), CBool(config("LengthenTrusses")))
+        End If
         Return Result.Succeeded
     End Function
 
     ''' <summary>
     ''' Lays the grid's trusses out again, each group with the type it had (a group new to the
-    ''' layout with its first type).
+    ''' layout with its first type); the trusses of a group the layout no longer has go.
     ''' </summary>
-    Private Sub RegenerateGridTrusses(grid As FamilyInstance)
-        Dim generated = GenerateGridTrusses(grid, LayoutTrussTypes(grid))
+    Private Sub RegenerateGridTrusses(ByVal grid As FamilyInstance)
+        Dim dicTypes As Dictionary(Of String, FamilySymbol) = LayoutTrussTypes(grid)
+        Dim lstDropped As New List(Of ElementId)
+        For Each oTruss As FamilyInstance In GridTrusses(grid)
+            If Not dicTypes.ContainsKey(TrussGroup(oTruss)) Then lstDropped.Add(oTruss.Id)
+        Next
+        If lstDropped.Count > 0 Then m_doc.Delete(lstDropped)
+        Dim generated = GenerateGridTrusses(grid, dicTypes)
         If CBool(MyConfigReg.LoadLastValue(LastValuesKey, "GenConfigUpdateConnections", CoreConst.Update_Truss_Connections)) Then
-            ConnectTrusses(generated)
+            ConnectTrusses(generated, True, True)
         End If
     End Sub
 

@@ -1,5 +1,10 @@
 Imports Autodesk.Revit.DB
+Imports Autodesk.Revit.DB.Structure
 Imports Autodesk.Revit.UI
+Imports Canvas
+Imports GalvoLio.Truss.AssemblyTT.Forms
+Imports GalvoLio.Truss.AssemblyTT.Forms.VM
+Imports GalvoLio.Truss.AssemblyTT.RT
 Imports Tallenex.Revit.Libs
 
 Partial Friend Class Core
@@ -56,6 +61,54 @@ Partial Friend Class Core
     End Function
 
     ''' <summary>
+    ''' The profile editor on a truss of the first common truss type along a picked model line,
+    ''' drawn with the pitches of the roof over it. Its OK raises the event, with the editor as its
+    ''' handler, that creates the truss once the API is free.
+    ''' </summary>
+    Private Function TrussProfileEditor() As Result
+        Dim oType As FamilySymbol = Nothing
+        For Each kvpFamily As KeyValuePair(Of String, Dictionary(Of String, FamilySymbol)) In TrussTypes(m_doc)
+            If oType Is Nothing AndAlso MyTrussTrussB.GetTypeGroup(kvpFamily.Key) = "Common" Then oType = kvpFamily.Value.Values.First()
+        Next
+        If oType Is Nothing Then
+            message = "No truss family of the group 'Common' is loaded."
+            Return Result.Failed
+        End If
+        Dim oLine As ModelLine = TryCast(PickOne(Function(e) TypeOf e Is ModelLine, "Pick the model line the truss spans"), ModelLine)
+        If oLine Is Nothing Then Return Result.Cancelled
+
+        Dim oGenData As New TrussGenData
+        oGenData.Document = m_doc
+        oGenData.TrussType = CType(oType, TrussType)
+        oGenData.Level = TryCast(m_doc.GetElement(oLine.LevelId), Level)
+        oGenData.Start = oLine.GeometryCurve.GetEndPoint(0)
+        oGenData.End = oLine.GeometryCurve.GetEndPoint(1)
+        ' The profile: the span and, under a roof, the ridge where its two pitches meet.
+        Dim dLength As Double = oLine.GeometryCurve.Length
+        Dim oCanvas As New TrussCanvasVM
+        oCanvas.ModelPoints.Add(New UnitPoint(0, 0))
+        Dim oRoof As FootPrintRoof = RoofOver(m_doc, oLine.GeometryCurve.Evaluate(0.5, True))
+        If oRoof IsNot Nothing Then
+            Dim dicRoof As New Dictionary(Of String, Object)
+            ReadRoofAtTruss(oRoof, oGenData.Start, oGenData.End, dicRoof)
+            Dim dLeft As Double = Math.Tan(dicRoof("PitchLeft"))
+            Dim dRight As Double = Math.Tan(dicRoof("PitchRight"))
+            If dLeft > 0 AndAlso dRight > 0 Then
+                oCanvas.ModelPoints.Add(New UnitPoint(dLength * dRight / (dLeft + dRight), dLength * dLeft * dRight / (dLeft + dRight)))
+            End If
+        End If
+        oCanvas.ModelPoints.Add(New UnitPoint(dLength, 0))
+
+        Dim oEditor As New EditProfile
+        oEditor.genData = oGenData
+        oEditor.ProjectDocument = m_doc
+        oEditor.DataContext = oCanvas
+        ModelessCreate.ExEvent = ExternalEvent.Create(oEditor)
+        If oEditor.ShowDialog() = True Then Return Result.Succeeded
+        Return Result.Cancelled
+    End Function
+
+    ''' <summary>
     ''' The end type and cut of the selected trusses, as FormModifyTrussEndsAndOverhang sets them;
     ''' it starts from the first one's.
     ''' </summary>
@@ -76,16 +129,45 @@ Partial Friend Class Core
     End Function
 
     ''' <summary>
+    ''' The web profiles of the side and of the middle, as FormModifyTruss's image lists name and
+    ''' order them.
+    ''' </summary>
+    Private Shared ReadOnly WebProfilesSide As String() = {"web_profile_1_fink", "web_profile_2_queen", "web_profile_3_howe", "web_profile_4_pratt", "web_profile_5_fan", "web_profile_6_modfan"}
+    Private Shared ReadOnly WebProfilesMiddle As String() = {"web_profile_1_fink", "web_profile_2_queen", "web_profile_3_howe", "web_profile_4_pratt", "web_profile_5_fan", "web_profile_6_king"}
+
+    ''' <summary>
     ''' FormModifyTruss for a truss of the group, offering the group's families, each by its type of
-    ''' the name given (else its first).
+    ''' the name given (else its first), and the web profiles they offer.
     ''' </summary>
     Private Function ModifyTrussForm(config As Dictionary(Of String, Object), group As String, typeName As String, Optional hidden As Boolean = False) As FormModifyTruss
         Dim all = TrussTypes(m_doc)
         Dim params = all.Where(Function(f) MyTrussTrussB.GetTypeGroup(f.Key) = group) _
             .ToDictionary(Function(f) f.Key, Function(f) TrussTypeParameters(If(f.Value.ContainsKey(typeName), f.Value(typeName), f.Value.Values.First())))
+        Dim lstFamilies As New List(Of Family)
+        For Each sFamily As String In params.Keys
+            lstFamilies.Add(all(sFamily).Values.First().Family)
+        Next
         Return New FormModifyTruss(config, typeName, MyTrussTrussB.GetFamilyNamePartByGroup(group), group, params,
-                                   all.Keys.Select(Function(n) n.ToLower()).ToList(), New Dictionary(Of String, Integer), New Dictionary(Of String, Integer),
+                                   all.Keys.Select(Function(n) n.ToLower()).ToList(), WebProfiles(lstFamilies, WebProfilesSide), WebProfiles(lstFamilies, WebProfilesMiddle),
                                    MyTrussGrid.GetGroupList(), hidden)
+    End Function
+
+    ''' <summary>
+    ''' The profiles a family offers (its Yes/No parameter of the profile's name set), each with
+    ''' its place in the list.
+    ''' </summary>
+    Private Shared Function WebProfiles(ByVal lstFamilies As List(Of Family), ByVal sProfiles As String()) As Dictionary(Of String, Integer)
+        Dim dicProfiles As New Dictionary(Of String, Integer)
+        For i As Integer = 0 To sProfiles.Length - 1
+            For Each oFamily As Family In lstFamilies
+                Dim oParam As Parameter = oFamily.LookupParameter(sProfiles(i))
+                If oParam IsNot Nothing AndAlso oParam.AsInteger() <> 0 Then
+                    dicProfiles(sProfiles(i)) = i
+                    Exit For
+                End If
+            Next
+        Next
+        Return dicProfiles
     End Function
 
     ''' <summary>
@@ -149,6 +231,13 @@ Partial Friend Class Core
             config(name) = False
         Next
         config("NewFamilyNameCustomPart") = ""
+        ' The truss system the jacks and hip trusses are of: their grid's, else the first.
+        config("TrussSystem") = MyTrussGrid.GetGroupList()(0)
+        Dim oParam As Parameter = truss.LookupParameter("Grid")
+        If oParam IsNot Nothing Then
+            Dim oGrid As FamilyInstance = TryCast(truss.Document.GetElement(oParam.AsElementId()), FamilyInstance)
+            If oGrid IsNot Nothing Then config("TrussSystem") = oGrid.Symbol.LookupParameter("System Type").AsString()
+        End If
         Return config
     End Function
 

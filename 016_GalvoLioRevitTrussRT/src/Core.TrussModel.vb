@@ -99,10 +99,11 @@ Partial Friend Class Core
 
     ''' <summary>
     ''' Connects each truss end that bears on no wall of the roof over it to the truss it meets
-    ''' within the overhang search distance, trimmed or extended along its line: the end moves onto
-    ''' that truss's line and SupportedBy names it (none when no truss is met).
+    ''' within the overhang search distance: SupportedBy names that truss (none when no truss is
+    ''' met), and the end moves onto its line, cut back to it when asked to cut, lengthened to it
+    ''' when asked to lengthen.
     ''' </summary>
-    Friend Shared Sub ConnectTrusses(connected As List(Of FamilyInstance))
+    Friend Shared Sub ConnectTrusses(connected As List(Of FamilyInstance), ByVal bCut As Boolean, ByVal bLengthen As Boolean)
         If connected.Count = 0 Then Return
         Dim doc = connected(0).Document
         Dim all = Trusses(doc)
@@ -131,7 +132,7 @@ Partial Friend Class Core
                     bestAt = along
                 End If
             Next
-            If best IsNot Nothing Then
+            If best IsNot Nothing AndAlso ((bestAt < line.Length AndAlso bCut) OrElse (bestAt > line.Length AndAlso bLengthen)) Then
                 Dim moved = start + direction * bestAt + New XYZ(0, 0, [end].Z - start.Z)
                 CType(item.Location, LocationCurve).Curve = If(start.IsAlmostEqualTo(line.GetEndPoint(0)), Line.CreateBound(start, moved), Line.CreateBound(moved, start))
             End If
@@ -260,6 +261,10 @@ Partial Friend Class Core
         Dim right = MyRoof.GetModelLineInfo(app, roof, FootprintLineAt(roof, [end]), False)
         config("PitchLeft") = left.SlopeAngle
         config("PitchRight") = right.SlopeAngle
+        ' A jack rises from the line it starts on, at that line's pitch, whether it is a side or an
+        ' end jack.
+        config("PitchSide") = left.SlopeAngle
+        config("PitchEnd") = left.SlopeAngle
         config("OverhangStart") = left.Overhang
         config("OverhangEnd") = right.Overhang
         config("OverhangStart_Default") = left.Overhang
@@ -421,14 +426,19 @@ Partial Friend Class Core
     ''' <summary>
     ''' DialogConfigGrid's update from the roof: each locked value takes the roof's, a formed ridge
     ''' is measured from the wall, and a locked heel is the roof's offset from its base (taken to
-    ''' the top faces when the grid is set to them).
+    ''' the top faces when the grid is set to them). A locked width is the roof's with both
+    ''' overhangs, as the dialog stores it: the end overhangs of a hip end, else the side ones.
     ''' </summary>
-    Friend Shared Sub UpdateGridFromRoof(config As Dictionary(Of String, Object), roof As FootPrintRoof)
+    Friend Shared Sub UpdateGridFromRoof(config As Dictionary(Of String, Object), roof As FootPrintRoof, ByVal sEndType As String)
         config("UpdateFromRoof") = True
-        If CBool(config("Locked_RoofWidth")) Then config("Width") = config("Roof_RoofWidth")
         For Each name In {"SidePitch", "EndPitch", "ValleyPitch", "SideOverhang", "EndOverhang", "ValleyOverhang", "Offset", "LeftLineLength", "RightLineLength"}
             If CBool(config("Locked_" & name)) Then config(name) = config("Roof_" & name)
         Next
+        If CBool(config("Locked_RoofWidth")) Then
+            Dim sOverhang As String = "SideOverhang"
+            If sEndType = "Hip End" Then sOverhang = "EndOverhang"
+            config("Width") = (CDbl(config("Roof_RoofWidth")) + CDbl(config(sOverhang)) * 2).ToString()
+        End If
         For Each side In {"Left", "Right"}
             If CBool(config("Locked_" & side & "Ridge")) AndAlso CBool(config("Form" & side & "Ridge")) Then
                 Dim ridge = CDbl(config("Roof_" & side & "Ridge"))

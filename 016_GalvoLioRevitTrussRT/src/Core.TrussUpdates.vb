@@ -18,12 +18,12 @@ Partial Friend Class Core
                 Return Result.Failed
             End If
             Dim config = ReadGrid(grid)
-            UpdateGridFromRoof(config, roof)
+            UpdateGridFromRoof(config, roof, MyTrussGrid.GetTypeEndType(grid.Symbol))
             WriteGrid(grid, config)
             Dim types = GridTrusses(grid).GroupBy(AddressOf TrussGroup).ToDictionary(Function(g) g.Key, Function(g) g.First().Symbol)
             Dim generated = GenerateGridTrusses(grid, types)
             If CBool(MyConfigReg.LoadLastValue(LastValuesKey, "GenConfigUpdateConnections", CoreConst.Update_Truss_Connections)) Then
-                ConnectTrusses(generated)
+                ConnectTrusses(generated, True, True)
             End If
         Next
         Return Result.Succeeded
@@ -57,7 +57,7 @@ Partial Friend Class Core
     Private Function UpdateTrussConnections() As Result
         Dim picked = SelectedOrPicked(AddressOf IsTruss, "Select the trusses to connect")
         If picked.Count = 0 Then Return Result.Cancelled
-        ConnectTrusses(picked.Cast(Of FamilyInstance)().ToList())
+        ConnectTrusses(picked.Cast(Of FamilyInstance)().ToList(), True, True)
         Return Result.Succeeded
     End Function
 

@@ -109,6 +109,8 @@ Partial Friend Class Core
                     Result = CreateTrussFromProfile()
                 Case "TrimExtendTruss"
                     Result = TrimExtendTruss()
+                Case "TrussProfileEditor"
+                    Result = TrussProfileEditor()
                 Case Else
                     message = "The command '" & action & "' is not available."
             End Select

@@ -12,7 +12,7 @@ Public Class CommandsTests
             New CopyTruss(), New AutoCopyOnlyTwoTruss(), New ReplaceTrussWithTrussTypeFromProject(), New ReplaceTrussWithTrussTypeFromOtherTrussType(),
             New TrimExtendTruss(), New FrameTwoBeams(), New FrameTwoBeamsBySize(),
             New InsertTruss(), New ModifyGridB(), New ModifyTrussSystem(), New LoadFamilies(), New LoadFloorFamilies(),
-            New ModifyTrussReplaceWithNew(), New CreateTrussFromProfile()}
+            New ModifyTrussReplaceWithNew(), New CreateTrussFromProfile(), New TrussProfileEditor()}
         For Each cmd In commands
             Dim message = ""
 

@@ -62,6 +62,75 @@ Public Class GridTests
         Dim trusses = Core.GridTrusses(saved)
         Assert.Equal({"Common", "Jack"}, trusses.Select(AddressOf Core.TrussGroup).Distinct().OrderBy(Function(g) g))
         Assert.Equal(Core.GridLayout(saved).Where(Function(p) p.Group = "Common" OrElse p.Group = "Jack").Count(), trusses.Count)
+        ' The width holds the end overhangs of the hip end, after the dialog and after the update
+        ' from the roof alike.
+        Assert.Equal((6096 + 2 * 500) * Mm, saved.LookupParameter("Width").AsDouble(), 9)
+        uiApp.ActiveUIDocument.Selection.SetElementIds({saved.Id})
+        Assert.Equal(Result.Succeeded, TrussModelTests.Run(uiApp, "Modify3DGridAutoB").Result)
+        Assert.Equal((6096 + 2 * 500) * Mm, Grid(Model.Saved(uiApp)).LookupParameter("Width").AsDouble(), 9)
+    End Sub
+
+    ''' <summary>
+    ''' Generates the trusses of a grid inserted on the roof, whose right line is now 40°, past a
+    ''' girder at 3 ft from its end, with the options the step sets.
+    ''' </summary>
+    Private Shared Function Generated(options As Action(Of DialogGenerateTrusses)) As List(Of FamilyInstance)
+        Dim uiApp = Model.Open()
+        Dim doc = uiApp.ActiveUIDocument.Document
+        Using t As New Transaction(doc, "Roof and girder")
+            t.Start()
+            Dim roof = CType(doc.GetElement(New ElementId(50)), FootPrintRoof)
+            Dim right = CType(doc.GetElement(New ElementId(53)), ModelCurve)
+            roof.set_SlopeAngle(right, 40 * Math.PI / 180)
+            Core.PlaceTruss(CType(doc.GetElement(New ElementId(30)), FamilySymbol), CType(doc.GetElement(New ElementId(4)), Level),
+                            New XYZ(27, 0, 9.84251968503937), New XYZ(27, 20, 9.84251968503937), New Dictionary(Of String, Object))
+            t.Commit()
+        End Using
+        PickRoofAndEndLine(uiApp)
+        Ui.When(Of DialogGenerateTrusses)(Sub(d)
+                                              options(d)
+                                              d.ButtonOK.PerformClick()
+                                          End Sub)
+
+        Assert.Equal(Result.Succeeded, New InsertTruss().Start(uiApp, Nothing, False))
+
+        Assert.True(Ui.Done())
+        Return Core.GridTrusses(Grid(Model.Saved(uiApp)))
+    End Function
+
+    ''' <summary>
+    ''' By default the trusses take the roof over them (the right pitch), the end jacks that run
+    ''' past the girder are cut back to it and the side jacks short of the end jacks are lengthened
+    ''' to them; the other way round, the trusses keep the grid's pitch and their lengths and are
+    ''' coped at the coping distance given; with no pitch, none has one.
+    ''' </summary>
+    <Fact>
+    Public Sub GeneratedTrussesTakeTheOptionsChosen()
+        Dim pitch = Function(t As FamilyInstance) t.LookupParameter("PitchRight").AsDouble()
+        Dim common = Function(trusses As List(Of FamilyInstance)) trusses.First(Function(t) Core.TrussGroup(t) = "Common")
+        Dim jack = Function(trusses As List(Of FamilyInstance), x As Double, y As Double) Core.SpanLine(trusses.Single(
+                       Function(t) Core.TrussGroup(t) = "Jack" AndAlso Core.SpanLine(t).GetEndPoint(0).IsAlmostEqualTo(New XYZ(x, y, 9.84251968503937))))
+
+        Dim byDefault = Generated(Sub(d) Assert.False(d.CheckBoxCopeTrusses.Checked))
+        Dim other = Generated(Sub(d)
+                                  d.CheckBoxUpdateFromRoof.Checked = False
+                                  d.CheckBoxCopeTrusses.Checked = True
+                                  d.TextBoxCopingDistance.Text = "50"
+                                  d.CheckBoxCutTrussElements.Checked = False
+                                  d.CheckBoxLengthenTruss.Checked = False
+                              End Sub)
+        Dim flat = Generated(Sub(d) d.CheckBoxNoPitch.Checked = True)
+
+        Assert.Equal(40 * Math.PI / 180, pitch(common(byDefault)), 9)
+        Assert.Equal(30 * Math.PI / 180, pitch(common(other)), 9)
+        Assert.All(flat, Sub(t) Assert.Equal(0, pitch(t)))
+        Assert.All(byDefault, Sub(t) Assert.Equal(0, t.LookupParameter("CopeTruss").AsInteger()))
+        Assert.All(other, Sub(t) Assert.Equal(1, t.LookupParameter("CopeTruss").AsInteger()))
+        Assert.All(other, Sub(t) Assert.Equal(50 * Mm, t.LookupParameter("CopingDistance").AsDouble(), 9))
+        Assert.Equal(3, jack(byDefault, 30, 1200 * Mm).Length, 9)
+        Assert.Equal(1200 * Mm - 45 / 2 * Mm, jack(other, 30, 1200 * Mm).Length, 9)
+        Assert.Equal(2.283464567, jack(byDefault, 600 * Mm, 0).Length, 6)
+        Assert.Equal(600 * Mm, jack(other, 600 * Mm, 0).Length, 9)
     End Sub
 
     ''' <summary>
@@ -154,6 +223,19 @@ Public Class GridTests
         Dim common = Core.GridTrusses(saved).Where(Function(t) Core.TrussGroup(t) = "Common").Select(Function(t) Core.SpanLine(t).Origin.X).OrderBy(Function(x) x).ToList()
         Assert.Equal(900 * Mm, common(1) - common(0), 9)
         Assert.Contains(Core.GridTrusses(saved), Function(t) Core.TrussGroup(t) = "Jack")
+
+        ' The truss system without jacks gives the grid a type without them, and its jacks go.
+        uiApp.ActiveUIDocument.Selection.QueuePick(saved.Id.ToString())
+        Ui.When(Of DialogModifyTrussSystem)(Sub(d)
+                                                d.CheckBoxJackTrusses.Checked = False
+                                                d.OK_Button.PerformClick()
+                                            End Sub)
+        Assert.Equal(Result.Succeeded, TrussModelTests.Run(uiApp, "ModifyTrussSystemB").Result)
+        Assert.True(Ui.Done())
+        saved = Grid(Model.Saved(uiApp))
+        Assert.Equal(0, saved.Symbol.LookupParameter("Jack Truss").AsInteger())
+        Assert.DoesNotContain(Core.GridTrusses(saved), Function(t) Core.TrussGroup(t) = "Jack")
+        Assert.Contains(Core.GridTrusses(saved), Function(t) Core.TrussGroup(t) = "Common")
     End Sub
 
     ''' <summary>
@@ -183,14 +265,19 @@ Public Class GridTests
 
     ''' <summary>
     ''' The roof and floor truss families and the grid family come into a model without them, with
-    ''' their types and the profiles these use; a second load finds them there.
+    ''' their types and the profiles these use, but for the family the dialog leaves out; a second
+    ''' load finds them there.
     ''' </summary>
     <Fact>
     Public Sub LoadFamiliesBringsTheShippedFamilies()
         Dim uiApp = Model.Open("House.xml")
-        Ui.When(Of DialogLoadFamilies)(Sub(d) d.ButtonOK.PerformClick())
+        Dim withoutValley = Sub(d As DialogLoadFamilies)
+                                d.params("TrussB_Valley") = False
+                                d.ButtonOK.PerformClick()
+                            End Sub
+        Ui.When(withoutValley)
         Ui.When(Of DialogLoadFloorFamilies)(Sub(d) d.ButtonOK.PerformClick())
-        Ui.When(Of DialogLoadFamilies)(Sub(d) d.ButtonOK.PerformClick())
+        Ui.When(withoutValley)
 
         Assert.Equal(Result.Succeeded, TrussModelTests.Run(uiApp, "LoadFamilies").Result)
         Assert.Equal(Result.Succeeded, TrussModelTests.Run(uiApp, "LoadFloorFamilies").Result)
@@ -200,6 +287,7 @@ Public Class GridTests
         Assert.Equal(Result.Cancelled, again.Result)
         Dim doc = Model.Saved(uiApp)
         Assert.Equal({"45x145-45x145-45x95-45x95"}, Model.TypeNames(doc, "TrussB_Jack"))
+        Assert.Empty(Model.TypeNames(doc, "TrussB_Valley"))
         Assert.Equal({"45x195-45x195-45x95-45x95"}, Model.TypeNames(doc, "TrussB_F_Common"))
         Assert.Equal(2, Model.TypeNames(doc, "TST 3D Truss System").Count)
         Dim jack = New FilteredElementCollector(doc).OfClass(GetType(FamilySymbol)).Cast(Of FamilySymbol)().Single(Function(s) s.FamilyName = "TrussB_Jack")

@@ -57,7 +57,7 @@ Public Class TrussModelTests
             Next
             config("Spacing") = "600"
             config("HeelHeight") = "250"
-            Core.UpdateGridFromRoof(config, roof)
+            Core.UpdateGridFromRoof(config, roof, CType([Get](doc, typeId), FamilySymbol).LookupParameter("End Type").AsString())
             Core.WriteGrid(grid, config)
             Core.GenerateGridTrusses(grid, New Dictionary(Of String, FamilySymbol) From {{"Common", CType([Get](doc, 30), FamilySymbol)}})
             If Not onRoof Then grid.LookupParameter("Roof").Set(ElementId.InvalidElementId)
@@ -174,8 +174,9 @@ Public Class TrussModelTests
     End Sub
 
     ''' <summary>
-    ''' The truss editor asks for the roof and shows its values; the cantilevered truss takes them,
-    ''' the other family of its group and the cantilever detail chosen.
+    ''' The truss editor asks for the roof and shows its values and the web profiles the group's
+    ''' families offer (the side ones, and the middle ones without a king post); the cantilevered
+    ''' truss takes the values, the other family of its group and the cantilever detail chosen.
     ''' </summary>
     <Fact>
     Public Sub ModifiedTrussTakesTheRoofPickedInTheEditor()
@@ -189,9 +190,12 @@ Public Class TrussModelTests
         uiApp.ActiveUIDocument.Selection.QueuePick(id.ToString())
         uiApp.ActiveUIDocument.Selection.QueuePick("50")
         Dim shown As Double
+        Dim side, middle As List(Of String)
         Ui.When(Of FormModifyTruss)(Sub(f) f.ButtonUpdateTrussFromRoof.PerformClick())
         Ui.When(Of FormModifyTruss)(Sub(f)
                                         shown = f.TextBoxPitchLeft.GuiValue
+                                        side = f.ComboBoxWebProfile2Right.Items.Cast(Of String)().ToList()
+                                        middle = f.ComboBoxWebProfile1Middle.Items.Cast(Of String)().ToList()
                                         f.ComboBoxTrussType.SelectedItem = "TrussB_Common 2 Panels"
                                         f.ButtonCantileverSettings.PerformClick()
                                         f.ButtonOK.PerformClick()
@@ -206,6 +210,9 @@ Public Class TrussModelTests
         Assert.True(Ui.Done())
         Assert.Equal(Result.Succeeded, result)
         Assert.Equal(30 * Math.PI / 180, shown, 9)
+        Dim offered = {"web_profile_1_fink", "web_profile_2_queen", "web_profile_3_howe", "web_profile_4_pratt", "web_profile_5_fan"}
+        Assert.Equal(offered.Concat({"web_profile_6_modfan"}), side)
+        Assert.Equal(offered, middle)
         Dim truss = CType(Model.Saved(uiApp).GetElement(id), FamilyInstance)
         Assert.Equal(30 * Math.PI / 180, Value(truss, "PitchLeft"), 9)
         Assert.Equal(32, truss.Symbol.Id.IntegerValue)

@@ -141,6 +141,11 @@ namespace Autodesk.Revit.DB
 
         protected abstract bool AllowsChanges { get; }
 
+        private static int _started;
+
+        /// <summary>True while a transaction or transaction group of any document is open.</summary>
+        internal static bool AnyStarted => _started > 0;
+
         public TransactionStatus GetStatus() => _status;
 
         public TransactionStatus Start()
@@ -148,6 +153,7 @@ namespace Autodesk.Revit.DB
             if (_status == TransactionStatus.Started)
                 throw new Exceptions.InvalidOperationException("The transaction has already been started.");
             _document.PushSnapshot();
+            System.Threading.Interlocked.Increment(ref _started);
             if (AllowsChanges)
                 _document._openTransactions++;
             return _status = TransactionStatus.Started;
@@ -157,20 +163,25 @@ namespace Autodesk.Revit.DB
         {
             End();
             _document.DropSnapshot();
-            return _status = TransactionStatus.Committed;
+            _status = TransactionStatus.Committed;
+            UI.ExternalEvent.RunRaised();
+            return _status;
         }
 
         public TransactionStatus RollBack()
         {
             End();
             _document.RestoreSnapshot();
-            return _status = TransactionStatus.RolledBack;
+            _status = TransactionStatus.RolledBack;
+            UI.ExternalEvent.RunRaised();
+            return _status;
         }
 
         private void End()
         {
             if (_status != TransactionStatus.Started)
                 throw new Exceptions.InvalidOperationException("The transaction has not been started.");
+            System.Threading.Interlocked.Decrement(ref _started);
             if (AllowsChanges)
                 _document._openTransactions--;
         }

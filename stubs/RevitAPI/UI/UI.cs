@@ -29,7 +29,11 @@ namespace Autodesk.Revit.UI
 
     public partial class UIApplication
     {
-        public UIApplication(ApplicationServices.Application application) { Application = application; }
+        public UIApplication(ApplicationServices.Application application)
+        {
+            Application = application;
+            _session = this;
+        }
 
         public ApplicationServices.Application Application { get; }
         public UIDocument ActiveUIDocument { get; private set; }
