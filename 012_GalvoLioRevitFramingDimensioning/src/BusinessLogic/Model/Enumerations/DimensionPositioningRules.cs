@@ -1,4 +1,4 @@
-namespace GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure
+namespace GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Enumerations
 {
     /// <summary>
     /// Where a main element's dimensions start: every one from the intersections, or not all of them.

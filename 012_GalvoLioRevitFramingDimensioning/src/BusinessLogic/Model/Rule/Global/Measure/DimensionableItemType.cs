@@ -1,4 +1,4 @@
-namespace GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Enumerations
+namespace GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure
 {
     /// <summary>
     /// The kinds of item of a framing element that dimensions measure, in the order of their priority lists.
