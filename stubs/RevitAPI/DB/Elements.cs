@@ -492,6 +492,21 @@ namespace Autodesk.Revit.DB
         internal ElementId HostId { get; set; } = ElementId.InvalidElementId;
         public Element Host => Document?.GetElement(HostId);
         public StructuralType StructuralType { get; internal set; }
+        public bool HandFlipped { get; internal set; }
+        public bool FacingFlipped { get; internal set; }
+        public bool Mirrored { get; internal set; }
+
+        /// <summary>The instance's x axis turned by its rotation, reversed when its hand is flipped.</summary>
+        public XYZ HandOrientation => Turned(1, 0) * (HandFlipped ? -1 : 1);
+
+        /// <summary>The instance's y axis turned by its rotation, reversed when its facing is flipped.</summary>
+        public XYZ FacingOrientation => Turned(0, 1) * (FacingFlipped ? -1 : 1);
+
+        private XYZ Turned(double x, double y)
+        {
+            var angle = (Location as LocationPoint)?.Rotation ?? 0;
+            return new XYZ(x * Math.Cos(angle) - y * Math.Sin(angle), x * Math.Sin(angle) + y * Math.Cos(angle), 0);
+        }
 
         protected override BuiltInCategory DefaultCategory => Symbol?.Category?.BuiltInCategory ?? BuiltInCategory.INVALID;
 
@@ -500,12 +515,18 @@ namespace Autodesk.Revit.DB
             base.CopyFrom(source);
             HostId = ((FamilyInstance)source).HostId;
             StructuralType = ((FamilyInstance)source).StructuralType;
+            HandFlipped = ((FamilyInstance)source).HandFlipped;
+            FacingFlipped = ((FamilyInstance)source).FacingFlipped;
+            Mirrored = ((FamilyInstance)source).Mirrored;
         }
 
         internal override void ReadXml(XElement xml)
         {
             HostId = new ElementId(int.Parse((string)xml.Attribute("host") ?? "-1"));
             StructuralType = (StructuralType)Enum.Parse(typeof(StructuralType), (string)xml.Attribute("structuralType") ?? "NonStructural");
+            HandFlipped = (bool?)xml.Attribute("handFlipped") ?? false;
+            FacingFlipped = (bool?)xml.Attribute("facingFlipped") ?? false;
+            Mirrored = (bool?)xml.Attribute("mirrored") ?? false;
             ReadEndReferences(xml);
             if (StructuralType == StructuralType.Beam)
                 AddFramingParameters();
@@ -516,6 +537,12 @@ namespace Autodesk.Revit.DB
             if (HostId != ElementId.InvalidElementId)
                 xml.SetAttributeValue("host", HostId.Value);
             xml.SetAttributeValue("structuralType", StructuralType);
+            if (HandFlipped)
+                xml.SetAttributeValue("handFlipped", true);
+            if (FacingFlipped)
+                xml.SetAttributeValue("facingFlipped", true);
+            if (Mirrored)
+                xml.SetAttributeValue("mirrored", true);
             WriteEndReferences(xml);
         }
     }
@@ -540,6 +567,25 @@ namespace Autodesk.Revit.DB
         protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_ProjectInformation;
     }
 
+    /// <summary>
+    /// Where the project stands in the shared coordinates: its point is the shared position of the model's
+    /// origin, its rotation the angle from the model's north to true north.
+    /// </summary>
+    public partial class ProjectLocation : Element
+    {
+        /// <summary>Takes shared coordinates into the model's; its inverse gives a model point's shared coordinates.</summary>
+        public Transform GetTotalTransform()
+        {
+            var point = Location as LocationPoint;
+            var angle = point?.Rotation ?? 0;
+            var shared = Transform.Identity;
+            shared.BasisX = new XYZ(Math.Cos(angle), Math.Sin(angle), 0);
+            shared.BasisY = new XYZ(-Math.Sin(angle), Math.Cos(angle), 0);
+            shared.Origin = point?.Point ?? XYZ.Zero;
+            return shared.Inverse;
+        }
+    }
+
     public partial class HostObject : Element
     {
     }
@@ -550,6 +596,9 @@ namespace Autodesk.Revit.DB
 
         /// <summary>The wall's thickness, read from its "Width" parameter.</summary>
         public double Width => LookupParameter("Width")?.AsDouble() ?? 0;
+
+        /// <summary>The side its exterior faces: square to its line, to the left of the way it was drawn.</summary>
+        public XYZ Orientation => (Location as LocationCurve)?.Curve is Line line ? XYZ.BasisZ.CrossProduct(line.Direction) : XYZ.BasisY;
     }
 
     public partial class CeilingAndFloor : HostObject
