@@ -38,9 +38,13 @@ namespace Autodesk.Revit.UI
         public ApplicationServices.Application Application { get; }
         public UIDocument ActiveUIDocument { get; private set; }
 
+        /// <summary>Raised when a view of another document, or of the same, becomes the active one.</summary>
+        public event EventHandler<Events.ViewActivatedEventArgs> ViewActivated;
+
         public UIDocument OpenAndActivateDocument(string path)
         {
             ActiveUIDocument = new UIDocument(Application.OpenDocumentFile(path));
+            ViewActivated?.Invoke(this, new Events.ViewActivatedEventArgs(ActiveUIDocument.Document));
             return ActiveUIDocument;
         }
     }
@@ -55,7 +59,11 @@ namespace Autodesk.Revit.UI
 
         public Document Document { get; }
         public Selection.Selection Selection { get; }
-        public View ActiveView => Document.ActiveView;
+        public View ActiveView
+        {
+            get => Document.ActiveView;
+            set => Document._activeView = value;
+        }
         public void RefreshActiveView() { }
         public void ShowElements(ElementId elementId) { }
     }
@@ -69,6 +77,15 @@ namespace Autodesk.Revit.UI
             Console.WriteLine("[TaskDialog] " + title + ": " + mainInstruction);
             return TaskDialogResult.Close;
         }
+    }
+}
+
+namespace Autodesk.Revit.UI.Events
+{
+    public partial class ViewActivatedEventArgs : EventArgs
+    {
+        internal ViewActivatedEventArgs(Document document) { Document = document; }
+        public Document Document { get; }
     }
 }
 
@@ -115,6 +132,8 @@ namespace Autodesk.Revit.UI.Selection
         public IList<Reference> PickObjects(ObjectType objectType, ISelectionFilter filter, string statusPrompt) =>
             ReadReferences(Next(statusPrompt), objectType).Where(r => Allows(filter, r)).ToList();
 
+        public IList<Reference> PickObjects(ObjectType objectType, string statusPrompt) => PickObjects(objectType, null, statusPrompt);
+
         public XYZ PickPoint(string statusPrompt) => ReadPoint(Next(statusPrompt));
 
         private string Next(string prompt)
@@ -130,7 +149,8 @@ namespace Autodesk.Revit.UI.Selection
             if (filter == null)
                 return true;
             var element = _document.GetElement(reference.ElementId);
-            var allowed = reference.FaceIndex >= 0 ? filter.AllowReference(reference, reference.GlobalPoint) || filter.AllowElement(element) : filter.AllowElement(element);
+            // As in Revit, a picked face must pass both the element and the reference check.
+            var allowed = filter.AllowElement(element) && (reference.FaceIndex < 0 || filter.AllowReference(reference, reference.GlobalPoint));
             if (!allowed)
                 Console.WriteLine("[Pick] element " + reference.ElementId + " is not allowed here");
             return allowed;
