@@ -1,6 +1,7 @@
 Imports Autodesk.Revit.DB
 Imports Autodesk.Revit.UI
 Imports GalvoLio.Truss.AssemblyTT.RT.Util
+Imports Tallenex.Revit.Libs
 
 Partial Friend Class Core
 
@@ -11,15 +12,22 @@ Partial Friend Class Core
     Private Shared ReadOnly TrussTypeLengthParameters As String() = {"SPLM", "SPLC", "VW_O", "BMV", "BMD", "BEV"}
 
     ''' <summary>
+    ''' The texts of a truss type the dialog edits, and the parameters that hold them.
+    ''' </summary>
+    Private Shared ReadOnly TrussTypeTextParameters As New Dictionary(Of String, BuiltInParameter) From {
+        {"TypeMark", BuiltInParameter.ALL_MODEL_TYPE_MARK}, {"Comments", BuiltInParameter.ALL_MODEL_TYPE_COMMENTS},
+        {"Description", BuiltInParameter.ALL_MODEL_DESCRIPTION}}
+
+    ''' <summary>
     ''' The Truss Database Manager; the types it creates and deletes stay when it is closed with OK.
     ''' </summary>
-    Private Function TrussDatabaseManager(trussmode As String) As Result
+    Private Function TrussDatabaseManager(ByVal trussmode As String) As Result
         Dim dlg As New DialogTrussDatabaseManager(uiApp, trussmode)
         If dlg.ShowDialog() = DialogResult.OK Then Return Result.Succeeded
         Return Result.Cancelled
     End Function
 
-    Private Function TrussSystemConfig(trussmode As String) As Result
+    Private Function TrussSystemConfig(ByVal trussmode As String) As Result
         Dim dlg As New DialogConfigTrussSystem(uiApp, FAMILY_GRID_LEFTPART, trussmode)
         If dlg.ShowDialog() = DialogResult.OK Then Return Result.Succeeded
         Return Result.Cancelled
@@ -35,54 +43,62 @@ Partial Friend Class Core
             message = "No truss types found in model. Please run 'Load Truss Types' command."
             Return Result.Failed
         End If
-        Dim grouped = worker.m_TrussTypesGrouped
+        Dim dicGrouped As Dictionary(Of String, Dictionary(Of String, FamilySymbol)) = worker.m_TrussTypesGrouped
 
-        Dim config As New Dictionary(Of String, Dictionary(Of String, Dictionary(Of String, Object)))
-        For Each group In grouped
-            config(group.Key) = New Dictionary(Of String, Dictionary(Of String, Object))
-            For Each familyType In group.Value
-                config(group.Key)(familyType.Key) = ReadTrussTypeConfig(familyType.Value)
+        Dim dicConfig As New Dictionary(Of String, Dictionary(Of String, Dictionary(Of String, Object)))
+        For Each kvpGroup In dicGrouped
+            dicConfig(kvpGroup.Key) = New Dictionary(Of String, Dictionary(Of String, Object))
+            For Each kvpType In kvpGroup.Value
+                dicConfig(kvpGroup.Key)(kvpType.Key) = ReadTrussTypeConfig(kvpType.Value)
             Next
         Next
 
-        Dim dlg As New DialogTrussDesignSettings(config, grouped)
+        Dim dlg As New DialogTrussDesignSettings(dicConfig, dicGrouped)
         dlg.m_Doc = m_doc
         If dlg.ShowDialog() <> DialogResult.OK Then Return Result.Cancelled
 
-        For Each group In dlg.m_TrussTypesConfig
-            For Each familyType In group.Value
-                If CBool(familyType.Value("ModifyMode")) Then WriteTrussTypeConfig(grouped(group.Key)(familyType.Key), familyType.Value)
+        For Each kvpGroup In dlg.m_TrussTypesConfig
+            For Each kvpType In kvpGroup.Value
+                If CBool(kvpType.Value("ModifyMode")) Then WriteTrussTypeConfig(dicGrouped(kvpGroup.Key)(kvpType.Key), kvpType.Value)
             Next
         Next
         Return Result.Succeeded
     End Function
 
-    Private Shared Function ReadTrussTypeConfig(trussType As FamilySymbol) As Dictionary(Of String, Object)
+    ''' <summary>
+    ''' A text the type does not have reads as "", a number as 0.
+    ''' </summary>
+    Private Shared Function ReadTrussTypeConfig(ByVal trussType As FamilySymbol) As Dictionary(Of String, Object)
         Dim config As New Dictionary(Of String, Object)
         config("ModifyMode") = False
-        config("TypeMark") = If(trussType.get_Parameter(BuiltInParameter.ALL_MODEL_TYPE_MARK)?.AsString(), "")
-        config("Comments") = If(trussType.get_Parameter(BuiltInParameter.ALL_MODEL_TYPE_COMMENTS)?.AsString(), "")
-        config("Description") = If(trussType.get_Parameter(BuiltInParameter.ALL_MODEL_DESCRIPTION)?.AsString(), "")
-        config("Centered") = If(trussType.LookupParameter("Centered")?.AsInteger(), 0) <> 0
-        For Each name In TrussTypeLengthParameters
-            config(name) = Math.Round(GuiUnits.FeetToUserUnits(If(trussType.LookupParameter(name)?.AsDouble(), 0)), GuiUnits.RoundLength()).ToString()
+        For Each kvp In TrussTypeTextParameters
+            Dim oParam As Parameter = trussType.get_Parameter(kvp.Value)
+            config(kvp.Key) = ""
+            If oParam IsNot Nothing AndAlso oParam.AsString() IsNot Nothing Then config(kvp.Key) = oParam.AsString()
         Next
-        config("SPLS") = If(trussType.LookupParameter("SPLS")?.AsDouble(), 0).ToString()
+        config("Centered") = CInt(MyParameter.GetValue(trussType, "Centered")) <> 0
+        For Each sName As String In TrussTypeLengthParameters
+            config(sName) = Math.Round(GuiUnits.FeetToUserUnits(CDbl(MyParameter.GetValue(trussType, sName))), GuiUnits.RoundLength()).ToString()
+        Next
+        config("SPLS") = CDbl(MyParameter.GetValue(trussType, "SPLS")).ToString()
         Return config
     End Function
 
     ''' <summary>
     ''' A parameter the type does not have is left out.
     ''' </summary>
-    Private Shared Sub WriteTrussTypeConfig(trussType As FamilySymbol, config As Dictionary(Of String, Object))
-        trussType.get_Parameter(BuiltInParameter.ALL_MODEL_TYPE_MARK)?.Set(CStr(config("TypeMark")))
-        trussType.get_Parameter(BuiltInParameter.ALL_MODEL_TYPE_COMMENTS)?.Set(CStr(config("Comments")))
-        trussType.get_Parameter(BuiltInParameter.ALL_MODEL_DESCRIPTION)?.Set(CStr(config("Description")))
-        trussType.LookupParameter("Centered")?.Set(If(CBool(config("Centered")), 1, 0))
-        For Each name In TrussTypeLengthParameters
-            trussType.LookupParameter(name)?.Set(GuiUnits.UserUnitsToFeet(CDbl(config(name))))
+    Private Shared Sub WriteTrussTypeConfig(ByVal trussType As FamilySymbol, ByVal config As Dictionary(Of String, Object))
+        For Each kvp In TrussTypeTextParameters
+            Dim oParam As Parameter = trussType.get_Parameter(kvp.Value)
+            If oParam IsNot Nothing Then oParam.Set(CStr(config(kvp.Key)))
         Next
-        trussType.LookupParameter("SPLS")?.Set(CDbl(config("SPLS")))
+        Dim dicValues As New Dictionary(Of String, Object)
+        dicValues("Centered") = CBool(config("Centered"))
+        For Each sName As String In TrussTypeLengthParameters
+            dicValues(sName) = GuiUnits.UserUnitsToFeet(CDbl(config(sName)))
+        Next
+        dicValues("SPLS") = CDbl(config("SPLS"))
+        WriteParameters(trussType, dicValues)
     End Sub
 
 End Class

@@ -55,9 +55,13 @@ Partial Friend Class Core
             ' does, and shows lengths in the document's unit system.
             Tallenex.Mui.Utils.Culture.ResetCurrentCultureToOriginal()
             Tallenex.Mui.Utils.Culture.SetEnglishDecimalNumberFormat()
-            Dim metric = m_doc.DisplayUnitSystem = DisplayUnit.METRIC
-            Tallenex.Gui.GuiUnits.UnitSystem = If(metric, Tallenex.Gui.MyUnitSystem.Metric, Tallenex.Gui.MyUnitSystem.Imperial)
-            GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.UnitSystem = If(metric, GalvoLio.Truss.AssemblyTT.RT.Util.MyUnitSystem.Metric, GalvoLio.Truss.AssemblyTT.RT.Util.MyUnitSystem.US_UNITS)
+            If m_doc.DisplayUnitSystem = DisplayUnit.METRIC Then
+                Tallenex.Gui.GuiUnits.UnitSystem = Tallenex.Gui.MyUnitSystem.Metric
+                GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.UnitSystem = GalvoLio.Truss.AssemblyTT.RT.Util.MyUnitSystem.Metric
+            Else
+                Tallenex.Gui.GuiUnits.UnitSystem = Tallenex.Gui.MyUnitSystem.Imperial
+                GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.UnitSystem = GalvoLio.Truss.AssemblyTT.RT.Util.MyUnitSystem.US_UNITS
+            End If
             GalvoLio.Truss.AssemblyTT.GLOBAL_SETTINGS.RECALCULATE_BOTTOM_CHORDS = CBool(Tallenex.Revit.Libs.MyConfigReg.LoadLastValue(
                 LastValuesKey, "CheckBoxRecalculateBottomChord", False))
 
@@ -133,10 +137,12 @@ Partial Friend Class Core
             Try
                 If m_transaction IsNot Nothing AndAlso m_transaction.GetStatus() = TransactionStatus.Started Then m_transaction.RollBack()
                 If m_transactionGroup IsNot Nothing AndAlso m_transactionGroup.GetStatus() = TransactionStatus.Started Then m_transactionGroup.RollBack()
-            Catch
+            Catch exRollBack As Exception
             End Try
         End Try
-        Tallenex.Revit.Libs.MyTrace.WriteLine(action & ": " & Result.ToString() & If(String.IsNullOrEmpty(message), "", " (" & message & ")"))
+        Dim sTrace As String = action & ": " & Result.ToString()
+        If Not String.IsNullOrEmpty(message) Then sTrace = sTrace & " (" & message & ")"
+        Tallenex.Revit.Libs.MyTrace.WriteLine(sTrace)
     End Sub
 
 End Class
