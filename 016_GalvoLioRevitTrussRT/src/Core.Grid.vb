@@ -24,35 +24,42 @@ Partial Friend Class Core
             message = "No truss types found in model. Please run 'Load Roof Truss Families' command."
             Return Result.Failed
         End If
-        Dim gridTypes = LoadGridTypes()
-        If gridTypes.Count = 0 Then
+        Dim dicGridTypes As Dictionary(Of String, FamilySymbol) = LoadGridTypes()
+        If dicGridTypes.Count = 0 Then
             message = "No 3D truss system grid types found in model. Please run 'Load Roof Truss Families' command."
             Return Result.Failed
         End If
 
-        Dim roof As FootPrintRoof = Nothing
-        Dim lines = RoofLineNames.ToDictionary(Function(name) name, Function(name) CType(Nothing, ModelLine))
-        If Not PickRoofLines(roof, lines) Then Return Result.Cancelled
-
-        Dim gridType = gridTypes.Values.OrderBy(Function(t) t.Name).First()
-        Dim grid = PlaceGrid(gridType, MyRoof.GetLevel(roof), CType(lines("LineEnd").GeometryCurve, Line), roof,
-                             lines("LineEnd"), lines("LineLeft"), lines("LineRight"), lines("LineValley"))
-        Dim config = ReadGrid(grid)
-        For Each name In {"RoofWidth", "EndPitch", "EndOverhang", "Offset", "HeelHeight"}
-            config("Locked_" & name) = True
+        Dim oRoof As FootPrintRoof = Nothing
+        Dim dicLines As New Dictionary(Of String, ModelLine)
+        For Each sName As String In RoofLineNames
+            dicLines(sName) = Nothing
         Next
-        For Each name In {"SidePitch", "SideOverhang", "LeftLineLength", "LeftRidge", "RightRidge"}
-            config("Locked_" & name) = lines("LineLeft") IsNot Nothing
-        Next
-        config("Locked_RightLineLength") = lines("LineRight") IsNot Nothing
-        config("Locked_ValleyPitch") = lines("LineValley") IsNot Nothing
-        config("Locked_ValleyOverhang") = lines("LineValley") IsNot Nothing
+        If Not PickRoofLines(oRoof, dicLines) Then Return Result.Cancelled
 
-        Dim dlg As New DialogConfigGrid(gridTypes, config, gridType, False, GridTrussMode(gridType), False, True, roof)
+        ' The grid type first by name.
+        Dim oGridType As FamilySymbol = Nothing
+        For Each oType As FamilySymbol In dicGridTypes.Values
+            If oGridType Is Nothing OrElse String.Compare(oType.Name, oGridType.Name) < 0 Then oGridType = oType
+        Next
+        Dim oGrid As FamilyInstance = PlaceGrid(oGridType, MyRoof.GetLevel(oRoof), CType(dicLines("LineEnd").GeometryCurve, Line), oRoof,
+                                                dicLines("LineEnd"), dicLines("LineLeft"), dicLines("LineRight"), dicLines("LineValley"))
+        Dim config As Dictionary(Of String, Object) = ReadGrid(oGrid)
+        For Each sName As String In {"RoofWidth", "EndPitch", "EndOverhang", "Offset", "HeelHeight"}
+            config("Locked_" & sName) = True
+        Next
+        For Each sName As String In {"SidePitch", "SideOverhang", "LeftLineLength", "LeftRidge", "RightRidge"}
+            config("Locked_" & sName) = dicLines("LineLeft") IsNot Nothing
+        Next
+        config("Locked_RightLineLength") = dicLines("LineRight") IsNot Nothing
+        config("Locked_ValleyPitch") = dicLines("LineValley") IsNot Nothing
+        config("Locked_ValleyOverhang") = dicLines("LineValley") IsNot Nothing
+
+        Dim dlg As New DialogConfigGrid(dicGridTypes, config, oGridType, False, GridTrussMode(oGridType), False, True, oRoof)
         If dlg.ShowDialog() <> DialogResult.OK Then Return Result.Cancelled
-        grid.ChangeTypeId(dlg.m_GridType.Id)
-        WriteGrid(grid, dlg.m_config)
-        Return GenerateTrusses(grid)
+        oGrid.ChangeTypeId(dlg.m_GridType.Id)
+        WriteGrid(oGrid, dlg.m_config)
+        Return GenerateTrusses(oGrid)
     End Function
 
     ''' <summary>
@@ -60,14 +67,14 @@ Partial Friend Class Core
     ''' trusses out again.
     ''' </summary>
     Private Function ModifyGrid() As Result
-        Dim grid = CType(PickOne(AddressOf IsGrid, "Pick a 3D truss system grid"), FamilyInstance)
-        If grid Is Nothing Then Return Result.Cancelled
-        Dim config = ReadGridSystem(grid)
-        Dim dlg As New DialogConfigGrid(LoadGridTypes(), config, grid.Symbol, True, GridTrussMode(grid.Symbol), False, False, GridRoof(grid))
+        Dim oGrid As FamilyInstance = CType(PickOne(AddressOf IsGrid, "Pick a 3D truss system grid"), FamilyInstance)
+        If oGrid Is Nothing Then Return Result.Cancelled
+        Dim config As Dictionary(Of String, Object) = ReadGridSystem(oGrid)
+        Dim dlg As New DialogConfigGrid(LoadGridTypes(), config, oGrid.Symbol, True, GridTrussMode(oGrid.Symbol), False, False, GridRoof(oGrid))
         If dlg.ShowDialog() <> DialogResult.OK Then Return Result.Cancelled
-        grid.ChangeTypeId(dlg.m_GridType.Id)
-        WriteGrid(grid, dlg.m_config)
-        RegenerateGridTrusses(grid)
+        oGrid.ChangeTypeId(dlg.m_GridType.Id)
+        WriteGrid(oGrid, dlg.m_config)
+        RegenerateGridTrusses(oGrid)
         Return Result.Succeeded
     End Function
 
@@ -77,9 +84,9 @@ Partial Friend Class Core
     ''' the rest are the grid's values. Its trusses are laid out again.
     ''' </summary>
     Private Function ModifyTrussSystem() As Result
-        Dim grid = CType(PickOne(AddressOf IsGrid, "Pick a 3D truss system grid"), FamilyInstance)
-        If grid Is Nothing Then Return Result.Cancelled
-        Dim config = ReadGridSystem(grid)
+        Dim oGrid As FamilyInstance = CType(PickOne(AddressOf IsGrid, "Pick a 3D truss system grid"), FamilyInstance)
+        If oGrid Is Nothing Then Return Result.Cancelled
+        Dim config As Dictionary(Of String, Object) = ReadGridSystem(oGrid)
         Dim dlg As New DialogModifyTrussSystem(MyTrussGrid.GetGroupList(), config)
         If dlg.ShowDialog() <> DialogResult.OK Then Return Result.Cancelled
         config = dlg.m_config
@@ -87,15 +94,15 @@ Partial Friend Class Core
         Dim worker As New DialogTrussDesignSettingsWorker(uiApp, FAMILY_GRID_LEFTPART, "B")
         worker.LoadGridTypes()
         worker.LoadTopChords()
-        Dim info = worker.GetGridTypeInfo(grid.Symbol.Name)
-        info.SystemType = CStr(config("group"))
-        info.HipGirderTrusses = CBool(config("HipGirderTrusses"))
-        info.JackTrusses = CBool(config("JackTrusses"))
-        Dim name = worker.ComposeGridTypeName(info, info.IsRotated)
-        If Not worker.GridTypeAlreadyExists(name) Then worker.CreateGridType(name, info)
-        grid.ChangeTypeId(LoadGridTypes()(name).Id)
-        WriteGrid(grid, config)
-        RegenerateGridTrusses(grid)
+        Dim oInfo As MyTrussGrid.GridTypeInfo = worker.GetGridTypeInfo(oGrid.Symbol.Name)
+        oInfo.SystemType = CStr(config("group"))
+        oInfo.HipGirderTrusses = CBool(config("HipGirderTrusses"))
+        oInfo.JackTrusses = CBool(config("JackTrusses"))
+        Dim sName As String = worker.ComposeGridTypeName(oInfo, oInfo.IsRotated)
+        If Not worker.GridTypeAlreadyExists(sName) Then worker.CreateGridType(sName, oInfo)
+        oGrid.ChangeTypeId(LoadGridTypes()(sName).Id)
+        WriteGrid(oGrid, config)
+        RegenerateGridTrusses(oGrid)
         Return Result.Succeeded
     End Function
 
@@ -104,56 +111,74 @@ Partial Friend Class Core
     ''' group of the grid's layout that the model has truss types for is offered, with the type
     ''' its trusses have (or the group's first) chosen.
     ''' </summary>
-    Private Function GenerateTrusses(grid As FamilyInstance) As Result
-        Dim names As New Dictionary(Of String, List(Of String))
-        Dim byName As New Dictionary(Of String, FamilySymbol)
-        For Each family In TrussTypes(m_doc)
-            Dim group = MyTrussTrussB.GetTypeGroup(family.Key)
-            If Not names.ContainsKey(group) Then names(group) = New List(Of String)
-            For Each type In family.Value
-                names(group).Add(family.Key & ": " & type.Key)
-                byName(family.Key & ": " & type.Key) = type.Value
+    Private Function GenerateTrusses(ByVal grid As FamilyInstance) As Result
+        ' Group -> "family: type" names, and the type of each name.
+        Dim dicNames As New Dictionary(Of String, List(Of String))
+        Dim dicByName As New Dictionary(Of String, FamilySymbol)
+        For Each kvpFamily In TrussTypes(m_doc)
+            Dim sGroup As String = MyTrussTrussB.GetTypeGroup(kvpFamily.Key)
+            If Not dicNames.ContainsKey(sGroup) Then dicNames(sGroup) = New List(Of String)
+            For Each kvpType In kvpFamily.Value
+                dicNames(sGroup).Add(kvpFamily.Key & ": " & kvpType.Key)
+                dicByName(kvpFamily.Key & ": " & kvpType.Key) = kvpType.Value
             Next
         Next
-        Dim groups = GridLayout(grid).Select(Function(t) t.Group).Distinct().ToList()
-        Dim chosen = LayoutTrussTypes(grid)
+        Dim lstGroups As List(Of String) = LayoutGroups(grid)
+        Dim lstDisabled As New List(Of String)
+        For Each sGroup As String In lstGroups
+            If Not dicNames.ContainsKey(sGroup) Then lstDisabled.Add(sGroup)
+        Next
+        Dim dicChosen As Dictionary(Of String, FamilySymbol) = LayoutTrussTypes(grid)
 
-        Dim key = LastValuesKey
-        Dim gridType = grid.Symbol
+        Dim sKey As String = LastValuesKey
+        Dim oGridType As FamilySymbol = grid.Symbol
         Dim config As New Dictionary(Of String, Object) From {
-            {"TrussSystemName", gridType.Name}, {"TopChordB", GuiUnits.FeetToUserUnits(gridType.LookupParameter("Truss b").AsDouble())},
-            {"TopChordH", GuiUnits.FeetToUserUnits(gridType.LookupParameter("Top Chord h").AsDouble())}, {"SetBack", GuiUnits.FeetToUserUnits(gridType.LookupParameter("Set Back").AsDouble())},
+            {"TrussSystemName", oGridType.Name}, {"TopChordB", GuiUnits.FeetToUserUnits(oGridType.LookupParameter("Truss b").AsDouble())},
+            {"TopChordH", GuiUnits.FeetToUserUnits(oGridType.LookupParameter("Top Chord h").AsDouble())}, {"SetBack", GuiUnits.FeetToUserUnits(oGridType.LookupParameter("Set Back").AsDouble())},
             {"Span", GuiUnits.FeetToUserUnits(grid.LookupParameter("Width").AsDouble())}, {"CopingDistance", 0.0},
-            {"Cantilever", MyConfigReg.LoadLastValue(key, "GenConfigCantilivered", CoreConst.Cantilivered_Truss)}, {"NoPitch", False},
+            {"Cantilever", MyConfigReg.LoadLastValue(sKey, "GenConfigCantilivered", CoreConst.Cantilivered_Truss)}, {"NoPitch", False},
             {"GenerateJacksOnLeft", True}, {"GenerateJacksOnRight", True},
-            {"UpdateFromRoof", MyConfigReg.LoadLastValue(key, "GenConfigUpdateFromRoof", CoreConst.Update_From_Roof_Default)},
-            {"UpdateConnections", MyConfigReg.LoadLastValue(key, "GenConfigUpdateConnections", CoreConst.Update_Truss_Connections)},
+            {"UpdateFromRoof", MyConfigReg.LoadLastValue(sKey, "GenConfigUpdateFromRoof", CoreConst.Update_From_Roof_Default)},
+            {"UpdateConnections", MyConfigReg.LoadLastValue(sKey, "GenConfigUpdateConnections", CoreConst.Update_Truss_Connections)},
             {"CopeTrusses", DialogTrussDesignSettings.GetCopeTrussesByParams() <> 0}, {"CutTrussElements", CoreConst.Update_Truss_Elements},
-            {"LengthenTrusses", MyConfigReg.LoadLastValue(key, "GenConfigLengthenTrusses", CoreConst.Update_Truss_Elements)}}
-        For Each group In GenerateGroups
-            config("Generate" & group) = chosen.ContainsKey(group)
-            config("TrussType" & group) = If(chosen.ContainsKey(group), chosen(group).FamilyName & ": " & chosen(group).Name, "")
+            {"LengthenTrusses", MyConfigReg.LoadLastValue(sKey, "GenConfigLengthenTrusses", CoreConst.Update_Truss_Elements)}}
+        For Each sGroup As String In GenerateGroups
+            config("Generate" & sGroup) = dicChosen.ContainsKey(sGroup)
+            config("TrussType" & sGroup) = ""
+            If dicChosen.ContainsKey(sGroup) Then config("TrussType" & sGroup) = dicChosen(sGroup).FamilyName & ": " & dicChosen(sGroup).Name
         Next
 
-        Dim dlg As New DialogGenerateTrusses(config, names, groups, groups.Where(Function(g) Not names.ContainsKey(g)).ToList(), uiApp, True, False, "B")
+        Dim dlg As New DialogGenerateTrusses(config, dicNames, lstGroups, lstDisabled, uiApp, True, False, "B")
         If dlg.ShowDialog() <> DialogResult.OK Then Return Result.Cancelled
 
-        Dim types = GenerateGroups.Where(Function(g) CBool(config("Generate" & g))).ToDictionary(Function(g) g, Function(g) byName(CStr(config("TrussType" & g))))
-        Dim generated = GenerateGridTrusses(grid, types)
-        Dim line = CType(CType(grid.Location, LocationCurve).Curve, Line)
-        For Each item In generated.Where(Function(t) TrussGroup(t) = "Jack").ToList()
-            Dim along = (SpanLine(item).GetEndPoint(0) - line.Origin).DotProduct(line.Direction)
-            If (along < 0.001 AndAlso Not CBool(config("GenerateJacksOnLeft"))) OrElse (along > line.Length - 0.001 AndAlso Not CBool(config("GenerateJacksOnRight"))) Then
-                m_doc.Delete(item.Id)
-                generated.Remove(item)
+        Dim dicTypes As New Dictionary(Of String, FamilySymbol)
+        For Each sGroup As String In GenerateGroups
+            If CBool(config("Generate" & sGroup)) Then dicTypes(sGroup) = dicByName(CStr(config("TrussType" & sGroup)))
+        Next
+        Dim lstGenerated As List(Of FamilyInstance) = GenerateGridTrusses(grid, dicTypes)
+        ' The jacks of the left end start on the grid's line, those of the right end at its end.
+        Dim oLine As Line = CType(CType(grid.Location, LocationCurve).Curve, Line)
+        For Each oTruss As FamilyInstance In New List(Of FamilyInstance)(lstGenerated)
+            If TrussGroup(oTruss) <> "Jack" Then Continue For
+            Dim dAlong As Double = (SpanLine(oTruss).GetEndPoint(0) - oLine.Origin).DotProduct(oLine.Direction)
+            If (dAlong < 0.001 AndAlso Not CBool(config("GenerateJacksOnLeft"))) OrElse (dAlong > oLine.Length - 0.001 AndAlso Not CBool(config("GenerateJacksOnRight"))) Then
+                m_doc.Delete(oTruss.Id)
+                lstGenerated.Remove(oTruss)
             End If
         Next
-        For Each item In generated
-            item.LookupParameter("Cantilever")?.Set(If(CBool(config("Cantilever")), 1, 0))
+        For Each oTruss As FamilyInstance In lstGenerated
+            Dim oCantilever As Parameter = oTruss.LookupParameter("Cantilever")
+            If oCantilever IsNot Nothing Then
+                If CBool(config("Cantilever")) Then
+                    oCantilever.Set(1)
+                Else
+                    oCantilever.Set(0)
+                End If
+            End If
         Next
         ' Each truss takes the roof's values over it, then the pitch 0 and the coping asked for; the
         ' coping distance comes back from the dialog in feet.
-        For Each oTruss As FamilyInstance In generated
+        For Each oTruss As FamilyInstance In lstGenerated
             If CBool(config("UpdateFromRoof")) Then UpdateFromRoofOver(oTruss)
             Dim dicValues As New Dictionary(Of String, Object)
             If CBool(config("NoPitch")) Then
@@ -167,7 +192,7 @@ Partial Friend Class Core
             WriteParameters(oTruss, dicValues)
         Next
         If CBool(config("UpdateConnections")) Then
-            ConnectTrusses(generated, CBool(config("CutTrussElements")), CBool(config("LengthenTrusses")))
+            ConnectTrusses(lstGenerated, CBool(config("CutTrussElements")), CBool(config("LengthenTrusses")))
         End If
         Return Result.Succeeded
     End Function
@@ -183,37 +208,61 @@ Partial Friend Class Core
             If Not dicTypes.ContainsKey(TrussGroup(oTruss)) Then lstDropped.Add(oTruss.Id)
         Next
         If lstDropped.Count > 0 Then m_doc.Delete(lstDropped)
-        Dim generated = GenerateGridTrusses(grid, dicTypes)
+        Dim lstGenerated As List(Of FamilyInstance) = GenerateGridTrusses(grid, dicTypes)
         If CBool(MyConfigReg.LoadLastValue(LastValuesKey, "GenConfigUpdateConnections", CoreConst.Update_Truss_Connections)) Then
-            ConnectTrusses(generated, True, True)
+            ConnectTrusses(lstGenerated, True, True)
         End If
     End Sub
 
     ''' <summary>
-    ''' For each truss group of the grid's layout that the model has types for: the type of the
-    ''' grid's trusses of that group, else the group's first.
+    ''' The truss groups of the grid's layout, each once, in the order they come.
     ''' </summary>
-    Private Function LayoutTrussTypes(grid As FamilyInstance) As Dictionary(Of String, FamilySymbol)
-        Dim had = GridTrusses(grid).GroupBy(AddressOf TrussGroup).ToDictionary(Function(g) g.Key, Function(g) g.First().Symbol)
-        Dim types As New Dictionary(Of String, FamilySymbol)
-        For Each group In GridLayout(grid).Select(Function(t) t.Group).Distinct()
-            If had.ContainsKey(group) Then
-                types(group) = had(group)
+    Private Shared Function LayoutGroups(ByVal grid As FamilyInstance) As List(Of String)
+        Dim lstGroups As New List(Of String)
+        For Each oPlacement As TrussPlacement In GridLayout(grid)
+            If Not lstGroups.Contains(oPlacement.Group) Then lstGroups.Add(oPlacement.Group)
+        Next
+        Return lstGroups
+    End Function
+
+    ''' <summary>
+    ''' For each truss group of the grid's layout that the model has types for: the type of the
+    ''' grid's trusses of that group, else the group's first (of its first family by name, by name).
+    ''' </summary>
+    Private Function LayoutTrussTypes(ByVal grid As FamilyInstance) As Dictionary(Of String, FamilySymbol)
+        Dim dicHad As New Dictionary(Of String, FamilySymbol)
+        For Each oTruss As FamilyInstance In GridTrusses(grid)
+            If Not dicHad.ContainsKey(TrussGroup(oTruss)) Then dicHad(TrussGroup(oTruss)) = oTruss.Symbol
+        Next
+        Dim dicTypes As New Dictionary(Of String, FamilySymbol)
+        For Each sGroup As String In LayoutGroups(grid)
+            If dicHad.ContainsKey(sGroup) Then
+                dicTypes(sGroup) = dicHad(sGroup)
             Else
-                Dim first = TrussTypes(m_doc).Where(Function(f) MyTrussTrussB.GetTypeGroup(f.Key) = group).OrderBy(Function(f) f.Key) _
-                    .SelectMany(Function(f) f.Value.OrderBy(Function(t) t.Key).Select(Function(t) t.Value)).FirstOrDefault()
-                If first IsNot Nothing Then types(group) = first
+                Dim sFirstFamily As String = Nothing
+                Dim dicFamilies As Dictionary(Of String, Dictionary(Of String, FamilySymbol)) = TrussTypes(m_doc)
+                For Each sFamily As String In dicFamilies.Keys
+                    If MyTrussTrussB.GetTypeGroup(sFamily) <> sGroup Then Continue For
+                    If sFirstFamily Is Nothing OrElse String.Compare(sFamily, sFirstFamily) < 0 Then sFirstFamily = sFamily
+                Next
+                If sFirstFamily IsNot Nothing Then
+                    Dim sFirstType As String = Nothing
+                    For Each sType As String In dicFamilies(sFirstFamily).Keys
+                        If sFirstType Is Nothing OrElse String.Compare(sType, sFirstType) < 0 Then sFirstType = sType
+                    Next
+                    dicTypes(sGroup) = dicFamilies(sFirstFamily)(sFirstType)
+                End If
             End If
         Next
-        Return types
+        Return dicTypes
     End Function
 
     ''' <summary>
     ''' The grid's values with those of its type DialogModifyTrussSystem shows, and the side jack
     ''' offset its layout takes (the spacing) as DialogConfigGridHip shows it.
     ''' </summary>
-    Private Shared Function ReadGridSystem(grid As FamilyInstance) As Dictionary(Of String, Object)
-        Dim config = ReadGrid(grid)
+    Private Shared Function ReadGridSystem(ByVal grid As FamilyInstance) As Dictionary(Of String, Object)
+        Dim config As Dictionary(Of String, Object) = ReadGrid(grid)
         config("group") = grid.Symbol.LookupParameter("System Type").AsString()
         config("EndType") = MyTrussGrid.GetTypeEndType(grid.Symbol)
         config("HipGirderTrusses") = MyTrussGrid.HipGirder(grid.Symbol)
@@ -226,15 +275,19 @@ Partial Friend Class Core
     ''' Grid type name -&gt; grid type.
     ''' </summary>
     Private Function LoadGridTypes() As Dictionary(Of String, FamilySymbol)
-        Return New FilteredElementCollector(m_doc).OfClass(GetType(FamilySymbol)).Cast(Of FamilySymbol)() _
-            .Where(Function(s) s.FamilyName.StartsWith(FAMILY_GRID_LEFTPART)).ToDictionary(Function(s) s.Name)
+        Dim dicTypes As New Dictionary(Of String, FamilySymbol)
+        For Each oSymbol As FamilySymbol In New FilteredElementCollector(m_doc).OfClass(GetType(FamilySymbol))
+            If oSymbol.FamilyName.StartsWith(FAMILY_GRID_LEFTPART) Then dicTypes.Add(oSymbol.Name, oSymbol)
+        Next
+        Return dicTypes
     End Function
 
     ''' <summary>
     ''' DialogConfigGrid's truss mode: "T" for a grid type with jack trusses, else "G".
     ''' </summary>
-    Private Shared Function GridTrussMode(gridType As FamilySymbol) As String
-        Return If(gridType.LookupParameter("Jack Truss").AsInteger() <> 0, "T", "G")
+    Private Shared Function GridTrussMode(ByVal gridType As FamilySymbol) As String
+        If gridType.LookupParameter("Jack Truss").AsInteger() <> 0 Then Return "T"
+        Return "G"
     End Function
 
     ''' <summary>
@@ -243,64 +296,85 @@ Partial Friend Class Core
     ''' shown again, with the line just shown marked. A new end line brings the left and right
     ''' lines that meet it, where none are attached. False on Cancel.
     ''' </summary>
-    Private Function PickRoofLines(ByRef roof As FootPrintRoof, lines As Dictionary(Of String, ModelLine)) As Boolean
-        Dim uiDoc = uiApp.ActiveUIDocument
-        Dim calculated = False
-        Dim shown = ""
+    Private Function PickRoofLines(ByRef roof As FootPrintRoof, ByVal lines As Dictionary(Of String, ModelLine)) As Boolean
+        Dim oUiDoc As UIDocument = uiApp.ActiveUIDocument
+        Dim bCalculated As Boolean = False
+        Dim sShown As String = ""
         Do
-            Dim dlg As New DialogPickRoofLines(True, calculated, uiApp.Application, roof, lines("LineEnd"), lines("LineLeft"), lines("LineRight"), lines("LineValley"),
-                                               shown = "LineEnd", shown = "LineLeft", shown = "LineRight", shown = "LineValley")
-            Dim answer = dlg.ShowDialog()
+            Dim dlg As New DialogPickRoofLines(True, bCalculated, uiApp.Application, roof, lines("LineEnd"), lines("LineLeft"), lines("LineRight"), lines("LineValley"),
+                                               sShown = "LineEnd", sShown = "LineLeft", sShown = "LineRight", sShown = "LineValley")
+            Dim answer As DialogResult = dlg.ShowDialog()
             If answer = DialogResult.OK Then Return True
             If answer <> DialogResult.Yes Then Return False
-            shown = ""
-            Dim current = roof
+            sShown = ""
+            Dim oCurrent As FootPrintRoof = roof
             Select Case dlg.action
                 Case "Pick"
                     If dlg.what = "Roof" Then
-                        Dim picked = CType(PickOne(Function(e) TypeOf e Is FootPrintRoof, "Pick a footprint roof"), FootPrintRoof)
-                        If picked IsNot Nothing AndAlso (roof Is Nothing OrElse picked.Id <> roof.Id) Then
-                            roof = picked
-                            For Each name In RoofLineNames
-                                lines(name) = Nothing
+                        Dim oPicked As FootPrintRoof = CType(PickOne(AddressOf IsFootPrintRoof, "Pick a footprint roof"), FootPrintRoof)
+                        If oPicked IsNot Nothing AndAlso (roof Is Nothing OrElse oPicked.Id <> roof.Id) Then
+                            roof = oPicked
+                            For Each sName As String In RoofLineNames
+                                lines(sName) = Nothing
                             Next
                         End If
                     Else
-                        Dim picked = CType(PickOne(Function(e) FootprintLines(current).Any(Function(l) l.Id = e.Id), "Pick a line of the roof's footprint"), ModelLine)
-                        If picked IsNot Nothing Then
-                            lines(dlg.what) = picked
+                        Dim oPicked As ModelLine = CType(PickOne(Function(e) IsFootprintLine(oCurrent, e), "Pick a line of the roof's footprint"), ModelLine)
+                        If oPicked IsNot Nothing Then
+                            lines(dlg.what) = oPicked
                             If dlg.what = "LineEnd" Then
-                                calculated = True
+                                bCalculated = True
                                 AdjoiningLines(roof, lines)
                             End If
                         End If
                     End If
                 Case "Remove"
                     If dlg.what = "Roof" Then roof = Nothing
-                    For Each name In RoofLineNames
-                        If dlg.what = "Roof" OrElse dlg.what = name Then lines(name) = Nothing
+                    For Each sName As String In RoofLineNames
+                        If dlg.what = "Roof" OrElse dlg.what = sName Then lines(sName) = Nothing
                     Next
                 Case "Show"
-                    Dim id = If(dlg.what = "Roof", roof.Id, lines(dlg.what).Id)
-                    uiDoc.ShowElements(id)
-                    uiDoc.Selection.SetElementIds(New List(Of ElementId) From {id})
-                    shown = dlg.what
+                    Dim oId As ElementId
+                    If dlg.what = "Roof" Then
+                        oId = roof.Id
+                    Else
+                        oId = lines(dlg.what).Id
+                    End If
+                    oUiDoc.ShowElements(oId)
+                    oUiDoc.Selection.SetElementIds(New List(Of ElementId) From {oId})
+                    sShown = dlg.what
             End Select
         Loop
+    End Function
+
+    ''' <summary>
+    ''' True when the element is one of the lines of the roof's footprint.
+    ''' </summary>
+    Private Shared Function IsFootprintLine(ByVal roof As FootPrintRoof, ByVal oElement As Element) As Boolean
+        For Each oLine As ModelLine In FootprintLines(roof)
+            If oLine.Id = oElement.Id Then Return True
+        Next
+        Return False
     End Function
 
     ''' <summary>
     ''' The left and right lines not attached yet become the footprint lines that meet the end
     ''' line at its start and at its end.
     ''' </summary>
-    Private Shared Sub AdjoiningLines(roof As FootPrintRoof, lines As Dictionary(Of String, ModelLine))
-        Dim endLine = lines("LineEnd").GeometryCurve
-        For Each line In FootprintLines(roof).Where(Function(l) l.Id <> lines("LineEnd").Id)
-            Dim c = line.GeometryCurve
-            Dim meets = Function(p As XYZ) c.GetEndPoint(0).IsAlmostEqualTo(p) OrElse c.GetEndPoint(1).IsAlmostEqualTo(p)
-            If lines("LineLeft") Is Nothing AndAlso meets(endLine.GetEndPoint(0)) Then lines("LineLeft") = line
-            If lines("LineRight") Is Nothing AndAlso meets(endLine.GetEndPoint(1)) Then lines("LineRight") = line
+    Private Shared Sub AdjoiningLines(ByVal roof As FootPrintRoof, ByVal lines As Dictionary(Of String, ModelLine))
+        Dim oEndLine As Curve = lines("LineEnd").GeometryCurve
+        For Each oLine As ModelLine In FootprintLines(roof)
+            If oLine.Id = lines("LineEnd").Id Then Continue For
+            If lines("LineLeft") Is Nothing AndAlso Meets(oLine.GeometryCurve, oEndLine.GetEndPoint(0)) Then lines("LineLeft") = oLine
+            If lines("LineRight") Is Nothing AndAlso Meets(oLine.GeometryCurve, oEndLine.GetEndPoint(1)) Then lines("LineRight") = oLine
         Next
     End Sub
+
+    ''' <summary>
+    ''' True when the curve starts or ends at the point.
+    ''' </summary>
+    Private Shared Function Meets(ByVal oCurve As Curve, ByVal oPoint As XYZ) As Boolean
+        Return oCurve.GetEndPoint(0).IsAlmostEqualTo(oPoint) OrElse oCurve.GetEndPoint(1).IsAlmostEqualTo(oPoint)
+    End Function
 
 End Class
