@@ -10,7 +10,9 @@ Partial Friend Class Core
     ''' Families the model already has stay as they are.
     ''' </summary>
     Private Function LoadFamilies(ByVal floor As Boolean) As Result
-        Dim libraryPath As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Core).Assembly.Location), "Families", If(floor, "Floor", "Roof"))
+        Dim sKind As String = "Roof"
+        If floor Then sKind = "Floor"
+        Dim libraryPath As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Core).Assembly.Location), "Families", sKind)
         Dim dicFamilies As New Dictionary(Of String, Object)
         Dim sFiles As String() = IO.Directory.GetFiles(libraryPath, "*.rfa")
         Array.Sort(sFiles)
@@ -25,12 +27,12 @@ Partial Friend Class Core
         End If
         If dlg.ShowDialog() <> DialogResult.OK Then Return Result.Cancelled
 
-        Dim loaded = 0
+        Dim iLoaded As Integer = 0
         For Each kvp As KeyValuePair(Of String, Object) In dicFamilies
-            Dim family As Family = Nothing
-            If CBool(kvp.Value) AndAlso m_doc.LoadFamily(IO.Path.Combine(libraryPath, kvp.Key & ".rfa"), family) Then loaded += 1
+            Dim oFamily As Family = Nothing
+            If CBool(kvp.Value) AndAlso m_doc.LoadFamily(IO.Path.Combine(libraryPath, kvp.Key & ".rfa"), oFamily) Then iLoaded += 1
         Next
-        If loaded = 0 Then
+        If iLoaded = 0 Then
             message = "The truss families of " & libraryPath & " are already loaded."
             Return Result.Cancelled
         End If

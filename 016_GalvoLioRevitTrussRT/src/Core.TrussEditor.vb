@@ -10,16 +10,23 @@ Imports Tallenex.Revit.Libs
 Partial Friend Class Core
 
     ''' <summary>
+    ''' The web profiles of the side and of the middle, as FormModifyTruss's image lists name and
+    ''' order them.
+    ''' </summary>
+    Private Shared ReadOnly WebProfilesSide As String() = {"web_profile_1_fink", "web_profile_2_queen", "web_profile_3_howe", "web_profile_4_pratt", "web_profile_5_fan", "web_profile_6_modfan"}
+    Private Shared ReadOnly WebProfilesMiddle As String() = {"web_profile_1_fink", "web_profile_2_queen", "web_profile_3_howe", "web_profile_4_pratt", "web_profile_5_fan", "web_profile_6_king"}
+
+    ''' <summary>
     ''' The truss editor on a picked truss; on OK the truss takes the family and values chosen.
     ''' </summary>
     Private Function ModifyTrussReplaceWithNew() As Result
-        Dim picked = SelectedOrPicked(AddressOf IsTruss, "Select the truss to modify")
-        If picked.Count = 0 Then Return Result.Cancelled
-        Dim truss = CType(picked(0), FamilyInstance)
-        Dim line = SpanLine(truss)
-        Dim form = ModifyTrussForm(TrussConfig(truss), TrussGroup(truss), truss.Symbol.Name)
-        If ShowModifyTruss(form, line.GetEndPoint(0), line.GetEndPoint(1)) <> DialogResult.OK Then Return Result.Cancelled
-        ApplyTrussConfig(truss, form.m_config)
+        Dim lstPicked As List(Of Element) = SelectedOrPicked(AddressOf IsTruss, "Select the truss to modify")
+        If lstPicked.Count = 0 Then Return Result.Cancelled
+        Dim oTruss As FamilyInstance = CType(lstPicked(0), FamilyInstance)
+        Dim oLine As Line = SpanLine(oTruss)
+        Dim form As FormModifyTruss = ModifyTrussForm(TrussConfig(oTruss), TrussGroup(oTruss), oTruss.Symbol.Name)
+        If ShowModifyTruss(form, oLine.GetEndPoint(0), oLine.GetEndPoint(1)) <> DialogResult.OK Then Return Result.Cancelled
+        ApplyTrussConfig(oTruss, form.m_config)
         Return Result.Succeeded
     End Function
 
@@ -29,34 +36,34 @@ Partial Friend Class Core
     ''' </summary>
     Private Function CreateTrussFromProfile() As Result
         Const group As String = "Common"
-        Dim families = TrussTypes(m_doc).Where(Function(f) MyTrussTrussB.GetTypeGroup(f.Key) = group).ToList()
-        If families.Count = 0 Then
+        Dim sFamily As String = FirstFamilyOfGroup(group)
+        If sFamily Is Nothing Then
             message = "No truss family of the group '" & group & "' is loaded."
             Return Result.Failed
         End If
-        Dim line = TryCast(PickOne(Function(e) TypeOf e Is ModelLine, "Pick the model line the truss spans"), ModelLine)
-        If line Is Nothing Then Return Result.Cancelled
-        Dim start = line.GeometryCurve.GetEndPoint(0)
-        Dim [end] = line.GeometryCurve.GetEndPoint(1)
+        Dim oLine As ModelLine = TryCast(PickOne(AddressOf IsModelLine, "Pick the model line the truss spans"), ModelLine)
+        If oLine Is Nothing Then Return Result.Cancelled
+        Dim oStart As XYZ = oLine.GeometryCurve.GetEndPoint(0)
+        Dim oEnd As XYZ = oLine.GeometryCurve.GetEndPoint(1)
         Dim config As New Dictionary(Of String, Object) From {
-            {"TrussType", families(0).Key}, {"ChangeType", True}, {"NewFamily", False}, {"UpdateFamily", False}, {"UpdateType", False},
+            {"TrussType", sFamily}, {"ChangeType", True}, {"NewFamily", False}, {"UpdateFamily", False}, {"UpdateType", False},
             {"CreateAllTypes", False}, {"UpdateTruss", True}, {"ReplaceWithNewFamily", True}, {"NewFamilyNameCustomPart", ""},
-            {"Length", line.GeometryCurve.Length}, {"SetOverhang", False}, {"OverhangStart_Default", 0.0}, {"OverhangEnd_Default", 0.0},
+            {"Length", oLine.GeometryCurve.Length}, {"SetOverhang", False}, {"OverhangStart_Default", 0.0}, {"OverhangEnd_Default", 0.0},
             {"CutStart", False}, {"CutStartAngle", 0.0}, {"CutEnd", False}, {"CutEndAngle", 0.0}}
-        Dim roof = RoofOver(m_doc, line.GeometryCurve.Evaluate(0.5, True))
-        If roof IsNot Nothing Then ReadRoofAtTruss(roof, start, [end], config)
+        Dim oRoof As FootPrintRoof = RoofOver(m_doc, oLine.GeometryCurve.Evaluate(0.5, True))
+        If oRoof IsNot Nothing Then ReadRoofAtTruss(oRoof, oStart, oEnd, config)
 
-        Dim form = ModifyTrussForm(config, group, "")
-        If ShowModifyTruss(form, start, [end]) <> DialogResult.OK Then Return Result.Cancelled
+        Dim form As FormModifyTruss = ModifyTrussForm(config, group, "")
+        If ShowModifyTruss(form, oStart, oEnd) <> DialogResult.OK Then Return Result.Cancelled
         config = form.m_config
-        Dim source = TypeIn(TrussFamily(CStr(config("TrussType"))), "")
-        Dim family = source.Family
+        Dim oSource As FamilySymbol = TypeIn(TrussFamily(CStr(config("TrussType"))), "")
+        Dim oFamily As Family = oSource.Family
         If CBool(config("NewFamily")) Then
-            Dim made = NewTrussFamily(source, CStr(config("NewFamilyName")).Trim(), CBool(config("CreateAllTypes")))
-            If CBool(config("ReplaceWithNewFamily")) Then family = made
+            Dim oMade As Family = NewTrussFamily(oSource, CStr(config("NewFamilyName")).Trim(), CBool(config("CreateAllTypes")))
+            If CBool(config("ReplaceWithNewFamily")) Then oFamily = oMade
         End If
-        Dim level = TryCast(m_doc.GetElement(line.LevelId), Level)
-        PlaceTruss(TypeIn(family, source.Name), level, start, start + (([end] - start).Normalize() * CDbl(config("Length"))), TrussValues(config))
+        Dim oLevel As Level = TryCast(m_doc.GetElement(oLine.LevelId), Level)
+        PlaceTruss(TypeIn(oFamily, oSource.Name), oLevel, oStart, oStart + ((oEnd - oStart).Normalize() * CDbl(config("Length"))), TrussValues(config))
         Return Result.Succeeded
     End Function
 
@@ -66,20 +73,17 @@ Partial Friend Class Core
     ''' handler, that creates the truss once the API is free.
     ''' </summary>
     Private Function TrussProfileEditor() As Result
-        Dim oType As FamilySymbol = Nothing
-        For Each kvpFamily As KeyValuePair(Of String, Dictionary(Of String, FamilySymbol)) In TrussTypes(m_doc)
-            If oType Is Nothing AndAlso MyTrussTrussB.GetTypeGroup(kvpFamily.Key) = "Common" Then oType = kvpFamily.Value.Values.First()
-        Next
-        If oType Is Nothing Then
+        Dim sFamily As String = FirstFamilyOfGroup("Common")
+        If sFamily Is Nothing Then
             message = "No truss family of the group 'Common' is loaded."
             Return Result.Failed
         End If
-        Dim oLine As ModelLine = TryCast(PickOne(Function(e) TypeOf e Is ModelLine, "Pick the model line the truss spans"), ModelLine)
+        Dim oLine As ModelLine = TryCast(PickOne(AddressOf IsModelLine, "Pick the model line the truss spans"), ModelLine)
         If oLine Is Nothing Then Return Result.Cancelled
 
         Dim oGenData As New TrussGenData
         oGenData.Document = m_doc
-        oGenData.TrussType = CType(oType, TrussType)
+        oGenData.TrussType = CType(TrussTypes(m_doc)(sFamily).Values.First(), TrussType)
         oGenData.Level = TryCast(m_doc.GetElement(oLine.LevelId), Level)
         oGenData.Start = oLine.GeometryCurve.GetEndPoint(0)
         oGenData.End = oLine.GeometryCurve.GetEndPoint(1)
@@ -113,42 +117,54 @@ Partial Friend Class Core
     ''' it starts from the first one's.
     ''' </summary>
     Private Function TrimExtendTruss() As Result
-        Dim picked = SelectedOrPicked(AddressOf IsTruss, "Select the trusses whose ends to set")
-        If picked.Count = 0 Then Return Result.Cancelled
-        Dim config = ReadParameters(picked(0))
+        Dim lstPicked As List(Of Element) = SelectedOrPicked(AddressOf IsTruss, "Select the trusses whose ends to set")
+        If lstPicked.Count = 0 Then Return Result.Cancelled
+        Dim config As Dictionary(Of String, Object) = ReadParameters(lstPicked(0))
         config("SetOverhang") = False
         config("OverhangStart_Default") = config("OverhangStart")
         config("OverhangEnd_Default") = config("OverhangEnd")
-        Dim form As New FormModifyTrussEndsAndOverhang(TrussGroup(CType(picked(0), FamilyInstance))) With {.m_config = config}
+        Dim form As New FormModifyTrussEndsAndOverhang(TrussGroup(CType(lstPicked(0), FamilyInstance)))
+        form.m_config = config
         If form.ShowDialog() <> DialogResult.OK Then Return Result.Cancelled
-        Dim ends = {"EndType", "Cut", "OFFrontVWOverhang", "Cantilever"}.ToDictionary(Function(name) name, Function(name) form.m_config(name))
-        For Each truss As Element In picked
-            WriteParameters(truss, ends)
+        Dim dicEnds As New Dictionary(Of String, Object)
+        For Each sName As String In {"EndType", "Cut", "OFFrontVWOverhang", "Cantilever"}
+            dicEnds(sName) = form.m_config(sName)
+        Next
+        For Each oTruss As Element In lstPicked
+            WriteParameters(oTruss, dicEnds)
         Next
         Return Result.Succeeded
     End Function
 
     ''' <summary>
-    ''' The web profiles of the side and of the middle, as FormModifyTruss's image lists name and
-    ''' order them.
+    ''' The first family, as the model lists them, of the truss group; Nothing when it has none.
     ''' </summary>
-    Private Shared ReadOnly WebProfilesSide As String() = {"web_profile_1_fink", "web_profile_2_queen", "web_profile_3_howe", "web_profile_4_pratt", "web_profile_5_fan", "web_profile_6_modfan"}
-    Private Shared ReadOnly WebProfilesMiddle As String() = {"web_profile_1_fink", "web_profile_2_queen", "web_profile_3_howe", "web_profile_4_pratt", "web_profile_5_fan", "web_profile_6_king"}
+    Private Function FirstFamilyOfGroup(ByVal group As String) As String
+        For Each sFamily As String In TrussTypes(m_doc).Keys
+            If MyTrussTrussB.GetTypeGroup(sFamily) = group Then Return sFamily
+        Next
+        Return Nothing
+    End Function
 
     ''' <summary>
     ''' FormModifyTruss for a truss of the group, offering the group's families, each by its type of
     ''' the name given (else its first), and the web profiles they offer.
     ''' </summary>
-    Private Function ModifyTrussForm(config As Dictionary(Of String, Object), group As String, typeName As String, Optional hidden As Boolean = False) As FormModifyTruss
-        Dim all = TrussTypes(m_doc)
-        Dim params = all.Where(Function(f) MyTrussTrussB.GetTypeGroup(f.Key) = group) _
-            .ToDictionary(Function(f) f.Key, Function(f) TrussTypeParameters(If(f.Value.ContainsKey(typeName), f.Value(typeName), f.Value.Values.First())))
+    Private Function ModifyTrussForm(ByVal config As Dictionary(Of String, Object), ByVal group As String, ByVal typeName As String, Optional ByVal hidden As Boolean = False) As FormModifyTruss
+        Dim dicAll As Dictionary(Of String, Dictionary(Of String, FamilySymbol)) = TrussTypes(m_doc)
+        Dim dicParams As New Dictionary(Of String, Dictionary(Of String, Object))
         Dim lstFamilies As New List(Of Family)
-        For Each sFamily As String In params.Keys
-            lstFamilies.Add(all(sFamily).Values.First().Family)
+        Dim lstAllLower As New List(Of String)
+        For Each kvpFamily In dicAll
+            lstAllLower.Add(kvpFamily.Key.ToLower())
+            If MyTrussTrussB.GetTypeGroup(kvpFamily.Key) <> group Then Continue For
+            Dim oType As FamilySymbol = kvpFamily.Value.Values.First()
+            If kvpFamily.Value.ContainsKey(typeName) Then oType = kvpFamily.Value(typeName)
+            dicParams.Add(kvpFamily.Key, TrussTypeParameters(oType))
+            lstFamilies.Add(kvpFamily.Value.Values.First().Family)
         Next
-        Return New FormModifyTruss(config, typeName, MyTrussTrussB.GetFamilyNamePartByGroup(group), group, params,
-                                   all.Keys.Select(Function(n) n.ToLower()).ToList(), WebProfiles(lstFamilies, WebProfilesSide), WebProfiles(lstFamilies, WebProfilesMiddle),
+        Return New FormModifyTruss(config, typeName, MyTrussTrussB.GetFamilyNamePartByGroup(group), group, dicParams,
+                                   lstAllLower, WebProfiles(lstFamilies, WebProfilesSide), WebProfiles(lstFamilies, WebProfilesMiddle),
                                    MyTrussGrid.GetGroupList(), hidden)
     End Function
 
@@ -176,34 +192,34 @@ Partial Friend Class Core
     ''' truss sets the ridge, the middle split or a support (the right one measured from the end).
     ''' A cancelled pick goes back to the editor as it was.
     ''' </summary>
-    Private Function ShowModifyTruss(form As FormModifyTruss, start As XYZ, [end] As XYZ) As DialogResult
+    Private Function ShowModifyTruss(ByVal form As FormModifyTruss, ByVal start As XYZ, ByVal [end] As XYZ) As DialogResult
         Do
-            Dim result = form.ShowDialog()
-            If result <> DialogResult.Retry Then Return result
+            Dim answer As DialogResult = form.ShowDialog()
+            If answer <> DialogResult.Retry Then Return answer
             If form.ExitCode = FormModifyTruss.ExitCodes.UpdateTrussFromRoof Then
-                Dim roof = TryCast(PickOne(Function(e) TypeOf e Is FootPrintRoof, "Pick the roof"), FootPrintRoof)
-                If roof IsNot Nothing Then ReadRoofAtTruss(roof, start, [end], form.m_config)
+                Dim oRoof As FootPrintRoof = TryCast(PickOne(AddressOf IsFootPrintRoof, "Pick the roof"), FootPrintRoof)
+                If oRoof IsNot Nothing Then ReadRoofAtTruss(oRoof, start, [end], form.m_config)
                 Continue Do
             End If
-            Dim line = TryCast(PickOne(Function(e) TypeOf e Is ModelLine, "Pick the model line"), ModelLine)
-            If line Is Nothing Then Continue Do
-            Dim a = Plan(start)
-            Dim direction = (Plan([end]) - a).Normalize()
-            Dim along, onLine As Double
-            If Not PlanCrossing(start, direction, line.GeometryCurve.GetEndPoint(0), line.GeometryCurve.GetEndPoint(1), along, onLine) Then Continue Do
+            Dim oLine As ModelLine = TryCast(PickOne(AddressOf IsModelLine, "Pick the model line"), ModelLine)
+            If oLine Is Nothing Then Continue Do
+            Dim a As XYZ = Plan(start)
+            Dim oDirection As XYZ = (Plan([end]) - a).Normalize()
+            Dim dAlong, dOnLine As Double
+            If Not PlanCrossing(start, oDirection, oLine.GeometryCurve.GetEndPoint(0), oLine.GeometryCurve.GetEndPoint(1), dAlong, dOnLine) Then Continue Do
             Select Case form.ExitCode
                 Case FormModifyTruss.ExitCodes.UpdateRidgeFromLine
                     form.m_config("SetRidgeDist") = True
-                    form.m_config("RidgeDist") = along
+                    form.m_config("RidgeDist") = dAlong
                 Case FormModifyTruss.ExitCodes.UpdateMiddleSplitFromLine
                     form.m_config("SplitMiddle") = True
-                    form.m_config("SplitMiddleDist") = along
+                    form.m_config("SplitMiddleDist") = dAlong
                 Case FormModifyTruss.ExitCodes.UpdateSupportLeftFromLine
                     form.m_config("SupportLeft") = True
-                    form.m_config("SupportLeftDist") = along
+                    form.m_config("SupportLeftDist") = dAlong
                 Case FormModifyTruss.ExitCodes.UpdateSupportRightFromLine
                     form.m_config("SupportRight") = True
-                    form.m_config("SupportRightDist") = a.DistanceTo(Plan([end])) - along
+                    form.m_config("SupportRightDist") = a.DistanceTo(Plan([end])) - dAlong
             End Select
         Loop
     End Function
@@ -211,12 +227,12 @@ Partial Friend Class Core
     ''' <summary>
     ''' FormModifyTruss's values of a truss: its own, its family as the truss type, and its length.
     ''' </summary>
-    Private Shared Function TrussConfig(truss As FamilyInstance) As Dictionary(Of String, Object)
-        Dim config = ReadParameters(truss)
+    Private Shared Function TrussConfig(ByVal truss As FamilyInstance) As Dictionary(Of String, Object)
+        Dim config As Dictionary(Of String, Object) = ReadParameters(truss)
         config("TrussType") = truss.Symbol.FamilyName
         config("Length") = SpanLine(truss).Length
-        For Each name In {"Cantilever", "CantilLengthInc", "CantilWedge", "CantilVWeb", "HipRafter", "HipGirder"}
-            If config.ContainsKey(name) Then config(name) = CInt(config(name)) <> 0
+        For Each sName As String In {"Cantilever", "CantilLengthInc", "CantilWedge", "CantilVWeb", "HipRafter", "HipGirder"}
+            If config.ContainsKey(sName) Then config(sName) = CInt(config(sName)) <> 0
         Next
         config("CutStart") = CDbl(config("CutStartAngle")) > 0
         config("CutEnd") = CDbl(config("CutEndAngle")) > 0
@@ -224,20 +240,17 @@ Partial Friend Class Core
         config("SetOverhang") = True
         config("OverhangStart_Default") = config("OverhangStart")
         config("OverhangEnd_Default") = config("OverhangEnd")
-        For Each name In {"ChangeType", "UpdateTruss"}
-            config(name) = True
+        For Each sName As String In {"ChangeType", "UpdateTruss"}
+            config(sName) = True
         Next
-        For Each name In {"NewFamily", "UpdateFamily", "UpdateType", "CreateAllTypes", "ReplaceWithNewFamily"}
-            config(name) = False
+        For Each sName As String In {"NewFamily", "UpdateFamily", "UpdateType", "CreateAllTypes", "ReplaceWithNewFamily"}
+            config(sName) = False
         Next
         config("NewFamilyNameCustomPart") = ""
         ' The truss system the jacks and hip trusses are of: their grid's, else the first.
         config("TrussSystem") = MyTrussGrid.GetGroupList()(0)
-        Dim oParam As Parameter = truss.LookupParameter("Grid")
-        If oParam IsNot Nothing Then
-            Dim oGrid As FamilyInstance = TryCast(truss.Document.GetElement(oParam.AsElementId()), FamilyInstance)
-            If oGrid IsNot Nothing Then config("TrussSystem") = oGrid.Symbol.LookupParameter("System Type").AsString()
-        End If
+        Dim oGrid As FamilyInstance = TryCast(GridElement(truss, "Grid"), FamilyInstance)
+        If oGrid IsNot Nothing Then config("TrussSystem") = oGrid.Symbol.LookupParameter("System Type").AsString()
         Return config
     End Function
 
@@ -245,12 +258,12 @@ Partial Friend Class Core
     ''' The truss parameters of FormModifyTruss's values: an end not cut has no cut angle, and the
     ''' ridge distance counts only when set.
     ''' </summary>
-    Private Shared Function TrussValues(config As Dictionary(Of String, Object)) As Dictionary(Of String, Object)
-        Dim values As New Dictionary(Of String, Object)(config)
-        values("CutStartAngle") = If(CBool(config("CutStart")), config("CutStartAngle"), 0.0)
-        values("CutEndAngle") = If(CBool(config("CutEnd")), config("CutEndAngle"), 0.0)
-        values("RidgeDist") = If(CBool(config("SetRidgeDist")), config("RidgeDist"), 0.0)
-        Return values
+    Private Shared Function TrussValues(ByVal config As Dictionary(Of String, Object)) As Dictionary(Of String, Object)
+        Dim dicValues As New Dictionary(Of String, Object)(config)
+        If Not CBool(config("CutStart")) Then dicValues("CutStartAngle") = 0.0
+        If Not CBool(config("CutEnd")) Then dicValues("CutEndAngle") = 0.0
+        If Not CBool(config("SetRidgeDist")) Then dicValues("RidgeDist") = 0.0
+        Return dicValues
     End Function
 
     ''' <summary>
@@ -258,47 +271,63 @@ Partial Friend Class Core
     ''' a new family is made from the truss's own and takes it when it replaces the old one. The
     ''' truss's parameters take the values unless only a new family was asked for.
     ''' </summary>
-    Private Sub ApplyTrussConfig(truss As FamilyInstance, config As Dictionary(Of String, Object))
-        Dim family = TrussFamily(CStr(config("TrussType")))
-        Dim update = True
+    Private Sub ApplyTrussConfig(ByVal truss As FamilyInstance, ByVal config As Dictionary(Of String, Object))
+        Dim oFamily As Family = TrussFamily(CStr(config("TrussType")))
+        Dim bUpdate As Boolean = True
         If CBool(config("NewFamily")) Then
-            Dim made = NewTrussFamily(truss.Symbol, CStr(config("NewFamilyName")).Trim(), CBool(config("CreateAllTypes")))
-            family = If(CBool(config("ReplaceWithNewFamily")), made, Nothing)
-            update = CBool(config("UpdateTruss"))
+            Dim oMade As Family = NewTrussFamily(truss.Symbol, CStr(config("NewFamilyName")).Trim(), CBool(config("CreateAllTypes")))
+            oFamily = Nothing
+            If CBool(config("ReplaceWithNewFamily")) Then oFamily = oMade
+            bUpdate = CBool(config("UpdateTruss"))
         End If
-        If family IsNot Nothing AndAlso family.Id <> truss.Symbol.Family.Id Then truss.Symbol = TypeIn(family, truss.Symbol.Name)
-        If update Then WriteParameters(truss, TrussValues(config))
+        If oFamily IsNot Nothing AndAlso oFamily.Id <> truss.Symbol.Family.Id Then truss.Symbol = TypeIn(oFamily, truss.Symbol.Name)
+        If bUpdate Then WriteParameters(truss, TrussValues(config))
     End Sub
 
-    Private Function TrussFamily(name As String) As Family
-        Return New FilteredElementCollector(m_doc).OfClass(GetType(Family)).Cast(Of Family)().FirstOrDefault(Function(f) f.Name = name)
+    Private Function TrussFamily(ByVal name As String) As Family
+        For Each oFamily As Family In New FilteredElementCollector(m_doc).OfClass(GetType(Family))
+            If oFamily.Name = name Then Return oFamily
+        Next
+        Return Nothing
     End Function
 
     ''' <summary>
-    ''' The family's type of the name, else its first.
+    ''' The family's type of the name, else its first (by id).
     ''' </summary>
-    Private Function TypeIn(family As Family, name As String) As FamilySymbol
-        Dim types = family.GetFamilySymbolIds().Select(Function(id) CType(m_doc.GetElement(id), FamilySymbol)).OrderBy(Function(t) t.Id).ToList()
-        Return If(types.FirstOrDefault(Function(t) t.Name = name), types(0))
+    Private Function TypeIn(ByVal family As Family, ByVal name As String) As FamilySymbol
+        Dim oFirst As FamilySymbol = Nothing
+        Dim oNamed As FamilySymbol = Nothing
+        For Each oId As ElementId In family.GetFamilySymbolIds()
+            Dim oType As FamilySymbol = CType(m_doc.GetElement(oId), FamilySymbol)
+            If oFirst Is Nothing OrElse oType.Id.CompareTo(oFirst.Id) < 0 Then oFirst = oType
+            If oType.Name = name AndAlso (oNamed Is Nothing OrElse oType.Id.CompareTo(oNamed.Id) < 0) Then oNamed = oType
+        Next
+        If oFirst Is Nothing Then Throw New ArgumentOutOfRangeException("family", "The family has no types.")
+        If oNamed IsNot Nothing Then Return oNamed
+        Return oFirst
     End Function
 
     ''' <summary>
     ''' A copy of the type's family under the name, with all its types or only this one; a family
     ''' of that name takes its types.
     ''' </summary>
-    Private Function NewTrussFamily(trussType As FamilySymbol, name As String, allTypes As Boolean) As Family
-        Dim familyDoc = m_doc.EditFamily(trussType.Family)
+    Private Function NewTrussFamily(ByVal trussType As FamilySymbol, ByVal name As String, ByVal allTypes As Boolean) As Family
+        Dim oFamilyDoc As Document = m_doc.EditFamily(trussType.Family)
         If Not allTypes Then
-            Using t As New Transaction(familyDoc, "Types")
+            Using t As New Transaction(oFamilyDoc, "Types")
                 t.Start()
-                familyDoc.Delete(New FilteredElementCollector(familyDoc).OfClass(GetType(FamilySymbol)).Where(Function(s) s.Name <> trussType.Name).Select(Function(s) s.Id).ToList())
+                Dim lstOthers As New List(Of ElementId)
+                For Each oSymbol As FamilySymbol In New FilteredElementCollector(oFamilyDoc).OfClass(GetType(FamilySymbol))
+                    If oSymbol.Name <> trussType.Name Then lstOthers.Add(oSymbol.Id)
+                Next
+                oFamilyDoc.Delete(lstOthers)
                 t.Commit()
             End Using
         End If
-        familyDoc.SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), name & ".rfa"))
-        Dim family = familyDoc.LoadFamily(m_doc)
-        familyDoc.Close(False)
-        Return family
+        oFamilyDoc.SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), name & ".rfa"))
+        Dim oFamily As Family = oFamilyDoc.LoadFamily(m_doc)
+        oFamilyDoc.Close(False)
+        Return oFamily
     End Function
 
 End Class

@@ -34,11 +34,11 @@ Friend Class DialogTrussDatabaseManagerWorker
     ''' </summary>
     Public Function LoadTrussTypes() As Boolean
         m_TrussTypesGrouped = New Dictionary(Of String, Dictionary(Of String, FamilySymbol))
-        For Each trussType As TrussType In New FilteredElementCollector(m_doc).OfClass(GetType(TrussType))
-            Dim group = MyTrussTrussB.GetTypeGroup(trussType.FamilyName)
-            If group = "" Then Continue For
-            If Not m_TrussTypesGrouped.ContainsKey(group) Then m_TrussTypesGrouped(group) = New Dictionary(Of String, FamilySymbol)
-            m_TrussTypesGrouped(group)(trussType.FamilyName & ": " & trussType.Name) = trussType
+        For Each oTrussType As TrussType In New FilteredElementCollector(m_doc).OfClass(GetType(TrussType))
+            Dim sGroup As String = MyTrussTrussB.GetTypeGroup(oTrussType.FamilyName)
+            If sGroup = "" Then Continue For
+            If Not m_TrussTypesGrouped.ContainsKey(sGroup) Then m_TrussTypesGrouped(sGroup) = New Dictionary(Of String, FamilySymbol)
+            m_TrussTypesGrouped(sGroup)(oTrussType.FamilyName & ": " & oTrussType.Name) = oTrussType
         Next
         Return m_TrussTypesGrouped.Count > 0
     End Function
@@ -50,9 +50,9 @@ Friend Class DialogTrussDatabaseManagerWorker
     Public Function LoadTrussGroupTypes(ByVal type As String, ByVal group As String, ByRef comments As String) As Dictionary(Of String, Boolean)
         m_lastType = type
         m_lastGroup = group
-        Dim result = DialogTrussDesignSettings.LoadTrussGroupTypes(type, group, m_TrussTypesGrouped, m_GroupTypes)
+        Dim dicFound As Dictionary(Of String, Boolean) = DialogTrussDesignSettings.LoadTrussGroupTypes(type, group, m_TrussTypesGrouped, m_GroupTypes)
         SetSharedComments(GroupTypes(), comments)
-        Return result
+        Return dicFound
     End Function
 
     ''' <summary>
@@ -60,10 +60,16 @@ Friend Class DialogTrussDatabaseManagerWorker
     ''' type comments the types of this name share, if they share one.
     ''' </summary>
     Public Function LoadTrussChordTypes(ByVal name As String, ByVal group As String, ByRef comments As String) As TrussTypesChordCollector
-        Dim types = GroupTypes()
-        If types.Count = 0 Then Return Nothing
-        SetSharedComments(types.Where(Function(t) t.Name = name), comments)
-        Return New TrussTypesChordCollector(types.Cast(Of TrussType)())
+        Dim lstTypes As List(Of FamilySymbol) = GroupTypes()
+        If lstTypes.Count = 0 Then Return Nothing
+        Dim lstNamed As New List(Of FamilySymbol)
+        Dim lstTrussTypes As New List(Of TrussType)
+        For Each oType As FamilySymbol In lstTypes
+            If oType.Name = name Then lstNamed.Add(oType)
+            lstTrussTypes.Add(CType(oType, TrussType))
+        Next
+        SetSharedComments(lstNamed, comments)
+        Return New TrussTypesChordCollector(lstTrussTypes)
     End Function
 
     ''' <summary>
@@ -77,16 +83,16 @@ Friend Class DialogTrussDatabaseManagerWorker
     ''' The name of a type of these sizes, given in user units.
     ''' </summary>
     Public Function ComposeTypeName(ByVal info As TrussTypeInfo) As String
-        Dim feet As New TrussTypeInfo
-        feet.TopChordB = GuiUnits.UserUnitsToFeet(info.TopChordB)
-        feet.TopChordH = GuiUnits.UserUnitsToFeet(info.TopChordH)
-        feet.BottomChordB = GuiUnits.UserUnitsToFeet(info.BottomChordB)
-        feet.BottomChordH = GuiUnits.UserUnitsToFeet(info.BottomChordH)
-        feet.DiagonalWebB = GuiUnits.UserUnitsToFeet(info.DiagonalWebB)
-        feet.DiagonalWebH = GuiUnits.UserUnitsToFeet(info.DiagonalWebH)
-        feet.VerticalWebB = GuiUnits.UserUnitsToFeet(info.VerticalWebB)
-        feet.VerticalWebH = GuiUnits.UserUnitsToFeet(info.VerticalWebH)
-        Return feet.ComposeName()
+        Dim oFeet As New TrussTypeInfo
+        oFeet.TopChordB = GuiUnits.UserUnitsToFeet(info.TopChordB)
+        oFeet.TopChordH = GuiUnits.UserUnitsToFeet(info.TopChordH)
+        oFeet.BottomChordB = GuiUnits.UserUnitsToFeet(info.BottomChordB)
+        oFeet.BottomChordH = GuiUnits.UserUnitsToFeet(info.BottomChordH)
+        oFeet.DiagonalWebB = GuiUnits.UserUnitsToFeet(info.DiagonalWebB)
+        oFeet.DiagonalWebH = GuiUnits.UserUnitsToFeet(info.DiagonalWebH)
+        oFeet.VerticalWebB = GuiUnits.UserUnitsToFeet(info.VerticalWebB)
+        oFeet.VerticalWebH = GuiUnits.UserUnitsToFeet(info.VerticalWebH)
+        Return oFeet.ComposeName()
     End Function
 
     ''' <summary>
@@ -104,30 +110,45 @@ Friend Class DialogTrussDatabaseManagerWorker
     ''' </summary>
     Public Function CreateGroupType(ByVal name As String, ByVal info As TrussTypeInfo, ByVal createNew As Boolean, ByVal chords As TrussTypeChords, ByVal baseInfo As TrussTypeInfo) As Integer
         If Not createNew Then chords = New TrussTypeChords(CType(m_GroupTypes(name), TrussType))
-        Dim baseName = If(baseInfo Is Nothing, Nothing, ComposeTypeName(baseInfo))
-        Dim count = 0
-        For Each family In GroupTypes().GroupBy(Function(t) t.FamilyName)
-            If family.Any(Function(t) t.Name = name) Then Continue For
-            Dim source = If(family.FirstOrDefault(Function(t) t.Name = baseName), family.First())
-            Dim created = source.Duplicate(name)
-            SetChord(created, BuiltInParameter.TRUSS_FAMILY_TOP_CHORD_STRUCTURAL_TYPE, chords.TopChordType)
-            SetChord(created, BuiltInParameter.TRUSS_FAMILY_BOTTOM_CHORD_STRUCTURAL_TYPE, chords.BottomChordType)
-            SetChord(created, BuiltInParameter.TRUSS_FAMILY_DIAG_WEB_STRUCTURAL_TYPE, chords.DiagonalChordType)
-            SetChord(created, BuiltInParameter.TRUSS_FAMILY_VERT_WEB_STRUCTURAL_TYPE, chords.VerticalChordType)
-            count += 1
+        Dim sBaseName As String = Nothing
+        If baseInfo IsNot Nothing Then sBaseName = ComposeTypeName(baseInfo)
+        ' Family name -> its types, in the order the group lists them.
+        Dim dicFamilies As New Dictionary(Of String, List(Of FamilySymbol))
+        For Each oType As FamilySymbol In GroupTypes()
+            If Not dicFamilies.ContainsKey(oType.FamilyName) Then dicFamilies(oType.FamilyName) = New List(Of FamilySymbol)
+            dicFamilies(oType.FamilyName).Add(oType)
         Next
-        Return count
+        Dim iCount As Integer = 0
+        For Each lstFamilyTypes As List(Of FamilySymbol) In dicFamilies.Values
+            Dim bHas As Boolean = False
+            Dim oSource As FamilySymbol = Nothing
+            For Each oType As FamilySymbol In lstFamilyTypes
+                If oType.Name = name Then bHas = True
+                If oSource Is Nothing AndAlso oType.Name = sBaseName Then oSource = oType
+            Next
+            If bHas Then Continue For
+            If oSource Is Nothing Then oSource = lstFamilyTypes(0)
+            Dim oCreated As ElementType = oSource.Duplicate(name)
+            SetChord(oCreated, BuiltInParameter.TRUSS_FAMILY_TOP_CHORD_STRUCTURAL_TYPE, chords.TopChordType)
+            SetChord(oCreated, BuiltInParameter.TRUSS_FAMILY_BOTTOM_CHORD_STRUCTURAL_TYPE, chords.BottomChordType)
+            SetChord(oCreated, BuiltInParameter.TRUSS_FAMILY_DIAG_WEB_STRUCTURAL_TYPE, chords.DiagonalChordType)
+            SetChord(oCreated, BuiltInParameter.TRUSS_FAMILY_VERT_WEB_STRUCTURAL_TYPE, chords.VerticalChordType)
+            iCount += 1
+        Next
+        Return iCount
     End Function
 
     ''' <summary>
     ''' Deletes the type from every family of the listed group; returns how many were deleted.
     ''' </summary>
     Public Function DeleteGroupType(ByVal name As String) As Integer
-        Dim types = GroupTypes().Where(Function(t) t.Name = name).ToList()
-        For Each t In types
-            m_doc.Delete(t.Id)
+        Dim iCount As Integer = 0
+        For Each oType As FamilySymbol In GroupTypes()
+            If oType.Name <> name Then Continue For
+            m_doc.Delete(oType.Id)
+            iCount += 1
         Next
-        Return types.Count
+        Return iCount
     End Function
 
     ''' <summary>
@@ -135,22 +156,30 @@ Friend Class DialogTrussDatabaseManagerWorker
     ''' group for "F_").
     ''' </summary>
     Private Function GroupTypes() As List(Of FamilySymbol)
-        Dim result As New List(Of FamilySymbol)
-        For Each group In m_TrussTypesGrouped
-            Dim listed As Boolean
-            If m_lastGroup = "All" Then
-                listed = If(m_lastType = "", Not group.Key.StartsWith("F_"), group.Key.StartsWith(m_lastType))
+        Dim lstTypes As New List(Of FamilySymbol)
+        For Each kvpGroup In m_TrussTypesGrouped
+            Dim bListed As Boolean
+            If m_lastGroup <> "All" Then
+                bListed = kvpGroup.Key = m_lastGroup
+            ElseIf m_lastType = "" Then
+                bListed = Not kvpGroup.Key.StartsWith("F_")
             Else
-                listed = group.Key = m_lastGroup
+                bListed = kvpGroup.Key.StartsWith(m_lastType)
             End If
-            If listed Then result.AddRange(group.Value.Values)
+            If bListed Then lstTypes.AddRange(kvpGroup.Value.Values)
         Next
-        Return result
+        Return lstTypes
     End Function
 
     Private Shared Sub SetSharedComments(ByVal types As IEnumerable(Of FamilySymbol), ByRef comments As String)
-        Dim values = types.Select(Function(t) t.get_Parameter(BuiltInParameter.ALL_MODEL_TYPE_COMMENTS)?.AsString()).Distinct().ToList()
-        If values.Count = 1 AndAlso values(0) IsNot Nothing Then comments = values(0)
+        Dim lstValues As New List(Of String)
+        For Each oType As FamilySymbol In types
+            Dim sValue As String = Nothing
+            Dim oParam As Parameter = oType.get_Parameter(BuiltInParameter.ALL_MODEL_TYPE_COMMENTS)
+            If oParam IsNot Nothing Then sValue = oParam.AsString()
+            If Not lstValues.Contains(sValue) Then lstValues.Add(sValue)
+        Next
+        If lstValues.Count = 1 AndAlso lstValues(0) IsNot Nothing Then comments = lstValues(0)
     End Sub
 
     Private Shared Sub SetChord(ByVal trussType As ElementType, ByVal parameter As BuiltInParameter, ByVal chord As FamilySymbol)

@@ -31,19 +31,19 @@ Friend Class DialogTrussDesignSettingsWorker
     ''' </summary>
     Public Function LoadTopChords() As Boolean
         m_topChords = New Dictionary(Of String, FamilySymbol)
-        For Each trussType As TrussType In New FilteredElementCollector(m_doc).OfClass(GetType(TrussType))
-            Dim group = MyTrussTrussB.GetTypeGroup(trussType.FamilyName)
-            If group = "" OrElse group.StartsWith("F_") Then Continue For
-            Dim topChord = New TrussTypeChords(trussType).TopChordType
-            If topChord IsNot Nothing AndAlso Not m_topChords.ContainsKey(topChord.Name) Then m_topChords(topChord.Name) = topChord
+        For Each oTrussType As TrussType In New FilteredElementCollector(m_doc).OfClass(GetType(TrussType))
+            Dim sGroup As String = MyTrussTrussB.GetTypeGroup(oTrussType.FamilyName)
+            If sGroup = "" OrElse sGroup.StartsWith("F_") Then Continue For
+            Dim oTopChord As FamilySymbol = New TrussTypeChords(oTrussType).TopChordType
+            If oTopChord IsNot Nothing AndAlso Not m_topChords.ContainsKey(oTopChord.Name) Then m_topChords(oTopChord.Name) = oTopChord
         Next
         Return m_topChords.Count > 0
     End Function
 
     Public Function LoadGridTypes() As Boolean
         m_gridTypes = New Dictionary(Of String, FamilySymbol)
-        For Each symbol As FamilySymbol In New FilteredElementCollector(m_doc).OfClass(GetType(FamilySymbol))
-            If symbol.FamilyName.StartsWith(m_FAMILY_GRID_LEFTPART) Then m_gridTypes(symbol.Name) = symbol
+        For Each oSymbol As FamilySymbol In New FilteredElementCollector(m_doc).OfClass(GetType(FamilySymbol))
+            If oSymbol.FamilyName.StartsWith(m_FAMILY_GRID_LEFTPART) Then m_gridTypes(oSymbol.Name) = oSymbol
         Next
         Return m_gridTypes.Count > 0
     End Function
@@ -52,26 +52,32 @@ Friend Class DialogTrussDesignSettingsWorker
     ''' The names of the grid types of the system type, of all for "".
     ''' </summary>
     Public Function GetGridGroupTypes(ByVal group As String) As List(Of String)
-        Return m_gridTypes.Values.Where(Function(t) group = "" OrElse t.LookupParameter("System Type").AsString() = group) _
-            .Select(Function(t) t.Name).OrderBy(Function(n) n).ToList()
+        Dim lstNames As New List(Of String)
+        For Each oGridType As FamilySymbol In m_gridTypes.Values
+            If group = "" OrElse oGridType.LookupParameter("System Type").AsString() = group Then lstNames.Add(oGridType.Name)
+        Next
+        lstNames.Sort()
+        Return lstNames
     End Function
 
     Public Function TopChordNames() As List(Of String)
-        Return m_topChords.Keys.OrderBy(Function(n) n).ToList()
+        Dim lstNames As New List(Of String)(m_topChords.Keys)
+        lstNames.Sort()
+        Return lstNames
     End Function
 
     Public Function GetGridTypeInfo(ByVal name As String) As MyTrussGrid.GridTypeInfo
-        Dim gridType = m_gridTypes(name)
-        Dim info As New MyTrussGrid.GridTypeInfo
-        info.name = name
-        info.SystemType = gridType.LookupParameter("System Type").AsString()
-        info.EndType = MyTrussGrid.GetTypeEndType(gridType)
-        info.HipGirderTrusses = MyTrussGrid.HipGirder(gridType)
-        info.JackTrusses = gridType.LookupParameter("Jack Truss").AsInteger() <> 0
-        info.TopChord = gridType.LookupParameter("Top Chord").AsString()
-        info.SetBack = Math.Round(GuiUnits.FeetToUserUnits(gridType.LookupParameter("Set Back").AsDouble()), GuiUnits.RoundLength())
-        info.IsRotated = name.EndsWith("-R")
-        Return info
+        Dim oGridType As FamilySymbol = m_gridTypes(name)
+        Dim oInfo As New MyTrussGrid.GridTypeInfo
+        oInfo.name = name
+        oInfo.SystemType = oGridType.LookupParameter("System Type").AsString()
+        oInfo.EndType = MyTrussGrid.GetTypeEndType(oGridType)
+        oInfo.HipGirderTrusses = MyTrussGrid.HipGirder(oGridType)
+        oInfo.JackTrusses = oGridType.LookupParameter("Jack Truss").AsInteger() <> 0
+        oInfo.TopChord = oGridType.LookupParameter("Top Chord").AsString()
+        oInfo.SetBack = Math.Round(GuiUnits.FeetToUserUnits(oGridType.LookupParameter("Set Back").AsDouble()), GuiUnits.RoundLength())
+        oInfo.IsRotated = name.EndsWith("-R")
+        Return oInfo
     End Function
 
     ''' <summary>
@@ -79,9 +85,24 @@ Friend Class DialogTrussDesignSettingsWorker
     ''' e.g. "California-BE-HR-JR-45x145-1200".
     ''' </summary>
     Public Function ComposeGridTypeName(ByVal info As MyTrussGrid.GridTypeInfo, ByVal rotated As Boolean) As String
-        Dim initials = String.Concat(info.EndType.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(w) w(0)))
-        Return info.SystemType & "-" & initials & "-" & If(info.HipGirderTrusses, "HG", "HR") & "-" & If(info.JackTrusses, "JT", "JR") &
-            "-" & info.TopChord & "-" & info.SetBack.ToString(Globalization.CultureInfo.InvariantCulture) & If(rotated, "-R", "")
+        Dim sInitials As String = ""
+        For Each sWord As String In info.EndType.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
+            sInitials = sInitials & sWord(0)
+        Next
+        Dim sName As String = info.SystemType & "-" & sInitials
+        If info.HipGirderTrusses Then
+            sName = sName & "-HG"
+        Else
+            sName = sName & "-HR"
+        End If
+        If info.JackTrusses Then
+            sName = sName & "-JT"
+        Else
+            sName = sName & "-JR"
+        End If
+        sName = sName & "-" & info.TopChord & "-" & info.SetBack.ToString(Globalization.CultureInfo.InvariantCulture)
+        If rotated Then sName = sName & "-R"
+        Return sName
     End Function
 
     Public Function GridTypeAlreadyExists(ByVal name As String) As Boolean
@@ -92,15 +113,21 @@ Friend Class DialogTrussDesignSettingsWorker
     ''' A copy of a grid type of the model, named and set as given.
     ''' </summary>
     Public Function CreateGridType(ByVal name As String, ByVal info As MyTrussGrid.GridTypeInfo) As Boolean
-        Dim gridType = CType(m_gridTypes.Values.First().Duplicate(name), FamilySymbol)
-        SetGridType(gridType, info)
+        Dim oSource As FamilySymbol = Nothing
+        For Each oGridType As FamilySymbol In m_gridTypes.Values
+            oSource = oGridType
+            Exit For
+        Next
+        If oSource Is Nothing Then Throw New InvalidOperationException("The model has no grid type to copy.")
+        Dim oMade As FamilySymbol = CType(oSource.Duplicate(name), FamilySymbol)
+        SetGridType(oMade, info)
         Return True
     End Function
 
     Public Function ModifyGridType(ByVal oldName As String, ByVal newName As String, ByVal info As MyTrussGrid.GridTypeInfo) As Boolean
-        Dim gridType = m_gridTypes(oldName)
-        gridType.Name = newName
-        SetGridType(gridType, info)
+        Dim oGridType As FamilySymbol = m_gridTypes(oldName)
+        oGridType.Name = newName
+        SetGridType(oGridType, info)
         Return True
     End Function
 
@@ -117,15 +144,19 @@ Friend Class DialogTrussDesignSettingsWorker
     ''' the top chord.
     ''' </summary>
     Private Sub SetGridType(ByVal gridType As FamilySymbol, ByVal info As MyTrussGrid.GridTypeInfo)
-        Dim topChord = m_topChords(info.TopChord)
+        Dim oTopChord As FamilySymbol = m_topChords(info.TopChord)
         gridType.LookupParameter("System Type").Set(info.SystemType)
         gridType.LookupParameter("End Type").Set(info.EndType)
-        gridType.LookupParameter("Hip Girder").Set(If(info.HipGirderTrusses, 1, 0))
-        gridType.LookupParameter("Jack Truss").Set(If(info.JackTrusses, 1, 0))
+        Dim iHipGirder As Integer = 0
+        If info.HipGirderTrusses Then iHipGirder = 1
+        gridType.LookupParameter("Hip Girder").Set(iHipGirder)
+        Dim iJackTruss As Integer = 0
+        If info.JackTrusses Then iJackTruss = 1
+        gridType.LookupParameter("Jack Truss").Set(iJackTruss)
         gridType.LookupParameter("Top Chord").Set(info.TopChord)
         gridType.LookupParameter("Set Back").Set(GuiUnits.UserUnitsToFeet(info.SetBack))
-        gridType.LookupParameter("Truss b").Set(topChord.LookupParameter("b").AsDouble())
-        gridType.LookupParameter("Top Chord h").Set(topChord.LookupParameter("h").AsDouble())
+        gridType.LookupParameter("Truss b").Set(oTopChord.LookupParameter("b").AsDouble())
+        gridType.LookupParameter("Top Chord h").Set(oTopChord.LookupParameter("h").AsDouble())
     End Sub
 
 End Class

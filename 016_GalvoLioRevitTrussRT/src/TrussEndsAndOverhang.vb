@@ -29,7 +29,7 @@ Public Class TrussEndsAndOverhangConfiguration
     Public Sub New()
     End Sub
 
-    Public Sub New(configuration As List(Of TrussEndsAndOverhang))
+    Public Sub New(ByVal configuration As List(Of TrussEndsAndOverhang))
         Me.Configuration = configuration
     End Sub
 End Class
@@ -49,18 +49,18 @@ Public Class TrussEndsOverhangsProjectInfoPersistanse
     ''' Reads the configurations stored with the document; a document with none gets the seven
     ''' default ones.
     ''' </summary>
-    Public Shared Function Init(doc As Document) As TrussEndsOverhangsProjectInfoPersistanse
-        Dim result As New TrussEndsOverhangsProjectInfoPersistanse
-        result.m_doc = doc
-        Dim entity = doc.ProjectInformation.GetEntity(GetSchema())
-        If entity.IsValid() Then
-            Using reader As New StringReader(entity.Get(Of String)(DataField))
-                result.m_configuration = CType(New XmlSerializer(GetType(TrussEndsAndOverhangConfiguration)).Deserialize(reader), TrussEndsAndOverhangConfiguration)
+    Public Shared Function Init(ByVal doc As Document) As TrussEndsOverhangsProjectInfoPersistanse
+        Dim oPersistance As New TrussEndsOverhangsProjectInfoPersistanse
+        oPersistance.m_doc = doc
+        Dim oEntity As Entity = doc.ProjectInformation.GetEntity(GetSchema())
+        If oEntity.IsValid() Then
+            Using reader As New StringReader(oEntity.Get(Of String)(DataField))
+                oPersistance.m_configuration = CType(New XmlSerializer(GetType(TrussEndsAndOverhangConfiguration)).Deserialize(reader), TrussEndsAndOverhangConfiguration)
             End Using
         Else
-            result.m_configuration = New TrussEndsAndOverhangConfiguration(DefaultConfiguration())
+            oPersistance.m_configuration = New TrussEndsAndOverhangConfiguration(DefaultConfiguration())
         End If
-        Return result
+        Return oPersistance
     End Function
 
     Public Function GetConfiguration() As TrussEndsAndOverhangConfiguration
@@ -68,10 +68,13 @@ Public Class TrussEndsOverhangsProjectInfoPersistanse
     End Function
 
     Public Function GetSelectedConfiguration() As TrussEndsAndOverhang
-        Return m_configuration.Configuration.FirstOrDefault(Function(c) c.SelectedConfig)
+        For Each oConfig As TrussEndsAndOverhang In m_configuration.Configuration
+            If oConfig.SelectedConfig Then Return oConfig
+        Next
+        Return Nothing
     End Function
 
-    Public Sub SaveConfigurations(config As TrussEndsAndOverhangConfiguration)
+    Public Sub SaveConfigurations(ByVal config As TrussEndsAndOverhangConfiguration)
         m_configuration = config
     End Sub
 
@@ -79,19 +82,19 @@ Public Class TrussEndsOverhangsProjectInfoPersistanse
     ''' Writes the configurations to the document, in a transaction of its own when asked;
     ''' otherwise the caller's transaction must be open.
     ''' </summary>
-    Public Sub Serialize(useOwnTransaction As Boolean)
+    Public Sub Serialize(ByVal useOwnTransaction As Boolean)
         Dim writer As New StringWriter
         Call New XmlSerializer(GetType(TrussEndsAndOverhangConfiguration)).Serialize(writer, m_configuration)
-        Dim entity As New Entity(GetSchema())
-        entity.Set(DataField, writer.ToString())
+        Dim oEntity As New Entity(GetSchema())
+        oEntity.Set(DataField, writer.ToString())
         If useOwnTransaction Then
             Using t As New Transaction(m_doc, "Truss ends and overhangs")
                 t.Start()
-                m_doc.ProjectInformation.SetEntity(entity)
+                m_doc.ProjectInformation.SetEntity(oEntity)
                 t.Commit()
             End Using
         Else
-            m_doc.ProjectInformation.SetEntity(entity)
+            m_doc.ProjectInformation.SetEntity(oEntity)
         End If
     End Sub
 
@@ -100,26 +103,28 @@ Public Class TrussEndsOverhangsProjectInfoPersistanse
     ''' selected.
     ''' </summary>
     Private Shared Function DefaultConfiguration() As List(Of TrussEndsAndOverhang)
-        Dim result As New List(Of TrussEndsAndOverhang)
-        For endType As Integer = 0 To 6
-            Dim item As New TrussEndsAndOverhang
-            item.EndType = endType
-            item.SelectedConfig = endType = 0
-            item.Cantilever = endType = 6
-            item.ShowCutInput = endType >= 2 And endType <= 4
-            item.ShowOFFrontVWOverhang = endType >= 3 And endType <= 5
-            item.SameAsCSFTInput = item.ShowCutInput
-            item.CSFTInput = If(item.ShowCutInput, 0.5, 0)
-            item.OFFrontHeelHeight = item.CSFTInput
-            item.OFFrontVWOverhang = If(item.ShowOFFrontVWOverhang, 1.0, 0)
-            result.Add(item)
+        Dim lstConfigs As New List(Of TrussEndsAndOverhang)
+        For iEndType As Integer = 0 To 6
+            Dim oItem As New TrussEndsAndOverhang
+            oItem.EndType = iEndType
+            oItem.SelectedConfig = iEndType = 0
+            oItem.Cantilever = iEndType = 6
+            oItem.ShowCutInput = iEndType >= 2 And iEndType <= 4
+            oItem.ShowOFFrontVWOverhang = iEndType >= 3 And iEndType <= 5
+            oItem.SameAsCSFTInput = oItem.ShowCutInput
+            oItem.CSFTInput = 0
+            If oItem.ShowCutInput Then oItem.CSFTInput = 0.5
+            oItem.OFFrontHeelHeight = oItem.CSFTInput
+            oItem.OFFrontVWOverhang = 0
+            If oItem.ShowOFFrontVWOverhang Then oItem.OFFrontVWOverhang = 1.0
+            lstConfigs.Add(oItem)
         Next
-        Return result
+        Return lstConfigs
     End Function
 
     Private Shared Function GetSchema() As Schema
-        Dim found = Schema.Lookup(SchemaGuid)
-        If found IsNot Nothing Then Return found
+        Dim oFound As Schema = Schema.Lookup(SchemaGuid)
+        If oFound IsNot Nothing Then Return oFound
         Dim builder As New SchemaBuilder(SchemaGuid)
         builder.SetSchemaName("TrussEndsAndOverhangs")
         builder.AddSimpleField(DataField, GetType(String))
