@@ -1,5 +1,6 @@
 Imports Autodesk.Revit.DB
 Imports Autodesk.Revit.DB.Structure
+Imports Autodesk.Revit.UI
 Imports Autodesk.Revit.UI.Selection
 Imports GalvoLio.ElementUtils.StorageClasses
 Imports Tallenex.Gui
@@ -22,15 +23,27 @@ Partial Friend Class Core
     ''' The structural framing types of the document, as the beam type lists of the forms show them.
     ''' </summary>
     Public Shared Function GetBeamTypes(ByVal doc As Document) As List(Of FamilySymbolExt)
-        Return New FilteredElementCollector(doc).OfClass(GetType(FamilySymbol)).OfCategory(BuiltInCategory.OST_StructuralFraming) _
-            .Cast(Of FamilySymbol)().Select(Function(s) New FamilySymbolExt(s)).OrderBy(Function(t) t.ToString()).ToList()
+        Dim beamTypes As New List(Of FamilySymbolExt)
+        For Each oSymbol As FamilySymbol In New FilteredElementCollector(doc).OfClass(GetType(FamilySymbol)).OfCategory(BuiltInCategory.OST_StructuralFraming)
+            ' In order of their names; types of one name keep the order of the document.
+            Dim oType As New FamilySymbolExt(oSymbol)
+            Dim i As Integer = beamTypes.Count
+            While i > 0 AndAlso String.Compare(beamTypes(i - 1).ToString(), oType.ToString()) > 0
+                i -= 1
+            End While
+            beamTypes.Insert(i, oType)
+        Next
+        Return beamTypes
     End Function
 
     ''' <summary>
     ''' The entry of beamTypes for the symbol (the forms find their CurrentBeamType in the list by reference).
     ''' </summary>
     Public Shared Function FindBeamType(ByVal beamTypes As List(Of FamilySymbolExt), ByVal symbol As FamilySymbol) As FamilySymbolExt
-        Return beamTypes.Find(Function(t) t.Symbol.Id = symbol.Id)
+        For Each oType As FamilySymbolExt In beamTypes
+            If oType.Symbol.Id = symbol.Id Then Return oType
+        Next
+        Return Nothing
     End Function
 
     ''' <summary>
@@ -46,7 +59,7 @@ Partial Friend Class Core
     ''' Saves the plain values (numbers, flags, texts) of the form's data for the next run.
     ''' </summary>
     Public Shared Sub SaveLastValues(ByVal formName As String, ByVal data As Dictionary(Of String, Object))
-        For Each pair In data
+        For Each pair As KeyValuePair(Of String, Object) In data
             If pair.Value Is Nothing OrElse Not (TypeOf pair.Value Is String OrElse pair.Value.GetType().IsPrimitive) Then Continue For
             MyConfigReg.SaveLastValue(CurrentComponentId.Id, formName & "_" & pair.Key, pair.Value)
         Next
@@ -57,28 +70,33 @@ Partial Friend Class Core
     ''' family, or a new type duplicated from the symbol and named by its size. Runs inside a transaction.
     ''' </summary>
     Public Shared Function GetBeamType(ByVal symbol As FamilySymbol, ByVal b As Double, ByVal h As Double) As FamilySymbol
-        Dim doc = symbol.Document
-        Dim sizeOf = Function(s As FamilySymbol) Math.Abs(MyParameter.GetValue(s, "b") - b) < 0.0001 AndAlso Math.Abs(MyParameter.GetValue(s, "h", "d") - h) < 0.0001
-        If sizeOf(symbol) Then Return symbol
+        Dim doc As Document = symbol.Document
+        If HasSize(symbol, b, h) Then Return symbol
+        Dim names As New List(Of String)
         For Each id As ElementId In symbol.Family.GetFamilySymbolIds()
-            Dim other = CType(doc.GetElement(id), FamilySymbol)
-            If sizeOf(other) Then Return other
+            Dim other As FamilySymbol = CType(doc.GetElement(id), FamilySymbol)
+            If HasSize(other, b, h) Then Return other
+            names.Add(other.Name)
         Next
 
-        Dim round = GuiUnits.RoundLength(MyUnitType.Length)
-        Dim name = Math.Round(GuiUnits.FeetToUserUnits(b), round) & "x" & Math.Round(GuiUnits.FeetToUserUnits(h), round)
-        Dim names = symbol.Family.GetFamilySymbolIds().Select(Function(id) doc.GetElement(id).Name).ToList()
-        Dim newName = name
-        Dim i = 1
+        Dim round As Integer = GuiUnits.RoundLength(MyUnitType.Length)
+        Dim name As String = Math.Round(GuiUnits.FeetToUserUnits(b), round) & "x" & Math.Round(GuiUnits.FeetToUserUnits(h), round)
+        Dim newName As String = name
+        Dim i As Integer = 1
         While names.Contains(newName)
             i += 1
             newName = name & " (" & i & ")"
         End While
-        Dim newType = CType(symbol.Duplicate(newName), FamilySymbol)
+        Dim newType As FamilySymbol = CType(symbol.Duplicate(newName), FamilySymbol)
         newType.LookupParameter("b").Set(b)
-        Dim depth = If(newType.LookupParameter("h"), newType.LookupParameter("d"))
+        Dim depth As Parameter = newType.LookupParameter("h")
+        If depth Is Nothing Then depth = newType.LookupParameter("d")
         depth.Set(h)
         Return newType
+    End Function
+
+    Private Shared Function HasSize(ByVal symbol As FamilySymbol, ByVal b As Double, ByVal h As Double) As Boolean
+        Return Math.Abs(MyParameter.GetValue(symbol, "b") - b) < 0.0001 AndAlso Math.Abs(MyParameter.GetValue(symbol, "h", "d") - h) < 0.0001
     End Function
 
     ''' <summary>
@@ -88,7 +106,7 @@ Partial Friend Class Core
     Public Shared Function CreateBeam(ByVal doc As Document, ByVal curve As Curve, ByVal symbol As FamilySymbol, ByVal level As Level,
                                       ByVal justification As ZJustification) As FamilyInstance
         If Not symbol.IsActive Then symbol.Activate()
-        Dim beam = doc.Create.NewFamilyInstance(curve, symbol, level, StructuralType.Beam)
+        Dim beam As FamilyInstance = doc.Create.NewFamilyInstance(curve, symbol, level, StructuralType.Beam)
         beam.get_Parameter(BuiltInParameter.Z_JUSTIFICATION).Set(CInt(justification))
         Return beam
     End Function
@@ -108,7 +126,7 @@ Partial Friend Class Core
     ''' One element of the categories, picked by the user.
     ''' </summary>
     Public Function PickElement(ByVal categories As BuiltInCategory(), ByVal prompt As String) As Element
-        Dim uiDoc = uiApp.ActiveUIDocument
+        Dim uiDoc As UIDocument = uiApp.ActiveUIDocument
         Return uiDoc.Document.GetElement(uiDoc.Selection.PickObject(ObjectType.Element, New ElementCategorySelectionFilter(categories), prompt))
     End Function
 
@@ -116,11 +134,17 @@ Partial Friend Class Core
     ''' The selected elements of the categories or, when none is selected, the ones the user picks.
     ''' </summary>
     Public Function GetSelectedOrPickedElements(ByVal categories As BuiltInCategory(), ByVal prompt As String) As List(Of Element)
-        Dim uiDoc = uiApp.ActiveUIDocument
+        Dim uiDoc As UIDocument = uiApp.ActiveUIDocument
         Dim filter As New ElementCategorySelectionFilter(categories)
-        Dim picked = uiDoc.Selection.GetElementIds().Select(Function(id) uiDoc.Document.GetElement(id)).Where(Function(e) filter.AllowElement(e)).ToList()
+        Dim picked As New List(Of Element)
+        For Each id As ElementId In uiDoc.Selection.GetElementIds()
+            Dim oElem As Element = uiDoc.Document.GetElement(id)
+            If filter.AllowElement(oElem) Then picked.Add(oElem)
+        Next
         If picked.Count = 0 Then
-            picked = uiDoc.Selection.PickObjects(ObjectType.Element, filter, prompt).Select(Function(r) uiDoc.Document.GetElement(r)).ToList()
+            For Each oRef As Reference In uiDoc.Selection.PickObjects(ObjectType.Element, filter, prompt)
+                picked.Add(uiDoc.Document.GetElement(oRef))
+            Next
         End If
         Return picked
     End Function

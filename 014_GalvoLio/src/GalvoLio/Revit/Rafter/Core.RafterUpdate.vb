@@ -14,31 +14,47 @@ Partial Friend Class Core
     ''' the systems left the same without asking again.
     ''' </summary>
     Private Sub UpdateRoofRafterSystems()
-        Dim doc = uiApp.ActiveUIDocument.Document
-        Dim systems = GetSelectedOrPickedElements({BuiltInCategory.OST_StructuralFramingSystem}, Mui.GetMuiText("Prompt_PickBeamSystems")).OfType(Of BeamSystem)().ToList()
+        Dim doc As Document = uiApp.ActiveUIDocument.Document
+        Dim systems As New List(Of BeamSystem)
+        For Each oElem As Element In GetSelectedOrPickedElements({BuiltInCategory.OST_StructuralFramingSystem}, Mui.GetMuiText("Prompt_PickBeamSystems"))
+            If TypeOf oElem Is BeamSystem Then systems.Add(CType(oElem, BeamSystem))
+        Next
         If systems.Count = 0 Then
             Fail("Error_PickBeamSystems")
             Return
         End If
-        Dim beamTypes = GetBeamTypes(doc)
+        Dim beamTypes As List(Of FamilySymbolExt) = GetBeamTypes(doc)
 
         Dim data As Dictionary(Of String, Object) = Nothing
         Dim beamType As FamilySymbolExt = Nothing
         Using t As New Transaction(doc, action)
             t.Start()
-            For i = 0 To systems.Count - 1
-                Dim system = systems(i)
-                Dim isRafter = Math.Abs(system.Direction.Z) > 0.000001
-                Dim isHorizontal = Not isRafter AndAlso Math.Abs(ProfileNormal(system.Profile.Cast(Of Curve)().ToList()).Z) < 0.999999
+            For i As Integer = 0 To systems.Count - 1
+                Dim system As BeamSystem = systems(i)
+                Dim isRafter As Boolean = Math.Abs(system.Direction.Z) > 0.000001
+                Dim isHorizontal As Boolean = Not isRafter AndAlso Math.Abs(ProfileNormal(ProfileCurves(system)).Z) < 0.999999
                 If data Is Nothing OrElse Not CBool(data("ApplyToAll")) Then
-                    Dim beam = system.GetBeamIds().Select(Function(id) doc.GetElement(id)).FirstOrDefault()
+                    ' The system's first beam gives the values it has now.
+                    Dim beam As Element = Nothing
+                    For Each id As ElementId In system.GetBeamIds()
+                        beam = doc.GetElement(id)
+                        Exit For
+                    Next
+                    Dim dCut As Double = 0.0
+                    Dim iEndType As Integer = 0
+                    Dim iCutBeamEnds As Integer = 0
+                    If beam IsNot Nothing Then
+                        If beam.LookupParameter("h1") IsNot Nothing Then dCut = beam.LookupParameter("h1").AsDouble()
+                        If beam.LookupParameter("End Type") IsNot Nothing Then iEndType = beam.LookupParameter("End Type").AsInteger()
+                        If beam.LookupParameter("Cut Beam Ends") IsNot Nothing Then iCutBeamEnds = beam.LookupParameter("Cut Beam Ends").AsInteger()
+                    End If
                     data = New Dictionary(Of String, Object) From {
-                        {"Cut", If(beam?.LookupParameter("h1")?.AsDouble(), 0.0)},
+                        {"Cut", dCut},
                         {"MultipleUpdate", i < systems.Count - 1},
                         {"IsHorizontalBeams", isHorizontal},
                         {"IsRafterBeam", isRafter},
-                        {"EndType", If(beam?.LookupParameter("End Type")?.AsInteger(), 0)},
-                        {"CutBeamEnds", If(beam?.LookupParameter("Cut Beam Ends")?.AsInteger(), 0) = 1},
+                        {"EndType", iEndType},
+                        {"CutBeamEnds", iCutBeamEnds = 1},
                         {"JustificationBottom", beam IsNot Nothing AndAlso beam.get_Parameter(BuiltInParameter.Z_JUSTIFICATION).AsInteger() = ZJustification.Bottom}}
                     Using form As New FormRafterUpdate With {.data = data, .beamTypes = beamTypes, .CurrentBeamType = FindBeamType(beamTypes, system.BeamType)}
                         If form.ShowDialog() <> DialogResult.OK Then

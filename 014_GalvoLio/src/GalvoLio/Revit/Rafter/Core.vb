@@ -31,7 +31,11 @@ Partial Friend Class Core
         Culture.SetEnglishDecimalNumberFormat()
         Localization.Language = ConfigAppDomain.GetDesiredLanguage("en")
         Mui.CultureName = Localization.Language
-        GuiUnits.UnitSystem = If(uiApp.ActiveUIDocument.Document.DisplayUnitSystem = DisplayUnit.IMPERIAL, MyUnitSystem.Imperial, MyUnitSystem.Metric)
+        If uiApp.ActiveUIDocument.Document.DisplayUnitSystem = DisplayUnit.IMPERIAL Then
+            GuiUnits.UnitSystem = MyUnitSystem.Imperial
+        Else
+            GuiUnits.UnitSystem = MyUnitSystem.Metric
+        End If
 
         ' Each action makes its changes in transactions of its own inside this group; the group
         ' keeps them only when the action succeeds, so a cancelled or failed run leaves the model
@@ -75,12 +79,15 @@ Partial Friend Class Core
                     Case Else
                         message = "Unknown action '" & action & "'."
                 End Select
-            Catch ex As Autodesk.Revit.Exceptions.OperationCanceledException
-                Result = Result.Cancelled
             Catch ex As Exception
-                MuiExceptionHandler.HandleException(ex)
-                message = ex.Message
-                Result = Result.Failed
+                ' Esc during a pick cancels the action.
+                If TypeOf ex Is Autodesk.Revit.Exceptions.OperationCanceledException Then
+                    Result = Result.Cancelled
+                Else
+                    MuiExceptionHandler.HandleException(ex)
+                    message = ex.Message
+                    Result = Result.Failed
+                End If
             End Try
             If Result = Result.Succeeded Then
                 group.Assimilate()
