@@ -17,32 +17,54 @@ Partial Friend Class Core
     ''' buttons close it with Retry, the pick is made here and the form shown again.
     ''' </summary>
     Private Sub InsertUpdateCollarBeams()
-        Dim doc = uiApp.ActiveUIDocument.Document
-        Dim beamTypes = GetBeamTypes(doc)
+        Dim doc As Document = uiApp.ActiveUIDocument.Document
+        Dim beamTypes As List(Of FamilySymbolExt) = GetBeamTypes(doc)
         If beamTypes.Count = 0 Then
             Fail("Error_NoBeamTypes")
             Return
         End If
 
-        Dim beams = GetSelectedOrPickedElements({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickCollarBeams")) _
-            .OfType(Of FamilyInstance)().Where(Function(e) TypeOf TryCast(e.Location, LocationCurve)?.Curve Is Line).ToList()
-        Dim collars = beams.Where(Function(e) IsHorizontal(e)).ToList()
-        Dim rafters = beams.Except(collars).ToList()
-        Dim updateMode = collars.Count > 0
+        ' Level beams picked are collars to update, the others rafters.
+        Dim beams As New List(Of FamilyInstance)
+        Dim collars As New List(Of FamilyInstance)
+        Dim rafters As New List(Of FamilyInstance)
+        For Each oElem As Element In GetSelectedOrPickedElements({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickCollarBeams"))
+            Dim oBeam As FamilyInstance = TryCast(oElem, FamilyInstance)
+            If oBeam Is Nothing OrElse Not TypeOf oBeam.Location Is LocationCurve OrElse Not TypeOf CType(oBeam.Location, LocationCurve).Curve Is Line Then Continue For
+            beams.Add(oBeam)
+            If IsHorizontal(oBeam) Then
+                collars.Add(oBeam)
+            ElseIf Not rafters.Contains(oBeam) Then
+                rafters.Add(oBeam)
+            End If
+        Next
+        Dim updateMode As Boolean = collars.Count > 0
         If beams.Count = 0 OrElse (updateMode AndAlso rafters.Count > 0) Then
             Fail("Error_CollarPickBeams")
             Return
         End If
-        Dim pairs = RafterPairs(rafters)
-        Dim collarToBeam = Not updateMode AndAlso pairs.Count = 0
+        Dim pairs As List(Of FamilyInstance()) = RafterPairs(rafters)
+        Dim collarToBeam As Boolean = Not updateMode AndAlso pairs.Count = 0
 
         Dim last As New Dictionary(Of String, Object) From {
             {"BeamType", ""}, {"CollarType", 0}, {"CollarLevel", ""}, {"CollarDistance", GuiUnits.ValueByUnitSystem(1000, 40)},
             {"VerticalCut", False}, {"VerticalCutDistance", GuiUnits.ValueByUnitSystem(100, 4)}}
         LoadLastValues(action, last)
-        Dim currentBeamType = If(updateMode, FindBeamType(beamTypes, collars(0).Symbol), beamTypes.Find(Function(t) t.ToString() = last("BeamType")))
-        Dim sizeOf = If(currentBeamType, beamTypes(0)).Symbol
-        Dim collarH = Math.Round(GuiUnits.FeetToUserUnits(MyParameter.GetValue(sizeOf, "h", "d")), GuiUnits.RoundLength)
+        Dim currentBeamType As FamilySymbolExt = Nothing
+        If updateMode Then
+            currentBeamType = FindBeamType(beamTypes, collars(0).Symbol)
+        Else
+            For Each oType As FamilySymbolExt In beamTypes
+                If oType.ToString() = last("BeamType") Then
+                    currentBeamType = oType
+                    Exit For
+                End If
+            Next
+        End If
+        ' The size shown first: the current type's, else the first type's.
+        Dim sizeOf As FamilySymbol = beamTypes(0).Symbol
+        If currentBeamType IsNot Nothing Then sizeOf = currentBeamType.Symbol
+        Dim collarH As Double = Math.Round(GuiUnits.FeetToUserUnits(MyParameter.GetValue(sizeOf, "h", "d")), GuiUnits.RoundLength)
 
         ' Lengths in user units, as FormCollar takes them; level elevations stay in feet.
         Dim data As New Dictionary(Of String, Object) From {
@@ -55,7 +77,7 @@ Partial Friend Class Core
             {"PickedBeamZPicked", False}, {"PickedBeamZPickedNow", False}, {"PickedBeamZLevelProjectElevation", 0.0}, {"PickedBeamZOffset", 0.0}}
         If updateMode Then
             ' No limits until the source rafter is picked.
-            Dim collarZ = GuiUnits.FeetToUserUnits(TopLine(collars(0)).Evaluate(0.5, True).Z)
+            Dim collarZ As Double = GuiUnits.FeetToUserUnits(TopLine(collars(0)).Evaluate(0.5, True).Z)
             data("CollarHLevel") = TryCast(doc.GetElement(collars(0).LevelId), Level)
             data("CollarZ") = collarZ
             data("TopZ") = collarZ
@@ -63,9 +85,13 @@ Partial Friend Class Core
             data("LimitMaxZ") = 0.0
         Else
             SetCollarLimits(data, rafters)
-            Dim level = TryCast(doc.GetElement(CStr(last("CollarLevel"))), Level)
-            data("CollarHLevel") = level
-            data("CollarZ") = If(level Is Nothing, data("TopZ") - last("CollarDistance"), GuiUnits.FeetToUserUnits(level.ProjectElevation) + last("CollarDistance") + collarH)
+            Dim oLevel As Level = TryCast(doc.GetElement(CStr(last("CollarLevel"))), Level)
+            data("CollarHLevel") = oLevel
+            If oLevel Is Nothing Then
+                data("CollarZ") = data("TopZ") - last("CollarDistance")
+            Else
+                data("CollarZ") = GuiUnits.FeetToUserUnits(oLevel.ProjectElevation) + last("CollarDistance") + collarH
+            End If
         End If
 
         Dim source As FamilyInstance = Nothing
@@ -74,7 +100,7 @@ Partial Friend Class Core
         Dim form As FormCollar
         Do
             form = New FormCollar(data, controlData) With {.beamTypes = beamTypes, .beamTypesDouble = beamTypes, .CurrentBeamType = currentBeamType}
-            Dim answer = form.ShowDialog()
+            Dim answer As DialogResult = form.ShowDialog()
             data("PickedBeamZPickedNow") = False
             If answer = DialogResult.OK Then Exit Do
             If answer <> DialogResult.Retry Then
@@ -84,7 +110,7 @@ Partial Friend Class Core
 
             controlData = form.control_data
             Try
-                Dim picked = CType(PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickBeam")), FamilyInstance)
+                Dim picked As FamilyInstance = CType(PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickBeam")), FamilyInstance)
                 Select Case form.Pick
                     Case "source beam"
                         If IsHorizontal(picked) Then
@@ -97,7 +123,14 @@ Partial Friend Class Core
                         data("PickedSourceBeamH") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(picked.Symbol, "h", "d"))
                         SetCollarLimits(data, {picked})
                     Case "girder"
-                        If Not IsHorizontal(picked) OrElse (collarToBeam AndAlso rafters.Any(Function(r) Math.Abs(Uphill(r).CrossProduct(Axis(picked).Direction).Z) < 0.01)) Then
+                        ' To take collars from the rafters, the girder must run across them.
+                        Dim bAlongRafter As Boolean = False
+                        If collarToBeam Then
+                            For Each oRafter As FamilyInstance In rafters
+                                If Math.Abs(Uphill(oRafter).CrossProduct(Axis(picked).Direction).Z) < 0.01 Then bAlongRafter = True
+                            Next
+                        End If
+                        If Not IsHorizontal(picked) OrElse bAlongRafter Then
                             MuiMessageBox.ShowError("Error_CollarPickGirder")
                             Continue Do
                         End If
@@ -108,57 +141,88 @@ Partial Friend Class Core
                         data("PickedGirderH") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(picked.Symbol, "h", "d"))
                     Case "beam z"
                         ' The picked beam's top, from its own level.
-                        Dim level = If(TryCast(doc.GetElement(picked.LevelId), Level), MyLevel.LevelList(doc).Values.First())
+                        Dim oLevel As Level = TryCast(doc.GetElement(picked.LevelId), Level)
+                        If oLevel Is Nothing Then
+                            For Each oFirst As Level In MyLevel.LevelList(doc).Values
+                                oLevel = oFirst
+                                Exit For
+                            Next
+                        End If
                         data("PickedBeamZPicked") = True
                         data("PickedBeamZPickedNow") = True
-                        data("PickedBeamZLevelProjectElevation") = GuiUnits.FeetToUserUnits(level.ProjectElevation)
-                        data("PickedBeamZOffset") = GuiUnits.FeetToUserUnits(TopLine(picked).Evaluate(0.5, True).Z - level.ProjectElevation)
+                        data("PickedBeamZLevelProjectElevation") = GuiUnits.FeetToUserUnits(oLevel.ProjectElevation)
+                        data("PickedBeamZOffset") = GuiUnits.FeetToUserUnits(TopLine(picked).Evaluate(0.5, True).Z - oLevel.ProjectElevation)
                 End Select
-            Catch ex As Autodesk.Revit.Exceptions.OperationCanceledException
+            Catch ex As Exception
                 ' Esc during the pick returns to the form.
+                If Not TypeOf ex Is Autodesk.Revit.Exceptions.OperationCanceledException Then Throw
             End Try
         Loop
 
-        Dim chosen = CType(form.ComboBoxBeamType.SelectedItem, FamilySymbolExt)
-        Dim z = GuiUnits.UserUnitsToFeet(form.m_CollarZ)
-        Dim b = GuiUnits.UserUnitsToFeet(form.m_CollarB)
-        Dim cut = If(form.m_VerticalCut, GuiUnits.UserUnitsToFeet(form.m_VerticalCutDistance), 0.0)
+        Dim chosen As FamilySymbolExt = CType(form.ComboBoxBeamType.SelectedItem, FamilySymbolExt)
+        Dim z As Double = GuiUnits.UserUnitsToFeet(form.m_CollarZ)
+        Dim b As Double = GuiUnits.UserUnitsToFeet(form.m_CollarB)
+        Dim cut As Double = 0.0
+        If form.m_VerticalCut Then cut = GuiUnits.UserUnitsToFeet(form.m_VerticalCutDistance)
         If Not updateMode Then
+            ' The height is remembered from the level chosen, else from the ridge.
+            Dim sLevel As String = ""
+            Dim oDistance As Object = data("TopZ") - form.m_CollarZ
+            If form.m_CollarHLevel IsNot Nothing Then
+                sLevel = form.m_CollarHLevel.UniqueId
+                oDistance = form.m_CollarZ - form.m_CollarH - GuiUnits.FeetToUserUnits(form.m_CollarHLevel.ProjectElevation)
+            End If
             SaveLastValues(action, New Dictionary(Of String, Object) From {
-                {"BeamType", chosen.ToString()}, {"CollarType", form.m_CollarType},
-                {"CollarLevel", If(form.m_CollarHLevel Is Nothing, "", form.m_CollarHLevel.UniqueId)},
-                {"CollarDistance", If(form.m_CollarHLevel Is Nothing, data("TopZ") - form.m_CollarZ,
-                                      form.m_CollarZ - form.m_CollarH - GuiUnits.FeetToUserUnits(form.m_CollarHLevel.ProjectElevation))},
+                {"BeamType", chosen.ToString()}, {"CollarType", form.m_CollarType}, {"CollarLevel", sLevel}, {"CollarDistance", oDistance},
                 {"VerticalCut", form.m_VerticalCut}, {"VerticalCutDistance", form.m_VerticalCutDistance}})
         End If
 
         Using t As New Transaction(doc, action)
             t.Start()
-            Dim collarType = GetBeamType(chosen.Symbol, b, GuiUnits.UserUnitsToFeet(form.m_CollarH))
+            Dim collarType As FamilySymbol = GetBeamType(chosen.Symbol, b, GuiUnits.UserUnitsToFeet(form.m_CollarH))
             If updateMode Then
-                For Each collar In collars
+                For Each collar As FamilyInstance In collars
                     collar.Symbol = collarType
                     ' Raised or lowered to the new height; with the source rafterBeam picked, each end follows its slope.
-                    Dim axisLine = Axis(collar)
-                    Dim dz = z - TopLine(collar).Evaluate(0.5, True).Z
-                    Dim longer = If(source Is Nothing, 0.0, -dz / Slope(source))
+                    Dim axisLine As Line = Axis(collar)
+                    Dim dz As Double = z - TopLine(collar).Evaluate(0.5, True).Z
+                    Dim longer As Double = 0.0
+                    If source IsNot Nothing Then longer = -dz / Slope(source)
                     CType(collar.Location, LocationCurve).Curve = Line.CreateBound(axisLine.GetEndPoint(0) - axisLine.Direction * longer + XYZ.BasisZ * dz,
                                                                                    axisLine.GetEndPoint(1) + axisLine.Direction * longer + XYZ.BasisZ * dz)
                 Next
             Else
                 ' Connection types: single in the rafters' plane, left, right, or one on each side.
                 Dim sides()() As Double = {New Double() {0}, New Double() {1}, New Double() {-1}, New Double() {1, -1}}
-                For Each rafterBeam In If(collarToBeam, rafters, pairs.Select(Function(p) p(0)).ToList())
-                    Dim start = AtHeight(rafterBeam, z)
-                    Dim [end] = If(collarToBeam, OnGirder(start, Uphill(rafterBeam), girder), AtHeight(pairs.First(Function(p) p(0) Is rafterBeam)(1), z))
-                    Dim along = ([end] - start).Normalize()
+                ' Each collar runs from a rafter to the girder, or to the other rafter of its pair.
+                Dim lstFrom As New List(Of FamilyInstance)
+                Dim lstTo As New List(Of FamilyInstance)
+                If collarToBeam Then
+                    lstFrom.AddRange(rafters)
+                Else
+                    For Each oPair As FamilyInstance() In pairs
+                        lstFrom.Add(oPair(0))
+                        lstTo.Add(oPair(1))
+                    Next
+                End If
+                For i As Integer = 0 To lstFrom.Count - 1
+                    Dim rafterBeam As FamilyInstance = lstFrom(i)
+                    Dim start As XYZ = AtHeight(rafterBeam, z)
+                    Dim [end] As XYZ
+                    If collarToBeam Then
+                        [end] = OnGirder(start, Uphill(rafterBeam), girder)
+                    Else
+                        [end] = AtHeight(lstTo(i), z)
+                    End If
+                    Dim along As XYZ = ([end] - start).Normalize()
                     ' The vertical cut takes its distance off each end that meets a rafter.
                     start += along * cut
                     If Not collarToBeam Then [end] -= along * cut
-                    Dim side = XYZ.BasisZ.CrossProduct(along) * (MyParameter.GetValue(rafterBeam.Symbol, "b") + b) / 2
-                    For Each s In sides(form.m_CollarType)
-                        CreateBeam(doc, Line.CreateBound(start + side * s, [end] + side * s), collarType,
-                                   If(form.m_CollarHLevel, TryCast(doc.GetElement(rafterBeam.LevelId), Level)), ZJustification.Top)
+                    Dim side As XYZ = XYZ.BasisZ.CrossProduct(along) * (MyParameter.GetValue(rafterBeam.Symbol, "b") + b) / 2
+                    Dim oLevel As Level = form.m_CollarHLevel
+                    If oLevel Is Nothing Then oLevel = TryCast(doc.GetElement(rafterBeam.LevelId), Level)
+                    For Each s As Double In sides(form.m_CollarType)
+                        CreateBeam(doc, Line.CreateBound(start + side * s, [end] + side * s), collarType, oLevel, ZJustification.Top)
                     Next
                 Next
             End If
@@ -171,9 +235,18 @@ Partial Friend Class Core
     ''' The ridge (highest top end) and the heights between which a collar fits on all the rafters, in user units.
     ''' </summary>
     Private Shared Sub SetCollarLimits(ByVal data As Dictionary(Of String, Object), ByVal rafters As IEnumerable(Of FamilyInstance))
-        data("TopZ") = GuiUnits.FeetToUserUnits(rafters.Max(Function(r) Ends(r)(1).Z))
-        data("LimitMinZ") = GuiUnits.FeetToUserUnits(rafters.Max(Function(r) Ends(r)(0).Z))
-        data("LimitMaxZ") = GuiUnits.FeetToUserUnits(rafters.Min(Function(r) Ends(r)(1).Z))
+        Dim dTop As Double = Double.MinValue
+        Dim dMin As Double = Double.MinValue
+        Dim dMax As Double = Double.MaxValue
+        For Each oRafter As FamilyInstance In rafters
+            Dim e As XYZ() = Ends(oRafter)
+            dTop = Math.Max(dTop, e(1).Z)
+            dMin = Math.Max(dMin, e(0).Z)
+            dMax = Math.Min(dMax, e(1).Z)
+        Next
+        data("TopZ") = GuiUnits.FeetToUserUnits(dTop)
+        data("LimitMinZ") = GuiUnits.FeetToUserUnits(dMin)
+        data("LimitMaxZ") = GuiUnits.FeetToUserUnits(dMax)
     End Sub
 
     ''' <summary>
@@ -181,12 +254,18 @@ Partial Friend Class Core
     ''' </summary>
     Private Shared Function RafterPairs(ByVal rafters As List(Of FamilyInstance)) As List(Of FamilyInstance())
         Dim pairs As New List(Of FamilyInstance())
-        Dim left = rafters.ToList()
+        Dim left As New List(Of FamilyInstance)(rafters)
         While left.Count > 0
-            Dim rafter = left(0)
+            Dim rafter As FamilyInstance = left(0)
             left.RemoveAt(0)
-            Dim up = Uphill(rafter)
-            Dim other = left.FirstOrDefault(Function(r) Uphill(r).DotProduct(up) < -0.999 AndAlso Math.Abs((Ends(r)(0) - Ends(rafter)(0)).CrossProduct(up).Z) < 0.01)
+            Dim up As XYZ = Uphill(rafter)
+            Dim other As FamilyInstance = Nothing
+            For Each oRafter As FamilyInstance In left
+                If Uphill(oRafter).DotProduct(up) < -0.999 AndAlso Math.Abs((Ends(oRafter)(0) - Ends(rafter)(0)).CrossProduct(up).Z) < 0.01 Then
+                    other = oRafter
+                    Exit For
+                End If
+            Next
             If other IsNot Nothing Then
                 pairs.Add({rafter, other})
                 left.Remove(other)
@@ -207,19 +286,22 @@ Partial Friend Class Core
     ''' The end points of the beam's axis, the lower one first.
     ''' </summary>
     Private Shared Function Ends(ByVal beam As FamilyInstance) As XYZ()
-        Return {Axis(beam).GetEndPoint(0), Axis(beam).GetEndPoint(1)}.OrderBy(Function(p) p.Z).ToArray()
+        Dim p0 As XYZ = Axis(beam).GetEndPoint(0)
+        Dim p1 As XYZ = Axis(beam).GetEndPoint(1)
+        If p1.Z < p0.Z Then Return {p1, p0}
+        Return {p0, p1}
     End Function
 
     ''' <summary>
     ''' The horizontal direction in which the beam rises.
     ''' </summary>
     Private Shared Function Uphill(ByVal beam As FamilyInstance) As XYZ
-        Dim e = Ends(beam)
+        Dim e As XYZ() = Ends(beam)
         Return New XYZ(e(1).X - e(0).X, e(1).Y - e(0).Y, 0).Normalize()
     End Function
 
     Private Shared Function Slope(ByVal beam As FamilyInstance) As Double
-        Dim e = Ends(beam)
+        Dim e As XYZ() = Ends(beam)
         Return (e(1).Z - e(0).Z) / New XYZ(e(1).X - e(0).X, e(1).Y - e(0).Y, 0).GetLength()
     End Function
 
@@ -227,7 +309,7 @@ Partial Friend Class Core
     ''' The point of the beam's axis at the height z.
     ''' </summary>
     Private Shared Function AtHeight(ByVal beam As FamilyInstance, ByVal z As Double) As XYZ
-        Dim e = Ends(beam)
+        Dim e As XYZ() = Ends(beam)
         Return e(0) + (e(1) - e(0)) * ((z - e(0).Z) / (e(1).Z - e(0).Z))
     End Function
 
@@ -235,7 +317,7 @@ Partial Friend Class Core
     ''' Where the horizontal line from start in the direction meets the girder's axis, seen from above.
     ''' </summary>
     Private Shared Function OnGirder(ByVal start As XYZ, ByVal direction As XYZ, ByVal girder As FamilyInstance) As XYZ
-        Dim g = Axis(girder)
+        Dim g As Line = Axis(girder)
         Return start + direction * ((g.Origin - start).CrossProduct(g.Direction).Z / direction.CrossProduct(g.Direction).Z)
     End Function
 
