@@ -26,13 +26,21 @@ Partial Friend Class Core
     ''' keeps its type and, unless a beam is picked for it, its place.
     ''' </summary>
     Private Sub InsertDormerFrame()
-        Dim doc = uiApp.ActiveUIDocument.Document
-        Dim families = DormerFrameFamilyNames.Select(Function(name) New FilteredElementCollector(doc).OfClass(GetType(Family)).Cast(Of Family)().FirstOrDefault(Function(f) f.Name = name)).ToArray()
-        If families.Contains(Nothing) Then
-            Fail("Error_DormerFrameFamiliesMissing")
-            Return
-        End If
-        Dim levels = MyLevel.LevelList2(doc)
+        Dim doc As Document = uiApp.ActiveUIDocument.Document
+        Dim families(DormerFrameFamilyNames.Length - 1) As Family
+        For i As Integer = 0 To DormerFrameFamilyNames.Length - 1
+            For Each oFamily As Family In New FilteredElementCollector(doc).OfClass(GetType(Family))
+                If oFamily.Name = DormerFrameFamilyNames(i) Then
+                    families(i) = oFamily
+                    Exit For
+                End If
+            Next
+            If families(i) Is Nothing Then
+                Fail("Error_DormerFrameFamiliesMissing")
+                Return
+            End If
+        Next
+        Dim levels As Dictionary(Of String, Level) = MyLevel.LevelList2(doc)
         Dim oFrame As FamilyInstance = Nothing
         For Each id As ElementId In uiApp.ActiveUIDocument.Selection.GetElementIds()
             Dim oSelected As FamilyInstance = TryCast(doc.GetElement(id), FamilyInstance)
@@ -40,7 +48,7 @@ Partial Friend Class Core
         Next
         Dim insertMode As Boolean = (oFrame Is Nothing)
 
-        Dim remembered = DormerFrameConfig()
+        Dim remembered As Dictionary(Of String, Object) = DormerFrameConfig()
         LoadLastValues("FormDormerFrame", remembered)
         If Not insertMode Then
             ' The frame's own values, family, type and level; it stays where it is unless a beam is picked.
@@ -53,23 +61,37 @@ Partial Friend Class Core
             remembered("FramePositionByPickBeam2") = False
         End If
         ' The family, type and level last used may not be in this model.
-        Dim types = DormerFrameLoadTypes(families(0), families(1), families(2), insertMode)
+        Dim types As Dictionary(Of String, Dictionary(Of String, FamilySymbol)) = DormerFrameLoadTypes(families(0), families(1), families(2), insertMode)
         If Not types.ContainsKey(remembered("FrameFamily")) Then remembered("FrameFamily") = families(0).Name
-        If Not types(remembered("FrameFamily")).ContainsKey(remembered("FrameType")) Then remembered("FrameType") = types(remembered("FrameFamily")).Keys.First()
-        If Not levels.ContainsKey(remembered("FrameLevel")) Then remembered("FrameLevel") = levels.Keys.First()
+        If Not types(remembered("FrameFamily")).ContainsKey(remembered("FrameType")) Then
+            For Each sType As String In types(remembered("FrameFamily")).Keys
+                remembered("FrameType") = sType
+                Exit For
+            Next
+        End If
+        If Not levels.ContainsKey(remembered("FrameLevel")) Then
+            For Each sLevel As String In levels.Keys
+                remembered("FrameLevel") = sLevel
+                Exit For
+            Next
+        End If
         Dim config As New Dictionary(Of String, Object)(remembered)
-        For Each pick In DormerFramePicks
+        For Each pick As String In DormerFramePicks
             config(pick & "Picked") = False
             config(pick & "PickedNow") = False
             config(pick & "Info") = ""
         Next
-        For Each key In {"FramePickBeamPosition1", "FramePickBeamPosition2"}.SelectMany(Function(pick) {"BottomZ", "GirderOffset", "Length", "TopZ", "TopZFix", "Width", "Z"}.Select(Function(value) pick & value)).Concat(
-            {"FramePickPitchTopLeftPitch", "FramePickPitchTopRightPitch", "FramePickPitchBottomLeftPitch", "FramePickPitchBottomRightPitch", "FramePickSetRidgeTopRidgeB",
-             "FramePickSetRidgeTopRidgeCenterOffset", "FramePickSetRidgeTopSetRidgeDist", "FramePickSetRidgeTopTopRafterB", "FramePickSetRidgeTopTopRafterH",
-             "FramePickSetRidgeBottomSetRidgeDist", "OpeningPickElementBottomZ", "OpeningPickElementDistFromStart", "OpeningPickElementTopZ", "OpeningPickElementWidth"})
+        For Each pick As String In {"FramePickBeamPosition1", "FramePickBeamPosition2"}
+            For Each value As String In {"BottomZ", "GirderOffset", "Length", "TopZ", "TopZFix", "Width", "Z"}
+                config(pick & value) = 0.0
+            Next
+        Next
+        For Each key As String In {"FramePickPitchTopLeftPitch", "FramePickPitchTopRightPitch", "FramePickPitchBottomLeftPitch", "FramePickPitchBottomRightPitch", "FramePickSetRidgeTopRidgeB",
+                                   "FramePickSetRidgeTopRidgeCenterOffset", "FramePickSetRidgeTopSetRidgeDist", "FramePickSetRidgeTopTopRafterB", "FramePickSetRidgeTopTopRafterH",
+                                   "FramePickSetRidgeBottomSetRidgeDist", "OpeningPickElementBottomZ", "OpeningPickElementDistFromStart", "OpeningPickElementTopZ", "OpeningPickElementWidth"}
             config(key) = 0.0
         Next
-        For Each pick In {"FramePickBeamPosition1", "FramePickBeamPosition2"}
+        For Each pick As String In {"FramePickBeamPosition1", "FramePickBeamPosition2"}
             config(pick & "IsGirder") = False
             config(pick & "LevelTitle") = ""
             config(pick & "Type") = "Beam"
@@ -84,7 +106,9 @@ Partial Friend Class Core
                 Case DialogResult.Retry
                     Try
                         PickForDormerFrame(form.Pick, config, picked, levels)
-                    Catch ex As Autodesk.Revit.Exceptions.OperationCanceledException
+                    Catch ex As Exception
+                        ' Esc during the pick returns to the form.
+                        If Not TypeOf ex Is Autodesk.Revit.Exceptions.OperationCanceledException Then Throw
                     End Try
                 Case DialogResult.OK
                     If form.SourceSymbol.IsValidObject Then Exit Do
@@ -95,7 +119,7 @@ Partial Friend Class Core
             End Select
         Loop
 
-        For Each key In remembered.Keys.ToList()
+        For Each key As String In New List(Of String)(remembered.Keys)
             remembered(key) = config(key)
         Next
         SaveLastValues("FormDormerFrame", remembered)
@@ -124,24 +148,27 @@ Partial Friend Class Core
     ''' The frame's values before any type or last use gives its own (feet, radians).
     ''' </summary>
     Private Shared Function DormerFrameConfig() As Dictionary(Of String, Object)
-        Dim mm = Function(value As Double) value / 304.8
         Return New Dictionary(Of String, Object) From {
             {"FrameFamily", DormerFrameFamilyNames(0)}, {"FrameType", ""}, {"FramePitchTopLeft", Math.PI / 4}, {"FramePitchTopRight", Math.PI / 4},
             {"FramePitchBottomLeft", 0.0}, {"FramePitchBottomRight", 0.0}, {"FrameOrientationByPickPitchTopLeft", False}, {"FrameOrientationByPickPitchBottomLeft", False},
             {"FramePositionManual", False}, {"FramePositionByPickBeam1", True}, {"FramePositionByPickBeam2", False}, {"FramePositionByPickBeamX", "Start"},
             {"FramePositionByPickBeamY", "Center"}, {"FramePositionByPickBeamXFix", 0.0}, {"FramePositionByPickBeamYFix", 0.0}, {"FrameLevel", ""},
-            {"FrameOffset", 0.0}, {"FrameLength", mm(2000)}, {"FrameHeight", mm(1500)}, {"FrameGirderOffset", 0.0}, {"FrameJustification", "Center"},
-            {"OpeningTypeNone", True}, {"OpeningTypeWindow", False}, {"OpeningTypeDoor", False}, {"OpeningHeadHeight", mm(1200)}, {"OpeningSillHeight", mm(300)},
-            {"OpeningDistFromStart", mm(1000)}, {"OpeningWidth", mm(800)}, {"OpeningHeadHeightFix", 0.0}, {"OpeningSillHeightFix", 0.0},
-            {"OpeningDistFromStartFix", 0.0}, {"OpeningWidthFix", 0.0}, {"SetRidgeTop", False}, {"SetRidgeTopDist", mm(1000)}, {"SetRidgeBottom", False},
-            {"SetRidgeBottomDist", mm(1000)}, {"TopRafterB", mm(80)}, {"TopRafterH", mm(200)}, {"TopRidgeB", mm(100)}, {"TopRidgeCenterOffset", 0.0},
+            {"FrameOffset", 0.0}, {"FrameLength", Millimetres(2000)}, {"FrameHeight", Millimetres(1500)}, {"FrameGirderOffset", 0.0}, {"FrameJustification", "Center"},
+            {"OpeningTypeNone", True}, {"OpeningTypeWindow", False}, {"OpeningTypeDoor", False}, {"OpeningHeadHeight", Millimetres(1200)}, {"OpeningSillHeight", Millimetres(300)},
+            {"OpeningDistFromStart", Millimetres(1000)}, {"OpeningWidth", Millimetres(800)}, {"OpeningHeadHeightFix", 0.0}, {"OpeningSillHeightFix", 0.0},
+            {"OpeningDistFromStartFix", 0.0}, {"OpeningWidthFix", 0.0}, {"SetRidgeTop", False}, {"SetRidgeTopDist", Millimetres(1000)}, {"SetRidgeBottom", False},
+            {"SetRidgeBottomDist", Millimetres(1000)}, {"TopRafterB", Millimetres(80)}, {"TopRafterH", Millimetres(200)}, {"TopRidgeB", Millimetres(100)}, {"TopRidgeCenterOffset", 0.0},
             {"FramingType", 0.0}, {"ExtendStudsToRafters", False}, {"CutStudsForRafters", False}, {"MirrorRafterConnections", False},
-            {"VerticalStudSpacing", mm(600)}, {"FrameDepth", mm(120)}, {"VerticalStudWidth", mm(60)}, {"TopPlateWidth", mm(60)}, {"BottomPlateWidth", mm(60)},
+            {"VerticalStudSpacing", Millimetres(600)}, {"FrameDepth", Millimetres(120)}, {"VerticalStudWidth", Millimetres(60)}, {"TopPlateWidth", Millimetres(60)}, {"BottomPlateWidth", Millimetres(60)},
             {"BottomPlateQuantity", 1.0}, {"JustGableStudsSide", True}, {"JustGableStudsCenter", False}, {"JustVerticalStudsSide", True},
             {"JustVerticalStudsCenter", False}, {"JustJackStudsVertical", True}, {"JustJackStudsCenter", False}, {"RidgeStudExists", True},
-            {"KingStudWidth", mm(60)}, {"KingStudQuantity", 1.0}, {"TrimmingStudWidth", mm(60)}, {"JackStudWidth", mm(60)}, {"LintelPlateWidth", mm(60)},
-            {"LintelPlateDepth", mm(200)}, {"LintelPlateQuantity", 1.0}, {"LintelPlateConfiguration", 0.0}, {"SillPlateWidth", mm(60)},
+            {"KingStudWidth", Millimetres(60)}, {"KingStudQuantity", 1.0}, {"TrimmingStudWidth", Millimetres(60)}, {"JackStudWidth", Millimetres(60)}, {"LintelPlateWidth", Millimetres(60)},
+            {"LintelPlateDepth", Millimetres(200)}, {"LintelPlateQuantity", 1.0}, {"LintelPlateConfiguration", 0.0}, {"SillPlateWidth", Millimetres(60)},
             {"SillPlateQuantity", 1.0}, {"OpeningAdvanced", False}}
+    End Function
+
+    Private Shared Function Millimetres(ByVal value As Double) As Double
+        Return value / 304.8
     End Function
 
     ''' <summary>
@@ -160,46 +187,71 @@ Partial Friend Class Core
         picked(pick) = elem
         config(pick & "Picked") = True
         config(pick & "PickedNow") = True
-        config(pick & "Info") = If(TypeOf elem Is FamilyInstance, New FamilySymbolExt(CType(elem, FamilyInstance).Symbol).ToString(), elem.Name)
+        If TypeOf elem Is FamilyInstance Then
+            config(pick & "Info") = New FamilySymbolExt(CType(elem, FamilyInstance).Symbol).ToString()
+        Else
+            config(pick & "Info") = elem.Name
+        End If
 
         If pick = "OpeningPickElement" Then
-            Dim opening = CType(elem, FamilyInstance)
-            Dim levelZ = CType(elem.Document.GetElement(elem.LevelId), Level).ProjectElevation
-            config(pick & "Type") = If(opening.Category.Id.IntegerValue = BuiltInCategory.OST_Doors, "Door", "Window")
+            Dim opening As FamilyInstance = CType(elem, FamilyInstance)
+            Dim levelZ As Double = CType(elem.Document.GetElement(elem.LevelId), Level).ProjectElevation
+            If opening.Category.Id.IntegerValue = BuiltInCategory.OST_Doors Then
+                config(pick & "Type") = "Door"
+            Else
+                config(pick & "Type") = "Window"
+            End If
             config(pick & "TopZ") = levelZ + opening.LookupParameter("Head Height").AsDouble()
             config(pick & "BottomZ") = levelZ + opening.LookupParameter("Sill Height").AsDouble()
-            config(pick & "Width") = If(opening.LookupParameter("Width"), opening.Symbol.LookupParameter("Width")).AsDouble()
-            Dim frame = DormerFrameLine(config, picked, levels)
+            ' The width of the opening itself, else of its type.
+            Dim oWidth As Parameter = opening.LookupParameter("Width")
+            If oWidth Is Nothing Then oWidth = opening.Symbol.LookupParameter("Width")
+            config(pick & "Width") = oWidth.AsDouble()
+            Dim frame As Line = DormerFrameLine(config, picked, levels)
             config(pick & "DistFromStart") = (CType(opening.Location, LocationPoint).Point - frame.GetEndPoint(0)).DotProduct(frame.Direction)
             Return
         End If
 
-        Dim axis = CType(elem.Location, LocationCurve).Curve
-        Dim p0 = axis.GetEndPoint(0), p1 = axis.GetEndPoint(1)
-        Dim run = New XYZ(p1.X - p0.X, p1.Y - p0.Y, 0).GetLength()
-        Dim slope = Math.Atan2(Math.Abs(p1.Z - p0.Z), run)
+        Dim axis As Curve = CType(elem.Location, LocationCurve).Curve
+        Dim p0 As XYZ = axis.GetEndPoint(0)
+        Dim p1 As XYZ = axis.GetEndPoint(1)
+        Dim run As Double = New XYZ(p1.X - p0.X, p1.Y - p0.Y, 0).GetLength()
+        Dim slope As Double = Math.Atan2(Math.Abs(p1.Z - p0.Z), run)
 
         If pick.StartsWith("FramePickPitch") Then
             config(pick & "Pitch") = slope
 
         ElseIf pick.StartsWith("FramePickSetRidge") Then
             ' The ridge lies where the picked rafter ends at the top, measured along the frame from its start.
-            Dim frame = DormerFrameLine(config, picked, levels)
-            Dim top = If(p0.Z > p1.Z, p0, p1)
+            Dim frame As Line = DormerFrameLine(config, picked, levels)
+            Dim top As XYZ = p1
+            If p0.Z > p1.Z Then top = p0
             config(pick & "SetRidgeDist") = (top - frame.GetEndPoint(0)).DotProduct(frame.Direction)
             If pick = "FramePickSetRidgeTop" Then
-                Dim rafter = CType(elem, FamilyInstance)
+                Dim rafter As FamilyInstance = CType(elem, FamilyInstance)
                 config(pick & "TopRafterB") = MyParameter.GetValue(rafter.Symbol, "b")
                 config(pick & "TopRafterH") = MyParameter.GetValue(rafter.Symbol, "h", "d")
                 ' The ridge beam the rafter leans on: the nearest level beam at the rafter's top.
-                Dim ridge = New FilteredElementCollector(elem.Document).OfCategory(BuiltInCategory.OST_StructuralFraming).WhereElementIsNotElementType() _
-                    .OfType(Of FamilyInstance)().Where(Function(f) f.Id <> elem.Id AndAlso TypeOf f.Location Is LocationCurve) _
-                    .Select(Function(f) New With {.Beam = f, .Axis = CType(f.Location, LocationCurve).Curve}) _
-                    .Where(Function(r) Math.Abs(r.Axis.GetEndPoint(0).Z - r.Axis.GetEndPoint(1).Z) < 0.0001 AndAlso
-                                       r.Axis.Distance(top) <= CDbl(MyParameter.GetValue(r.Beam.Symbol, "b")) / 2 + CDbl(config(pick & "TopRafterH"))) _
-                    .OrderBy(Function(r) r.Axis.Distance(top)).FirstOrDefault()
-                config(pick & "RidgeB") = If(ridge Is Nothing, 0.0, MyParameter.GetValue(ridge.Beam.Symbol, "b"))
-                config(pick & "RidgeCenterOffset") = If(ridge Is Nothing, 0.0, (ridge.Axis.Project(top).XYZPoint - top).DotProduct(frame.Direction))
+                Dim ridge As FamilyInstance = Nothing
+                Dim ridgeAxis As Curve = Nothing
+                For Each oElem As Element In New FilteredElementCollector(elem.Document).OfCategory(BuiltInCategory.OST_StructuralFraming).WhereElementIsNotElementType()
+                    Dim oBeam As FamilyInstance = TryCast(oElem, FamilyInstance)
+                    If oBeam Is Nothing OrElse oBeam.Id = elem.Id OrElse Not TypeOf oBeam.Location Is LocationCurve Then Continue For
+                    Dim oAxis As Curve = CType(oBeam.Location, LocationCurve).Curve
+                    If Math.Abs(oAxis.GetEndPoint(0).Z - oAxis.GetEndPoint(1).Z) >= 0.0001 Then Continue For
+                    If oAxis.Distance(top) > CDbl(MyParameter.GetValue(oBeam.Symbol, "b")) / 2 + CDbl(config(pick & "TopRafterH")) Then Continue For
+                    If ridge Is Nothing OrElse oAxis.Distance(top) < ridgeAxis.Distance(top) Then
+                        ridge = oBeam
+                        ridgeAxis = oAxis
+                    End If
+                Next
+                If ridge Is Nothing Then
+                    config(pick & "RidgeB") = 0.0
+                    config(pick & "RidgeCenterOffset") = 0.0
+                Else
+                    config(pick & "RidgeB") = MyParameter.GetValue(ridge.Symbol, "b")
+                    config(pick & "RidgeCenterOffset") = (ridgeAxis.Project(top).XYZPoint - top).DotProduct(frame.Direction)
+                End If
             End If
 
         Else
@@ -208,24 +260,30 @@ Partial Friend Class Core
             config(pick & "Length") = run
             If TypeOf elem Is Wall Then
                 bottom = Math.Min(p0.Z, p1.Z)
-                topZ = bottom + If(elem.LookupParameter("Unconnected Height")?.AsDouble(), 0.0)
+                topZ = bottom
+                If elem.LookupParameter("Unconnected Height") IsNot Nothing Then topZ += elem.LookupParameter("Unconnected Height").AsDouble()
                 config(pick & "Type") = "Wall"
                 config(pick & "Width") = CType(elem, Wall).Width
                 config(pick & "IsGirder") = False
                 config(pick & "GirderOffset") = 0.0
             Else
-                Dim beam = CType(elem, FamilyInstance)
-                Dim depth = CDbl(MyParameter.GetValue(beam.Symbol, "h", "d")) / Math.Cos(slope)
-                Dim onTop = Array.IndexOf({ZJustification.Top, ZJustification.Center, ZJustification.Origin, ZJustification.Bottom},
+                Dim beam As FamilyInstance = CType(elem, FamilyInstance)
+                Dim depth As Double = CDbl(MyParameter.GetValue(beam.Symbol, "h", "d")) / Math.Cos(slope)
+                Dim onTop As Integer = Array.IndexOf({ZJustification.Top, ZJustification.Center, ZJustification.Origin, ZJustification.Bottom},
                                           CType(beam.get_Parameter(BuiltInParameter.Z_JUSTIFICATION).AsInteger(), ZJustification))
                 topZ = Math.Max(p0.Z, p1.Z) + depth * {0, 0.5, 0.5, 1}(onTop)
                 bottom = topZ - depth
                 ' A level beam is a girder: the frame's girder offset is its depth.
-                Dim isGirder = Math.Abs(p0.Z - p1.Z) < 0.0001
-                config(pick & "Type") = If(isGirder, "Girder", "Beam")
+                Dim isGirder As Boolean = Math.Abs(p0.Z - p1.Z) < 0.0001
                 config(pick & "Width") = MyParameter.GetValue(beam.Symbol, "b")
                 config(pick & "IsGirder") = isGirder
-                config(pick & "GirderOffset") = If(isGirder, depth, 0.0)
+                If isGirder Then
+                    config(pick & "Type") = "Girder"
+                    config(pick & "GirderOffset") = depth
+                Else
+                    config(pick & "Type") = "Beam"
+                    config(pick & "GirderOffset") = 0.0
+                End If
             End If
             config(pick & "TopZ") = topZ
             config(pick & "BottomZ") = bottom
@@ -241,28 +299,30 @@ Partial Friend Class Core
     ''' </summary>
     Private Shared Function DormerFrameLine(ByVal config As Dictionary(Of String, Object), ByVal picked As Dictionary(Of String, Element),
                                             ByVal levels As Dictionary(Of String, Level)) As Line
-        Dim pick = If(CBool(config("FramePositionByPickBeam2")), "FramePickBeamPosition2", "FramePickBeamPosition1")
-        Dim axis = CType(picked(pick).Location, LocationCurve).Curve
-        Dim p0 = axis.GetEndPoint(0), p1 = axis.GetEndPoint(1)
-        Dim direction = New XYZ(p1.X - p0.X, p1.Y - p0.Y, 0).Normalize()
-        Dim point = p0
+        Dim pick As String = "FramePickBeamPosition1"
+        If CBool(config("FramePositionByPickBeam2")) Then pick = "FramePickBeamPosition2"
+        Dim axis As Curve = CType(picked(pick).Location, LocationCurve).Curve
+        Dim p0 As XYZ = axis.GetEndPoint(0)
+        Dim p1 As XYZ = axis.GetEndPoint(1)
+        Dim direction As XYZ = New XYZ(p1.X - p0.X, p1.Y - p0.Y, 0).Normalize()
+        Dim point As XYZ = p0
         Select Case CStr(config("FramePositionByPickBeamX"))
             Case "Middle" : point = (p0 + p1) / 2
             Case "End" : point = p1
         End Select
         ' Left or interior is the beam's left face, right or exterior its right face.
-        Dim side = 0.0
+        Dim side As Double = 0.0
         Select Case CStr(config("FramePositionByPickBeamY"))
             Case "Left", "Interior" : side = 1
             Case "Right", "Exterior" : side = -1
         End Select
         point += direction * CDbl(config("FramePositionByPickBeamXFix")) +
             XYZ.BasisZ.CrossProduct(direction) * (side * CDbl(config(pick & "Width")) / 2 + CDbl(config("FramePositionByPickBeamYFix")))
-        Dim start = New XYZ(point.X, point.Y, levels(CStr(config("FrameLevel"))).ProjectElevation + CDbl(config("FrameOffset")))
-        Dim frame = Line.CreateBound(start, start + direction * CDbl(config("FrameLength")))
-        For Each pitch In {"TopLeft", "BottomLeft"}
+        Dim start As New XYZ(point.X, point.Y, levels(CStr(config("FrameLevel"))).ProjectElevation + CDbl(config("FrameOffset")))
+        Dim frame As Line = Line.CreateBound(start, start + direction * CDbl(config("FrameLength")))
+        For Each pitch As String In {"TopLeft", "BottomLeft"}
             If CBool(config("FrameOrientationByPickPitch" & pitch)) AndAlso picked.ContainsKey("FramePickPitch" & pitch) Then
-                Dim rafter = CType(picked("FramePickPitch" & pitch).Location, LocationCurve).Curve
+                Dim rafter As Curve = CType(picked("FramePickPitch" & pitch).Location, LocationCurve).Curve
                 If ((rafter.GetEndPoint(0) + rafter.GetEndPoint(1)) / 2 - start).DotProduct(direction) > frame.Length / 2 Then frame = CType(frame.CreateReversed(), Line)
             End If
         Next
@@ -275,10 +335,19 @@ Partial Friend Class Core
     Private Shared Sub SetParametersFromConfig(ByVal elem As Element, ByVal config As Dictionary(Of String, Object))
         For Each param As Parameter In elem.Parameters
             If param.IsReadOnly OrElse Not config.ContainsKey(param.Definition.Name) Then Continue For
-            Dim value = config(param.Definition.Name)
+            Dim value As Object = config(param.Definition.Name)
             Select Case param.StorageType
                 Case StorageType.Double : param.Set(CDbl(value))
-                Case StorageType.Integer : param.Set(If(TypeOf value Is Boolean, If(CBool(value), 1, 0), CInt(value)))
+                Case StorageType.Integer
+                    If TypeOf value Is Boolean Then
+                        If CBool(value) Then
+                            param.Set(1)
+                        Else
+                            param.Set(0)
+                        End If
+                    Else
+                        param.Set(CInt(value))
+                    End If
                 Case StorageType.String : param.Set(CStr(value))
             End Select
         Next
@@ -298,7 +367,7 @@ Partial Friend Class Core
         For Each family As Family In {familyFrontDouble, familySideMono, familySideDouble}
             types(family.Name) = New Dictionary(Of String, FamilySymbol)
             For Each id As ElementId In family.GetFamilySymbolIds()
-                Dim symbol = CType(family.Document.GetElement(id), FamilySymbol)
+                Dim symbol As FamilySymbol = CType(family.Document.GetElement(id), FamilySymbol)
                 If insertMode OrElse lstUsed.Contains(id) Then types(family.Name)(symbol.Name) = symbol
             Next
         Next
@@ -316,7 +385,7 @@ Partial Friend Class Core
     ''' Copies the element's parameters into the config values of the same name.
     ''' </summary>
     Private Shared Sub LoadConfigFromParameters(ByVal elem As Element, ByVal config As Dictionary(Of String, Object))
-        For Each key As String In config.Keys.ToList()
+        For Each key As String In New List(Of String)(config.Keys)
             Dim value As Object = Tallenex.Revit.Libs.MyParameter.GetValue(elem, key)
             If value Is Nothing Then Continue For
             If TypeOf config(key) Is Boolean Then value = CInt(value) <> 0
@@ -330,10 +399,16 @@ Partial Friend Class Core
     ''' cancels.
     ''' </summary>
     Public Shared Function DormerFrameCreateOrUpdateType(ByVal frameType As FamilySymbol, ByVal config As Dictionary(Of String, Object)) As FamilySymbol
-        Dim name = frameType.Name
+        Dim name As String = frameType.Name
         If MuiMessageBox.ShowInput("DormerFrameSaveType_Title", "DormerFrameSaveType_Text", False, name) <> DialogResult.OK Then Return Nothing
-        Dim doc = frameType.Document
-        Dim target = frameType.Family.GetFamilySymbolIds().Select(Function(id) CType(doc.GetElement(id), FamilySymbol)).FirstOrDefault(Function(s) s.Name = name)
+        Dim doc As Document = frameType.Document
+        Dim target As FamilySymbol = Nothing
+        For Each id As ElementId In frameType.Family.GetFamilySymbolIds()
+            If doc.GetElement(id).Name = name Then
+                target = CType(doc.GetElement(id), FamilySymbol)
+                Exit For
+            End If
+        Next
         Using t As New Transaction(doc, "Save dormer frame type")
             t.Start()
             If target Is Nothing Then target = CType(frameType.Duplicate(name), FamilySymbol)
@@ -348,13 +423,28 @@ Partial Friend Class Core
     ''' keeps at least one type.
     ''' </summary>
     Public Shared Sub DormerFramePurgeTypes(ByVal familyFrontDouble As Family, ByVal familySideMono As Family, ByVal familySideDouble As Family)
-        Dim doc = familyFrontDouble.Document
-        Dim used = New FilteredElementCollector(doc).OfClass(GetType(FamilyInstance)).Select(Function(e) e.GetTypeId()).ToList()
+        Dim doc As Document = familyFrontDouble.Document
+        Dim used As New List(Of ElementId)
+        For Each oInstance As FamilyInstance In New FilteredElementCollector(doc).OfClass(GetType(FamilyInstance))
+            used.Add(oInstance.GetTypeId())
+        Next
         Dim unused As New List(Of ElementId)
         For Each family As Family In {familyFrontDouble, familySideMono, familySideDouble}
-            Dim ids = family.GetFamilySymbolIds().OrderBy(Function(id) doc.GetElement(id).Name).ToList()
-            Dim free = ids.Where(Function(id) Not used.Contains(id)).ToList()
-            unused.AddRange(If(free.Count = ids.Count, free.Skip(1), free))
+            ' The types in order of their names; where none is used, the first is kept.
+            Dim ids As New List(Of ElementId)
+            For Each id As ElementId In family.GetFamilySymbolIds()
+                Dim i As Integer = ids.Count
+                While i > 0 AndAlso String.Compare(doc.GetElement(ids(i - 1)).Name, doc.GetElement(id).Name) > 0
+                    i -= 1
+                End While
+                ids.Insert(i, id)
+            Next
+            Dim free As New List(Of ElementId)
+            For Each id As ElementId In ids
+                If Not used.Contains(id) Then free.Add(id)
+            Next
+            If free.Count = ids.Count AndAlso free.Count > 0 Then free.RemoveAt(0)
+            unused.AddRange(free)
         Next
         If unused.Count = 0 Then
             MuiMessageBox.ShowNotice("Notice_DormerFrameNoTypesToPurge")
