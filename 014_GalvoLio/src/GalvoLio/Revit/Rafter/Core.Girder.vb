@@ -16,22 +16,29 @@ Partial Friend Class Core
     ''' picks give it the wall or beam the rafters rest on and a girder to take the height from.
     ''' </summary>
     Private Sub CreateGirder()
-        Dim doc = uiApp.ActiveUIDocument.Document
-        Dim beamTypes = GetBeamTypes(doc)
+        Dim doc As Document = uiApp.ActiveUIDocument.Document
+        Dim beamTypes As List(Of FamilySymbolExt) = GetBeamTypes(doc)
         If beamTypes.Count = 0 Then
             Fail("Error_NoBeamTypes")
             Return
         End If
-        Dim rafter = CType(PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickRafter")), FamilyInstance)
-        Dim slope = SlopeOf(rafter)
+        Dim rafter As FamilyInstance = CType(PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickRafter")), FamilyInstance)
+        Dim slope As (Low As XYZ, High As XYZ, Uphill As XYZ, Angle As Double) = SlopeOf(rafter)
         If slope.Uphill Is Nothing Then
             Fail("Error_GirderPickRafter")
             Return
         End If
         ' Looking up the slope; the rafters are ordered from the right one to the left one.
-        Dim left = XYZ.BasisZ.CrossProduct(slope.Uphill)
-        Dim rafters = RaftersOfSlope(rafter).OrderBy(Function(r) TopLine(r).Origin.DotProduct(left)).ToList()
-        Dim rafterH = GuiUnits.FeetToUserUnits(MyParameter.GetValue(rafter.Symbol, "h", "d"))
+        Dim left As XYZ = XYZ.BasisZ.CrossProduct(slope.Uphill)
+        Dim rafters As New List(Of FamilyInstance)
+        For Each oRafter As FamilyInstance In RaftersOfSlope(rafter)
+            Dim i As Integer = rafters.Count
+            While i > 0 AndAlso TopLine(rafters(i - 1)).Origin.DotProduct(left) > TopLine(oRafter).Origin.DotProduct(left)
+                i -= 1
+            End While
+            rafters.Insert(i, oRafter)
+        Next
+        Dim rafterH As Double = GuiUnits.FeetToUserUnits(MyParameter.GetValue(rafter.Symbol, "h", "d"))
 
         Dim data As New Dictionary(Of String, Object) From {
             {"BeamType", ""}, {"RafterHCut", 0.0}, {"TopCutBySlope", False}, {"RotateBySlope", False}, {"LeftEndConnected", True}, {"RightEndConnected", True}}
@@ -56,12 +63,18 @@ Partial Friend Class Core
         data("GirderBeamZ") = GuiUnits.FeetToUserUnits((slope.Low.Z + slope.High.Z) / 2) - (rafterH - data("RafterHCut")) / Math.Cos(slope.Angle)
         SetGirderCornerBeams(data, rafter, rafters, left)
 
-        Dim current = beamTypes.Find(Function(t) t.ToString() = data("BeamType"))
+        Dim current As FamilySymbolExt = Nothing
+        For Each oType As FamilySymbolExt In beamTypes
+            If oType.ToString() = data("BeamType") Then
+                current = oType
+                Exit For
+            End If
+        Next
         Dim controlData As Dictionary(Of String, Object) = Nothing
         Dim form As FormGirder
         Do
             form = New FormGirder(data, controlData) With {.beamTypes = beamTypes, .CurrentBeamType = current}
-            Dim answer = form.ShowDialog()
+            Dim answer As DialogResult = form.ShowDialog()
             current = TryCast(form.ComboBoxBeamType.SelectedItem, FamilySymbolExt)
             If answer = DialogResult.OK Then Exit Do
             form.Dispose()
@@ -86,22 +99,26 @@ Partial Friend Class Core
 
         ' The girder's top lies where the rafters' (cut) underside reaches its height; cut or turned by the
         ' slope, its upper edge does.
-        Dim bySlope = form.m_TopCutBySlope Or form.m_RotateBySlope
-        Dim run = (form.m_RidgeZ - form.m_GirderBeamZ) / Math.Tan(slope.Angle) - (form.m_RafterH - form.m_RafterHCut) / Math.Sin(slope.Angle) +
-                  If(bySlope, form.m_GirderBeamB / 2, 0)
-        Dim centre = slope.High - slope.Uphill * GuiUnits.UserUnitsToFeet(run)
-        Dim atLeft = TopLine(rafters.Last()).Origin.DotProduct(left) + If(form.m_GirderEndLeftConnected, 0, GuiUnits.UserUnitsToFeet(form.m_CornerBeamLeftB) / 2)
-        Dim atRight = TopLine(rafters.First()).Origin.DotProduct(left) - If(form.m_GirderEndRightConnected, 0, GuiUnits.UserUnitsToFeet(form.m_CornerBeamRightB) / 2)
-        Dim z = GuiUnits.UserUnitsToFeet(form.m_GirderBeamZ)
-        Dim across = Function(x As Double) New XYZ(centre.X, centre.Y, z) + left * (x - centre.DotProduct(left))
+        Dim bySlope As Boolean = form.m_TopCutBySlope Or form.m_RotateBySlope
+        Dim run As Double = (form.m_RidgeZ - form.m_GirderBeamZ) / Math.Tan(slope.Angle) - (form.m_RafterH - form.m_RafterHCut) / Math.Sin(slope.Angle)
+        If bySlope Then run += form.m_GirderBeamB / 2
+        Dim centre As XYZ = slope.High - slope.Uphill * GuiUnits.UserUnitsToFeet(run)
+        ' An end not connected stops half the corner beam's width short of it.
+        Dim atLeft As Double = TopLine(rafters(rafters.Count - 1)).Origin.DotProduct(left)
+        If Not form.m_GirderEndLeftConnected Then atLeft += GuiUnits.UserUnitsToFeet(form.m_CornerBeamLeftB) / 2
+        Dim atRight As Double = TopLine(rafters(0)).Origin.DotProduct(left)
+        If Not form.m_GirderEndRightConnected Then atRight -= GuiUnits.UserUnitsToFeet(form.m_CornerBeamRightB) / 2
+        Dim z As Double = GuiUnits.UserUnitsToFeet(form.m_GirderBeamZ)
+        Dim oAxis As New XYZ(centre.X, centre.Y, z)
 
         Using t As New Transaction(doc, action)
             t.Start()
-            Dim girderType = GetBeamType(current.Symbol, GuiUnits.UserUnitsToFeet(form.m_GirderBeamB), GuiUnits.UserUnitsToFeet(form.m_GirderBeamH))
+            Dim girderType As FamilySymbol = GetBeamType(current.Symbol, GuiUnits.UserUnitsToFeet(form.m_GirderBeamB), GuiUnits.UserUnitsToFeet(form.m_GirderBeamH))
             ' From left to right, so that turning the section by the slope angle lays its top in the slope.
-            Dim girder = CreateBeam(doc, Line.CreateBound(across(atLeft), across(atRight)), girderType, doc.GetElement(rafter.LevelId), ZJustification.Top)
+            Dim girder As FamilyInstance = CreateBeam(doc, Line.CreateBound(oAxis + left * (atLeft - centre.DotProduct(left)), oAxis + left * (atRight - centre.DotProduct(left))),
+                                                      girderType, doc.GetElement(rafter.LevelId), ZJustification.Top)
             If form.m_RotateBySlope Then girder.get_Parameter(BuiltInParameter.STRUCTURAL_BEND_DIR_ANGLE).Set(slope.Angle)
-            If form.m_TopCutBySlope Then girder.LookupParameter("Top Cut Angle")?.Set(slope.Angle)
+            If form.m_TopCutBySlope AndAlso girder.LookupParameter("Top Cut Angle") IsNot Nothing Then girder.LookupParameter("Top Cut Angle").Set(slope.Angle)
             t.Commit()
         End Using
         form.Dispose()
@@ -116,7 +133,7 @@ Partial Friend Class Core
                                             ByVal rafters As List(Of FamilyInstance), ByVal left As XYZ)
         Dim oTop As Line = TopLine(rafter)
         Dim oNormal As XYZ = oTop.Direction.CrossProduct(XYZ.BasisZ).CrossProduct(oTop.Direction).Normalize()
-        Dim dCentre As Double = (TopLine(rafters.First()).Origin.DotProduct(left) + TopLine(rafters.Last()).Origin.DotProduct(left)) / 2
+        Dim dCentre As Double = (TopLine(rafters(0)).Origin.DotProduct(left) + TopLine(rafters(rafters.Count - 1)).Origin.DotProduct(left)) / 2
         Dim oLeftBeam As FamilyInstance = Nothing
         Dim oRightBeam As FamilyInstance = Nothing
         Dim lstBeams As New List(Of FamilyInstance)
@@ -134,12 +151,12 @@ Partial Friend Class Core
             If dAt < dCentre AndAlso (oRightBeam Is Nothing OrElse dAt < TopLine(oRightBeam).Evaluate(0.5, True).DotProduct(left)) Then oRightBeam = oBeam
         Next
         If oLeftBeam Is Nothing Then
-            SetGirderCornerBeam(data, "Left", rafters.Last(), False, left, lstBeams)
+            SetGirderCornerBeam(data, "Left", rafters(rafters.Count - 1), False, left, lstBeams)
         Else
             SetGirderCornerBeam(data, "Left", oLeftBeam, True, left, lstBeams)
         End If
         If oRightBeam Is Nothing Then
-            SetGirderCornerBeam(data, "Right", rafters.First(), False, -left, lstBeams)
+            SetGirderCornerBeam(data, "Right", rafters(0), False, -left, lstBeams)
         Else
             SetGirderCornerBeam(data, "Right", oRightBeam, True, -left, lstBeams)
         End If
@@ -229,7 +246,7 @@ Partial Friend Class Core
     ''' The wall or beam the rafters rest on: its width, and the height of the rafters' top above its axis.
     ''' </summary>
     Private Sub PickGirderWallOrBeam(ByVal data As Dictionary(Of String, Object), ByVal slope As (Low As XYZ, High As XYZ, Uphill As XYZ, Angle As Double))
-        Dim picked = PickElement({BuiltInCategory.OST_Walls, BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickWallOrBeam"))
+        Dim picked As Element = PickElement({BuiltInCategory.OST_Walls, BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickWallOrBeam"))
         Dim axis As Curve
         If TypeOf picked Is Wall Then
             axis = CType(picked.Location, LocationCurve).Curve
@@ -240,7 +257,7 @@ Partial Friend Class Core
             data("WallOrBeam") = "Beam"
             data("WallWidth") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(CType(picked, FamilyInstance).Symbol, "b"))
         End If
-        Dim run = ((axis.GetEndPoint(0) + axis.GetEndPoint(1)) / 2 - slope.High).DotProduct(slope.Uphill)
+        Dim run As Double = ((axis.GetEndPoint(0) + axis.GetEndPoint(1)) / 2 - slope.High).DotProduct(slope.Uphill)
         data("WallZ") = GuiUnits.FeetToUserUnits(slope.High.Z + run * Math.Tan(slope.Angle))
         data("WallDefined") = True
     End Sub
@@ -249,8 +266,8 @@ Partial Friend Class Core
     ''' The girder whose size and height the new one takes.
     ''' </summary>
     Private Sub PickSourceGirder(ByVal data As Dictionary(Of String, Object))
-        Dim girder = CType(PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickSourceGirder")), FamilyInstance)
-        Dim top = TopLine(girder)
+        Dim girder As FamilyInstance = CType(PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickSourceGirder")), FamilyInstance)
+        Dim top As Line = TopLine(girder)
         data("SourceGirderDefined") = True
         data("SourceGirderB") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(girder.Symbol, "b"))
         data("SourceGirderH") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(girder.Symbol, "h", "d"))
@@ -261,9 +278,9 @@ Partial Friend Class Core
     ''' The line along the top of the beam's section: its location line moved by its z justification.
     ''' </summary>
     Private Shared Function TopLine(ByVal beam As FamilyInstance) As Line
-        Dim axis = CType(CType(beam.Location, LocationCurve).Curve, Line)
+        Dim axis As Line = CType(CType(beam.Location, LocationCurve).Curve, Line)
         Dim h As Double = MyParameter.GetValue(beam.Symbol, "h", "d")
-        Dim justification = beam.get_Parameter(BuiltInParameter.Z_JUSTIFICATION)
+        Dim justification As Parameter = beam.get_Parameter(BuiltInParameter.Z_JUSTIFICATION)
         Dim below As Double = 0
         If justification IsNot Nothing Then
             Select Case CType(justification.AsInteger(), ZJustification)
@@ -273,7 +290,7 @@ Partial Friend Class Core
                     below = h
             End Select
         End If
-        Dim up = (XYZ.BasisZ - axis.Direction * axis.Direction.Z).Normalize()
+        Dim up As XYZ = (XYZ.BasisZ - axis.Direction * axis.Direction.Z).Normalize()
         Return CType(axis.CreateTransformed(Transform.CreateTranslation(up * below)), Line)
     End Function
 
@@ -282,13 +299,14 @@ Partial Friend Class Core
     ''' direction for a level or plumb beam.
     ''' </summary>
     Private Shared Function SlopeOf(ByVal beam As FamilyInstance) As (Low As XYZ, High As XYZ, Uphill As XYZ, Angle As Double)
-        Dim top = TopLine(beam)
-        Dim low = top.GetEndPoint(0), high = top.GetEndPoint(1)
+        Dim top As Line = TopLine(beam)
+        Dim low As XYZ = top.GetEndPoint(0)
+        Dim high As XYZ = top.GetEndPoint(1)
         If low.Z > high.Z Then
             low = top.GetEndPoint(1)
             high = top.GetEndPoint(0)
         End If
-        Dim run = New XYZ(high.X - low.X, high.Y - low.Y, 0)
+        Dim run As New XYZ(high.X - low.X, high.Y - low.Y, 0)
         If Math.Abs(top.Direction.Z) < 0.000001 OrElse run.IsZeroLength() Then Return (low, high, Nothing, 0)
         Return (low, high, run.Normalize(), Math.Atan2(high.Z - low.Z, run.GetLength()))
     End Function
@@ -297,15 +315,18 @@ Partial Friend Class Core
     ''' The framing beams parallel to the rafter with their tops in the plane of its top: the rafters of its slope.
     ''' </summary>
     Private Shared Function RaftersOfSlope(ByVal rafter As FamilyInstance) As List(Of FamilyInstance)
-        Dim top = TopLine(rafter)
-        Dim normal = top.Direction.CrossProduct(XYZ.BasisZ).CrossProduct(top.Direction).Normalize()
-        Dim inSlope = Function(p As XYZ) Math.Abs((p - top.Origin).DotProduct(normal)) < 0.001
-        Return New FilteredElementCollector(rafter.Document).OfClass(GetType(FamilyInstance)).OfCategory(BuiltInCategory.OST_StructuralFraming) _
-            .Cast(Of FamilyInstance)().Where(Function(beam) TypeOf TryCast(beam.Location, LocationCurve)?.Curve Is Line) _
-            .Where(Function(beam)
-                       Dim other = TopLine(beam)
-                       Return Math.Abs(other.Direction.DotProduct(top.Direction)) > 0.999999 AndAlso inSlope(other.GetEndPoint(0)) AndAlso inSlope(other.GetEndPoint(1))
-                   End Function).ToList()
+        Dim top As Line = TopLine(rafter)
+        Dim normal As XYZ = top.Direction.CrossProduct(XYZ.BasisZ).CrossProduct(top.Direction).Normalize()
+        Dim rafters As New List(Of FamilyInstance)
+        For Each beam As FamilyInstance In New FilteredElementCollector(rafter.Document).OfClass(GetType(FamilyInstance)).OfCategory(BuiltInCategory.OST_StructuralFraming)
+            If Not TypeOf beam.Location Is LocationCurve OrElse Not TypeOf CType(beam.Location, LocationCurve).Curve Is Line Then Continue For
+            Dim other As Line = TopLine(beam)
+            If Math.Abs(other.Direction.DotProduct(top.Direction)) > 0.999999 AndAlso
+               Math.Abs((other.GetEndPoint(0) - top.Origin).DotProduct(normal)) < 0.001 AndAlso Math.Abs((other.GetEndPoint(1) - top.Origin).DotProduct(normal)) < 0.001 Then
+                rafters.Add(beam)
+            End If
+        Next
+        Return rafters
     End Function
 
 End Class

@@ -17,39 +17,55 @@ Partial Friend Class Core
     ''' the rafters of both slopes are cut or lengthened to the ridge.
     ''' </summary>
     Private Sub CreateRidge()
-        Dim doc = uiApp.ActiveUIDocument.Document
-        Dim beamTypes = GetBeamTypes(doc)
+        Dim doc As Document = uiApp.ActiveUIDocument.Document
+        Dim beamTypes As List(Of FamilySymbolExt) = GetBeamTypes(doc)
         If beamTypes.Count = 0 Then
             Fail("Error_NoBeamTypes")
             Return
         End If
-        Dim leftRafter = CType(PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickLeftRafter")), FamilyInstance)
-        Dim rightRafter = CType(PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickRightRafter")), FamilyInstance)
-        Dim leftSlope = SlopeOf(leftRafter), rightSlope = SlopeOf(rightRafter)
+        Dim leftRafter As FamilyInstance = CType(PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickLeftRafter")), FamilyInstance)
+        Dim rightRafter As FamilyInstance = CType(PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickRightRafter")), FamilyInstance)
+        Dim leftSlope As (Low As XYZ, High As XYZ, Uphill As XYZ, Angle As Double) = SlopeOf(leftRafter)
+        Dim rightSlope As (Low As XYZ, High As XYZ, Uphill As XYZ, Angle As Double) = SlopeOf(rightRafter)
         If leftSlope.Uphill Is Nothing OrElse rightSlope.Uphill Is Nothing OrElse leftSlope.Uphill.DotProduct(rightSlope.Uphill) > -0.999999 Then
             Fail("Error_RidgePickRafters")
             Return
         End If
         ' Across the ridge, s runs from the left slope to the right one; the tops of the slopes meet at s, z.
-        Dim u = leftSlope.Uphill
-        Dim tanLeft = Math.Tan(leftSlope.Angle), tanRight = Math.Tan(rightSlope.Angle)
-        Dim sLeft = leftSlope.Low.DotProduct(u), sRight = rightSlope.Low.DotProduct(u)
-        Dim s = (rightSlope.Low.Z - leftSlope.Low.Z + sLeft * tanLeft + sRight * tanRight) / (tanLeft + tanRight)
-        Dim z = leftSlope.Low.Z + (s - sLeft) * tanLeft
+        Dim u As XYZ = leftSlope.Uphill
+        Dim tanLeft As Double = Math.Tan(leftSlope.Angle)
+        Dim tanRight As Double = Math.Tan(rightSlope.Angle)
+        Dim sLeft As Double = leftSlope.Low.DotProduct(u)
+        Dim sRight As Double = rightSlope.Low.DotProduct(u)
+        Dim s As Double = (rightSlope.Low.Z - leftSlope.Low.Z + sLeft * tanLeft + sRight * tanRight) / (tanLeft + tanRight)
+        Dim z As Double = leftSlope.Low.Z + (s - sLeft) * tanLeft
         If s <= sLeft OrElse s >= sRight Then
             Fail("Error_RidgePickRafters")
             Return
         End If
-        Dim along = XYZ.BasisZ.CrossProduct(u)
-        Dim leftRafters = RaftersOfSlope(leftRafter), rightRafters = RaftersOfSlope(rightRafter)
-        Dim reach = leftRafters.Concat(rightRafters).Select(Function(r) TopLine(r).Origin.DotProduct(along)).ToList()
-        Dim halfWidth = Math.Max(MyParameter.GetValue(leftRafter.Symbol, "b"), MyParameter.GetValue(rightRafter.Symbol, "b")) / 2
+        Dim along As XYZ = XYZ.BasisZ.CrossProduct(u)
+        Dim leftRafters As List(Of FamilyInstance) = RaftersOfSlope(leftRafter)
+        Dim rightRafters As List(Of FamilyInstance) = RaftersOfSlope(rightRafter)
+        ' How far the rafters of both slopes reach along the ridge.
+        Dim reachMin As Double = Double.MaxValue
+        Dim reachMax As Double = Double.MinValue
+        For Each oRafter As FamilyInstance In leftRafters.Concat(rightRafters)
+            reachMin = Math.Min(reachMin, TopLine(oRafter).Origin.DotProduct(along))
+            reachMax = Math.Max(reachMax, TopLine(oRafter).Origin.DotProduct(along))
+        Next
+        Dim halfWidth As Double = Math.Max(MyParameter.GetValue(leftRafter.Symbol, "b"), MyParameter.GetValue(rightRafter.Symbol, "b")) / 2
 
         Dim data As New Dictionary(Of String, Object) From {
             {"BeamType", ""}, {"isTop", False}, {"isTopExtension", False}, {"isTopCut", False}, {"isCentered", True}, {"z_offset", 0.0}, {"Ch_Top", 0.0},
             {"h_Cut_Left", 0.0}, {"h_Cut_Right", 0.0}}
         LoadLastValues("FormRidge", data)
-        Dim current = If(beamTypes.Find(Function(t) t.ToString() = data("BeamType")), beamTypes(0))
+        Dim current As FamilySymbolExt = beamTypes(0)
+        For Each oType As FamilySymbolExt In beamTypes
+            If oType.ToString() = data("BeamType") Then
+                current = oType
+                Exit For
+            End If
+        Next
         data("SourceRidgeDefined") = False
         data("SourceRidgeB") = 0.0
         data("SourceRidgeH") = 0.0
@@ -66,13 +82,13 @@ Partial Friend Class Core
         data("h_Right") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(rightRafter.Symbol, "h", "d"))
         data("Slope_Left") = GuiUnits.RadiansToDegrees(leftSlope.Angle)
         data("Slope_Right") = GuiUnits.RadiansToDegrees(rightSlope.Angle)
-        SetRidgeCorners(data, doc, u, s, z, along, (reach.Min() + reach.Max()) / 2)
+        SetRidgeCorners(data, doc, u, s, z, along, (reachMin + reachMax) / 2)
 
         Dim controlData As Dictionary(Of String, Object) = Nothing
         Dim form As FormRidge
         Do
             form = New FormRidge(data, controlData) With {.beamTypes = beamTypes, .CurrentBeamType = current}
-            Dim answer = form.ShowDialog()
+            Dim answer As DialogResult = form.ShowDialog()
             current = TryCast(form.ComboBoxBeamTypeForInsert.SelectedItem, FamilySymbolExt)
             If answer = DialogResult.OK Then Exit Do
             form.Dispose()
@@ -82,9 +98,9 @@ Partial Friend Class Core
             End If
             controlData = form.control_data
             ' The ridge picked: its size, and where its top lies from where the slopes meet.
-            Dim source = CType(PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickSourceRidge")), FamilyInstance)
-            Dim top = TopLine(source)
-            Dim middle = (top.GetEndPoint(0) + top.GetEndPoint(1)) / 2
+            Dim source As FamilyInstance = CType(PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickSourceRidge")), FamilyInstance)
+            Dim top As Line = TopLine(source)
+            Dim middle As XYZ = (top.GetEndPoint(0) + top.GetEndPoint(1)) / 2
             data("SourceRidgeDefined") = True
             data("SourceRidgeB") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(source.Symbol, "b"))
             data("SourceRidgeH") = GuiUnits.FeetToUserUnits(MyParameter.GetValue(source.Symbol, "h", "d"))
@@ -102,21 +118,31 @@ Partial Friend Class Core
         data("h_Cut_Right") = form.m_h_Cut_Right
         SaveLastValues("FormRidge", data)
 
-        Dim centre = s + If(form.m_isCentered, 0, GuiUnits.UserUnitsToFeet(form.m_Center_Line_Offset))
-        Dim ridgeTop = z + If(form.m_isTop, 0, GuiUnits.UserUnitsToFeet(form.m_z_offset))
-        Dim at = Function(x As Double) u * centre + along * x + XYZ.BasisZ * ridgeTop
+        Dim centre As Double = s
+        If Not form.m_isCentered Then centre += GuiUnits.UserUnitsToFeet(form.m_Center_Line_Offset)
+        Dim ridgeTop As Double = z
+        If Not form.m_isTop Then ridgeTop += GuiUnits.UserUnitsToFeet(form.m_z_offset)
+        ' The ridge runs past the outermost rafters by half their width.
+        Dim ridgeStart As XYZ = u * centre + along * (reachMin - halfWidth) + XYZ.BasisZ * ridgeTop
+        Dim ridgeEnd As XYZ = u * centre + along * (reachMax + halfWidth) + XYZ.BasisZ * ridgeTop
         Using t As New Transaction(doc, action)
             t.Start()
-            Dim ridgeType = GetBeamType(current.Symbol, GuiUnits.UserUnitsToFeet(form.m_b), GuiUnits.UserUnitsToFeet(form.m_h))
-            CreateBeam(doc, Line.CreateBound(at(reach.Min() - halfWidth), at(reach.Max() + halfWidth)), ridgeType, doc.GetElement(leftRafter.LevelId), ZJustification.Top)
+            Dim ridgeType As FamilySymbol = GetBeamType(current.Symbol, GuiUnits.UserUnitsToFeet(form.m_b), GuiUnits.UserUnitsToFeet(form.m_h))
+            CreateBeam(doc, Line.CreateBound(ridgeStart, ridgeEnd), ridgeType, doc.GetElement(leftRafter.LevelId), ZJustification.Top)
             If form.m_Update_Roof_Rafter_Systems Then
                 ' Rafters beside a ridge between them end at its sides; rafters on a bearing ridge meet over it.
-                Dim beside = form.m_isTop Or form.m_isTopExtension Or form.m_isTopCut
-                For Each r In leftRafters
-                    SetRafterUpperEnd(r, u, s - If(beside, GuiUnits.UserUnitsToFeet(form.m_End_Cut_Left), 0))
+                Dim beside As Boolean = form.m_isTop Or form.m_isTopExtension Or form.m_isTopCut
+                Dim endLeft As Double = 0
+                Dim endRight As Double = 0
+                If beside Then
+                    endLeft = GuiUnits.UserUnitsToFeet(form.m_End_Cut_Left)
+                    endRight = GuiUnits.UserUnitsToFeet(form.m_End_Cut_Right)
+                End If
+                For Each r As FamilyInstance In leftRafters
+                    SetRafterUpperEnd(r, u, s - endLeft)
                 Next
-                For Each r In rightRafters
-                    SetRafterUpperEnd(r, u, s + If(beside, GuiUnits.UserUnitsToFeet(form.m_End_Cut_Right), 0))
+                For Each r As FamilyInstance In rightRafters
+                    SetRafterUpperEnd(r, u, s + endRight)
                 Next
             End If
             t.Commit()
@@ -184,15 +210,20 @@ Partial Friend Class Core
     ''' Moves the rafter's upper end along its axis to where its top reaches s across the ridge (s along u).
     ''' </summary>
     Private Shared Sub SetRafterUpperEnd(ByVal rafter As FamilyInstance, ByVal u As XYZ, ByVal s As Double)
-        Dim location = CType(rafter.Location, LocationCurve)
-        Dim axis = location.Curve
-        Dim top = TopLine(rafter)
-        Dim upper = If(axis.GetEndPoint(0).Z > axis.GetEndPoint(1).Z, 0, 1)
-        Dim lower = axis.GetEndPoint(1 - upper)
-        Dim direction = (axis.GetEndPoint(upper) - lower).Normalize()
-        Dim length = (s - top.GetEndPoint(1 - upper).DotProduct(u)) / direction.DotProduct(u)
-        Dim moved = lower + direction * length
-        location.Curve = If(upper = 1, Line.CreateBound(lower, moved), Line.CreateBound(moved, lower))
+        Dim location As LocationCurve = CType(rafter.Location, LocationCurve)
+        Dim axis As Curve = location.Curve
+        Dim top As Line = TopLine(rafter)
+        Dim upper As Integer = 1
+        If axis.GetEndPoint(0).Z > axis.GetEndPoint(1).Z Then upper = 0
+        Dim lower As XYZ = axis.GetEndPoint(1 - upper)
+        Dim direction As XYZ = (axis.GetEndPoint(upper) - lower).Normalize()
+        Dim length As Double = (s - top.GetEndPoint(1 - upper).DotProduct(u)) / direction.DotProduct(u)
+        Dim moved As XYZ = lower + direction * length
+        If upper = 1 Then
+            location.Curve = Line.CreateBound(lower, moved)
+        Else
+            location.Curve = Line.CreateBound(moved, lower)
+        End If
     End Sub
 
 End Class
