@@ -14,16 +14,16 @@ Partial Friend Class Core
     ''' the size, rotation, z position and end cuts of FormTrimmer.
     ''' </summary>
     Private Sub InsertTrimmer()
-        Dim doc = uiApp.ActiveUIDocument.Document
-        Dim beamTypes = GetBeamTypes(doc)
+        Dim doc As Document = uiApp.ActiveUIDocument.Document
+        Dim beamTypes As List(Of FamilySymbolExt) = GetBeamTypes(doc)
         If beamTypes.Count = 0 Then
             Fail("Error_NoBeamTypes")
             Return
         End If
-        Dim first = PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickTrimmerFirstBeam"))
-        Dim second = PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickTrimmerSecondBeam"))
-        Dim a = TryCast(TryCast(first.Location, LocationCurve)?.Curve, Line)
-        Dim b = TryCast(TryCast(second.Location, LocationCurve)?.Curve, Line)
+        Dim first As Element = PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickTrimmerFirstBeam"))
+        Dim second As Element = PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickTrimmerSecondBeam"))
+        Dim a As Line = AxisLine(first)
+        Dim b As Line = AxisLine(second)
         If a Is Nothing OrElse b Is Nothing OrElse first.Id = second.Id Then
             Fail("Error_TrimmerPickTwoBeams")
             Return
@@ -38,21 +38,30 @@ Partial Friend Class Core
             {"CutEndNoCut", False}, {"CutEndBisection", False}, {"CutEndBisectionPerpendicular", False}, {"CutEndPerpendicular", False}, {"CutEndByAxis", False}, {"CutEndLikeOther", True}}
         LoadLastValues("FormTrimmer", config)
         ' Both ends of the first beam can take the trimmer; at its upper end, or on a level beam, it stands vertical.
-        Dim level = Math.Abs(a.Direction.Z) < 0.000001
+        Dim level As Boolean = Math.Abs(a.Direction.Z) < 0.000001
         config("PlaceOnStart_Enabled") = True
         config("PlaceOnEnd_Enabled") = True
         config("RotationVerticalOnlyOnStart") = level OrElse a.Direction.Z < 0
         config("RotationVerticalOnlyOnEnd") = level OrElse a.Direction.Z > 0
 
-        Dim form As New FormTrimmer(True, config) With {.beamTypes = beamTypes, .CurrentBeamType = beamTypes.Find(Function(t) t.ToString() = config("BeamType"))}
+        Dim current As FamilySymbolExt = Nothing
+        For Each oType As FamilySymbolExt In beamTypes
+            If oType.ToString() = config("BeamType") Then
+                current = oType
+                Exit For
+            End If
+        Next
+        Dim form As New FormTrimmer(True, config) With {.beamTypes = beamTypes, .CurrentBeamType = current}
         Do
             Select Case form.ShowDialog()
                 Case DialogResult.Ignore
                     Try
-                        Dim slope = PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickSlopeBeam"))
-                        Dim slopeLine = TryCast(TryCast(slope.Location, LocationCurve)?.Curve, Line)
+                        Dim slope As Element = PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickSlopeBeam"))
+                        Dim slopeLine As Line = AxisLine(slope)
                         If slopeLine IsNot Nothing Then form.SetRotationAngle(TrimmerRotation(TrimmerAxis(a, b, config), slopeLine.Direction))
-                    Catch ex As Autodesk.Revit.Exceptions.OperationCanceledException
+                    Catch ex As Exception
+                        ' Esc during the pick returns to the form.
+                        If Not TypeOf ex Is Autodesk.Revit.Exceptions.OperationCanceledException Then Throw
                     End Try
                 Case DialogResult.OK
                     Exit Do
@@ -61,30 +70,32 @@ Partial Friend Class Core
                     Return
             End Select
         Loop
-        Dim beamType = CType(form.ComboBoxBeamType.SelectedItem, FamilySymbolExt)
+        Dim beamType As FamilySymbolExt = CType(form.ComboBoxBeamType.SelectedItem, FamilySymbolExt)
         config("BeamType") = beamType.ToString()
         SaveLastValues("FormTrimmer", config)
 
         Using t As New Transaction(doc, action)
             t.Start()
-            Dim axis = TrimmerAxis(a, b, config)
-            Dim trimmer = CreateBeam(doc, axis, GetBeamType(beamType.Symbol, config("BeamB"), config("BeamH")), doc.GetElement(first.LevelId),
+            Dim axis As Line = TrimmerAxis(a, b, config)
+            Dim trimmer As FamilyInstance = CreateBeam(doc, axis, GetBeamType(beamType.Symbol, config("BeamB"), config("BeamH")), doc.GetElement(first.LevelId),
                                      CType(first.get_Parameter(BuiltInParameter.Z_JUSTIFICATION).AsInteger(), ZJustification))
-            Dim rotation = CDbl(config("RotationAngle"))
+            Dim rotation As Double = CDbl(config("RotationAngle"))
             trimmer.get_Parameter(BuiltInParameter.STRUCTURAL_BEND_DIR_ANGLE).Set(rotation)
 
             ' How far the top edge of the section stands out of the slope the two beams lie in, and at which angle.
-            Dim slopeNormal = axis.Direction.CrossProduct(a.Direction).Normalize()
+            Dim slopeNormal As XYZ = axis.Direction.CrossProduct(a.Direction).Normalize()
             If slopeNormal.Z < 0 Then slopeNormal = -slopeNormal
-            Dim section = TrimmerSection(axis.Direction, rotation)
-            Dim out = CDbl(config("BeamB")) / 2 * Math.Abs(section.Width.DotProduct(slopeNormal))
-            Dim rise = CDbl(config("VerticalOffset"))
+            Dim section As (Width As XYZ, Up As XYZ) = TrimmerSection(axis.Direction, rotation)
+            Dim out As Double = CDbl(config("BeamB")) / 2 * Math.Abs(section.Width.DotProduct(slopeNormal))
+            Dim rise As Double = CDbl(config("VerticalOffset"))
             If config("VerticalMove") AndAlso slopeNormal.Z > 0 Then rise -= out / slopeNormal.Z
             If Math.Abs(rise) > 0 Then trimmer.Location.Move(XYZ.BasisZ * rise)
-            If config("VerticalCut") Then trimmer.LookupParameter("Top Cut Angle")?.Set(Math.Atan2(Math.Abs(section.Width.DotProduct(slopeNormal)), Math.Abs(section.Up.DotProduct(slopeNormal))))
+            If config("VerticalCut") AndAlso trimmer.LookupParameter("Top Cut Angle") IsNot Nothing Then
+                trimmer.LookupParameter("Top Cut Angle").Set(Math.Atan2(Math.Abs(section.Width.DotProduct(slopeNormal)), Math.Abs(section.Up.DotProduct(slopeNormal))))
+            End If
 
-            Dim cutStart = TrimmerCut(config, "CutStart", "CutEnd")
-            Dim cutEnd = TrimmerCut(config, "CutEnd", "CutStart")
+            Dim cutStart As String = TrimmerCut(config, "CutStart", "CutEnd")
+            Dim cutEnd As String = TrimmerCut(config, "CutEnd", "CutStart")
             CutTrimmerEnd(trimmer, 0, cutStart, -axis.Direction, axis.GetEndPoint(0), a)
             CutTrimmerEnd(trimmer, 1, cutEnd, axis.Direction, axis.GetEndPoint(1), b)
             t.Commit()
@@ -97,18 +108,36 @@ Partial Friend Class Core
     ''' system or out of it, to the nearest point of the second beam's axis.
     ''' </summary>
     Private Shared Function TrimmerAxis(ByVal a As Line, ByVal b As Line, ByVal config As Dictionary(Of String, Object)) As Line
-        Dim onStart = CBool(config("PlaceOnStart"))
-        Dim inward = a.Direction * If(onStart, 1, -1)
-        Dim start = a.GetEndPoint(If(onStart, 0, 1)) + inward * (CDbl(config("BeamB")) / 2 * If(CBool(config("HorizontalInside")), 1, -1))
+        Dim onStart As Boolean = CBool(config("PlaceOnStart"))
+        Dim inward As XYZ = a.Direction
+        Dim start As XYZ = a.GetEndPoint(0)
+        If Not onStart Then
+            inward = a.Direction * -1
+            start = a.GetEndPoint(1)
+        End If
+        ' Half the trimmer's width into the beam system, or out of it.
+        If CBool(config("HorizontalInside")) Then
+            start = start + inward * (CDbl(config("BeamB")) / 2)
+        Else
+            start = start - inward * (CDbl(config("BeamB")) / 2)
+        End If
         Return Line.CreateBound(start, Line.CreateUnbound(b.Origin, b.Direction).Project(start).XYZPoint)
+    End Function
+
+    ''' <summary>
+    ''' The straight axis of the element, or Nothing.
+    ''' </summary>
+    Private Shared Function AxisLine(ByVal elem As Element) As Line
+        If Not TypeOf elem.Location Is LocationCurve Then Return Nothing
+        Return TryCast(CType(elem.Location, LocationCurve).Curve, Line)
     End Function
 
     ''' <summary>
     ''' The width and height directions of the trimmer's section, turned by its cross-section rotation.
     ''' </summary>
     Private Shared Function TrimmerSection(ByVal axis As XYZ, ByVal rotation As Double) As (Width As XYZ, Up As XYZ)
-        Dim up = (XYZ.BasisZ - axis * axis.Z).Normalize()
-        Dim width = axis.CrossProduct(up).Normalize()
+        Dim up As XYZ = (XYZ.BasisZ - axis * axis.Z).Normalize()
+        Dim width As XYZ = axis.CrossProduct(up).Normalize()
         Return (width * Math.Cos(rotation) + up * Math.Sin(rotation), up * Math.Cos(rotation) - width * Math.Sin(rotation))
     End Function
 
@@ -116,10 +145,10 @@ Partial Friend Class Core
     ''' The cross-section rotation that lays the trimmer's top in the slope of a beam running in the direction.
     ''' </summary>
     Private Shared Function TrimmerRotation(ByVal axis As Line, ByVal direction As XYZ) As Double
-        Dim slopeNormal = axis.Direction.CrossProduct(direction)
+        Dim slopeNormal As XYZ = axis.Direction.CrossProduct(direction)
         If slopeNormal.IsZeroLength() Then Return 0
         slopeNormal = slopeNormal.Normalize()
-        Dim section = TrimmerSection(axis.Direction, 0)
+        Dim section As (Width As XYZ, Up As XYZ) = TrimmerSection(axis.Direction, 0)
         Return Math.Atan2(-section.Width.DotProduct(slopeNormal), section.Up.DotProduct(slopeNormal))
     End Function
 
@@ -129,7 +158,10 @@ Partial Friend Class Core
     ''' </summary>
     Private Shared Function TrimmerCut(ByVal config As Dictionary(Of String, Object), ByVal prefix As String, ByVal otherPrefix As String) As String
         If CBool(config(prefix & "LikeOther")) Then prefix = otherPrefix
-        Return {"NoCut", "Bisection", "BisectionPerpendicular", "Perpendicular", "ByAxis"}.FirstOrDefault(Function(cut) CBool(config(prefix & cut)))
+        For Each cut As String In {"NoCut", "Bisection", "BisectionPerpendicular", "Perpendicular", "ByAxis"}
+            If CBool(config(prefix & cut)) Then Return cut
+        Next
+        Return Nothing
     End Function
 
     ''' <summary>
@@ -139,7 +171,8 @@ Partial Friend Class Core
     ''' </summary>
     Private Shared Sub CutTrimmerEnd(ByVal trimmer As FamilyInstance, ByVal [end] As Integer, ByVal cut As String, ByVal into As XYZ, ByVal point As XYZ, ByVal nextLine As Line)
         ' The next line runs on from the point towards its farther end.
-        Dim onward = If(point.DistanceTo(nextLine.GetEndPoint(0)) > point.DistanceTo(nextLine.GetEndPoint(1)), -nextLine.Direction, nextLine.Direction)
+        Dim onward As XYZ = nextLine.Direction
+        If point.DistanceTo(nextLine.GetEndPoint(0)) > point.DistanceTo(nextLine.GetEndPoint(1)) Then onward = -nextLine.Direction
         Dim normal As XYZ
         Select Case cut
             Case "ByAxis" : normal = onward.CrossProduct(XYZ.BasisZ)
@@ -150,8 +183,10 @@ Partial Friend Class Core
         End Select
         If normal.IsZeroLength() OrElse Math.Abs(normal.Normalize().DotProduct(into)) < 0.000001 Then Return
         normal = normal.Normalize()
-        Dim inPlane = normal.CrossProduct(If(Math.Abs(normal.Z) < 0.9, XYZ.BasisZ, XYZ.BasisX)).Normalize()
-        Dim plane = trimmer.Document.Create.NewReferencePlane(point, point + inPlane, normal.CrossProduct(inPlane), trimmer.Document.ActiveView)
+        Dim across As XYZ = XYZ.BasisX
+        If Math.Abs(normal.Z) < 0.9 Then across = XYZ.BasisZ
+        Dim inPlane As XYZ = normal.CrossProduct(across).Normalize()
+        Dim plane As ReferencePlane = trimmer.Document.Create.NewReferencePlane(point, point + inPlane, normal.CrossProduct(inPlane), trimmer.Document.ActiveView)
         StructuralFramingUtils.SetEndReference(trimmer, [end], plane.GetReference())
     End Sub
 
