@@ -14,27 +14,46 @@ Partial Friend Class Core
     ''' FormSplitBeamSystem; a beam can be put on the split line.
     ''' </summary>
     Private Sub SplitBeamSystem()
-        Dim doc = uiApp.ActiveUIDocument.Document
-        Dim system = CType(PickElement({BuiltInCategory.OST_StructuralFramingSystem}, Mui.GetMuiText("Prompt_PickBeamSystem")), BeamSystem)
-        Dim point = uiApp.ActiveUIDocument.Selection.PickPoint(Mui.GetMuiText("Prompt_PickSplitPoint"))
+        Dim doc As Document = uiApp.ActiveUIDocument.Document
+        Dim system As BeamSystem = CType(PickElement({BuiltInCategory.OST_StructuralFramingSystem}, Mui.GetMuiText("Prompt_PickBeamSystem")), BeamSystem)
+        Dim point As XYZ = uiApp.ActiveUIDocument.Selection.PickPoint(Mui.GetMuiText("Prompt_PickSplitPoint"))
 
-        Dim profile = system.Profile.Cast(Of Curve)().ToList()
-        Dim normal = ProfileNormal(profile)
-        Dim left = normal.CrossProduct(system.Direction).Normalize()
-        Dim leftEdge = profile.Max(Function(c) c.GetEndPoint(0).DotProduct(left))
-        Dim rightEdge = profile.Min(Function(c) c.GetEndPoint(0).DotProduct(left))
-        Dim split = point.DotProduct(left)
+        Dim profile As List(Of Curve) = ProfileCurves(system)
+        Dim normal As XYZ = ProfileNormal(profile)
+        Dim left As XYZ = normal.CrossProduct(system.Direction).Normalize()
+        Dim leftEdge As Double = Double.MinValue
+        Dim rightEdge As Double = Double.MaxValue
+        For Each curve As Curve In profile
+            leftEdge = Math.Max(leftEdge, curve.GetEndPoint(0).DotProduct(left))
+            rightEdge = Math.Min(rightEdge, curve.GetEndPoint(0).DotProduct(left))
+        Next
+        Dim split As Double = point.DotProduct(left)
         If split >= leftEdge - 0.0001 OrElse split <= rightEdge + 0.0001 Then
             Fail("Error_SplitPointOutsideBeamSystem")
             Return
         End If
 
-        Dim beams = system.GetBeamIds().Select(Function(id) doc.GetElement(id)).ToList()
-        Dim positions = beams.Select(Function(beam) CType(beam.Location, LocationCurve).Curve.GetEndPoint(0).DotProduct(left)).ToList()
-        Dim spacing = CType(system.LayoutRule, LayoutRuleFixedDistance).Distance
+        Dim beams As New List(Of Element)
+        For Each id As ElementId In system.GetBeamIds()
+            beams.Add(doc.GetElement(id))
+        Next
+        Dim spacing As Double = CType(system.LayoutRule, LayoutRuleFixedDistance).Distance
+        ' The outermost beams' offsets from the edges; the spacing where the system has no beams.
+        Dim offsetLeft As Double = spacing
+        Dim offsetRight As Double = spacing
+        If beams.Count > 0 Then
+            Dim dMax As Double = Double.MinValue
+            Dim dMin As Double = Double.MaxValue
+            For Each beam As Element In beams
+                dMax = Math.Max(dMax, CType(beam.Location, LocationCurve).Curve.GetEndPoint(0).DotProduct(left))
+                dMin = Math.Min(dMin, CType(beam.Location, LocationCurve).Curve.GetEndPoint(0).DotProduct(left))
+            Next
+            offsetLeft = leftEdge - dMax
+            offsetRight = dMin - rightEdge
+        End If
         Dim config As New Dictionary(Of String, Object) From {
             {"LengthLeft", leftEdge - split}, {"LengthRight", split - rightEdge}, {"Spacing", spacing},
-            {"OffsetLeft", If(positions.Count = 0, spacing, leftEdge - positions.Max())}, {"OffsetRight", If(positions.Count = 0, spacing, positions.Min() - rightEdge)},
+            {"OffsetLeft", offsetLeft}, {"OffsetRight", offsetRight},
             {"InsertMiddleBeam", False},
             {"PickOffsetLeftAlignLeft", False}, {"PickOffsetLeftAlignMiddle", True}, {"PickOffsetLeftAlignRight", False},
             {"PickOffsetRightAlignLeft", False}, {"PickOffsetRightAlignMiddle", True}, {"PickOffsetRightAlignRight", False},
@@ -45,17 +64,25 @@ Partial Friend Class Core
             Select Case form.ShowDialog()
                 Case DialogResult.Retry
                     Try
-                        Dim member = PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickFramingMember"))
+                        Dim member As Element = PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickFramingMember"))
                         ' The new beams line up with the picked member's left face, axis or right face.
-                        Dim width = CDbl(MyParameter.GetValue(CType(member, FamilyInstance).Symbol, "b"))
-                        Dim beamWidth = CDbl(MyParameter.GetValue(system.BeamType, "b"))
-                        Dim target = CType(member.Location, LocationCurve).Curve.GetEndPoint(0).DotProduct(left)
+                        Dim width As Double = CDbl(MyParameter.GetValue(CType(member, FamilyInstance).Symbol, "b"))
+                        Dim beamWidth As Double = CDbl(MyParameter.GetValue(system.BeamType, "b"))
+                        Dim target As Double = CType(member.Location, LocationCurve).Curve.GetEndPoint(0).DotProduct(left)
                         If config(form.Pick & "AlignLeft") Then target += (width - beamWidth) / 2
                         If config(form.Pick & "AlignRight") Then target -= (width - beamWidth) / 2
-                        Dim offset = If(form.Pick = "PickOffsetLeft", leftEdge - target, target - rightEdge) Mod config("Spacing")
-                        config(form.Pick & "Offset") = If(offset < 0, offset + config("Spacing"), offset)
+                        Dim fromEdge As Double = target - rightEdge
+                        If form.Pick = "PickOffsetLeft" Then fromEdge = leftEdge - target
+                        Dim offset As Object = fromEdge Mod config("Spacing")
+                        If offset < 0 Then
+                            config(form.Pick & "Offset") = offset + config("Spacing")
+                        Else
+                            config(form.Pick & "Offset") = offset
+                        End If
                         config(form.Pick & "PickedNow") = True
-                    Catch ex As Autodesk.Revit.Exceptions.OperationCanceledException
+                    Catch ex As Exception
+                        ' Esc during the pick returns to the form.
+                        If Not TypeOf ex Is Autodesk.Revit.Exceptions.OperationCanceledException Then Throw
                     End Try
                 Case DialogResult.OK
                     Exit Do
@@ -67,24 +94,32 @@ Partial Friend Class Core
 
         Using t As New Transaction(doc, action)
             t.Start()
-            Dim origin = profile(0).GetEndPoint(0)
+            Dim origin As XYZ = profile(0).GetEndPoint(0)
             Dim parts As New List(Of BeamSystem)
-            For Each part In {(Side:=1, Start:=leftEdge - config("OffsetLeft")), (Side:=-1, Start:=rightEdge + config("OffsetRight"))}
-                Dim sketch = SketchPlane.Create(doc, Plane.CreateByNormalAndOrigin(normal, origin + left * (part.Start - origin.DotProduct(left))))
-                Dim newSystem = BeamSystem.Create(doc, ClipProfile(profile, left, split, part.Side), sketch, system.Direction, Math.Abs(normal.Z) < 0.999999)
+            ' The left part, beyond the split, lays its beams out from the left edge; the right part from the right edge.
+            Dim sides As Integer() = {1, -1}
+            Dim starts As Object() = {leftEdge - config("OffsetLeft"), rightEdge + config("OffsetRight")}
+            For i As Integer = 0 To 1
+                Dim sketch As SketchPlane = SketchPlane.Create(doc, Plane.CreateByNormalAndOrigin(normal, origin + left * (starts(i) - origin.DotProduct(left))))
+                Dim newSystem As BeamSystem = BeamSystem.Create(doc, ClipProfile(profile, left, split, sides(i)), sketch, system.Direction, Math.Abs(normal.Z) < 0.999999)
                 newSystem.Level = system.Level
                 newSystem.BeamType = system.BeamType
                 newSystem.LayoutRule = New LayoutRuleFixedDistance(config("Spacing"), BeamSystemJustifyType.DirectionLine)
                 parts.Add(newSystem)
             Next
-            Dim newBeams = parts.SelectMany(Function(s) s.GetBeamIds()).Select(Function(id) doc.GetElement(id)).ToList()
+            Dim newBeams As New List(Of Element)
+            For Each oPart As BeamSystem In parts
+                For Each id As ElementId In oPart.GetBeamIds()
+                    newBeams.Add(doc.GetElement(id))
+                Next
+            Next
             If config("InsertMiddleBeam") Then
-                For Each line In CrossingLines(profile, left, system.Direction, split)
+                For Each line As Line In CrossingLines(profile, left, system.Direction, split)
                     newBeams.Add(CreateBeam(doc, line, system.BeamType, system.Level, ZJustification.Top))
                 Next
             End If
             If beams.Count > 0 Then
-                For Each beam In newBeams
+                For Each beam As Element In newBeams
                     CopyParameters(beams(0), beam)
                 Next
             End If
@@ -100,20 +135,26 @@ Partial Friend Class Core
     ''' </summary>
     Private Shared Function ClipProfile(ByVal profile As List(Of Curve), ByVal across As XYZ, ByVal split As Double, ByVal side As Integer) As List(Of Curve)
         Dim clipped As New List(Of Curve)
-        Dim loop0 = 0
-        For i = 0 To profile.Count - 1
+        Dim loop0 As Integer = 0
+        For i As Integer = 0 To profile.Count - 1
             If Not profile(i).GetEndPoint(1).IsAlmostEqualTo(profile(loop0).GetEndPoint(0), 0.000001) Then Continue For
-            Dim points = profile.GetRange(loop0, i - loop0 + 1).Select(Function(c) c.GetEndPoint(0)).ToList()
+            Dim points As New List(Of XYZ)
+            For k As Integer = loop0 To i
+                points.Add(profile(k).GetEndPoint(0))
+            Next
             loop0 = i + 1
             Dim kept As New List(Of XYZ)
-            For j = 0 To points.Count - 1
-                Dim p = points(j), q = points((j + 1) Mod points.Count)
-                Dim dp = (p.DotProduct(across) - split) * side, dq = (q.DotProduct(across) - split) * side
+            For j As Integer = 0 To points.Count - 1
+                Dim p As XYZ = points(j)
+                Dim q As XYZ = points((j + 1) Mod points.Count)
+                Dim dp As Double = (p.DotProduct(across) - split) * side
+                Dim dq As Double = (q.DotProduct(across) - split) * side
                 If dp >= 0 Then kept.Add(p)
                 If (dp >= 0) <> (dq >= 0) Then kept.Add(p + (q - p) * (dp / (dp - dq)))
             Next
-            For j = 0 To kept.Count - 1
-                Dim p = kept(j), q = kept((j + 1) Mod kept.Count)
+            For j As Integer = 0 To kept.Count - 1
+                Dim p As XYZ = kept(j)
+                Dim q As XYZ = kept((j + 1) Mod kept.Count)
                 If p.DistanceTo(q) > 0.000001 Then clipped.Add(Line.CreateBound(p, q))
             Next
         Next
@@ -125,14 +166,22 @@ Partial Friend Class Core
     ''' </summary>
     Private Shared Function CrossingLines(ByVal profile As List(Of Curve), ByVal across As XYZ, ByVal direction As XYZ, ByVal at As Double) As List(Of Line)
         Dim crossings As New List(Of XYZ)
-        For Each curve In profile
-            Dim a = curve.GetEndPoint(0), b = curve.GetEndPoint(1)
-            Dim ta = a.DotProduct(across), tb = b.DotProduct(across)
-            If (ta > at) <> (tb > at) Then crossings.Add(a + (b - a) * ((at - ta) / (tb - ta)))
+        For Each curve As Curve In profile
+            Dim a As XYZ = curve.GetEndPoint(0)
+            Dim b As XYZ = curve.GetEndPoint(1)
+            Dim ta As Double = a.DotProduct(across)
+            Dim tb As Double = b.DotProduct(across)
+            If Not ((ta > at) <> (tb > at)) Then Continue For
+            ' In order along the direction.
+            Dim oCrossing As XYZ = a + (b - a) * ((at - ta) / (tb - ta))
+            Dim k As Integer = crossings.Count
+            While k > 0 AndAlso crossings(k - 1).DotProduct(direction) > oCrossing.DotProduct(direction)
+                k -= 1
+            End While
+            crossings.Insert(k, oCrossing)
         Next
-        crossings = crossings.OrderBy(Function(p) p.DotProduct(direction)).ToList()
         Dim lines As New List(Of Line)
-        For i = 0 To crossings.Count - 2 Step 2
+        For i As Integer = 0 To crossings.Count - 2 Step 2
             If crossings(i).DistanceTo(crossings(i + 1)) > 0.000001 Then lines.Add(Line.CreateBound(crossings(i), crossings(i + 1)))
         Next
         Return lines
@@ -143,7 +192,7 @@ Partial Friend Class Core
     ''' </summary>
     Private Shared Sub CopyParameters(ByVal source As Element, ByVal target As Element)
         For Each param As Parameter In target.Parameters
-            Dim from = source.LookupParameter(param.Definition.Name)
+            Dim from As Parameter = source.LookupParameter(param.Definition.Name)
             If param.IsReadOnly OrElse from Is Nothing OrElse from.StorageType <> param.StorageType Then Continue For
             Select Case param.StorageType
                 Case StorageType.Double : param.Set(from.AsDouble())
