@@ -15,22 +15,31 @@ Partial Friend Class Core
     ''' rising at the form's slope angle from that beam's top, its section turned by the form's rotation.
     ''' </summary>
     Private Sub InsertUpdateSleeper()
-        Dim uiDoc = uiApp.ActiveUIDocument
-        Dim doc = uiDoc.Document
-        Dim beamTypes = GetBeamTypes(doc)
+        Dim uiDoc As UIDocument = uiApp.ActiveUIDocument
+        Dim doc As Document = uiDoc.Document
+        Dim beamTypes As List(Of FamilySymbolExt) = GetBeamTypes(doc)
         If beamTypes.Count = 0 Then
             Fail("Error_NoBeamTypes")
             Return
         End If
         Dim filter As New ElementCategorySelectionFilter({BuiltInCategory.OST_StructuralFraming}, True)
-        Dim sleepers = uiDoc.Selection.GetElementIds().Select(Function(id) doc.GetElement(id)).Where(Function(e) filter.AllowElement(e)).Cast(Of FamilyInstance)().ToList()
-        Dim insertMode = (sleepers.Count = 0)
+        Dim sleepers As New List(Of FamilyInstance)
+        For Each id As ElementId In uiDoc.Selection.GetElementIds()
+            If filter.AllowElement(doc.GetElement(id)) Then sleepers.Add(CType(doc.GetElement(id), FamilyInstance))
+        Next
+        Dim insertMode As Boolean = (sleepers.Count = 0)
 
         Dim config As New Dictionary(Of String, Object) From {
             {"BeamType", ""}, {"BeamB", MyParameter.GetValue(beamTypes(0).Symbol, "b")}, {"BeamH", MyParameter.GetValue(beamTypes(0).Symbol, "h", "d")},
             {"RotationAngle", 0.0}, {"LayOnSlopeAngle", 0.0}, {"CutAngleStart", 0.0}, {"CutAngleEnd", 0.0}}
         LoadLastValues("FormSleeper", config)
-        Dim current = beamTypes.Find(Function(t) t.ToString() = config("BeamType"))
+        Dim current As FamilySymbolExt = Nothing
+        For Each oType As FamilySymbolExt In beamTypes
+            If oType.ToString() = config("BeamType") Then
+                current = oType
+                Exit For
+            End If
+        Next
         Dim startPoint, endPoint As XYZ
         If insertMode Then
             startPoint = uiDoc.Selection.PickPoint(Mui.GetMuiText("Prompt_PickSleeperStart"))
@@ -40,7 +49,7 @@ Partial Friend Class Core
                 Return
             End If
         Else
-            Dim first = sleepers(0)
+            Dim first As FamilyInstance = sleepers(0)
             current = FindBeamType(beamTypes, first.Symbol)
             config("BeamB") = MyParameter.GetValue(first.Symbol, "b")
             config("BeamH") = MyParameter.GetValue(first.Symbol, "h", "d")
@@ -57,9 +66,10 @@ Partial Friend Class Core
                         Exit Do
                     Case DialogResult.Retry
                         slopeBeam = CType(PickElement({BuiltInCategory.OST_StructuralFraming}, Mui.GetMuiText("Prompt_PickSlopeBeam")), FamilyInstance)
-                        Dim slope = SlopeOf(slopeBeam)
-                        Dim angle = If(slope.Uphill Is Nothing, 0, slope.Angle)
-                        Dim axis = SleeperAxis(startPoint, endPoint, slopeBeam, angle)
+                        Dim slope As (Low As XYZ, High As XYZ, Uphill As XYZ, Angle As Double) = SlopeOf(slopeBeam)
+                        Dim angle As Double = 0
+                        If slope.Uphill IsNot Nothing Then angle = slope.Angle
+                        Dim axis As Line = SleeperAxis(startPoint, endPoint, slopeBeam, angle)
                         form.SetRotationAngleAndSlope(SleeperRotation(axis.Direction, SleeperSlopeNormal(slopeBeam, angle)), angle)
                         ' Plumb ends.
                         form.SetCutAngles(Math.Asin(axis.Direction.Z), Math.Asin(axis.Direction.Z))
@@ -76,12 +86,12 @@ Partial Friend Class Core
 
         Using t As New Transaction(doc, action)
             t.Start()
-            Dim sleeperType = GetBeamType(current.Symbol, config("BeamB"), config("BeamH"))
+            Dim sleeperType As FamilySymbol = GetBeamType(current.Symbol, config("BeamB"), config("BeamH"))
             If insertMode Then
                 ' The sleeper's underside lies in the slope.
                 sleepers.Add(CreateBeam(doc, SleeperAxis(startPoint, endPoint, slopeBeam, config("LayOnSlopeAngle")), sleeperType, doc.GetElement(slopeBeam.LevelId), ZJustification.Bottom))
             End If
-            For Each sleeper In sleepers
+            For Each sleeper As FamilyInstance In sleepers
                 sleeper.ChangeTypeId(sleeperType.Id)
                 sleeper.get_Parameter(BuiltInParameter.STRUCTURAL_BEND_DIR_ANGLE).Set(CDbl(config("RotationAngle")))
                 CutSleeperEnd(sleeper, 0, config("CutAngleStart"))
@@ -96,7 +106,8 @@ Partial Friend Class Core
     ''' The upward normal of the plane through the slope beam's top that rises at the angle the way the beam does.
     ''' </summary>
     Private Shared Function SleeperSlopeNormal(ByVal slopeBeam As FamilyInstance, ByVal angle As Double) As XYZ
-        Dim uphill = If(SlopeOf(slopeBeam).Uphill, XYZ.BasisX)
+        Dim uphill As XYZ = SlopeOf(slopeBeam).Uphill
+        If uphill Is Nothing Then uphill = XYZ.BasisX
         Return XYZ.BasisZ * Math.Cos(angle) - uphill * Math.Sin(angle)
     End Function
 
@@ -104,10 +115,16 @@ Partial Friend Class Core
     ''' The two points moved plumb into the plane through the slope beam's top rising at the angle.
     ''' </summary>
     Private Shared Function SleeperAxis(ByVal start As XYZ, ByVal [end] As XYZ, ByVal slopeBeam As FamilyInstance, ByVal angle As Double) As Line
-        Dim low = SlopeOf(slopeBeam).Low
-        Dim normal = SleeperSlopeNormal(slopeBeam, angle)
-        Dim onSlope = Function(p As XYZ) New XYZ(p.X, p.Y, low.Z - (New XYZ(p.X, p.Y, low.Z) - low).DotProduct(normal) / normal.Z)
-        Return Line.CreateBound(onSlope(start), onSlope([end]))
+        Dim low As XYZ = SlopeOf(slopeBeam).Low
+        Dim normal As XYZ = SleeperSlopeNormal(slopeBeam, angle)
+        Return Line.CreateBound(OnSlope(start, low, normal), OnSlope([end], low, normal))
+    End Function
+
+    ''' <summary>
+    ''' The point moved plumb into the plane through low with the normal.
+    ''' </summary>
+    Private Shared Function OnSlope(ByVal p As XYZ, ByVal low As XYZ, ByVal normal As XYZ) As XYZ
+        Return New XYZ(p.X, p.Y, low.Z - (New XYZ(p.X, p.Y, low.Z) - low).DotProduct(normal) / normal.Z)
     End Function
 
     ''' <summary>
@@ -115,7 +132,7 @@ Partial Friend Class Core
     ''' to the normal.
     ''' </summary>
     Private Shared Function SleeperRotation(ByVal axis As XYZ, ByVal normal As XYZ) As Double
-        Dim up = (XYZ.BasisZ - axis * axis.Z).Normalize()
+        Dim up As XYZ = (XYZ.BasisZ - axis * axis.Z).Normalize()
         Return Math.Atan2(-axis.CrossProduct(up).DotProduct(normal), up.DotProduct(normal))
     End Function
 
@@ -125,13 +142,13 @@ Partial Friend Class Core
     ''' </summary>
     Private Shared Sub CutSleeperEnd(ByVal beam As FamilyInstance, ByVal [end] As Integer, ByVal angle As Double)
         If Math.Abs(angle) < 0.000001 AndAlso StructuralFramingUtils.GetEndReference(beam, [end]) Is Nothing Then Return
-        Dim axis = CType(beam.Location, LocationCurve).Curve
-        Dim direction = (axis.GetEndPoint(1) - axis.GetEndPoint(0)).Normalize()
-        Dim up = (XYZ.BasisZ - direction * direction.Z).Normalize()
-        Dim across = direction.CrossProduct(up)
-        Dim normal = direction * Math.Cos(angle) - up * Math.Sin(angle)
-        Dim point = axis.GetEndPoint([end])
-        Dim plane = beam.Document.Create.NewReferencePlane(point, point + across, normal.CrossProduct(across), beam.Document.ActiveView)
+        Dim axis As Curve = CType(beam.Location, LocationCurve).Curve
+        Dim direction As XYZ = (axis.GetEndPoint(1) - axis.GetEndPoint(0)).Normalize()
+        Dim up As XYZ = (XYZ.BasisZ - direction * direction.Z).Normalize()
+        Dim across As XYZ = direction.CrossProduct(up)
+        Dim normal As XYZ = direction * Math.Cos(angle) - up * Math.Sin(angle)
+        Dim point As XYZ = axis.GetEndPoint([end])
+        Dim plane As ReferencePlane = beam.Document.Create.NewReferencePlane(point, point + across, normal.CrossProduct(across), beam.Document.ActiveView)
         StructuralFramingUtils.SetEndReference(beam, [end], plane.GetReference())
     End Sub
 
@@ -139,12 +156,12 @@ Partial Friend Class Core
     ''' The angle of the plane the end of the beam is cut by, as CutSleeperEnd takes it; 0 for a square end.
     ''' </summary>
     Private Shared Function SleeperCutAngle(ByVal beam As FamilyInstance, ByVal [end] As Integer) As Double
-        Dim reference = StructuralFramingUtils.GetEndReference(beam, [end])
+        Dim reference As Reference = StructuralFramingUtils.GetEndReference(beam, [end])
         If reference Is Nothing Then Return 0
-        Dim axis = CType(beam.Location, LocationCurve).Curve
-        Dim direction = (axis.GetEndPoint(1) - axis.GetEndPoint(0)).Normalize()
-        Dim up = (XYZ.BasisZ - direction * direction.Z).Normalize()
-        Dim normal = CType(beam.Document.GetElement(reference), ReferencePlane).Normal
+        Dim axis As Curve = CType(beam.Location, LocationCurve).Curve
+        Dim direction As XYZ = (axis.GetEndPoint(1) - axis.GetEndPoint(0)).Normalize()
+        Dim up As XYZ = (XYZ.BasisZ - direction * direction.Z).Normalize()
+        Dim normal As XYZ = CType(beam.Document.GetElement(reference), ReferencePlane).Normal
         If normal.DotProduct(direction) < 0 Then normal = -normal
         Return Math.Atan2(-normal.DotProduct(up), normal.DotProduct(direction))
     End Function
