@@ -15,9 +15,9 @@ Partial Friend Class Core
     ''' floor: along the face's upper long edge, its top on that edge and its side on the face.
     ''' </summary>
     Private Sub FrameOpeningsByFace()
-        Dim uiDoc = uiApp.ActiveUIDocument
-        Dim doc = uiDoc.Document
-        Dim beamTypes = GetBeamTypes(doc)
+        Dim uiDoc As UIDocument = uiApp.ActiveUIDocument
+        Dim doc As Document = uiDoc.Document
+        Dim beamTypes As List(Of FamilySymbolExt) = GetBeamTypes(doc)
         If beamTypes.Count = 0 Then
             Fail("Error_NoBeamTypes")
             Return
@@ -26,8 +26,14 @@ Partial Friend Class Core
         Dim config As New Dictionary(Of String, Object) From {
             {"BeamB", 0.0}, {"BeamH", 0.0}, {"FrameOpeningLastUsedBeamSymbol", ""}}
         LoadLastValues(action, config)
-        Using form As New FormFrameTwoBeams(config, twoBeamsConfig:=False) With {
-            .beamTypes = beamTypes, .CurrentBeamType = beamTypes.Find(Function(t) t.ToString() = config("FrameOpeningLastUsedBeamSymbol"))}
+        Dim lastUsed As FamilySymbolExt = Nothing
+        For Each oType As FamilySymbolExt In beamTypes
+            If oType.ToString() = config("FrameOpeningLastUsedBeamSymbol") Then
+                lastUsed = oType
+                Exit For
+            End If
+        Next
+        Using form As New FormFrameTwoBeams(config, twoBeamsConfig:=False) With {.beamTypes = beamTypes, .CurrentBeamType = lastUsed}
             If form.ShowDialog() <> DialogResult.OK Then
                 Result = Result.Cancelled
                 Return
@@ -47,15 +53,29 @@ Partial Friend Class Core
 
         Using t As New Transaction(doc, action)
             t.Start()
-            Dim symbol = beamTypes.Find(Function(x) x.ToString() = config("FrameOpeningLastUsedBeamSymbol")).Symbol
-            Dim beamType = GetBeamType(symbol, config("BeamB"), config("BeamH"))
-            For Each faceRef In faces
-                Dim host = doc.GetElement(faceRef)
-                Dim face = CType(host.GetGeometryObjectFromReference(faceRef), PlanarFace)
-                Dim edges = face.EdgeLoops.get_Item(0).Select(Function(e) e.AsCurve()).ToList()
-                Dim longest = edges.Max(Function(c) c.Length)
-                Dim edge = edges.Where(Function(c) c.Length > longest - 0.001).OrderBy(Function(c) c.Evaluate(0.5, True).Z).Last()
-                Dim beamLine = edge.CreateTransformed(Transform.CreateTranslation(-face.FaceNormal * config("BeamB") / 2))
+            Dim symbol As FamilySymbol = Nothing
+            For Each oType As FamilySymbolExt In beamTypes
+                If oType.ToString() = config("FrameOpeningLastUsedBeamSymbol") Then
+                    symbol = oType.Symbol
+                    Exit For
+                End If
+            Next
+            Dim beamType As FamilySymbol = GetBeamType(symbol, config("BeamB"), config("BeamH"))
+            For Each faceRef As Reference In faces
+                Dim host As Element = doc.GetElement(faceRef)
+                Dim face As PlanarFace = CType(host.GetGeometryObjectFromReference(faceRef), PlanarFace)
+                Dim edges As New List(Of Curve)
+                Dim longest As Double = Double.MinValue
+                For Each oEdge As Edge In face.EdgeLoops.get_Item(0)
+                    edges.Add(oEdge.AsCurve())
+                    longest = Math.Max(longest, oEdge.AsCurve().Length)
+                Next
+                ' The highest of the longest edges.
+                Dim edge As Curve = Nothing
+                For Each oCurve As Curve In edges
+                    If oCurve.Length > longest - 0.001 AndAlso (edge Is Nothing OrElse oCurve.Evaluate(0.5, True).Z >= edge.Evaluate(0.5, True).Z) Then edge = oCurve
+                Next
+                Dim beamLine As Curve = edge.CreateTransformed(Transform.CreateTranslation(-face.FaceNormal * config("BeamB") / 2))
                 CreateBeam(doc, beamLine, beamType, TryCast(doc.GetElement(host.LevelId), Level), ZJustification.Top)
             Next
             t.Commit()
@@ -68,26 +88,28 @@ Partial Friend Class Core
     ''' FormFrameTwoBeams; each new beam lies between the two, from start to start and end to end.
     ''' </summary>
     Private Sub FrameTwoBeams()
-        Dim doc = uiApp.ActiveUIDocument.Document
-        Dim beamTypes = GetBeamTypes(doc)
+        Dim doc As Document = uiApp.ActiveUIDocument.Document
+        Dim beamTypes As List(Of FamilySymbolExt) = GetBeamTypes(doc)
         If beamTypes.Count = 0 Then
             Fail("Error_NoBeamTypes")
             Return
         End If
 
-        Dim framing = {BuiltInCategory.OST_StructuralFraming}
-        Dim first = TryCast(PickElement(framing, Mui.GetMuiText("Prompt_PickFirstBeam")), FamilyInstance)
-        Dim second = TryCast(PickElement(framing, Mui.GetMuiText("Prompt_PickSecondBeam")), FamilyInstance)
-        Dim line1 = TryCast(TryCast(first?.Location, LocationCurve)?.Curve, Line)
-        Dim line2 = TryCast(TryCast(second?.Location, LocationCurve)?.Curve, Line)
+        Dim framing As BuiltInCategory() = {BuiltInCategory.OST_StructuralFraming}
+        Dim first As FamilyInstance = TryCast(PickElement(framing, Mui.GetMuiText("Prompt_PickFirstBeam")), FamilyInstance)
+        Dim second As FamilyInstance = TryCast(PickElement(framing, Mui.GetMuiText("Prompt_PickSecondBeam")), FamilyInstance)
+        Dim line1 As Line = Nothing
+        Dim line2 As Line = Nothing
+        If first IsNot Nothing AndAlso TypeOf first.Location Is LocationCurve Then line1 = TryCast(CType(first.Location, LocationCurve).Curve, Line)
+        If second IsNot Nothing AndAlso TypeOf second.Location Is LocationCurve Then line2 = TryCast(CType(second.Location, LocationCurve).Curve, Line)
         If line1 Is Nothing OrElse line2 Is Nothing OrElse first.Id = second.Id Then
             Fail("Error_FrameTwoBeamsPickTwoBeams")
             Return
         End If
         ' The second beam runs the same way as the first.
         If line2.Direction.DotProduct(line1.Direction) < 0 Then line2 = line2.CreateReversed()
-        Dim across = (line2.Evaluate(0.5, True) - line1.Evaluate(0.5, True))
-        Dim distance = (across - line1.Direction * across.DotProduct(line1.Direction)).GetLength()
+        Dim across As XYZ = (line2.Evaluate(0.5, True) - line1.Evaluate(0.5, True))
+        Dim distance As Double = (across - line1.Direction * across.DotProduct(line1.Direction)).GetLength()
 
         Dim config As New Dictionary(Of String, Object) From {
             {"BeamB", 0.0}, {"BeamH", 0.0},
@@ -108,7 +130,12 @@ Partial Friend Class Core
         ' Distances from the first beam; none on either picked beam.
         Dim spacing As Double = config("Spacing")
         Dim positions As New List(Of Double)
-        Dim position As Double = If(config("JustificationCenter"), (distance - Math.Floor(distance / spacing - 0.0001) * spacing) / 2, config("Offset"))
+        Dim position As Double
+        If config("JustificationCenter") Then
+            position = (distance - Math.Floor(distance / spacing - 0.0001) * spacing) / 2
+        Else
+            position = config("Offset")
+        End If
         While position < distance - 0.001
             If position > 0.001 Then positions.Add(position)
             position += spacing
@@ -118,16 +145,17 @@ Partial Friend Class Core
             Return
         End If
 
-        Dim justification = first.get_Parameter(BuiltInParameter.Z_JUSTIFICATION)
+        ' The new beams take the first beam's z justification.
+        Dim justification As ZJustification = ZJustification.Top
+        If first.get_Parameter(BuiltInParameter.Z_JUSTIFICATION) IsNot Nothing Then justification = CType(first.get_Parameter(BuiltInParameter.Z_JUSTIFICATION).AsInteger(), ZJustification)
         Using t As New Transaction(doc, action)
             t.Start()
-            Dim beamType = GetBeamType(symbol, config("BeamB"), config("BeamH"))
-            For Each p In positions
-                Dim f = p / distance
-                Dim beamLine = Line.CreateBound(line1.GetEndPoint(0) + (line2.GetEndPoint(0) - line1.GetEndPoint(0)) * f,
-                                            line1.GetEndPoint(1) + (line2.GetEndPoint(1) - line1.GetEndPoint(1)) * f)
-                CreateBeam(doc, beamLine, beamType, TryCast(doc.GetElement(first.LevelId), Level),
-                           If(justification Is Nothing, ZJustification.Top, CType(justification.AsInteger(), ZJustification)))
+            Dim beamType As FamilySymbol = GetBeamType(symbol, config("BeamB"), config("BeamH"))
+            For Each p As Double In positions
+                Dim f As Double = p / distance
+                Dim beamLine As Line = Line.CreateBound(line1.GetEndPoint(0) + (line2.GetEndPoint(0) - line1.GetEndPoint(0)) * f,
+                                                    line1.GetEndPoint(1) + (line2.GetEndPoint(1) - line1.GetEndPoint(1)) * f)
+                CreateBeam(doc, beamLine, beamType, TryCast(doc.GetElement(first.LevelId), Level), justification)
             Next
             t.Commit()
         End Using
