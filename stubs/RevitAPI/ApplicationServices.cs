@@ -1,13 +1,19 @@
 // Stand-in for the Revit API: the application objects.
 using System.Collections.Generic;
 using System.Xml.Linq;
+using System;
 using Autodesk.Revit.DB;
+using Autodesk.Revit.DB.Events;
 
 namespace Autodesk.Revit.ApplicationServices
 {
     public partial class Application
     {
         public string VersionNumber => "2024";
+
+        /// <summary>Revit raises these when a model is closed; the stand-in's host closes none.</summary>
+        public event EventHandler<DocumentClosingEventArgs> DocumentClosing;
+        public event EventHandler<DocumentClosedEventArgs> DocumentClosed;
 
         /// <summary>Opens a model from the stand-in's plain XML model file.</summary>
         public Document OpenDocumentFile(string path)
@@ -25,5 +31,16 @@ namespace Autodesk.Revit.ApplicationServices
         public IDictionary<string, string> GetLibraryPaths() => new Dictionary<string, string>(_libraryPaths);
 
         public void SetLibraryPaths(IDictionary<string, string> paths) => _libraryPaths = new Dictionary<string, string>(paths);
+    }
+}
+
+namespace Autodesk.Revit.DB.Events
+{
+    public partial class DocumentClosingEventArgs : EventArgs
+    {
+    }
+
+    public partial class DocumentClosedEventArgs : EventArgs
+    {
     }
 }

@@ -32,6 +32,7 @@ namespace Autodesk.Revit.DB
         public ProjectInfo ProjectInformation => Elements.OfType<ProjectInfo>().FirstOrDefault();
 
         internal View _activeView;
+        internal readonly List<View> _openViews = new List<View>();
 
         public View ActiveView => _activeView != null && Contains(_activeView) ? _activeView : Elements.OfType<View>().FirstOrDefault();
 

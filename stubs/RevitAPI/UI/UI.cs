@@ -34,6 +34,10 @@ namespace Autodesk.Revit.UI
         public ApplicationServices.Application Application { get; }
         public UIDocument ActiveUIDocument { get; private set; }
 
+        /// <summary>Revit raises these between commands and when a view becomes active; the stand-in's host runs one command and raises neither.</summary>
+        public event EventHandler<Events.IdlingEventArgs> Idling;
+        public event EventHandler<Events.ViewActivatedEventArgs> ViewActivated;
+
         public UIDocument OpenAndActivateDocument(string path)
         {
             ActiveUIDocument = new UIDocument(Application.OpenDocumentFile(path));
@@ -54,11 +58,25 @@ namespace Autodesk.Revit.UI
         public View ActiveView
         {
             get => Document.ActiveView;
-            set => Document._activeView = value;
+            set
+            {
+                Document._activeView = value;
+                Document._openViews.Add(value);
+            }
         }
+
+        /// <summary>The views opened in windows: each view made active that is still in the model.</summary>
+        public IList<UIView> GetOpenUIViews() =>
+            Document._openViews.Append(Document.ActiveView).Where(v => v != null && Document.Contains(v)).Distinct().Select(v => new UIView(v.Id)).ToList();
         public void RefreshActiveView() { }
         public void ShowElements(ElementId elementId) { }
     }
+    public partial class UIView
+    {
+        internal UIView(ElementId viewId) { ViewId = viewId; }
+        public ElementId ViewId { get; }
+    }
+
     public enum TaskDialogResult { None = 0, Ok = 1, Cancel = 2, Yes = 6, No = 7, Close = 8 }
 
     /// <summary>Writes the dialog to the console, where nobody can answer it: it closes.</summary>
@@ -69,6 +87,19 @@ namespace Autodesk.Revit.UI
             Console.WriteLine("[TaskDialog] " + title + ": " + mainInstruction);
             return TaskDialogResult.Close;
         }
+    }
+}
+
+namespace Autodesk.Revit.UI.Events
+{
+    public partial class IdlingEventArgs : EventArgs
+    {
+    }
+
+    public partial class ViewActivatedEventArgs : EventArgs
+    {
+        public View PreviousActiveView { get; internal set; }
+        public View CurrentActiveView { get; internal set; }
     }
 }
 
