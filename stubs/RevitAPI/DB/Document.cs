@@ -235,7 +235,8 @@ namespace Autodesk.Revit.DB
 
         public FilteredElementCollector(Document document, ElementId viewId) : this(document)
         {
-            _filters.Add(e => !(e is ElementType) && !(e is Family) && !(e is View));
+            var view = document.GetElement(viewId) as View;
+            _filters.Add(e => !(e is ElementType) && !(e is Family) && !(e is View) && (view == null || view.Shows(e)));
         }
 
         private FilteredElementCollector Add(Func<Element, bool> filter)

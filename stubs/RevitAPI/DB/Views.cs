@@ -261,6 +261,8 @@ namespace Autodesk.Revit.DB
             _viewTemplateId = new ElementId((long?)xml.Attribute("template") ?? -1);
             _primaryViewId = new ElementId((long?)xml.Attribute("primary") ?? -1);
             AssociatedAssemblyInstanceId = new ElementId((long?)xml.Attribute("assembly") ?? -1);
+            if (xml.Attribute("hidden") != null)
+                _hidden.UnionWith(((string)xml.Attribute("hidden")).Split(',').Select(t => new ElementId(long.Parse(t, CultureInfo.InvariantCulture))));
         }
 
         internal override void WriteXml(XElement xml)
@@ -282,6 +284,8 @@ namespace Autodesk.Revit.DB
                 xml.SetAttributeValue("primary", _primaryViewId.Value);
             if (AssociatedAssemblyInstanceId != ElementId.InvalidElementId)
                 xml.SetAttributeValue("assembly", AssociatedAssemblyInstanceId.Value);
+            if (_hidden.Count > 0)
+                xml.SetAttributeValue("hidden", string.Join(",", _hidden.Select(id => id.Value)));
         }
     }
 
@@ -308,6 +312,54 @@ namespace Autodesk.Revit.DB
             if (IsPerspective)
                 xml.SetAttributeValue("perspective", true);
         }
+    }
+
+    /// <summary>A section, elevation or detail view: the views Revit makes of an assembly.</summary>
+    public partial class ViewSection : View
+    {
+        internal ViewSection()
+        {
+            ViewType = ViewType.Section;
+        }
+    }
+
+    public enum TemporaryViewMode { TemporaryHideIsolate = 1 }
+
+    public partial class View
+    {
+        private List<ElementId> _isolated;
+        internal readonly HashSet<ElementId> _hidden = new HashSet<ElementId>();
+
+        /// <summary>Shows only these elements (and what the view owns) until the temporary mode is ended; Revit keeps no such mode in the model.</summary>
+        public void IsolateElementsTemporary(ICollection<ElementId> elementIds) => _isolated = elementIds.ToList();
+
+        public bool IsInTemporaryViewMode(TemporaryViewMode mode) => _isolated != null;
+
+        public void DisableTemporaryViewMode(TemporaryViewMode mode) => _isolated = null;
+
+        public void HideElements(ICollection<ElementId> elementIds)
+        {
+            Document.CheckModifiable();
+            _hidden.UnionWith(elementIds);
+        }
+
+        public void UnhideElements(ICollection<ElementId> elementIds)
+        {
+            Document.CheckModifiable();
+            _hidden.ExceptWith(elementIds);
+        }
+
+        public bool IsElementHidden(ElementId elementId) => _hidden.Contains(elementId);
+
+        /// <summary>
+        /// What the view shows: a view of an assembly its members, any other view the model elements; not what is
+        /// hidden in it or left out by an isolation, nor what another view owns.
+        /// </summary>
+        internal bool Shows(Element element) =>
+            (element.OwnerViewId == ElementId.InvalidElementId
+                ? AssociatedAssemblyInstanceId == ElementId.InvalidElementId || element.AssemblyInstanceId == AssociatedAssemblyInstanceId
+                : element.OwnerViewId == Id)
+            && !_hidden.Contains(element.Id) && (_isolated == null || _isolated.Contains(element.Id) || element.OwnerViewId == Id);
     }
 
     public partial class ViewSchedule : View
