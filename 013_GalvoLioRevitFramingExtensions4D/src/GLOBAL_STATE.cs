@@ -67,5 +67,16 @@ namespace GalvoLio.Revit.FramingExtensions4D
         /// When on, every node of the configuration trees is shown, whatever the host.
         /// </summary>
         public static bool OPEN_ALL_TREE { get; set; } = false;
+
+        /// <summary>
+        /// The shared parameters (and panel columns) of an assembly's shop-drawing configuration and of the time it was made or updated.
+        /// </summary>
+        public const string SDC = "SDC";
+        public const string ASSEMBLY_CREATED = "Assembly Created";
+
+        /// <summary>
+        /// Set when SmartAssemblies (not another framing tool) runs the assembly engine.
+        /// </summary>
+        public static bool IsSmartAssembliesTool { get; set; }
     }
 }

@@ -17,6 +17,24 @@ namespace GalvoLio.Utilities.SerializationUtils
 		}
 
 		/// <summary>
+		/// Reads the object from XML text; with catchExceptions broken text gives null.
+		/// </summary>
+		public static object DeserializeXml(string xml, Type serializationClass, bool catchExceptions)
+		{
+			try
+			{
+				using (var reader = new StringReader(xml))
+				{
+					return new XmlSerializer(serializationClass).Deserialize(reader);
+				}
+			}
+			catch (Exception) when (catchExceptions)
+			{
+				return null;
+			}
+		}
+
+		/// <summary>
 		/// Reads the object from the file. With catchExceptions a missing or broken file gives null;
 		/// with useCanDeserializeToCheck a file whose root doesn't fit the type gives null.
 		/// </summary>

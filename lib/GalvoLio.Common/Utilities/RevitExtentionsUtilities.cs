@@ -1,4 +1,6 @@
+using System.IO;
 using System.Windows.Forms;
+using System.Xml.Serialization;
 using Autodesk.Revit.DB;
 using Autodesk.Revit.UI;
 using GalvoLio.Utilities.AppDomainUtils;
@@ -32,6 +34,40 @@ namespace GalvoLio.Revit.Extentions.Utilities
         public static void ShowMessage1(string text, MessageBoxIcon icon)
         {
             ShowText(text, icon);
+        }
+
+        /// <summary>
+        /// Shows the text, above all other windows when topMost, with a Help button when displayHelpButton.
+        /// </summary>
+        public static void ShowMessage1(string text, MessageBoxIcon icon, bool topMost, bool displayHelpButton)
+        {
+            if (displayHelpButton)
+            {
+                MessageBox.Show(text, ConfigAppDomain.GetComponentDisplayName(), MessageBoxButtons.OK, icon, MessageBoxDefaultButton.Button1, 0, true);
+                return;
+            }
+            using (var owner = new Form { TopMost = topMost })
+            {
+                MessageBox.Show(owner, text, ConfigAppDomain.GetComponentDisplayName(), MessageBoxButtons.OK, icon);
+            }
+        }
+    }
+}
+
+namespace GalvoLio.Revit.Extentions.Utilities
+{
+    public static class Serializer
+    {
+        /// <summary>
+        /// The object as XML text (GalvoLio.Utilities.SerializationUtils.Serializer.DeserializeXml reads it back).
+        /// </summary>
+        public static string SerializeXml(object serializationObject)
+        {
+            using (var writer = new StringWriter())
+            {
+                new XmlSerializer(serializationObject.GetType()).Serialize(writer, serializationObject);
+                return writer.ToString();
+            }
         }
     }
 }

@@ -59,8 +59,13 @@ namespace Autodesk.Revit.DB
             element.Id = new ElementId(_nextId++);
             element.Document = this;
             _elements[element.Id.Value] = element;
+            foreach (var binding in _bindings.Where(b => b.Category == element.Category?.BuiltInCategory && element.LookupParameter(b.Name) == null))
+                element.AddParameter(binding.Name, binding.StorageType, null);
             return element;
         }
+
+        /// <summary>The project parameters: the elements of the category have them, new ones too.</summary>
+        internal readonly List<(string Name, BuiltInCategory Category, StorageType StorageType)> _bindings = new List<(string, BuiltInCategory, StorageType)>();
 
         /// <summary>Deletes the element and what depends on it (a family's types, a type's instances, a host's inserts).</summary>
         public ICollection<ElementId> Delete(ElementId id)
@@ -122,6 +127,7 @@ namespace Autodesk.Revit.DB
         internal void Load(XElement model)
         {
             _elements.Clear();
+            _bindings.Clear();
             ModelFile.Read(this, model);
             _nextId = _elements.Count == 0 ? 1 : _elements.Keys.Max() + 1;
         }

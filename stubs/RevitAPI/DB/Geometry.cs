@@ -29,6 +29,26 @@ namespace Autodesk.Revit.DB
 
         public static Transform CreateTranslation(XYZ vector) => new Transform(vector, XYZ.BasisX, XYZ.BasisY, XYZ.BasisZ);
 
+        /// <summary>A turn by the angle (radians, counter-clockwise seen from the axis' tip) about the axis through the origin.</summary>
+        public static Transform CreateRotation(XYZ axis, double angle) => CreateRotationAtPoint(axis, angle, XYZ.Zero);
+
+        public static Transform CreateRotationAtPoint(XYZ axis, double angle, XYZ origin)
+        {
+            var k = axis.Normalize();
+            XYZ Turn(XYZ v) => v * Math.Cos(angle) + k.CrossProduct(v) * Math.Sin(angle) + k * (k.DotProduct(v) * (1 - Math.Cos(angle)));
+            var t = new Transform(XYZ.Zero, Turn(XYZ.BasisX), Turn(XYZ.BasisY), Turn(XYZ.BasisZ));
+            t.Origin = origin - t.OfVector(origin);
+            return t;
+        }
+
+        /// <summary>This transform applied after the other one.</summary>
+        public Transform Multiply(Transform right) => new Transform(OfPoint(right.Origin), OfVector(right.BasisX), OfVector(right.BasisY), OfVector(right.BasisZ));
+
+        public static Transform operator *(Transform left, Transform right) => left.Multiply(right);
+
+        public bool AlmostEqual(Transform other) =>
+            Origin.IsAlmostEqualTo(other.Origin) && BasisX.IsAlmostEqualTo(other.BasisX) && BasisY.IsAlmostEqualTo(other.BasisY) && BasisZ.IsAlmostEqualTo(other.BasisZ);
+
         public XYZ OfPoint(XYZ p) => Origin + OfVector(p);
 
         public XYZ OfVector(XYZ v) => BasisX * v.X + BasisY * v.Y + BasisZ * v.Z;

@@ -11,6 +11,7 @@
 //   <element id="4" class="FamilyInstance" type="3" level="1" structuralType="Beam">
 //     <line start="0,0,0" end="10,0,0"/>
 //   </element>
+//   <binding name="Comments" category="OST_Walls" storage="String"/>     a project parameter: new walls have it too
 //   <element id="5" class="FootPrintRoof" level="1">
 //     <face><loop>0,0,10 10,0,10 10,5,15 0,5,15</loop></face>
 //   </element>
@@ -32,6 +33,9 @@ namespace Autodesk.Revit.DB
             document.DisplayUnitSystem = (string)model.Attribute("units") == "Imperial" ? DisplayUnit.IMPERIAL : DisplayUnit.METRIC;
             foreach (var xml in model.Elements("element"))
                 document.Put(ReadElement(xml));
+            foreach (var xml in model.Elements("binding"))
+                document._bindings.Add(((string)xml.Attribute("name"), (BuiltInCategory)Enum.Parse(typeof(BuiltInCategory), (string)xml.Attribute("category")),
+                    (StorageType)Enum.Parse(typeof(StorageType), (string)xml.Attribute("storage") ?? "String")));
         }
 
         public static XElement Write(Document document)
@@ -41,6 +45,8 @@ namespace Autodesk.Revit.DB
                 new XAttribute("units", document.DisplayUnitSystem == DisplayUnit.IMPERIAL ? "Imperial" : "Metric"));
             foreach (var element in document.Elements)
                 model.Add(WriteElement(element));
+            foreach (var binding in document._bindings)
+                model.Add(new XElement("binding", new XAttribute("name", binding.Name), new XAttribute("category", binding.Category), new XAttribute("storage", binding.StorageType)));
             return model;
         }
 

@@ -368,6 +368,9 @@ namespace Autodesk.Revit.DB
         {
             ViewType = ViewType.Schedule;
         }
+
+        /// <summary>The stand-in's schedules have no table of their own to refresh.</summary>
+        public void RefreshData() { }
     }
 
     public partial class ViewSheet : View

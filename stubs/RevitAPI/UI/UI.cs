@@ -75,6 +75,9 @@ namespace Autodesk.Revit.UI
     {
         internal UIView(ElementId viewId) { ViewId = viewId; }
         public ElementId ViewId { get; }
+
+        /// <summary>The stand-in draws no windows: there is nothing to zoom.</summary>
+        public void ZoomAndCenterRectangle(XYZ viewCorner1, XYZ viewCorner2) { }
     }
 
     public enum TaskDialogResult { None = 0, Ok = 1, Cancel = 2, Yes = 6, No = 7, Close = 8 }
