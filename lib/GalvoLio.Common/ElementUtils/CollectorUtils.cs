@@ -23,6 +23,29 @@ namespace GalvoLio.ElementUtils
         }
 
         /// <summary>
+        /// The views, schedules and sheets made for the assembly.
+        /// </summary>
+        public static List<View> GetAllAssemblyViews(AssemblyInstance assemblyInstance)
+        {
+            return new FilteredElementCollector(assemblyInstance.Document).OfClass(typeof(View)).Cast<View>()
+                .Where(x => x.AssociatedAssemblyInstanceId == assemblyInstance.Id).ToList();
+        }
+
+        /// <summary>
+        /// A 3D view of the model (not of an assembly); null when there is none.
+        /// </summary>
+        public static View3D GetView3D(Document document)
+        {
+            return new FilteredElementCollector(document).OfClass(typeof(View3D)).Cast<View3D>()
+                .FirstOrDefault(x => !x.IsTemplate && x.AssociatedAssemblyInstanceId == ElementId.InvalidElementId);
+        }
+
+        public static List<Material> GetMaterials(Document document)
+        {
+            return new FilteredElementCollector(document).OfClass(typeof(Material)).Cast<Material>().ToList();
+        }
+
+        /// <summary>
         /// True when the document holds an element (not a type) of the category.
         /// </summary>
         public static bool CheckElementsOfCategory(Document document, BuiltInCategory category)

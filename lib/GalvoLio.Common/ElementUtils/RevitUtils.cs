@@ -12,6 +12,12 @@ namespace GalvoLio.ElementUtils
         {
             document.Regenerate();
         }
+
+        public static void RegenerateWithRefreshActiveView(Document document)
+        {
+            document.Regenerate();
+            new UIDocument(document).RefreshActiveView();
+        }
     }
 
     public static class SelectionUtils
@@ -68,6 +74,22 @@ namespace GalvoLio.ElementUtils
                 ScheduleSheetInstance.Create(sheet.Document, sheet.Id, view.Id, point);
             else
                 Viewport.Create(sheet.Document, sheet.Id, view.Id, point);
+        }
+
+        /// <summary>
+        /// Selects the element in the running command's model and shows it.
+        /// </summary>
+        public static void ShowAndSelectElement(Element element)
+        {
+            ShowAndSelectElements(new List<Element> { element });
+        }
+
+        public static void ShowAndSelectElements(List<Element> elements)
+        {
+            UIDocument uiDocument = GalvoLio.Revit.Extentions.Utilities.CommonUiApplication.Application.ActiveUIDocument;
+            uiDocument.Selection.SetElementIds(elements.Select(x => x.Id).ToList());
+            foreach (Element element in elements)
+                uiDocument.ShowElements(element.Id);
         }
 
         /// <summary>

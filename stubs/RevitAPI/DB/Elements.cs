@@ -493,18 +493,27 @@ namespace Autodesk.Revit.DB
         public Element Host => Document?.GetElement(HostId);
         public StructuralType StructuralType { get; internal set; }
 
+        /// <summary>The family instance this one is nested in (model attribute superComponent); null for one placed on its own.</summary>
+        internal ElementId SuperComponentId { get; set; } = ElementId.InvalidElementId;
+        public Element SuperComponent => Document?.GetElement(SuperComponentId);
+
+        public ICollection<ElementId> GetSubComponentIds() =>
+            Document.Elements.OfType<FamilyInstance>().Where(f => f.SuperComponentId == Id).Select(f => f.Id).ToList();
+
         protected override BuiltInCategory DefaultCategory => Symbol?.Category?.BuiltInCategory ?? BuiltInCategory.INVALID;
 
         internal override void CopyFrom(Element source)
         {
             base.CopyFrom(source);
             HostId = ((FamilyInstance)source).HostId;
+            SuperComponentId = ((FamilyInstance)source).SuperComponentId;
             StructuralType = ((FamilyInstance)source).StructuralType;
         }
 
         internal override void ReadXml(XElement xml)
         {
             HostId = new ElementId(int.Parse((string)xml.Attribute("host") ?? "-1"));
+            SuperComponentId = new ElementId(int.Parse((string)xml.Attribute("superComponent") ?? "-1"));
             StructuralType = (StructuralType)Enum.Parse(typeof(StructuralType), (string)xml.Attribute("structuralType") ?? "NonStructural");
             ReadEndReferences(xml);
             if (StructuralType == StructuralType.Beam)
@@ -515,9 +524,17 @@ namespace Autodesk.Revit.DB
         {
             if (HostId != ElementId.InvalidElementId)
                 xml.SetAttributeValue("host", HostId.Value);
+            if (SuperComponentId != ElementId.InvalidElementId)
+                xml.SetAttributeValue("superComponent", SuperComponentId.Value);
             xml.SetAttributeValue("structuralType", StructuralType);
             WriteEndReferences(xml);
         }
+    }
+
+    /// <summary>A material; its density and the like are parameters of its own in the model file.</summary>
+    public partial class Material : Element
+    {
+        protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Materials;
     }
 
     public partial class Level : Element

@@ -19,6 +19,7 @@ namespace Autodesk.Revit.DB
         OST_Views = -2000279,
         OST_TitleBlocks = -2000280,
         OST_Viewports = -2000510,
+        OST_Materials = -2000700,
         OST_ScheduleGraphics = -2000570,
         OST_Parts = -2001270,
         OST_StructuralFraming = -2001320,
