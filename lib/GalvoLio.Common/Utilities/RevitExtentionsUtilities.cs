@@ -15,6 +15,30 @@ namespace GalvoLio.Revit.Extentions.Utilities
         public static UIApplication Application { get; set; }
     }
 
+    public static class FailureHandlingUtilities
+    {
+        /// <summary>
+        /// Has the transaction hand its warnings and errors to the preprocessor when it commits.
+        /// </summary>
+        public static void SetFailureHandling(ref Transaction transaction, IFailuresPreprocessor failuresPreprocessor)
+        {
+            transaction.SetFailureHandlingOptions(transaction.GetFailureHandlingOptions().SetFailuresPreprocessor(failuresPreprocessor));
+        }
+    }
+
+    public static class TransactionUtilities
+    {
+        /// <summary>
+        /// Commits what the transaction did and starts it again.
+        /// </summary>
+        public static void CommitAndStartAgain(Transaction transaction)
+        {
+            if (transaction.GetStatus() == TransactionStatus.Started)
+                transaction.Commit();
+            transaction.Start();
+        }
+    }
+
     public static class SubTransactionUtilities
     {
         public static void RollBack(SubTransaction subTransaction)

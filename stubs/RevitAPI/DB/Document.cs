@@ -194,15 +194,64 @@ namespace Autodesk.Revit.DB
 
     public partial class Transaction : TransactionBase
     {
+        private FailureHandlingOptions _failureHandlingOptions = new FailureHandlingOptions();
+
         public Transaction(Document document) : base(document) { }
         public Transaction(Document document, string name) : base(document) { Name = name; }
         public string Name { get; set; }
         protected override bool AllowsChanges => true;
+
+        public FailureHandlingOptions GetFailureHandlingOptions() => _failureHandlingOptions;
+
+        public void SetFailureHandlingOptions(FailureHandlingOptions options) => _failureHandlingOptions = options;
+
+        /// <summary>The stand-in's model raises no warnings or errors: the preprocessor sees an empty list.</summary>
+        public new TransactionStatus Commit()
+        {
+            if (GetStatus() == TransactionStatus.Started && _failureHandlingOptions.GetFailuresPreprocessor() is IFailuresPreprocessor preprocessor
+                && preprocessor.PreprocessFailures(new FailuresAccessor()) == FailureProcessingResult.ProceedWithRollBack)
+                return RollBack();
+            return base.Commit();
+        }
         public TransactionStatus Start(string name)
         {
             Name = name;
             return Start();
         }
+    }
+
+    public enum FailureProcessingResult { Continue = 0, ProceedWithRollBack = 1, ProceedWithCommit = 2 }
+
+    public interface IFailuresPreprocessor
+    {
+        FailureProcessingResult PreprocessFailures(FailuresAccessor failuresAccessor);
+    }
+
+    public partial class FailuresAccessor
+    {
+        internal FailuresAccessor() { }
+        public IList<FailureMessageAccessor> GetFailureMessages() => new List<FailureMessageAccessor>();
+        public void DeleteWarning(FailureMessageAccessor failure) { }
+    }
+
+    public partial class FailureMessageAccessor
+    {
+        public FailureSeverity GetSeverity() => FailureSeverity.Warning;
+    }
+
+    public enum FailureSeverity { None = 0, Warning = 1, Error = 2, DocumentCorruption = 3 }
+
+    public partial class FailureHandlingOptions
+    {
+        private IFailuresPreprocessor _preprocessor;
+
+        public FailureHandlingOptions SetFailuresPreprocessor(IFailuresPreprocessor preprocessor)
+        {
+            _preprocessor = preprocessor;
+            return this;
+        }
+
+        public IFailuresPreprocessor GetFailuresPreprocessor() => _preprocessor;
     }
 
     public partial class SubTransaction : TransactionBase

@@ -571,5 +571,26 @@ namespace Autodesk.Revit.DB
             else
                 element.Location.Move(translation);
         }
+
+        /// <summary>Turns the element about the axis by the angle (radians): a section view turns its direction and crop with it.</summary>
+        public static void RotateElement(Document document, ElementId elementId, Line axis, double angle)
+        {
+            document.CheckModifiable();
+            var element = document.GetElement(elementId);
+            var turn = Transform.CreateRotationAtPoint(axis.Direction, angle, axis.Origin);
+            if (element is View view)
+            {
+                view.Origin = turn.OfPoint(view.Origin);
+                view.RightDirection = turn.OfVector(view.RightDirection);
+                view.UpDirection = turn.OfVector(view.UpDirection);
+            }
+            else if (element.Location is LocationPoint point)
+            {
+                point.Point = turn.OfPoint(point.Point);
+                point.Rotation += angle;
+            }
+            else if (element.Location is LocationCurve curve)
+                curve.Curve = curve.Curve.CreateTransformed(turn);
+        }
     }
 }
