@@ -11,6 +11,8 @@ namespace Autodesk.Revit.ApplicationServices
     {
         public string VersionNumber => "2024";
 
+        public string LoginUserId => System.Environment.UserName;
+
         /// <summary>Revit raises these when a model is closed; the stand-in's host closes none.</summary>
         public event EventHandler<DocumentClosingEventArgs> DocumentClosing;
         public event EventHandler<DocumentClosedEventArgs> DocumentClosed;

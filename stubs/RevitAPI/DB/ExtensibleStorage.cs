@@ -129,6 +129,12 @@ namespace Autodesk.Revit.DB
         private static Entity Copy(Schema schema, Entity entity) =>
             new Entity(schema, new Dictionary<string, string>(entity._values), entity._maps.ToDictionary(m => m.Key, m => new Dictionary<string, string>(m.Value)));
 
+        public bool DeleteEntity(Schema schema)
+        {
+            Document?.CheckModifiable();
+            return _entities.Remove(schema.GUID);
+        }
+
         internal void ReadEntities(XElement xml)
         {
             foreach (var entity in xml.Elements("entity"))

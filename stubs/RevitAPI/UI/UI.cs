@@ -34,13 +34,16 @@ namespace Autodesk.Revit.UI
         public ApplicationServices.Application Application { get; }
         public UIDocument ActiveUIDocument { get; private set; }
 
-        /// <summary>Revit raises these between commands and when a view becomes active; the stand-in's host runs one command and raises neither.</summary>
+        /// <summary>Revit raises Idling between commands; the stand-in's host runs one command and raises none.</summary>
         public event EventHandler<Events.IdlingEventArgs> Idling;
+
+        /// <summary>Raised when a view of another document, or of the same, becomes the active one.</summary>
         public event EventHandler<Events.ViewActivatedEventArgs> ViewActivated;
 
         public UIDocument OpenAndActivateDocument(string path)
         {
             ActiveUIDocument = new UIDocument(Application.OpenDocumentFile(path));
+            ViewActivated?.Invoke(this, new Events.ViewActivatedEventArgs(ActiveUIDocument.Document));
             return ActiveUIDocument;
         }
     }
@@ -101,6 +104,13 @@ namespace Autodesk.Revit.UI.Events
 
     public partial class ViewActivatedEventArgs : EventArgs
     {
+        internal ViewActivatedEventArgs(Document document)
+        {
+            Document = document;
+            CurrentActiveView = document.ActiveView;
+        }
+
+        public Document Document { get; }
         public View PreviousActiveView { get; internal set; }
         public View CurrentActiveView { get; internal set; }
     }
@@ -149,6 +159,8 @@ namespace Autodesk.Revit.UI.Selection
         public IList<Reference> PickObjects(ObjectType objectType, ISelectionFilter filter, string statusPrompt) =>
             ReadReferences(Next(statusPrompt), objectType).Where(r => Allows(filter, r)).ToList();
 
+        public IList<Reference> PickObjects(ObjectType objectType, string statusPrompt) => PickObjects(objectType, null, statusPrompt);
+
         public XYZ PickPoint(string statusPrompt) => ReadPoint(Next(statusPrompt));
 
         private string Next(string prompt)
@@ -164,7 +176,8 @@ namespace Autodesk.Revit.UI.Selection
             if (filter == null)
                 return true;
             var element = _document.GetElement(reference.ElementId);
-            var allowed = reference.FaceIndex >= 0 ? filter.AllowReference(reference, reference.GlobalPoint) || filter.AllowElement(element) : filter.AllowElement(element);
+            // As in Revit, a picked face must pass both the element and the reference check.
+            var allowed = filter.AllowElement(element) && (reference.FaceIndex < 0 || filter.AllowReference(reference, reference.GlobalPoint));
             if (!allowed)
                 Console.WriteLine("[Pick] element " + reference.ElementId + " is not allowed here");
             return allowed;
