@@ -31,5 +31,13 @@ namespace GalvoLio.Common.Excecutors.AppDomainBasedStatic
             else
                 task();
         }
+
+        /// <summary>
+        /// As ExecuteTaskModalOrModless: a modeless window's task waits in its queue, which Revit runs when it is idle.
+        /// </summary>
+        public static void ExecuteTaskModalOrModlessWithExternalEvent(Action task, string domain)
+        {
+            ExecuteTaskModalOrModless(task, domain);
+        }
     }
 }
