@@ -70,14 +70,28 @@ namespace Autodesk.Revit.UI
 
         /// <summary>The views opened in windows: each view made active that is still in the model.</summary>
         public IList<UIView> GetOpenUIViews() =>
-            Document._openViews.Append(Document.ActiveView).Where(v => v != null && Document.Contains(v)).Distinct().Select(v => new UIView(v.Id)).ToList();
+            Document._openViews.Append(Document.ActiveView).Where(v => v != null && Document.Contains(v)).Distinct().Select(v => new UIView(Document, v.Id)).ToList();
         public void RefreshActiveView() { }
         public void ShowElements(ElementId elementId) { }
     }
     public partial class UIView
     {
-        internal UIView(ElementId viewId) { ViewId = viewId; }
+        private readonly Document _document;
+
+        internal UIView(Document document, ElementId viewId)
+        {
+            _document = document;
+            ViewId = viewId;
+        }
+
         public ElementId ViewId { get; }
+
+        /// <summary>Closes the view's window; the active view's is not closed.</summary>
+        public void Close()
+        {
+            if (_document.ActiveView?.Id != ViewId)
+                _document._openViews.RemoveAll(v => v.Id == ViewId);
+        }
 
         /// <summary>The stand-in draws no windows: there is nothing to zoom.</summary>
         public void ZoomAndCenterRectangle(XYZ viewCorner1, XYZ viewCorner2) { }
