@@ -6,6 +6,19 @@ namespace GalvoLio.Utilities
 {
 	public static class DgvUtils
 	{
+		/// <summary>
+		/// Sizes each visible column (but those named in columnsToSkip) to its header and cells, plus the padding.
+		/// </summary>
+		public static void SetAutoColumnWidths(this DataGridView grid, System.Collections.Generic.List<string> columnsToSkip, int padding)
+		{
+			foreach (DataGridViewColumn column in grid.Columns)
+			{
+				if (!column.Visible || (columnsToSkip != null && columnsToSkip.Contains(column.Name)))
+					continue;
+				column.Width = column.GetPreferredWidth(DataGridViewAutoSizeColumnMode.AllCells, true) + padding;
+			}
+		}
+
 		public static void SetDataGridViewRowCellsSelected(DataGridViewRow row, bool selected)
 		{
 			foreach (DataGridViewCell cell in row.Cells)

@@ -21,7 +21,9 @@ public enum ThemeType
 /// </summary>
 public enum ThemeResourceKey
 {
-	MediaColor64
+	MediaColor64,
+	AssemblyDetailNumberCellColor,
+	SpecialTranspRows
 }
 
 /// <summary>
