@@ -3,11 +3,9 @@ using Autodesk.Revit.UI;
 using Autodesk.Revit.DB.Structure;
 using System;
 using Autodesk.Revit.DB.ExtensibleStorage;
-using GalvoLio.ElementUtils.Stairs;
 using GalvoLio.Revit.Extentions;
 
 using GalvoLio.ElementUtils;
-using GalvoLio.Revit.FramingExtensions4D.VM.Shared;
 
 namespace GalvoLio.Revit.SmartAssemblies.TMP
 {

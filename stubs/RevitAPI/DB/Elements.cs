@@ -271,6 +271,28 @@ namespace Autodesk.Revit.DB
     {
         internal Solid(IEnumerable<Face> faces) { Faces = new FaceArray(faces); }
         public FaceArray Faces { get; }
+
+        /// <summary>The volume closed by the faces (their loops wound counter-clockwise seen from outside).</summary>
+        public double Volume => Math.Abs(Tetrahedra().Sum(t => t.Volume));
+
+        public XYZ ComputeCentroid()
+        {
+            var tetrahedra = Tetrahedra().ToList();
+            var volume = tetrahedra.Sum(t => t.Volume);
+            return Math.Abs(volume) < 1e-12 ? XYZ.Zero : tetrahedra.Aggregate(XYZ.Zero, (c, t) => c + t.Centroid * t.Volume) / volume;
+        }
+
+        /// <summary>The tetrahedra from the origin to the fan triangles of each face's loops.</summary>
+        private IEnumerable<(double Volume, XYZ Centroid)> Tetrahedra()
+        {
+            foreach (var face in Faces.OfType<PlanarFace>())
+                for (var l = 0; l < face.Loops.Count; l++)
+                {
+                    var loop = face.Loops[l];
+                    for (var i = 1; i + 1 < loop.Count; i++)
+                        yield return (loop[0].TripleProduct(loop[i], loop[i + 1]) / 6, (loop[0] + loop[i] + loop[i + 1]) / 4);
+                }
+        }
     }
 
     public partial class FaceArray : IEnumerable<Face>

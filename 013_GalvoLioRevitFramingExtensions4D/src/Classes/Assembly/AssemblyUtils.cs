@@ -3,6 +3,7 @@ using System.Collections.Generic;
 using System.Linq;
 using Autodesk.Revit.DB;
 using GalvoLio.ElementUtils;
+using GalvoLio.Revit.Extentions.GravityPoint;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure.CutParser.Model;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ViewManagement;
@@ -70,7 +71,6 @@ namespace GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Utils
 
     public static class FramingAssemblyUtils
     {
-        public const string GravityPointFamilyName = "Gravity Point";
 
         /// <summary>
         /// Shows the assembly's gravity point in the views when the configuration inserts one, else hides it.
@@ -78,7 +78,7 @@ namespace GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Utils
         public static void SetGravityPointVisibility(this AssemblyInstance assembly, AssemblyViewConfig config, List<View> views)
         {
             var gravityPoints = AssemblyUtils.GetMembers(assembly).OfType<FamilyInstance>()
-                .Where(x => x.Symbol?.Family?.Name == GravityPointFamilyName).Select(x => x.Id).ToList();
+                .Where(x => x.Symbol?.Family?.Name == GravityPointManager.GravityPointFamilyName).Select(x => x.Id).ToList();
             if (gravityPoints.Count == 0)
                 return;
             foreach (var view in views.Where(x => x != null && x.IsValidObject))
@@ -232,7 +232,7 @@ namespace GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Utils.SmartAssembl
         public static bool IsElementAllowedForGravityPointCalculation(Element element)
         {
             return element.OwnerViewId == ElementId.InvalidElementId
-                && !(element is FamilyInstance f && f.Symbol?.Family?.Name == Utils.FramingAssemblyUtils.GravityPointFamilyName);
+                && !(element is FamilyInstance f && f.Symbol?.Family?.Name == GravityPointManager.GravityPointFamilyName);
         }
     }
 
