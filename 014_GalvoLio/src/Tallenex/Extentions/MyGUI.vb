@@ -10,9 +10,9 @@ Namespace GalvoLio.Revit.Extentions.Common.Controls
         ''' </summary>
         <Extension()>
         Public Sub SetFormLocationByMouse(ByVal form As Form)
-            Dim area = Screen.FromPoint(Cursor.Position).WorkingArea
-            Dim x = Math.Max(area.Left, Math.Min(Cursor.Position.X - form.Width \ 2, area.Right - form.Width))
-            Dim y = Math.Max(area.Top, Math.Min(Cursor.Position.Y - form.Height \ 2, area.Bottom - form.Height))
+            Dim area As Rectangle = Screen.FromPoint(Cursor.Position).WorkingArea
+            Dim x As Integer = Math.Max(area.Left, Math.Min(Cursor.Position.X - form.Width \ 2, area.Right - form.Width))
+            Dim y As Integer = Math.Max(area.Top, Math.Min(Cursor.Position.Y - form.Height \ 2, area.Bottom - form.Height))
             form.StartPosition = FormStartPosition.Manual
             form.Location = New Point(x, y)
         End Sub

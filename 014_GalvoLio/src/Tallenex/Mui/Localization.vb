@@ -26,17 +26,23 @@ Namespace Tallenex.Mui
         <MethodImpl(MethodImplOptions.NoInlining)>
         Public Shared Function GetString(code As String, ParamArray args As String()) As String
             Dim text As String = Find(Assembly.GetCallingAssembly(), code)
-            If text Is Nothing Then Return If(args.Length = 1, args(0), code)
+            If text Is Nothing Then
+                If args.Length = 1 Then Return args(0)
+                Return code
+            End If
             Try
                 Return String.Format(text, args)
-            Catch ex As FormatException
+            Catch ex As Exception
                 ' The argument was a default, not a format value, for a text with placeholders.
-                Return text
+                If TypeOf ex Is FormatException Then Return text
+                Throw
             End Try
         End Function
 
         Public Shared Function GetString(asm As Assembly, code As String, defaultValue As String) As String
-            Return If(Find(asm, code), defaultValue)
+            Dim text As String = Find(asm, code)
+            If text Is Nothing Then Return defaultValue
+            Return text
         End Function
 
         ''' <summary>
@@ -67,8 +73,9 @@ Namespace Tallenex.Mui
             If code <> "" Then
                 Try
                     text = manager.GetString(code, CultureInfo.GetCultureInfo(Language))
-                Catch ex As MissingManifestResourceException
-                Catch ex As CultureNotFoundException
+                Catch ex As Exception
+                    ' An assembly without the set, or an unknown language, has no text.
+                    If Not (TypeOf ex Is MissingManifestResourceException OrElse TypeOf ex Is CultureNotFoundException) Then Throw
                 End Try
             End If
             If text Is Nothing AndAlso DebugMode Then Trace.WriteLine("Localization: no text for '" & code & "' in " & asm.GetName().Name)

@@ -50,7 +50,7 @@ Partial Friend Class Core
     ''' Replaces each value of the form's data by the one last saved for it; data holds the defaults.
     ''' </summary>
     Public Shared Sub LoadLastValues(ByVal formName As String, ByVal data As Dictionary(Of String, Object))
-        For Each key As String In data.Keys.ToList()
+        For Each key As String In New List(Of String)(data.Keys)
             data(key) = MyConfigReg.LoadLastValue(CurrentComponentId.Id, formName & "_" & key, data(key))
         Next
     End Sub

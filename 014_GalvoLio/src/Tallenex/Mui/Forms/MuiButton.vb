@@ -34,7 +34,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiName
             End Get
             Set
-                m_MuiName = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiName = ""
+                Else
+                    m_MuiName = Value.Trim()
+                End If
                 SetMuiText()
             End Set
         End Property
@@ -45,7 +49,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiVariant
             End Get
             Set
-                m_MuiVariant = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiVariant = ""
+                Else
+                    m_MuiVariant = Value.Trim()
+                End If
                 SetMuiText()
             End Set
         End Property
@@ -56,7 +64,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiFormat
             End Get
             Set
-                m_MuiFormat = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiFormat = ""
+                Else
+                    m_MuiFormat = Value.Trim()
+                End If
                 If Not m_MuiFormat.Contains(m_MuiFormat_Default) Then m_MuiFormat = m_MuiFormat_Default
                 SetMuiText()
             End Set
@@ -68,7 +80,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiArg0
             End Get
             Set
-                m_MuiArg0 = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiArg0 = ""
+                Else
+                    m_MuiArg0 = Value.Trim()
+                End If
                 SetMuiText()
             End Set
         End Property
@@ -79,7 +95,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiArg1
             End Get
             Set
-                m_MuiArg1 = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiArg1 = ""
+                Else
+                    m_MuiArg1 = Value.Trim()
+                End If
                 SetMuiText()
             End Set
         End Property
@@ -90,7 +110,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiArg2
             End Get
             Set
-                m_MuiArg2 = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiArg2 = ""
+                Else
+                    m_MuiArg2 = Value.Trim()
+                End If
                 SetMuiText()
             End Set
         End Property

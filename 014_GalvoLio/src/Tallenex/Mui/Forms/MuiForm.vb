@@ -85,7 +85,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiName
             End Get
             Set
-                m_MuiName = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiName = ""
+                Else
+                    m_MuiName = Value.Trim()
+                End If
                 SetMuiText()
             End Set
         End Property
@@ -96,7 +100,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiVariant
             End Get
             Set
-                m_MuiVariant = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiVariant = ""
+                Else
+                    m_MuiVariant = Value.Trim()
+                End If
                 SetMuiText()
             End Set
         End Property
@@ -110,7 +118,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiResource
             End Get
             Set
-                m_MuiResource = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiResource = ""
+                Else
+                    m_MuiResource = Value.Trim()
+                End If
                 SetMuiText()
             End Set
         End Property
@@ -121,7 +133,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiFormat
             End Get
             Set
-                m_MuiFormat = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiFormat = ""
+                Else
+                    m_MuiFormat = Value.Trim()
+                End If
                 If Not m_MuiFormat.Contains(m_MuiFormat_Default) Then m_MuiFormat = m_MuiFormat_Default
                 SetMuiText()
             End Set
@@ -133,7 +149,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiArg0
             End Get
             Set
-                m_MuiArg0 = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiArg0 = ""
+                Else
+                    m_MuiArg0 = Value.Trim()
+                End If
                 SetMuiText()
             End Set
         End Property
@@ -144,7 +164,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiArg1
             End Get
             Set
-                m_MuiArg1 = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiArg1 = ""
+                Else
+                    m_MuiArg1 = Value.Trim()
+                End If
                 SetMuiText()
             End Set
         End Property
@@ -155,7 +179,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiArg2
             End Get
             Set
-                m_MuiArg2 = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiArg2 = ""
+                Else
+                    m_MuiArg2 = Value.Trim()
+                End If
                 SetMuiText()
             End Set
         End Property

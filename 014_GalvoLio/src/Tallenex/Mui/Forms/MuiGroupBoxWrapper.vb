@@ -10,7 +10,11 @@ Namespace Tallenex.Mui.Forms
         Protected Overrides Sub OnCreateControl()
             MyBase.OnCreateControl()
             Text = Parent.Text
-            AddHandler Parent.TextChanged, Sub(sender, e) Text = Parent.Text
+            AddHandler Parent.TextChanged, AddressOf Parent_TextChanged
+        End Sub
+
+        Private Sub Parent_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+            Text = Parent.Text
         End Sub
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)

@@ -9,8 +9,14 @@ Namespace Tallenex.Mui.Inner
         ''' that contains MuiManagerLoader.
         ''' </summary>
         Public Function CreateManager(ByVal resourceName As String, Optional ByVal cultureName As String = Nothing) As MuiManager
-            Dim holder As Assembly = AppDomain.CurrentDomain.GetAssemblies().FirstOrDefault(Function(a) Not a.IsDynamic AndAlso a.GetManifestResourceNames().Contains(resourceName & ".resources"))
-            Return New MuiManager(resourceName, If(holder, Me.GetType().Assembly), cultureName)
+            Dim holder As Assembly = Me.GetType().Assembly
+            For Each asm As Assembly In AppDomain.CurrentDomain.GetAssemblies()
+                If Not asm.IsDynamic AndAlso Array.IndexOf(asm.GetManifestResourceNames(), resourceName & ".resources") >= 0 Then
+                    holder = asm
+                    Exit For
+                End If
+            Next
+            Return New MuiManager(resourceName, holder, cultureName)
         End Function
 
         ''' <summary>
@@ -19,11 +25,22 @@ Namespace Tallenex.Mui.Inner
         ''' that does, else the assembly that contains MuiManagerLoader.
         ''' </summary>
         Public Shared Function ProductAssembly() As Assembly
-            Dim callers = New StackTrace().GetFrames().Select(Function(f) f.GetMethod()?.DeclaringType?.Assembly).Where(Function(a) a IsNot Nothing)
-            For Each asm As Assembly In callers.Concat(AppDomain.CurrentDomain.GetAssemblies()).Distinct()
+            ' The callers' assemblies, nearest first, then the other loaded ones.
+            Dim assemblies As New List(Of Assembly)
+            For Each oFrame As StackFrame In New StackTrace().GetFrames()
+                Dim oMethod As MethodBase = oFrame.GetMethod()
+                If oMethod Is Nothing OrElse oMethod.DeclaringType Is Nothing Then Continue For
+                If Not assemblies.Contains(oMethod.DeclaringType.Assembly) Then assemblies.Add(oMethod.DeclaringType.Assembly)
+            Next
+            For Each asm As Assembly In AppDomain.CurrentDomain.GetAssemblies()
+                If Not assemblies.Contains(asm) Then assemblies.Add(asm)
+            Next
+            For Each asm As Assembly In assemblies
                 If asm.IsDynamic Then Continue For
-                Dim product = CType(asm.GetCustomAttributes(GetType(AssemblyProductAttribute), False).FirstOrDefault, AssemblyProductAttribute)
-                If product IsNot Nothing AndAlso asm.GetManifestResourceNames().Contains(product.Product & ".MuiResource.resources") Then Return asm
+                Dim attributes As Object() = asm.GetCustomAttributes(GetType(AssemblyProductAttribute), False)
+                If attributes.Length = 0 Then Continue For
+                Dim product As AssemblyProductAttribute = CType(attributes(0), AssemblyProductAttribute)
+                If Array.IndexOf(asm.GetManifestResourceNames(), product.Product & ".MuiResource.resources") >= 0 Then Return asm
             Next
             Return GetType(MuiManagerLoader).Assembly
         End Function

@@ -12,14 +12,14 @@ Namespace Tallenex.Revit.Libs
     Friend Class MyConfigReg
 
         Public Shared Function LoadLastValue(ByVal key As String, ByVal name As String, ByVal defaultValue As Object) As Object
-            Dim entry = Find(Load(key), name)
+            Dim entry As XElement = Find(Load(key), name)
             If entry Is Nothing Then Return defaultValue
             Return Convert.ChangeType(entry.Value, Type.GetType(entry.Attribute("type").Value), CultureInfo.InvariantCulture)
         End Function
 
         Public Shared Sub SaveLastValue(ByVal key As String, ByVal name As String, ByVal value As Object)
-            Dim values = Load(key)
-            Dim entry = Find(values, name)
+            Dim values As XElement = Load(key)
+            Dim entry As XElement = Find(values, name)
             If entry Is Nothing Then
                 entry = New XElement("value", New XAttribute("name", name))
                 values.Add(entry)
@@ -34,13 +34,16 @@ Namespace Tallenex.Revit.Libs
         End Function
 
         Private Shared Function Load(ByVal key As String) As XElement
-            Dim path = FileName(key)
+            Dim path As String = FileName(key)
             If File.Exists(path) Then Return XElement.Load(path)
             Return New XElement("lastValues")
         End Function
 
         Private Shared Function Find(ByVal values As XElement, ByVal name As String) As XElement
-            Return values.Elements("value").FirstOrDefault(Function(v) v.Attribute("name").Value = name)
+            For Each entry As XElement In values.Elements("value")
+                If entry.Attribute("name").Value = name Then Return entry
+            Next
+            Return Nothing
         End Function
 
     End Class

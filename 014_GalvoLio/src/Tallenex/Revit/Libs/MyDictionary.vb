@@ -9,9 +9,9 @@ Namespace Tallenex.Revit.Libs
         End Function
 
         Private Shared Function CopyValue(ByVal value As Object) As Object
-            Dim source = TryCast(value, IDictionary)
+            Dim source As IDictionary = TryCast(value, IDictionary)
             If source Is Nothing Then Return value
-            Dim result = CType(Activator.CreateInstance(value.GetType()), IDictionary)
+            Dim result As IDictionary = CType(Activator.CreateInstance(value.GetType()), IDictionary)
             For Each entry As DictionaryEntry In source
                 result.Add(entry.Key, CopyValue(entry.Value))
             Next

@@ -36,7 +36,9 @@ Namespace Tallenex.Revit.Libs
             Try
                 info.Overhang = roof.get_Overhang(line)
                 info.CreatedByPickWalls = True
-            Catch ex As Autodesk.Revit.Exceptions.InvalidOperationException
+            Catch ex As Exception
+                ' Only a line made by picking a wall has an overhang.
+                If Not TypeOf ex Is Autodesk.Revit.Exceptions.InvalidOperationException Then Throw
             End Try
             Return info
         End Function

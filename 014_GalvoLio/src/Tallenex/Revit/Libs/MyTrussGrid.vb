@@ -39,12 +39,26 @@ Namespace Tallenex.Revit.Libs
         ''' </summary>
         <MethodImpl(MethodImplOptions.NoInlining)>
         Public Shared Function GetPreviewImageForForm(ByVal systemType As String, ByVal endType As String, ByVal hipGirder As Boolean, ByVal jackTrusses As Boolean) As Bitmap
-            Dim initials = String.Concat(endType.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(w) w(0)))
-            Dim name = "TST_" & systemType & "_" & initials & "_" & If(hipGirder, "HG", "HR") & "_" & If(jackTrusses, "JT", "JR")
+            Dim initials As String = ""
+            For Each word As String In endType.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
+                initials &= word(0)
+            Next
+            Dim name As String = "TST_" & systemType & "_" & initials & "_"
+            If hipGirder Then
+                name &= "HG_"
+            Else
+                name &= "HR_"
+            End If
+            If jackTrusses Then
+                name &= "JT"
+            Else
+                name &= "JR"
+            End If
             Try
                 Return CType(New ResourceManager("Resources", Assembly.GetCallingAssembly()).GetObject(name), Bitmap)
-            Catch ex As MissingManifestResourceException
-                Return Nothing
+            Catch ex As Exception
+                If TypeOf ex Is MissingManifestResourceException Then Return Nothing
+                Throw
             End Try
         End Function
 

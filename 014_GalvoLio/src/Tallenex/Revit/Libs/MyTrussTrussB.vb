@@ -20,8 +20,8 @@ Namespace Tallenex.Revit.Libs
         ''' The group of a truss family (or of a name made like one), "" when it fits none.
         ''' </summary>
         Public Shared Function GetTypeGroup(ByVal familyName As String) As String
-            For Each group In m_groups
-                Dim part = GetFamilyNamePartByGroup(group)
+            For Each group As String In m_groups
+                Dim part As String = GetFamilyNamePartByGroup(group)
                 If familyName = part OrElse familyName.StartsWith(part & " ") Then Return group
             Next
             Return ""

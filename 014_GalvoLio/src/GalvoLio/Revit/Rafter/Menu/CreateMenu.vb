@@ -50,11 +50,11 @@ Friend Class CreateMenu
     Public Shared Sub Create(ByVal application As UIControlledApplication)
         Dim assemblyPath As String = GetType(CreateMenu).Assembly.Location
         Dim panel As RibbonPanel = application.CreateRibbonPanel(CurrentPackage.Package.DisplayName)
-        Dim pulldown = CType(panel.AddItem(New PulldownButtonData(CurrentComponentId.Id, CurrentPackage.Package.DisplayName) With {
+        Dim pulldown As PulldownButton = CType(panel.AddItem(New PulldownButtonData(CurrentComponentId.Id, CurrentPackage.Package.DisplayName) With {
             .Image = My.Resources.t4r_logo_16x16,
             .LargeImage = My.Resources.icon_32x32_Rafter}), PulldownButton)
 
-        For Each item In MenuCommands()
+        For Each item As (Command As Type, Icon As Bitmap) In MenuCommands()
             If item.Command Is Nothing Then
                 pulldown.AddSeparator()
             Else
