@@ -31,12 +31,12 @@ Namespace Tallenex.Gui
         ''' </summary>
         Public Shared Property UnitSystem As MyUnitSystem = MyUnitSystem.Metric
 
-        Private Shared Function Resolve(unitSystem As MyUnitSystem) As MyUnitSystem
+        Private Shared Function Resolve(ByVal unitSystem As MyUnitSystem) As MyUnitSystem
             If unitSystem = MyUnitSystem.Undefined Then Return GuiUnits.UnitSystem
             Return unitSystem
         End Function
 
-        Public Shared Function ValueByUnitSystem(metric As Double, imperial As Double, Optional unitSystem As MyUnitSystem = MyUnitSystem.Undefined) As Double
+        Public Shared Function ValueByUnitSystem(ByVal metric As Double, ByVal imperial As Double, Optional unitSystem As MyUnitSystem = MyUnitSystem.Undefined) As Double
             If Resolve(unitSystem) = MyUnitSystem.Imperial Then Return imperial
             Return metric
         End Function
@@ -55,7 +55,7 @@ Namespace Tallenex.Gui
             End Select
         End Function
 
-        Public Shared Function SystemUnitsToUserUnits(value As Double, unitType As MyUnitType, unitSystem As MyUnitSystem) As Double
+        Public Shared Function SystemUnitsToUserUnits(ByVal value As Double, ByVal unitType As MyUnitType, ByVal unitSystem As MyUnitSystem) As Double
             Select Case unitType
                 Case MyUnitType.Length
                     Return value * ValueByUnitSystem(m_MillimetresPerFoot, m_InchesPerFoot, unitSystem)
@@ -66,7 +66,7 @@ Namespace Tallenex.Gui
             End Select
         End Function
 
-        Public Shared Function UserUnitsToSystemUnits(value As Double, unitType As MyUnitType, unitSystem As MyUnitSystem) As Double
+        Public Shared Function UserUnitsToSystemUnits(ByVal value As Double, ByVal unitType As MyUnitType, ByVal unitSystem As MyUnitSystem) As Double
             Select Case unitType
                 Case MyUnitType.Length
                     Return value / ValueByUnitSystem(m_MillimetresPerFoot, m_InchesPerFoot, unitSystem)
@@ -80,34 +80,34 @@ Namespace Tallenex.Gui
         ''' <summary>
         ''' A user-unit value as text with the type's decimals and no digit grouping.
         ''' </summary>
-        Public Shared Function Format(value As Double, unitType As MyUnitType, unitSystem As MyUnitSystem) As String
+        Public Shared Function Format(ByVal value As Double, ByVal unitType As MyUnitType, ByVal unitSystem As MyUnitSystem) As String
             Return Math.Round(value, RoundLength(unitType, unitSystem)).ToString("F" & RoundLength(unitType, unitSystem))
         End Function
 
-        Public Shared Function SystemUnitsToUserUnitsFormat(value As Double, unitType As MyUnitType, unitSystem As MyUnitSystem) As String
+        Public Shared Function SystemUnitsToUserUnitsFormat(ByVal value As Double, ByVal unitType As MyUnitType, ByVal unitSystem As MyUnitSystem) As String
             Return Format(SystemUnitsToUserUnits(value, unitType, unitSystem), unitType, unitSystem)
         End Function
 
-        Public Shared Function FeetToUserUnits(value As Double, Optional unitSystem As MyUnitSystem = MyUnitSystem.Undefined) As Double
+        Public Shared Function FeetToUserUnits(ByVal value As Double, Optional unitSystem As MyUnitSystem = MyUnitSystem.Undefined) As Double
             Return SystemUnitsToUserUnits(value, MyUnitType.Length, unitSystem)
         End Function
 
-        Public Shared Function UserUnitsToFeet(value As Double, Optional unitSystem As MyUnitSystem = MyUnitSystem.Undefined) As Double
+        Public Shared Function UserUnitsToFeet(ByVal value As Double, Optional unitSystem As MyUnitSystem = MyUnitSystem.Undefined) As Double
             Return UserUnitsToSystemUnits(value, MyUnitType.Length, unitSystem)
         End Function
 
         ''' <summary>
         ''' A length given in metric user units (millimetres) in the user units of the system.
         ''' </summary>
-        Public Shared Function MetersToUserUnits(value As Double, Optional unitSystem As MyUnitSystem = MyUnitSystem.Undefined) As Double
+        Public Shared Function MetersToUserUnits(ByVal value As Double, Optional unitSystem As MyUnitSystem = MyUnitSystem.Undefined) As Double
             Return value / ValueByUnitSystem(1.0, m_MillimetresPerInch, unitSystem)
         End Function
 
-        Public Shared Function DegreesToRadians(value As Double) As Double
+        Public Shared Function DegreesToRadians(ByVal value As Double) As Double
             Return value * Math.PI / 180.0
         End Function
 
-        Public Shared Function RadiansToDegrees(value As Double) As Double
+        Public Shared Function RadiansToDegrees(ByVal value As Double) As Double
             Return value * 180.0 / Math.PI
         End Function
 

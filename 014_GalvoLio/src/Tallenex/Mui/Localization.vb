@@ -24,7 +24,7 @@ Namespace Tallenex.Mui
         ''' argument of a code without a text is its default, else the code itself is returned.
         ''' </summary>
         <MethodImpl(MethodImplOptions.NoInlining)>
-        Public Shared Function GetString(code As String, ParamArray args As String()) As String
+        Public Shared Function GetString(ByVal code As String, ParamArray args As String()) As String
             Dim text As String = Find(Assembly.GetCallingAssembly(), code)
             If text Is Nothing Then
                 If args.Length = 1 Then Return args(0)
@@ -39,7 +39,7 @@ Namespace Tallenex.Mui
             End Try
         End Function
 
-        Public Shared Function GetString(asm As Assembly, code As String, defaultValue As String) As String
+        Public Shared Function GetString(ByVal asm As Assembly, ByVal code As String, ByVal defaultValue As String) As String
             Dim text As String = Find(asm, code)
             If text Is Nothing Then Return defaultValue
             Return text
@@ -49,11 +49,11 @@ Namespace Tallenex.Mui
         ''' Sets the text of the container and of every control in it that has a text keyed by its
         ''' name in the container's assembly; the others keep their designer text.
         ''' </summary>
-        Public Shared Sub SetControlsText(container As Control)
+        Public Shared Sub SetControlsText(ByVal container As Control)
             SetControlsText(container, container.GetType().Assembly)
         End Sub
 
-        Private Shared Sub SetControlsText(ctrl As Control, asm As Assembly)
+        Private Shared Sub SetControlsText(ByVal ctrl As Control, ByVal asm As Assembly)
             Dim text As String = Find(asm, ctrl.Name)
             If text IsNot Nothing Then ctrl.Text = text
             For Each child As Control In ctrl.Controls
@@ -61,7 +61,7 @@ Namespace Tallenex.Mui
             Next
         End Sub
 
-        Private Shared Function Find(asm As Assembly, code As String) As String
+        Private Shared Function Find(ByVal asm As Assembly, ByVal code As String) As String
             Dim manager As ResourceManager = Nothing
             SyncLock m_managers
                 If Not m_managers.TryGetValue(asm, manager) Then

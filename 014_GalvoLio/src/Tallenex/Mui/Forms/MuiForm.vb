@@ -24,7 +24,7 @@ Namespace Tallenex.Mui.Forms
         ''' <summary>
         ''' The title is set before the Load handlers run, so a handler may still replace it.
         ''' </summary>
-        Protected Overrides Sub OnLoad(e As EventArgs)
+        Protected Overrides Sub OnLoad(ByVal e As EventArgs)
             SetMuiText()
             MyBase.OnLoad(e)
         End Sub
@@ -38,7 +38,7 @@ Namespace Tallenex.Mui.Forms
             MuiRefreshControls(Me)
         End Sub
 
-        Private Sub MuiRefreshControls(container As Control)
+        Private Sub MuiRefreshControls(ByVal container As Control)
             For Each ctrl As Control In container.Controls
                 If TypeOf ctrl Is MuiControlInterface Then CType(ctrl, MuiControlInterface).MuiRefresh()
                 MuiRefreshControls(ctrl)
@@ -49,7 +49,7 @@ Namespace Tallenex.Mui.Forms
             GuiRefreshControls(Me)
         End Sub
 
-        Private Sub GuiRefreshControls(container As Control)
+        Private Sub GuiRefreshControls(ByVal container As Control)
             For Each ctrl As Control In container.Controls
                 If TypeOf ctrl Is GuiControlInterface Then CType(ctrl, GuiControlInterface).GuiRefresh()
                 GuiRefreshControls(ctrl)
@@ -66,7 +66,7 @@ Namespace Tallenex.Mui.Forms
             Return GuiCheckControls(Me, showError, ignoreSoftLimits, ignoreReadOnly)
         End Function
 
-        Private Function GuiCheckControls(container As Control, showError As Boolean, ignoreSoftLimits As Boolean, ignoreReadOnly As Boolean) As Boolean
+        Private Function GuiCheckControls(ByVal container As Control, ByVal showError As Boolean, ByVal ignoreSoftLimits As Boolean, ByVal ignoreReadOnly As Boolean) As Boolean
             Dim result As Boolean = True
             For Each ctrl As Control In container.Controls
                 If TypeOf ctrl Is GuiControlInterface Then
