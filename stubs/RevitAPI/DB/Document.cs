@@ -32,6 +32,7 @@ namespace Autodesk.Revit.DB
         public ProjectInfo ProjectInformation => Elements.OfType<ProjectInfo>().FirstOrDefault();
 
         internal View _activeView;
+        internal readonly List<View> _openViews = new List<View>();
 
         public View ActiveView => _activeView != null && Contains(_activeView) ? _activeView : Elements.OfType<View>().FirstOrDefault();
 
@@ -61,8 +62,13 @@ namespace Autodesk.Revit.DB
             element.Id = new ElementId(_nextId++);
             element.Document = this;
             _elements[element.Id.Value] = element;
+            foreach (var binding in _bindings.Where(b => b.Category == element.Category?.BuiltInCategory && element.LookupParameter(b.Name) == null))
+                element.AddParameter(binding.Name, binding.StorageType, null);
             return element;
         }
+
+        /// <summary>The project parameters: the elements of the category have them, new ones too.</summary>
+        internal readonly List<(string Name, BuiltInCategory Category, StorageType StorageType)> _bindings = new List<(string, BuiltInCategory, StorageType)>();
 
         /// <summary>Deletes the element and what depends on it (a family's types, a type's instances, a host's inserts).</summary>
         public ICollection<ElementId> Delete(ElementId id)
@@ -124,6 +130,7 @@ namespace Autodesk.Revit.DB
         internal void Load(XElement model)
         {
             _elements.Clear();
+            _bindings.Clear();
             ModelFile.Read(this, model);
             _nextId = _elements.Count == 0 ? 1 : _elements.Keys.Max() + 1;
         }
@@ -201,15 +208,64 @@ namespace Autodesk.Revit.DB
 
     public partial class Transaction : TransactionBase
     {
+        private FailureHandlingOptions _failureHandlingOptions = new FailureHandlingOptions();
+
         public Transaction(Document document) : base(document) { }
         public Transaction(Document document, string name) : base(document) { Name = name; }
         public string Name { get; set; }
         protected override bool AllowsChanges => true;
+
+        public FailureHandlingOptions GetFailureHandlingOptions() => _failureHandlingOptions;
+
+        public void SetFailureHandlingOptions(FailureHandlingOptions options) => _failureHandlingOptions = options;
+
+        /// <summary>The stand-in's model raises no warnings or errors: the preprocessor sees an empty list.</summary>
+        public new TransactionStatus Commit()
+        {
+            if (GetStatus() == TransactionStatus.Started && _failureHandlingOptions.GetFailuresPreprocessor() is IFailuresPreprocessor preprocessor
+                && preprocessor.PreprocessFailures(new FailuresAccessor()) == FailureProcessingResult.ProceedWithRollBack)
+                return RollBack();
+            return base.Commit();
+        }
         public TransactionStatus Start(string name)
         {
             Name = name;
             return Start();
         }
+    }
+
+    public enum FailureProcessingResult { Continue = 0, ProceedWithRollBack = 1, ProceedWithCommit = 2 }
+
+    public interface IFailuresPreprocessor
+    {
+        FailureProcessingResult PreprocessFailures(FailuresAccessor failuresAccessor);
+    }
+
+    public partial class FailuresAccessor
+    {
+        internal FailuresAccessor() { }
+        public IList<FailureMessageAccessor> GetFailureMessages() => new List<FailureMessageAccessor>();
+        public void DeleteWarning(FailureMessageAccessor failure) { }
+    }
+
+    public partial class FailureMessageAccessor
+    {
+        public FailureSeverity GetSeverity() => FailureSeverity.Warning;
+    }
+
+    public enum FailureSeverity { None = 0, Warning = 1, Error = 2, DocumentCorruption = 3 }
+
+    public partial class FailureHandlingOptions
+    {
+        private IFailuresPreprocessor _preprocessor;
+
+        public FailureHandlingOptions SetFailuresPreprocessor(IFailuresPreprocessor preprocessor)
+        {
+            _preprocessor = preprocessor;
+            return this;
+        }
+
+        public IFailuresPreprocessor GetFailuresPreprocessor() => _preprocessor;
     }
 
     public partial class SubTransaction : TransactionBase
@@ -248,7 +304,8 @@ namespace Autodesk.Revit.DB
 
         public FilteredElementCollector(Document document, ElementId viewId) : this(document)
         {
-            _filters.Add(e => !(e is ElementType) && !(e is Family) && !(e is View));
+            var view = document.GetElement(viewId) as View;
+            _filters.Add(e => !(e is ElementType) && !(e is Family) && !(e is View) && (view == null || view.Shows(e)));
         }
 
         private FilteredElementCollector Add(Func<Element, bool> filter)

@@ -271,6 +271,28 @@ namespace Autodesk.Revit.DB
     {
         internal Solid(IEnumerable<Face> faces) { Faces = new FaceArray(faces); }
         public FaceArray Faces { get; }
+
+        /// <summary>The volume closed by the faces (their loops wound counter-clockwise seen from outside).</summary>
+        public double Volume => Math.Abs(Tetrahedra().Sum(t => t.Volume));
+
+        public XYZ ComputeCentroid()
+        {
+            var tetrahedra = Tetrahedra().ToList();
+            var volume = tetrahedra.Sum(t => t.Volume);
+            return Math.Abs(volume) < 1e-12 ? XYZ.Zero : tetrahedra.Aggregate(XYZ.Zero, (c, t) => c + t.Centroid * t.Volume) / volume;
+        }
+
+        /// <summary>The tetrahedra from the origin to the fan triangles of each face's loops.</summary>
+        private IEnumerable<(double Volume, XYZ Centroid)> Tetrahedra()
+        {
+            foreach (var face in Faces.OfType<PlanarFace>())
+                for (var l = 0; l < face.Loops.Count; l++)
+                {
+                    var loop = face.Loops[l];
+                    for (var i = 1; i + 1 < loop.Count; i++)
+                        yield return (loop[0].TripleProduct(loop[i], loop[i + 1]) / 6, (loop[0] + loop[i] + loop[i + 1]) / 4);
+                }
+        }
     }
 
     public partial class FaceArray : IEnumerable<Face>
@@ -508,12 +530,20 @@ namespace Autodesk.Revit.DB
             return new XYZ(x * Math.Cos(angle) - y * Math.Sin(angle), x * Math.Sin(angle) + y * Math.Cos(angle), 0);
         }
 
+        /// <summary>The family instance this one is nested in (model attribute superComponent); null for one placed on its own.</summary>
+        internal ElementId SuperComponentId { get; set; } = ElementId.InvalidElementId;
+        public Element SuperComponent => Document?.GetElement(SuperComponentId);
+
+        public ICollection<ElementId> GetSubComponentIds() =>
+            Document.Elements.OfType<FamilyInstance>().Where(f => f.SuperComponentId == Id).Select(f => f.Id).ToList();
+
         protected override BuiltInCategory DefaultCategory => Symbol?.Category?.BuiltInCategory ?? BuiltInCategory.INVALID;
 
         internal override void CopyFrom(Element source)
         {
             base.CopyFrom(source);
             HostId = ((FamilyInstance)source).HostId;
+            SuperComponentId = ((FamilyInstance)source).SuperComponentId;
             StructuralType = ((FamilyInstance)source).StructuralType;
             HandFlipped = ((FamilyInstance)source).HandFlipped;
             FacingFlipped = ((FamilyInstance)source).FacingFlipped;
@@ -523,6 +553,7 @@ namespace Autodesk.Revit.DB
         internal override void ReadXml(XElement xml)
         {
             HostId = new ElementId(int.Parse((string)xml.Attribute("host") ?? "-1"));
+            SuperComponentId = new ElementId(int.Parse((string)xml.Attribute("superComponent") ?? "-1"));
             StructuralType = (StructuralType)Enum.Parse(typeof(StructuralType), (string)xml.Attribute("structuralType") ?? "NonStructural");
             HandFlipped = (bool?)xml.Attribute("handFlipped") ?? false;
             FacingFlipped = (bool?)xml.Attribute("facingFlipped") ?? false;
@@ -536,6 +567,8 @@ namespace Autodesk.Revit.DB
         {
             if (HostId != ElementId.InvalidElementId)
                 xml.SetAttributeValue("host", HostId.Value);
+            if (SuperComponentId != ElementId.InvalidElementId)
+                xml.SetAttributeValue("superComponent", SuperComponentId.Value);
             xml.SetAttributeValue("structuralType", StructuralType);
             if (HandFlipped)
                 xml.SetAttributeValue("handFlipped", true);
@@ -545,6 +578,12 @@ namespace Autodesk.Revit.DB
                 xml.SetAttributeValue("mirrored", true);
             WriteEndReferences(xml);
         }
+    }
+
+    /// <summary>A material; its density and the like are parameters of its own in the model file.</summary>
+    public partial class Material : Element
+    {
+        protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Materials;
     }
 
     public partial class Level : Element
