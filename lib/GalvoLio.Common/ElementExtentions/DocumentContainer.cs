@@ -4,29 +4,32 @@ using Autodesk.Revit.UI;
 namespace GalvoLio.ElementExtentions
 {
     /// <summary>
-    /// The application a command or a window works in, and the document it works on: a command's
-    /// container holds the document that was active when it started; a modeless window's follows the
-    /// document the user turns to.
+    /// The application a command or a window works in, and its active document.
     /// </summary>
     public class DocumentContainer
     {
-        private readonly UIDocument _heldUiDocument;
-        private readonly bool _followActiveDocument;
-
-        public DocumentContainer(UIApplication uiApp) : this(uiApp, true, false)
-        {
-        }
-
-        public DocumentContainer(UIApplication uiApp, bool holdActiveDocument, bool followActiveDocument)
+        public DocumentContainer(UIApplication uiApp)
         {
             UiApp = uiApp;
-            _heldUiDocument = holdActiveDocument ? uiApp.ActiveUIDocument : null;
-            _followActiveDocument = followActiveDocument;
         }
+
+        /// <summary>
+        /// The container of a modeless window: with keepDocument it stays on the document active now, else it
+        /// follows the active one; with useActiveView its window works in the active view.
+        /// </summary>
+        public DocumentContainer(UIApplication uiApp, bool keepDocument, bool useActiveView) : this(uiApp)
+        {
+            _keptDocument = keepDocument ? uiApp.ActiveUIDocument : null;
+            UseActiveView = useActiveView;
+        }
+
+        private readonly UIDocument _keptDocument;
 
         public UIApplication UiApp { get; }
 
-        public UIDocument ActiveUiDocument => _followActiveDocument || _heldUiDocument == null ? UiApp.ActiveUIDocument : _heldUiDocument;
+        public bool UseActiveView { get; }
+
+        public UIDocument ActiveUiDocument => _keptDocument ?? UiApp.ActiveUIDocument;
 
         public Document Document => ActiveUiDocument.Document;
     }
