@@ -86,7 +86,7 @@ namespace GalvoLio.Revit.Extentions.Common.Controls.SortMarkClasses.Controllers
 
         private static void AddRow(TableLayoutPanel table, string label, Control control)
         {
-            table.Controls.Add(new Label { Text = label, AutoSize = true, Anchor = AnchorStyles.Left });
+            table.Controls.Add(new Label { Text = label, AutoSize = true, Anchor = AnchorStyles.Left | AnchorStyles.Top, Margin = new Padding(3, 6, 3, 0) });
             control.Dock = DockStyle.Fill;
             table.Controls.Add(control);
         }

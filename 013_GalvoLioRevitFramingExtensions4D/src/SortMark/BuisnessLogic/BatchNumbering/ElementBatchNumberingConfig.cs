@@ -146,12 +146,9 @@ namespace GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.BatchNumberi
             AcceptButton = number;
             CancelButton = cancel;
 
-            _configurations.SelectedIndexChanged += (sender, args) =>
-            {
-                _rules.DataSource = new BindingList<SMConfig>(Current.Rules) { AllowNew = true };
-                if (_rules.Columns.Contains(nameof(SMConfig.Name)))
-                    _rules.Columns[nameof(SMConfig.Name)].Visible = false;
-            };
+            _configurations.SelectedIndexChanged += (sender, args) => _rules.DataSource = new BindingList<SMConfig>(Current.Rules) { AllowNew = true };
+            // A rule's own name is not asked for.
+            _rules.DataBindingComplete += (sender, args) => _rules.Columns[nameof(SMConfig.Name)].Visible = false;
             _configurations.Items.AddRange(configurations.ToArray<object>());
             _configurations.SelectedItem = current;
         }
