@@ -1,6 +1,5 @@
 namespace GalvoLio.Revit.SmartDimensions.Forms
 {
-    using GalvoLio.Revit.SmartDimensions.Common;
     using GalvoLio.Revit.SmartDimensions.Data;
     using System;
     using System.Collections.Generic;

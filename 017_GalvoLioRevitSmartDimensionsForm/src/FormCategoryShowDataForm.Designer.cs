@@ -6,7 +6,6 @@ namespace GalvoLio.Revit.SmartDimensions.Forms
     using System.Data;
     using System.Drawing;
     using System.Linq;
-    using System.Text.Json;
     using System.Windows.Forms;
     using Autodesk.Revit.UI;
     using GalvoLio.Revit.Extentions.Common.Controls;
@@ -376,8 +375,12 @@ namespace GalvoLio.Revit.SmartDimensions.Forms
             {
                 if (!dataSSIAuto.Ds.Tables.Contains(data.TableName))
                 {
+                    data.DisplayExpression = checkBoxKilnoti.Checked.ToString();
                     dataSSIAuto.Ds.Tables.Add(data);
-                    DataSetSerializationInfo dataSSI = new DataSetSerializationInfo(dataSSIAuto.Ds, data.TableName);
+                    DataSetSerializationInfo dataSSI = dataSSIAuto;
+                    dataSSI.DefaultTableName = data.TableName;
+                    dataSSI.oneDimensionLine.Add(checkBoxOneDimensionLine.Checked);
+                    dataSSI.filteringCategories.Add(GetCategoriesFilter());
                     dataSSI.Kilnoti = checkBoxKilnoti.Checked;
                     dataSSI.Persist();
                 }
@@ -418,8 +421,12 @@ namespace GalvoLio.Revit.SmartDimensions.Forms
                 {
                     if (!dataSSIAuto.Ds.Tables.Contains(table.TableName))
                     {
+                        table.DisplayExpression = checkBoxKilnoti.Checked.ToString();
                         dataSSIAuto.Ds.Tables.Add(table);
-                        DataSetSerializationInfo dataSSI = new DataSetSerializationInfo(dataSSIAuto.Ds, table.TableName);
+                        DataSetSerializationInfo dataSSI = dataSSIAuto;
+                        dataSSI.DefaultTableName = table.TableName;
+                        dataSSI.oneDimensionLine.Add(checkBoxOneDimensionLine.Checked);
+                        dataSSI.filteringCategories.Add(GetCategoriesFilter());
                         dataSSI.Kilnoti = checkBoxKilnoti.Checked;
                         dataSSI.Persist();
                     }
@@ -658,7 +665,7 @@ namespace GalvoLio.Revit.SmartDimensions.Forms
                         var copy = data.Copy();
                         dataSSIAuto.Ds.Tables.Add(copy);
                         var indx = dataSSIAuto.Ds.Tables.IndexOf(copy);
-                        dataSSIAuto.oneDimensionLine[indx] = (checkBoxOneDimensionLine.Checked);
+                        dataSSIAuto.oneDimensionLine.Add(checkBoxOneDimensionLine.Checked);
                         dataSSIAuto.filteringCategories.Add(GetCategoriesFilter());
                         dataSSIAuto.Kilnoti = checkBoxKilnoti.Checked;
                         dataSSIAuto.DefaultTableName = data.TableName;

@@ -3,8 +3,6 @@ using System.Collections.Generic;
 using System.Data;
 
 using Tallenex.Mui;
-using GalvoLio.Revit.DataClasses;
-using GalvoLio.Revit.ElementUtils;
 using GalvoLio.Utilities;
 using Autodesk.Revit.DB;
 using Autodesk.Revit.UI;

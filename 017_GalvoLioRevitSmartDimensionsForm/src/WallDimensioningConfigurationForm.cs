@@ -6,7 +6,6 @@ using System.Data.SqlTypes;
 using System.Linq;
 using System.Windows.Forms;
 using GalvoLio.Common.UI;
-using GalvoLio.CommonControls;
 using GalvoLio.ElementExtentions;
 using GalvoLio.ElementUtils;
 using GalvoLio.Geometry;
@@ -17,14 +16,11 @@ using GalvoLio.Revit.Extentions.Common.Controls;
 using GalvoLio.Revit.Extentions.Elements;
 using GalvoLio.Revit.SmartDimensions.Core;
 using GalvoLio.Revit.SmartDimensions.DimensionLineSettings;
-using GalvoLio.Revit.SmartDimensions.Geometry;
-using GalvoLio.Revit.SmartDimensions.Service.Utilities;
 using GalvoLio.Revit.UnitUtilities;
 using GalvoLio.Utilities;
 using GalvoLio.Utilities.AppDomainUtils;
 using GalvoLio.Utilities.WebUtils;
 using Autodesk.Revit.DB;
-using Autodesk.Revit.DB.Architecture;
 using Autodesk.Revit.DB.Structure;
 using Autodesk.Revit.UI;
 using Autodesk.Revit.UI.Selection;
@@ -1013,7 +1009,9 @@ namespace GalvoLio.Revit.SmartDimensions.Forms
         private void CopyOtherPartOfConfiguration(string pressetName, DataSetSerializationInfo dataSSI)
         {
             dataSSI.filteringCategories.Add(GetSelectingFilters());
-            dataSSI.filteringCategoriesAndName.Add(GetSelectingFiltersAndName());
+            FilteringCategoriesAndName filters = GetSelectingFiltersAndName();
+            filters.name = pressetName;
+            dataSSI.filteringCategoriesAndName.Add(filters);
             dataSSI.selectingWidth.Add(new SelectWidthAndName(GetSelectingWidthAsString(), pressetName));
             dataSSI.dimensionOffsets.Add(new SelectWidthAndName(GetDimensionOffsetAsString(), pressetName));
             dataSSI.unitTypes.Add(GetCurrentUnitType());
@@ -1251,8 +1249,9 @@ namespace GalvoLio.Revit.SmartDimensions.Forms
                     if (!dataSSI.Ds.Tables.Contains(dtt.TableName))
                     {
                         dataSSI.Ds.Tables.Add(dtt);
-                        ApplicationData.SerializeXml(new DataSetSerializationInfo(dataSSI.Ds, dtt.TableName),
-                            PreselectedWallDimensioningXML.xmlFileName);
+                        dataSSI.DefaultTableName = dtt.TableName;
+                        CopyOtherPartOfConfiguration(dtt.TableName, dataSSI);
+                        ApplicationData.SerializeXml(dataSSI, PreselectedWallDimensioningXML.xmlFileName);
                     }
 
                     else
@@ -1261,6 +1260,7 @@ namespace GalvoLio.Revit.SmartDimensions.Forms
                         {
                             if (table.TableName == dtt.TableName)
                             {
+                                MoveIndexedSettingsToEnd(dataSSI, dataSSI.Ds.Tables.IndexOf(table));
                                 dataSSI.Ds.Tables.Remove(table.TableName);
 
                                 break;
@@ -1304,9 +1304,9 @@ namespace GalvoLio.Revit.SmartDimensions.Forms
                 if (!dataSSI.Ds.Tables.Contains(dtt.TableName))
                 {
                     dataSSI.Ds.Tables.Add(dtt);
-
-                    ApplicationData.SerializeXml(new DataSetSerializationInfo(dataSSI.Ds, dtt.TableName),
-                        PreselectedWallDimensioningXML.xmlFileName);
+                    dataSSI.DefaultTableName = dtt.TableName;
+                    CopyOtherPartOfConfiguration(dtt.TableName, dataSSI);
+                    ApplicationData.SerializeXml(dataSSI, PreselectedWallDimensioningXML.xmlFileName);
                 }
                 else
                 {
@@ -1314,6 +1314,7 @@ namespace GalvoLio.Revit.SmartDimensions.Forms
                     {
                         if (table.TableName == dtt.TableName)
                         {
+                            MoveIndexedSettingsToEnd(dataSSI, dataSSI.Ds.Tables.IndexOf(table));
                             dataSSI.Ds.Tables.Remove(table.TableName);
 
                             break;
@@ -1332,6 +1333,24 @@ namespace GalvoLio.Revit.SmartDimensions.Forms
 
                 ApplicationData.SerializeXml(new DataSetSerializationInfo(ds, dtt.TableName),
                     PreselectedWallDimensioningXML.xmlFileName);
+            }
+        }
+
+        /// <summary>
+        /// Moves the settings kept by index along with the table that is removed and added again at the end.
+        /// </summary>
+        private static void MoveIndexedSettingsToEnd(DataSetSerializationInfo dataSSI, int index)
+        {
+            if (index < dataSSI.filteringCategories.Count)
+            {
+                dataSSI.filteringCategories.Add(dataSSI.filteringCategories[index]);
+                dataSSI.filteringCategories.RemoveAt(index);
+            }
+
+            if (index < dataSSI.unitTypes.Count)
+            {
+                dataSSI.unitTypes.Add(dataSSI.unitTypes[index]);
+                dataSSI.unitTypes.RemoveAt(index);
             }
         }
 
@@ -1438,7 +1457,7 @@ namespace GalvoLio.Revit.SmartDimensions.Forms
             int indexofTable = ds.Ds.Tables.IndexOf(configurationName);
             List<FilteringCategoriesAndName> listOfCategories = ds.filteringCategoriesAndName.OrderBy(x => x.name).ToList();
 
-            checkBoxFilterSelectingWallsByType.Checked = GetByName(configurationName, listOfCategories).structural;
+            checkBoxFilterSelectingWallsByType.Checked = indexofTable < ds.filteringCategories.Count && ds.filteringCategories[indexofTable].structural;
 
             FilteringCategoriesAndName dataArchXlsSettings = Hellper.GetSelectBySettings(configurationName,
                 listOfCategories);
@@ -1699,8 +1718,6 @@ namespace GalvoLio.Revit.SmartDimensions.Forms
 
                     //do with others too:
                     CopyOtherPartOfConfiguration(pressetName, ds);
-
-                    ds.unitTypes.Add(GetCurrentUnitType());
 
                     ApplicationData.SerializeXml(ds, PreselectedWallDimensioningXML.xmlFileName);
 

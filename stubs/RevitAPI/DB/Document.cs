@@ -222,7 +222,15 @@ namespace Autodesk.Revit.DB
     {
         private readonly BuiltInCategory _category;
         public ElementCategoryFilter(BuiltInCategory category) { _category = category; }
+        public ElementCategoryFilter(ElementId categoryId) : this((BuiltInCategory)categoryId.Value) { }
         internal override bool Passes(Element element) => element.Category?.BuiltInCategory == _category;
+    }
+
+    public partial class LogicalOrFilter : ElementFilter
+    {
+        private readonly List<ElementFilter> _filters;
+        public LogicalOrFilter(IList<ElementFilter> filters) { _filters = filters.ToList(); }
+        internal override bool Passes(Element element) => _filters.Any(f => f.Passes(element));
     }
 
     public partial class FilteredElementCollector : IEnumerable<Element>

@@ -298,6 +298,9 @@ namespace Autodesk.Revit.DB
         internal readonly List<Parameter> _parameters = new List<Parameter>();
         internal readonly List<IList<IList<XYZ>>> _faces = new List<IList<IList<XYZ>>>();
 
+        /// <summary>The loops of the element's faces: those of the model file, or those an element computes from its shape.</summary>
+        internal virtual IList<IList<IList<XYZ>>> FaceLoops => _faces;
+
         internal Element() { }
 
         public ElementId Id { get; internal set; }
@@ -354,16 +357,16 @@ namespace Autodesk.Revit.DB
         /// <summary>The element's faces as one solid; faces get references when asked for.</summary>
         public GeometryElement get_Geometry(Options options)
         {
-            if (_faces.Count == 0)
+            if (FaceLoops.Count == 0)
                 return null;
             return new GeometryElement(new GeometryObject[] { new Solid(GetFaces()) });
         }
 
         public GeometryObject GetGeometryObjectFromReference(Reference reference) =>
-            reference.FaceIndex >= 0 && reference.FaceIndex < _faces.Count ? GetFaces()[reference.FaceIndex] : null;
+            reference.FaceIndex >= 0 && reference.FaceIndex < FaceLoops.Count ? GetFaces()[reference.FaceIndex] : null;
 
         internal IList<Face> GetFaces() =>
-            _faces.Select((loops, i) => (Face)new PlanarFace(loops) { Reference = new Reference(Id, i) }).ToList();
+            FaceLoops.Select((loops, i) => (Face)new PlanarFace(loops) { Reference = new Reference(Id, i) }).ToList();
 
         /// <summary>Adds a parameter to the element (the stand-in's way of describing a model).</summary>
         internal Parameter AddParameter(string name, StorageType storageType, object value, BuiltInParameter builtIn = BuiltInParameter.INVALID, bool isReadOnly = false)

@@ -36,7 +36,7 @@ namespace Autodesk.Revit.DB
         /// <summary>The box around the element's faces and location, in model coordinates.</summary>
         public virtual BoundingBoxXYZ get_BoundingBox(View view)
         {
-            var points = _faces.SelectMany(f => f.SelectMany(loop => loop)).ToList();
+            var points = FaceLoops.SelectMany(f => f.SelectMany(loop => loop)).ToList();
             if (Location is LocationPoint lp)
                 points.Add(lp.Point);
             if (Location is LocationCurve lc && lc.Curve.IsBound)
@@ -83,6 +83,15 @@ namespace Autodesk.Revit.DB
         public XYZ UpDirection { get; internal set; } = XYZ.BasisY;
         public XYZ ViewDirection => RightDirection.CrossProduct(UpDirection);
         public bool IsTemplate { get; internal set; }
+
+        /// <summary>The view's work plane: a plan has its level's plane, a section or elevation none until one is set.</summary>
+        public SketchPlane SketchPlane
+        {
+            get => Document?.GetElement(_sketchPlaneId) as SketchPlane;
+            set { Document.CheckModifiable(); _sketchPlaneId = value?.Id ?? ElementId.InvalidElementId; }
+        }
+
+        private ElementId _sketchPlaneId = ElementId.InvalidElementId;
         public ElementId AssociatedAssemblyInstanceId { get; internal set; } = ElementId.InvalidElementId;
 
         public ViewDiscipline Discipline =>
@@ -248,6 +257,7 @@ namespace Autodesk.Revit.DB
             Origin = xml.Attribute("origin") != null ? XYZ.Parse((string)xml.Attribute("origin")) : Origin;
             RightDirection = xml.Attribute("right") != null ? XYZ.Parse((string)xml.Attribute("right")) : RightDirection;
             UpDirection = xml.Attribute("up") != null ? XYZ.Parse((string)xml.Attribute("up")) : UpDirection;
+            _sketchPlaneId = new ElementId(int.Parse((string)xml.Attribute("sketchPlane") ?? "-1"));
             if (xml.Attribute("crop") != null)
             {
                 var crop = ((string)xml.Attribute("crop")).Split(',').Select(t => double.Parse(t, CultureInfo.InvariantCulture)).ToArray();
@@ -270,6 +280,8 @@ namespace Autodesk.Revit.DB
             xml.SetAttributeValue("origin", Origin.ToText());
             xml.SetAttributeValue("right", RightDirection.ToText());
             xml.SetAttributeValue("up", UpDirection.ToText());
+            if (_sketchPlaneId != ElementId.InvalidElementId)
+                xml.SetAttributeValue("sketchPlane", _sketchPlaneId.Value);
             xml.SetAttributeValue("crop", string.Join(",", new[] { _cropMin.X, _cropMin.Y, _cropMax.X, _cropMax.Y }.Select(d => d.ToString("R", CultureInfo.InvariantCulture))));
             xml.SetAttributeValue("cropActive", _cropBoxActive);
             xml.SetAttributeValue("cropVisible", _cropBoxVisible);

@@ -85,7 +85,7 @@ namespace Autodesk.Revit.UI.Selection
     /// <summary>
     /// Picks are answered from a queue that the host (or a test) fills: "12" is element 12, "12/0" face 0 of
     /// element 12, "12/0@1:2:3" a point on that face, "12,13" several elements for PickObjects, and "1:2:3"
-    /// a point for PickPoint. An empty queue is the user pressing Esc.
+    /// a point for PickPoint. "Esc", or an empty queue, is the user pressing Esc.
     /// </summary>
     public partial class Selection
     {
@@ -115,13 +115,23 @@ namespace Autodesk.Revit.UI.Selection
         public IList<Reference> PickObjects(ObjectType objectType, ISelectionFilter filter, string statusPrompt) =>
             ReadReferences(Next(statusPrompt), objectType).Where(r => Allows(filter, r)).ToList();
 
-        public XYZ PickPoint(string statusPrompt) => ReadPoint(Next(statusPrompt));
+        public XYZ PickPoint(string statusPrompt)
+        {
+            var view = _document.ActiveView;
+            if ((view?.ViewType == ViewType.Section || view?.ViewType == ViewType.Elevation) && view.SketchPlane == null)
+                throw new Exceptions.InvalidOperationException("The active view has no work plane.");
+            return ReadPoint(Next(statusPrompt));
+        }
 
         private string Next(string prompt)
         {
             Console.WriteLine("[Pick] " + prompt);
-            if (_picks.Count == 0)
+            if (_picks.Count == 0 || _picks.Peek() == "Esc")
+            {
+                if (_picks.Count > 0)
+                    _picks.Dequeue();
                 throw new Exceptions.OperationCanceledException("The user aborted the pick operation.");
+            }
             return _picks.Dequeue();
         }
 

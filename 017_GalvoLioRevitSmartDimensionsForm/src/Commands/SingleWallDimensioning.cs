@@ -1,0 +1,18 @@
+using Autodesk.Revit.Attributes;
+using Autodesk.Revit.DB;
+using Autodesk.Revit.UI;
+
+namespace GalvoLio.Revit.SmartDimensions.Commands
+{
+    [Transaction(TransactionMode.Manual)]
+    public class SingleWallDimensioning : IExternalCommand
+    {
+        public Result Execute(ExternalCommandData commandData, ref string message, ElementSet elements)
+        {
+            Core.Core core = new Core.Core { uiApp = commandData.Application, action = nameof(SingleWallDimensioning) };
+            core.Start();
+            message = core.message;
+            return core.Result;
+        }
+    }
+}
