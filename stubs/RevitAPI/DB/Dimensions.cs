@@ -202,9 +202,6 @@ namespace Autodesk.Revit.DB
     {
         public WallType WallType => Document?.GetElement(GetTypeId()) as WallType;
 
-        /// <summary>The side of the exterior face: left of the wall's line as it is drawn.</summary>
-        public XYZ Orientation => XYZ.BasisZ.CrossProduct(((Line)((LocationCurve)Location).Curve).Direction);
-
         /// <summary>
         /// The faces of the wall's box, from its line, width and height: exterior side, interior side, start end,
         /// end end, bottom and top.

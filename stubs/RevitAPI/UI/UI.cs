@@ -34,9 +34,13 @@ namespace Autodesk.Revit.UI
         public ApplicationServices.Application Application { get; }
         public UIDocument ActiveUIDocument { get; private set; }
 
+        /// <summary>Raised when a view of another document, or of the same, becomes the active one.</summary>
+        public event EventHandler<Events.ViewActivatedEventArgs> ViewActivated;
+
         public UIDocument OpenAndActivateDocument(string path)
         {
             ActiveUIDocument = new UIDocument(Application.OpenDocumentFile(path));
+            ViewActivated?.Invoke(this, new Events.ViewActivatedEventArgs(ActiveUIDocument.Document));
             return ActiveUIDocument;
         }
     }
@@ -69,6 +73,15 @@ namespace Autodesk.Revit.UI
             Console.WriteLine("[TaskDialog] " + title + ": " + mainInstruction);
             return TaskDialogResult.Close;
         }
+    }
+}
+
+namespace Autodesk.Revit.UI.Events
+{
+    public partial class ViewActivatedEventArgs : EventArgs
+    {
+        internal ViewActivatedEventArgs(Document document) { Document = document; }
+        public Document Document { get; }
     }
 }
 
@@ -115,6 +128,8 @@ namespace Autodesk.Revit.UI.Selection
         public IList<Reference> PickObjects(ObjectType objectType, ISelectionFilter filter, string statusPrompt) =>
             ReadReferences(Next(statusPrompt), objectType).Where(r => Allows(filter, r)).ToList();
 
+        public IList<Reference> PickObjects(ObjectType objectType, string statusPrompt) => PickObjects(objectType, null, statusPrompt);
+
         public XYZ PickPoint(string statusPrompt)
         {
             var view = _document.ActiveView;
@@ -140,7 +155,8 @@ namespace Autodesk.Revit.UI.Selection
             if (filter == null)
                 return true;
             var element = _document.GetElement(reference.ElementId);
-            var allowed = reference.FaceIndex >= 0 ? filter.AllowReference(reference, reference.GlobalPoint) || filter.AllowElement(element) : filter.AllowElement(element);
+            // As in Revit, a picked face must pass both the element and the reference check.
+            var allowed = filter.AllowElement(element) && (reference.FaceIndex < 0 || filter.AllowReference(reference, reference.GlobalPoint));
             if (!allowed)
                 Console.WriteLine("[Pick] element " + reference.ElementId + " is not allowed here");
             return allowed;
