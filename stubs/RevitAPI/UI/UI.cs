@@ -29,10 +29,17 @@ namespace Autodesk.Revit.UI
 
     public partial class UIApplication
     {
-        public UIApplication(ApplicationServices.Application application) { Application = application; }
+        public UIApplication(ApplicationServices.Application application)
+        {
+            Application = application;
+            _session = this;
+        }
 
         public ApplicationServices.Application Application { get; }
         public UIDocument ActiveUIDocument { get; private set; }
+
+        /// <summary>Revit raises Idling between commands; the stand-in's host runs one command and raises none.</summary>
+        public event EventHandler<Events.IdlingEventArgs> Idling;
 
         /// <summary>Raised when a view of another document, or of the same, becomes the active one.</summary>
         public event EventHandler<Events.ViewActivatedEventArgs> ViewActivated;
@@ -58,11 +65,42 @@ namespace Autodesk.Revit.UI
         public View ActiveView
         {
             get => Document.ActiveView;
-            set => Document._activeView = value;
+            set
+            {
+                Document._activeView = value;
+                Document._openViews.Add(value);
+            }
         }
+
+        /// <summary>The views opened in windows: each view made active that is still in the model.</summary>
+        public IList<UIView> GetOpenUIViews() =>
+            Document._openViews.Append(Document.ActiveView).Where(v => v != null && Document.Contains(v)).Distinct().Select(v => new UIView(Document, v.Id)).ToList();
         public void RefreshActiveView() { }
         public void ShowElements(ElementId elementId) { }
     }
+    public partial class UIView
+    {
+        private readonly Document _document;
+
+        internal UIView(Document document, ElementId viewId)
+        {
+            _document = document;
+            ViewId = viewId;
+        }
+
+        public ElementId ViewId { get; }
+
+        /// <summary>Closes the view's window; the active view's is not closed.</summary>
+        public void Close()
+        {
+            if (_document.ActiveView?.Id != ViewId)
+                _document._openViews.RemoveAll(v => v.Id == ViewId);
+        }
+
+        /// <summary>The stand-in draws no windows: there is nothing to zoom.</summary>
+        public void ZoomAndCenterRectangle(XYZ viewCorner1, XYZ viewCorner2) { }
+    }
+
     public enum TaskDialogResult { None = 0, Ok = 1, Cancel = 2, Yes = 6, No = 7, Close = 8 }
 
     /// <summary>Writes the dialog to the console, where nobody can answer it: it closes.</summary>
@@ -78,10 +116,21 @@ namespace Autodesk.Revit.UI
 
 namespace Autodesk.Revit.UI.Events
 {
+    public partial class IdlingEventArgs : EventArgs
+    {
+    }
+
     public partial class ViewActivatedEventArgs : EventArgs
     {
-        internal ViewActivatedEventArgs(Document document) { Document = document; }
+        internal ViewActivatedEventArgs(Document document)
+        {
+            Document = document;
+            CurrentActiveView = document.ActiveView;
+        }
+
         public Document Document { get; }
+        public View PreviousActiveView { get; internal set; }
+        public View CurrentActiveView { get; internal set; }
     }
 }
 
