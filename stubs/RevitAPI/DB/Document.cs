@@ -297,6 +297,7 @@ namespace Autodesk.Revit.DB
     {
         private readonly BuiltInCategory _category;
         public ElementCategoryFilter(BuiltInCategory category) { _category = category; }
+        public ElementCategoryFilter(ElementId categoryId) : this((BuiltInCategory)categoryId.Value) { }
         internal override bool Passes(Element element) => element.Category?.BuiltInCategory == _category;
     }
 
@@ -319,6 +320,13 @@ namespace Autodesk.Revit.DB
         private readonly ElementFilter _first, _second;
         public LogicalAndFilter(ElementFilter first, ElementFilter second) { _first = first; _second = second; }
         internal override bool Passes(Element element) => _first.Passes(element) && _second.Passes(element);
+    }
+
+    public partial class LogicalOrFilter : ElementFilter
+    {
+        private readonly List<ElementFilter> _filters;
+        public LogicalOrFilter(IList<ElementFilter> filters) { _filters = filters.ToList(); }
+        internal override bool Passes(Element element) => _filters.Any(f => f.Passes(element));
     }
 
     public partial class FilteredElementCollector : IEnumerable<Element>
