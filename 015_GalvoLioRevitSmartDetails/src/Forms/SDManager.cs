@@ -7,15 +7,11 @@ using GalvoLio.Revit.Extentions.Common;
 using GalvoLio.Revit.Extentions.Common.Controls;
 using Tallenex.Mui;
 using GalvoLio.Revit.FramingExtensions4D;
-using GalvoLio.Revit.FramingExtensions4D.Forms.SmartDetails.Model;
-using Ac.AppApi;
 using System.Drawing;
 using System.Drawing.Drawing2D;
 using GalvoLio.Revit.SmartDetails.HelperClasses;
 using GalvoLio.ElementUtils;
 using GalvoLio.Revit.Extentions;
-using GalvoLio.Revit.SmartDetails.Forms.CountClouds.Model;
-using GalvoLio.CompoundStructureExtensions;
 using GalvoLio.ElementExtentions;
 
 namespace GalvoLio.Revit.SmartDetails.Forms

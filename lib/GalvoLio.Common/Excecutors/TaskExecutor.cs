@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using Autodesk.Revit.UI;
 
 namespace GalvoLio.Common.Excecutors.AppDomainBasedStatic
 {
@@ -10,11 +11,21 @@ namespace GalvoLio.Common.Excecutors.AppDomainBasedStatic
     public static class TaskExecutor
     {
         private static readonly Dictionary<string, Action<Action>> _executors = new Dictionary<string, Action<Action>>();
+        private static readonly Dictionary<string, ExternalEvent> _events = new Dictionary<string, ExternalEvent>();
+        private static readonly Dictionary<string, Queue<Action>> _eventTasks = new Dictionary<string, Queue<Action>>();
 
+        /// <summary>
+        /// Registers the domain's queue, and an external event for the tasks that can't wait for it (called in the
+        /// API context, as Revit creates external events there only).
+        /// </summary>
         public static void SetModellesTaskExecutor(Action<Action> executor, string domain)
         {
             lock (_executors)
+            {
                 _executors[domain] = executor;
+                _eventTasks[domain] = new Queue<Action>();
+                _events[domain] = ExternalEvent.Create(new EventTasksHandler(domain));
+            }
         }
 
         public static Action<Action> GetModellesTaskExecutor(string domain)
@@ -33,11 +44,53 @@ namespace GalvoLio.Common.Excecutors.AppDomainBasedStatic
         }
 
         /// <summary>
-        /// As ExecuteTaskModalOrModless: a modeless window's task waits in its queue, which Revit runs when it is idle.
+        /// As ExecuteTaskModalOrModless, but a modeless domain's task goes to Revit through the domain's external
+        /// event, to run as soon as Revit can rather than when the window's queue is next run.
         /// </summary>
         public static void ExecuteTaskModalOrModlessWithExternalEvent(Action task, string domain)
         {
-            ExecuteTaskModalOrModless(task, domain);
+            ExternalEvent externalEvent;
+            lock (_executors)
+            {
+                if (!_events.TryGetValue(domain ?? "", out externalEvent))
+                    externalEvent = null;
+                else
+                    _eventTasks[domain].Enqueue(task);
+            }
+            if (externalEvent != null)
+                externalEvent.Raise();
+            else
+                task();
+        }
+
+        private class EventTasksHandler : IExternalEventHandler
+        {
+            private readonly string _domain;
+
+            public EventTasksHandler(string domain)
+            {
+                _domain = domain;
+            }
+
+            public void Execute(UIApplication app)
+            {
+                while (true)
+                {
+                    Action task;
+                    lock (_executors)
+                    {
+                        if (_eventTasks[_domain].Count == 0)
+                            return;
+                        task = _eventTasks[_domain].Dequeue();
+                    }
+                    task();
+                }
+            }
+
+            public string GetName()
+            {
+                return _domain;
+            }
         }
     }
 }
