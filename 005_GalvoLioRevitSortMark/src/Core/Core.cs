@@ -676,12 +676,11 @@ namespace GalvoLio.Revit.SortMark.Core
                 return Autodesk.Revit.UI.Result.Cancelled;
 
 
-            // Grids never reach the marking dialog. They go to the grid sorter, and this path
-            // reports Cancelled.
+            // Grids never reach the marking dialog. They go to the grid sorter.
             if (((BuiltInCategory)catParamData.Cat.Id.IntOrLong()) == BuiltInCategory.OST_Grids)
             {
                 GalvoLio.Revit.Extentions.Common.Controls.SortGrids.SortGrids.Sort(UiApp.ActiveUIDocument.Document, false, TransactionGroupName);
-                return Autodesk.Revit.UI.Result.Cancelled;
+                return Autodesk.Revit.UI.Result.Succeeded;
             }
 
             string defaultConfigurationLocation = GetDefaultConfigurationLocation(UiApp.ActiveUIDocument.Document.DisplayUnitSystem);
