@@ -3,16 +3,27 @@ using System.Linq;
 using Autodesk.Revit.DB;
 using GalvoLio.Revit.Extentions.Common.Controls.Modify2MenuCommands;
 using GalvoLio.Revit.Extentions.Common.Controls.SwingDirection;
+using SortGrids = GalvoLio.Revit.Extentions.Common.Controls.SortGrids.SortGrids;
 using Xunit;
 
 namespace GalvoLio.Revit.SortMark.Tests
 {
     /// <summary>
-    /// The engines of the commands that write into a parameter of each element: door swing, hand and
-    /// flip, orientation, elevations and coordinates.
+    /// The engines of the commands that rename grids and write into a parameter of each element: door
+    /// swing, hand and flip, orientation, elevations and coordinates.
     /// </summary>
     public class WritersTests
     {
+        [Fact]
+        public void SortGridsNumbersTheVerticalGridsAndLettersTheOthersInOrder()
+        {
+            var document = Model.Open().ActiveUIDocument.Document;
+
+            SortGrids.Sort(document, false, "Sort Grids");
+
+            Assert.Equal(new[] { "2", "1", "B", "A" }, new[] { 55, 56, 57, 58 }.Select(id => document.GetElement(new ElementId(id)).Name));
+        }
+
         [Fact]
         public void SwingDirectionWritesEveryDoorsSwingAndHandsThemBack()
         {
