@@ -129,7 +129,7 @@ namespace GalvoLio.Revit.Extentions.Common.Controls.SortMarkClasses.Controllers
         /// Writes the configuration's marks into the elements in its order, and keeps on each its sort data.
         /// The elements that have the parameter are numbered; the others are left out.
         /// </summary>
-        public static List<Element> Number(IEnumerable<Element> elements, SMConfig config)
+        private static List<Element> Number(IEnumerable<Element> elements, SMConfig config)
         {
             var numbered = new List<Element>();
             var number = config.StartNumber;

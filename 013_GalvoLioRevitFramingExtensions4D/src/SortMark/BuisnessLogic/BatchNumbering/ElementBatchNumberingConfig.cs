@@ -52,7 +52,7 @@ namespace GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.BatchNumberi
                 .Where(c => c != null).OrderBy(c => c.Name).ToList();
         }
 
-        public void Save(BatchNumberingConfiguration configuration)
+        private void Save(BatchNumberingConfiguration configuration)
         {
             Directory.CreateDirectory(Folder);
             Serializer.SerializeXml(configuration, Path.Combine(Folder, StringUtils.PrepareFileName(configuration.Guid) + ".xml"));
@@ -80,7 +80,7 @@ namespace GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.BatchNumberi
         /// Writes each rule's marks into the elements of its category, in the rule's order. The count of
         /// elements written.
         /// </summary>
-        public int Number(BatchNumberingConfiguration configuration)
+        private int Number(BatchNumberingConfiguration configuration)
         {
             var written = 0;
             foreach (var rule in configuration.Rules.Where(r => Enum.TryParse(r.Category, out BuiltInCategory _)))
