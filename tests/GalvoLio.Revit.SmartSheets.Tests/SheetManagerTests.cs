@@ -99,6 +99,7 @@ public class SheetManagerTests
                 grid.ClearSelection();
                 foreach (DataGridViewRow row in grid.Rows)
                     row.Cells["Scale"].Selected = true;
+                grid.SelectionDone();
                 f.Press("buttonUpdateSheetsScaleParameters");
                 f.BeginInvoke(new System.Action(f.Close));
             }));

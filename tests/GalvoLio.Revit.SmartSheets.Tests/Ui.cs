@@ -113,16 +113,24 @@ internal static class Ui
         int next = 0;
         Form answered = null;
         Exception failure = null;
+        DateTime progress = DateTime.Now;
         using (var timer = new Timer { Interval = 20 })
         {
             timer.Tick += (sender, e) =>
             {
-                if (next == steps.Length)
-                    return;
                 Form form = Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Visible);
-                if (form == null || form == answered || !steps[next].Fits(form))
+                if (form != null && DateTime.Now - progress > TimeSpan.FromSeconds(10))
+                {
+                    // A window no step answers is closed, so that the run ends and the failure shows.
+                    failure = failure ?? new Exception("Unanswered window " + form.GetType().Name + " \"" + form.Text + "\" at step " + next);
+                    next = steps.Length;
+                    form.Close();
+                    return;
+                }
+                if (next == steps.Length || form == null || form == answered || !steps[next].Fits(form))
                     return;
                 answered = form;
+                progress = DateTime.Now;
                 try
                 {
                     steps[next++].Answer(form);
@@ -165,7 +173,14 @@ internal static class Ui
             if ((row.Cells["AGAElementHid"].Value as ElementInfoCS) is ElementInfoCS info && ids.Contains(info.Element.Id.Value))
                 foreach (DataGridViewCell cell in row.Cells)
                     cell.Selected = cell.Visible;
+        grid.SelectionDone();
     }
+
+    /// <summary>
+    /// Tells the grid's listeners that its selection changed, as a click does (Mono's grid doesn't when code selects).
+    /// </summary>
+    public static void SelectionDone(this DataGridView grid) =>
+        typeof(DataGridView).GetMethod("OnSelectionChanged", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(grid, new object[] { EventArgs.Empty });
 
     public static DataGridView Grid(this Form form, string name) => (DataGridView)form.Controls.Find(name, true).Single();
 }

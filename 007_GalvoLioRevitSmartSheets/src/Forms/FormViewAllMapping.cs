@@ -76,6 +76,7 @@ internal partial class FormViewAllMapping : Form
 		dgMap.Rows[0].ReadOnly = true;
 		dgMap.Columns[0].ReadOnly = true;
 		dgMap.Columns[0].AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells;
+		BindingContext[_data].Position = 1;
 		dgMap.Rows[0].Visible = false;
 	}
 

@@ -187,6 +187,8 @@ namespace GalvoLio.Revit.SmartSheets.Forms {
             columnNo += 1;
             if(columnNo < dgMap.Columns.Count)
                 _data.Rows[rowNo][columnNo] = _emptyData;
+            if(_data.Rows.Count > 1)
+                BindingContext[_data].Position = 1;
             dgMap.DataSource = _data;
 
             dgMap.Rows[0].ReadOnly = true;
@@ -337,7 +339,7 @@ namespace GalvoLio.Revit.SmartSheets.Forms {
 
             DataGridViewRow row = dgMap.Rows[0];
             row.DefaultCellStyle.BackColor = Color.Khaki;
-            for(int ii = 0; ii < row.Cells.Count; ii++) {
+            for(int ii = 0; ii < dgMap.Columns.Count; ii++) {
                 if(row.Cells[ii] is DataGridViewComboBoxCell) {
                     row.Cells[ii] = new DataGridViewTextBoxCell();
                     row.Cells[ii].ReadOnly = true;
