@@ -1,6 +1,7 @@
 using System.Linq;
 using System.Windows.Forms;
 using Autodesk.Revit.DB;
+using GalvoLio.ElementExtentions;
 using GalvoLio.Revit.Extentions.Common.Forms;
 using GalvoLio.Revit.SmartSheets.Classes;
 using GalvoLio.Revit.SmartSheets.Forms;
@@ -40,7 +41,7 @@ public class SheetManagerTests
             On<FormViewMapping>(f => f.Press("buttonOK")),
             On<FormManageSheeets>(f => f.Close()));
 
-        var sheets = uiApp.Sheets();
+        var sheets = uiApp.Sheets().Where(s => s.SheetNumber.StartsWith("A")).ToList();
         Assert.Equal(new[] { "A101", "A102", "A103", "A104" }, sheets.Select(s => s.SheetNumber));
         foreach (var sheet in sheets.Skip(2))
         {
@@ -85,7 +86,7 @@ public class SheetManagerTests
             }),
             On<FormManageSheeets>(f => f.Close()));
 
-        Assert.Equal(new[] { "Level 1", "Section 1" }, uiApp.Sheets().Select(s => s.Name));
+        Assert.Equal(new[] { "Level 1", "Section 1" }, new[] { uiApp.Get<ViewSheet>(20).Name, uiApp.Get<ViewSheet>(30).Name });
     }
 
     [Fact]
@@ -98,12 +99,39 @@ public class SheetManagerTests
                 var grid = f.Grid("dataGridView");
                 grid.ClearSelection();
                 foreach (DataGridViewRow row in grid.Rows)
-                    row.Cells["Scale"].Selected = true;
+                    row.Cells["Scale"].Selected = ((ElementInfoCS)row.Cells["AGAElementHid"].Value).Element.Id.Value != 40;
                 grid.SelectionDone();
                 f.Press("buttonUpdateSheetsScaleParameters");
                 f.BeginInvoke(new System.Action(f.Close));
             }));
 
-        Assert.Equal(new[] { "1:100, 1:50", "1:50" }, uiApp.Sheets().Select(s => s.LookupParameter("Scale").AsString()));
+        Assert.Equal(new[] { "1:100, 1:50", "1:50" }, new[] { uiApp.Get<ViewSheet>(20), uiApp.Get<ViewSheet>(30) }.Select(s => s.LookupParameter("Scale").AsString()));
+    }
+
+    [Fact]
+    public void TheSheetButtonsFollowTheSelection()
+    {
+        var uiApp = OpenModel();
+        Run(uiApp, Core.Core.ActionManageSheets, On<FormManageSheeets>(f =>
+        {
+            var grid = f.Grid("dataGridView");
+            grid.Select(20, 30);
+            Assert.False(f.IsEnabled("buttonCreateNewSheets") || f.IsEnabled("buttonDuplicateSheet"));
+            Assert.True(f.IsEnabled("buttonRenameByView"));
+            grid.Select(40);
+            Assert.True(f.IsEnabled("buttonCreateNewSheets"));
+            Assert.False(f.IsEnabled("buttonDuplicateSheet"));
+            Assert.False(f.IsEnabled("buttonUpdateSheetsScaleParameters"));
+            f.Close();
+        }));
+    }
+
+    [Fact]
+    public void TheCommandsAreRefusedWithoutALicence()
+    {
+        var uiApp = OpenModel();
+        string message = null;
+        Assert.Equal(Autodesk.Revit.UI.Result.Failed, new Commands.ManageSheets().Execute(new Autodesk.Revit.UI.ExternalCommandData(uiApp), ref message, new ElementSet()));
+        Assert.Equal("No valid licence for SmartSheets was found.", message);
     }
 }

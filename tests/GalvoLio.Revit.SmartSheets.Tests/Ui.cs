@@ -21,7 +21,8 @@ namespace GalvoLio.Revit.SmartSheets.Tests;
 internal static class Ui
 {
     // Sheet A101 "Plans": title block, viewport 22 of plan "Level 1" (main view), legend viewport 23, schedule 24.
-    // Sheet A102 "Sections": viewport 32 of "Section 1". Not placed: plan "Level 2", ceiling plan "Level 1", "Section 2".
+    // Sheet A102 "Sections": viewport 32 of "Section 1". Sheet B101: viewport 42 of the assembly's 3D view 18.
+    // Not placed: plan "Level 2", ceiling plan "Level 1", "Section 2", the assembly's 3D view 19.
     private const string Model = @"<model title='Sheets' units='Metric'>
 <element id='1' class='Level' name='Level 1' elevation='0'/>
 <element id='3' class='Family' name='A1 metric' category='OST_TitleBlocks'/>
@@ -45,6 +46,10 @@ internal static class Ui
 <element id='24' class='ScheduleSheetInstance' ownerView='20' schedule='17' at='2.2,1.6,0'/>
 <element id='30' class='ViewSheet' name='Sections' number='A102'><param name='Scale' storage='String' value=''/></element>
 <element id='32' class='Viewport' type='5' ownerView='30' view='13' center='1,1,0'/>
+<element id='18' class='View3D' name='Assembly 1' assembly='1' crop='-5,-5,5,5'/>
+<element id='19' class='View3D' name='Assembly 2' assembly='1' crop='-5,-5,5,5'/>
+<element id='40' class='ViewSheet' name='Assembly' number='B101'/>
+<element id='42' class='Viewport' ownerView='40' view='18' center='1,1,0'/>
 </model>";
 
     public static UIApplication OpenModel()

@@ -575,6 +575,7 @@ public class UtilitiesSS
             config.Scale = f.ParameterSet.GetValueBoolean(GlobalConstantsSS.RuleParameterName_Scale);
             config.VisualStyle = f.ParameterSet.GetValueBoolean(GlobalConstantsSS.RuleParameterName_VisualStyle);
             config.DetailLevel = f.ParameterSet.GetValueBoolean(GlobalConstantsSS.RuleParameterName_DetailLevel);
+            config.ViewTemplate = f.ParameterSet.GetValueBoolean(GlobalConstantsSS.RuleParameterName_ViewTemplate);
             returnRuleParameterSet = f.ParameterSet;
             RuleParameterSet.Serialize(GlobalConstantsSS.RuleParameterSetName_Core, returnRuleParameterSet, new[] { GlobalConstantsSS.RuleParameterName_Scale, GlobalConstantsSS.RuleParameterName_Crop, GlobalConstantsSS.RuleParameterName_KeepCrop, GlobalConstantsSS.RuleParameterName_VisualStyle, GlobalConstantsSS.RuleParameterName_DetailLevel, GlobalConstantsSS.RuleParameterName_PlacementMethodOrigin });
         }

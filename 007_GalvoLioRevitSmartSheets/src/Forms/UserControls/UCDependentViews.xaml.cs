@@ -92,7 +92,7 @@ namespace GalvoLio.Revit.SmartSheets.Forms.UserControls
 
            
             var ch_view = parentViewEl as View;
-            var dupOption = ViewDuplicateOption.WithDetailing;
+            var dupOption = ViewDuplicateOption.AsDependent;
             int i = 0;
             foreach (Element el in views)
             {
@@ -220,6 +220,7 @@ namespace GalvoLio.Revit.SmartSheets.Forms.UserControls
             {              
                 var viewParent = availableViewsForDependent.ElementAt<KeyValuePair<View, int>>(comboBoxSelectViewForDependent.SelectedIndex).Key as View;
                 ICollection<ElementId> dependentViews = viewParent.GetDependentViewIds();
+                availableViewsDep.Clear();
 
                 #region dependentViews to datagrid
 
@@ -537,7 +538,8 @@ namespace GalvoLio.Revit.SmartSheets.Forms.UserControls
 
 
             RuleParameterSet rps;
-            UtilitiesSS.GetRuleParameters(ref info, out rps, viewTemplateRuleParameter);
+            if (UtilitiesSS.GetRuleParameters(ref info, out rps, viewTemplateRuleParameter) != DialogResult.OK)
+                return;
 
 
             ViewManager vm = new ViewManager();
@@ -581,7 +583,7 @@ namespace GalvoLio.Revit.SmartSheets.Forms.UserControls
                             
                                 try
                                 {
-                                    var dpOption = ViewDuplicateOption.WithDetailing;
+                                    var dpOption = ViewDuplicateOption.AsDependent;
 
 
                                     if (viewDuplicate.CanViewBeDuplicated(dpOption))
