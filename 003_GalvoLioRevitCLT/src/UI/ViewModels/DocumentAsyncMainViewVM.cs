@@ -6,7 +6,6 @@ using GalvoLio.ElementUtils;
 using GalvoLio.Revit.CLT.Core;
 using GalvoLio.Revit.CLT.Menu;
 using GalvoLio.Revit.FramingDimensioning.Common;
-using GalvoLio.Revit.FramingDimensioning.Common.Executors;
 using GalvoLio.Revit.FramingDimensioning.Plugin.Providers;
 using GalvoLio.Revit.FramingDimensioning.Plugin.Starts;
 using GalvoLio.Revit.FramingDimensioning.Starts;

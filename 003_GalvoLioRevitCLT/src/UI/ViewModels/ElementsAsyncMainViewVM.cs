@@ -1,6 +1,5 @@
 using System;
 using Autodesk.Revit.UI;
-using GalvoLio.Revit.FramingDimensioning.Common.Executors;
 using GalvoLio.Revit.FramingDimensioning.Plugin.Providers;
 using GalvoLio.Revit.FramingDimensioning.Plugin.Starts;
 using GalvoLio.Revit.SortMark.Commands;

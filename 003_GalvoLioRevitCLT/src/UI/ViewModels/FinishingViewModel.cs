@@ -1,11 +1,7 @@
 using Tallenex.Mui;
-using Tallenex.Mui.Interfaces;
 using GalvoLio.Revit.CLT.Core;
-using GalvoLio.Revit.CLT.Core.Helpers;
-using GalvoLio.Revit.FramingDimensioning.Common.Executors;
 using GalvoLio.Revit.FramingDimensioning.Plugin.Providers;
 using GalvoLio.Revit.FramingDimensioning.Plugin.Starts;
-using GalvoLio.Revit.FramingDimensioning.Plugin.Views;
 using GalvoLio.Wpf.Controls.CustomControls.ToolTips;
 using Autodesk.Revit.UI;
 using System;

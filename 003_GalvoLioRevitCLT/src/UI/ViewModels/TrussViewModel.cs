@@ -1,16 +1,10 @@
 using Tallenex.Mui;
-using Tallenex.Mui.Interfaces;
 using GalvoLio.Revit.CLT.Core;
-using GalvoLio.Revit.CLT.Core.Helpers;
-using GalvoLio.Revit.FramingDimensioning.Common.Executors;
-using GalvoLio.Revit.FramingDimensioning.Plugin.Views;
-using GalvoLio.Revit.TrussRT.Views;
 using System;
 using System.Collections.Generic;
 using GalvoLio.Revit.FramingDimensioning.Common;
 using GalvoLio.Revit.FramingDimensioning.Plugin.Providers;
 using GalvoLio.Revit.FramingDimensioning.Plugin.Starts;
-using GalvoLio.Revit.FramingDimensioning.Plugin.Views.Startup.Application.Operation;
 using GalvoLio.Revit.TrussRT.Commands;
 using GalvoLio.Wpf.Controls.CustomControls.ToolTips;
 

@@ -1,12 +1,29 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Windows.Input;
+using Autodesk.Revit.UI;
+using GalvoLio.Revit.FramingDimensioning.Plugin.Providers;
 using GalvoLio.Revit.FramingExtensions4D.Forms.FramingDimensioning.UI.Base;
+using GalvoLio.Wpf.Extensions.Base;
 
 namespace GalvoLio.Revit.FramingExtensions4D.Forms.FramingDimensioning.UI.ViewModels
 {
     /// <summary>
-    /// The view model of the collapsible tool window.
+    /// The view model of the collapsible tool window: the buttons of its menu, each running its tool through the
+    /// menu's executor.
     /// </summary>
     public class AsyncMainViewModel
     {
+        public AsyncMainViewModel(IEnumerable<TaskAction> taskActions, Action<Action<UIApplication>> execute)
+        {
+            TaskActions = taskActions.ToList();
+            RunTaskAction = new RelayCommandWithRS(taskAction => execute(((TaskAction)taskAction).Action));
+        }
+
+        public List<TaskAction> TaskActions { get; }
+
+        public ICommand RunTaskAction { get; }
     }
 
     /// <summary>
