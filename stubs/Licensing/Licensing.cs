@@ -13,6 +13,8 @@ namespace GalvoLio.Licensing
 
         public static bool CheckForSmartSheetsLicense() => Refuse("SmartSheets");
 
+        public static bool CheckForSmartDimensionsLicense() => Refuse("SmartDimensions");
+
         public static bool CheckForCLTLicense() => Refuse("CLT");
 
         private static bool Refuse(string product)
