@@ -115,6 +115,26 @@ Partial Friend Class Core
                     Result = TrimExtendTruss()
                 Case "TrussProfileEditor"
                     Result = TrussProfileEditor()
+                Case "CalculateTrussVolume"
+                    Result = CalculateTrussVolume()
+                Case "SortTrussElementsById"
+                    Result = SortFraming("Id")
+                Case "SortTrussElementsByMark"
+                    Result = SortFraming("Mark")
+                Case "SortStrFramingStartToEnd"
+                    Result = SortFraming("StartToEnd")
+                Case "CreateAssembly"
+                    Result = CreateTrussAssembly()
+                Case "UpdateAssembly"
+                    Result = UpdateTrussAssembly()
+                Case "DisAssembleAssembly"
+                    Result = DisassembleTrussAssembly()
+                Case "cSelectChords"
+                    Result = SelectChords()
+                Case "CreateSectionView"
+                    Result = CreateSectionView()
+                Case "DeleteTrussesByGrid"
+                    Result = DeleteTrussesByGrid()
                 Case Else
                     message = "The command '" & action & "' is not available."
             End Select

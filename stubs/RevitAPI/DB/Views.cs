@@ -333,6 +333,38 @@ namespace Autodesk.Revit.DB
         {
             ViewType = ViewType.Section;
         }
+
+        /// <summary>
+        /// A section of a type of the Section family, looking along the box's Z axis through its origin, cropped to
+        /// the box, named "Section N".
+        /// </summary>
+        public static ViewSection CreateSection(Document document, ElementId viewFamilyTypeId, BoundingBoxXYZ sectionBox)
+        {
+            document.CheckModifiable();
+            if (!(document.GetElement(viewFamilyTypeId) is ViewFamilyType type) || type.ViewFamily != ViewFamily.Section)
+                throw new Exceptions.ArgumentException("The view family type is not a section type.");
+            var view = document.AddElement(new ViewSection
+            {
+                Origin = sectionBox.Transform.Origin,
+                RightDirection = sectionBox.Transform.BasisX,
+                UpDirection = sectionBox.Transform.BasisY
+            });
+            view.SetTypeId(viewFamilyTypeId);
+            view.CropBox = sectionBox;
+            var number = 1;
+            while (document.Elements.OfType<View>().Any(v => v.ViewType == ViewType.Section && v.Name == "Section " + number))
+                number++;
+            view.Name = "Section " + number;
+            return view;
+        }
+    }
+
+    public enum ViewFamily { Section }
+
+    /// <summary>A type views are made of (the model file's types are of the Section family).</summary>
+    public partial class ViewFamilyType : ElementType
+    {
+        public ViewFamily ViewFamily => ViewFamily.Section;
     }
 
     public enum TemporaryViewMode { TemporaryHideIsolate = 1 }
