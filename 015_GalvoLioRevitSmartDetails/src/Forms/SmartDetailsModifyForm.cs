@@ -137,7 +137,7 @@ namespace GalvoLio.Revit.SmartDetails.Forms
                 {
                     warnings = new List<string> { ex.Message };
                 }
-                sdManager.errorTextBox.Text = string.Join(Environment.NewLine, warnings);
+                sdManager.errorTextBox.Text = string.Join(Environment.NewLine, warnings.Distinct());
                 o.modifyFormBimTreeModless.buttonAdjustView_Click(null, null);
             }, "");
         }
