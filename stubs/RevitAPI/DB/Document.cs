@@ -281,6 +281,11 @@ namespace Autodesk.Revit.DB
         public string Name { get; set; }
         protected override bool AllowsChanges => false;
         public TransactionStatus Assimilate() => Commit();
+        public TransactionStatus Start(string name)
+        {
+            Name = name;
+            return Start();
+        }
     }
 
     public abstract partial class ElementFilter
@@ -294,6 +299,27 @@ namespace Autodesk.Revit.DB
         public ElementCategoryFilter(BuiltInCategory category) { _category = category; }
         public ElementCategoryFilter(ElementId categoryId) : this((BuiltInCategory)categoryId.Value) { }
         internal override bool Passes(Element element) => element.Category?.BuiltInCategory == _category;
+    }
+
+    public partial class ElementMulticategoryFilter : ElementFilter
+    {
+        private readonly ICollection<BuiltInCategory> _categories;
+        public ElementMulticategoryFilter(ICollection<BuiltInCategory> categories) { _categories = categories.ToList(); }
+        internal override bool Passes(Element element) => element.Category != null && _categories.Contains(element.Category.BuiltInCategory);
+    }
+
+    public partial class ElementIsElementTypeFilter : ElementFilter
+    {
+        private readonly bool _inverted;
+        public ElementIsElementTypeFilter(bool inverted) { _inverted = inverted; }
+        internal override bool Passes(Element element) => element is ElementType != _inverted;
+    }
+
+    public partial class LogicalAndFilter : ElementFilter
+    {
+        private readonly ElementFilter _first, _second;
+        public LogicalAndFilter(ElementFilter first, ElementFilter second) { _first = first; _second = second; }
+        internal override bool Passes(Element element) => _first.Passes(element) && _second.Passes(element);
     }
 
     public partial class LogicalOrFilter : ElementFilter
@@ -325,6 +351,7 @@ namespace Autodesk.Revit.DB
         public FilteredElementCollector OfClass(Type type) => Add(type.IsInstanceOfType);
         public FilteredElementCollector OfCategory(BuiltInCategory category) => Add(e => e.Category?.BuiltInCategory == category);
         public FilteredElementCollector WhereElementIsNotElementType() => Add(e => !(e is ElementType));
+        public FilteredElementCollector WherePasses(ElementFilter filter) => Add(filter.Passes);
 
         public IList<Element> ToElements() => this.ToList();
         public ICollection<ElementId> ToElementIds() => this.Select(e => e.Id).ToList();
