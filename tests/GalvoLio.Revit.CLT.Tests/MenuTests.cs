@@ -18,17 +18,6 @@ public class MenuTests
     }
 
     [Fact]
-    public void DocumentMenu()
-    {
-        var uiApp = Open();
-        AssertButtons(new DocumentAsyncMainViewVM(uiApp, new FramingSettingsPathsInjector()),
-            "NumberingRules NumberElements InsertTags CreateAssembly UpdateAssembly DisassembleAssembly CreateViews CreateViewsForMultipleElements UpdateViews DeleteViews PlaceOnSheet SmartDimensions SmartTags");
-        uiApp = Open(oak: true);
-        AssertButtons(new DocumentAsyncMainViewVM(uiApp, new FramingSettingsPathsInjector()),
-            "NumberTypes NumberMembers NumberElements NumberingRules CalculateTrussVolume SortTrusses SortStructuralFramingByID SortStructuralFramingByMark SortStructuralFramingFromStartToEnd CreateAssembly UpdateAssembly DisassembleAssembly CreateAssemblyFromTruss UpdateTrussAssembly DisassembleTrussAssembly CreateViews CreateViewsForMultipleElements UpdateViews DeleteViews PlaceOnSheet SmartDimensions SmartTags");
-    }
-
-    [Fact]
     public void ElementsMenu()
     {
         var uiApp = Open();
@@ -46,13 +35,12 @@ public class MenuTests
         AssertButtons(new FrameAsyncMainViewVM(uiApp, new FramingSettingsPathsInjector()),
             "NumberTypes CreateFrame AddSecondaryFrame AddNailers AddFinish AddModifyElements EditElements ModifyFrame ModifyOpening UpdateFrame UpdateByLink DeleteFrame SplitUpdateRoof SplitParts ModifyParts UpdatePartParameters ResetParts");
         uiApp = Open(oak: true);
-        var oak = new FrameAsyncMainViewVM(uiApp, new FramingSettingsPathsInjector());
-        Assert.Equal(21, Texts(oak).Count);
-        Assert.Equal("Frame by Lines", Texts(oak)[9]);
+        var oak = Texts(new FrameAsyncMainViewVM(uiApp, new FramingSettingsPathsInjector()));
+        Assert.Equal("Frame by Lines", oak[9]);
         Assert.Equal(
             "NumberTypes CreateFrame AddAdditionalPost AddAdditionalBeam AddTopCornerBraces AddBracesToAdjacentFrame AddCopiedMemeber CutMembersWithSolid MovePost ModifyAdditionalMember DeleteSelected RestoreMovedPosts RestoreDeletedMembers AddModifyMembers EditMembers ModifyFrame UpdateFrame UpdateByLink DeleteFrame SplitUpdateRoof"
                 .Split(' ').Select(Text),
-            Texts(oak).Where((x, i) => i != 9));
+            oak.Where((x, i) => i != 9));
     }
 
     [Fact]

@@ -43,14 +43,24 @@ internal static class Model
     /// </summary>
     public static string Text(string key) => Localization.GetString(typeof(CreateMenu).Assembly, key, key);
 
-    public static List<string> Texts(IMovableMenuViewMainVM menu) => menu.CreateTaskActions().Select(x => x.Text).ToList();
+    /// <summary>
+    /// The texts of the menu's buttons; its window is closed then.
+    /// </summary>
+    public static List<string> Texts(IMovableMenuViewMainVM menu)
+    {
+        var texts = menu.CreateTaskActions().Select(x => x.Text).ToList();
+        ((IDisposable)menu).Dispose();
+        return texts;
+    }
 
     /// <summary>
-    /// Clicks the menu's button of that text: the window's command hands its tool to the menu's executor.
+    /// Clicks the menu's button of that text (the window's command hands its tool to the menu's executor), then
+    /// closes the menu's window.
     /// </summary>
     public static void Click(this UIApplication uiApp, IMovableMenuViewMainVM menu, string key)
     {
         var window = new AsyncMainViewModel(menu.CreateTaskActions(), new ActionExecutor(uiApp).Execute);
         window.RunTaskAction.Execute(window.TaskActions.Single(x => x.Text == Text(key)));
+        ((IDisposable)menu).Dispose();
     }
 }

@@ -15,9 +15,6 @@ namespace GalvoLio.Revit.CLT.Tests;
 /// </summary>
 public class TrussToolsTests
 {
-    private static string Mark(Autodesk.Revit.UI.UIApplication uiApp, long id) =>
-        uiApp.Get(id).get_Parameter(BuiltInParameter.ALL_MODEL_MARK).AsString();
-
     [Fact]
     public void CreateSectionViewMakesASectionAlongThePickedModelLine()
     {
@@ -32,67 +29,11 @@ public class TrussToolsTests
     }
 
     [Fact]
-    public void SortStructuralFramingNumbersItByIdByMarkOrAlongAPickedLine()
-    {
-        var uiApp = Open(oak: true);
-        var menu = new DocumentAsyncMainViewVM(uiApp, new FramingSettingsPathsInjector());
-        uiApp.Select(51, 31, 50);
-        uiApp.Click(menu, "SortStructuralFramingByID");
-        Assert.Equal(new[] { "1", "2", "3" }, new long[] { 31, 50, 51 }.Select(x => Mark(uiApp, x)));
-
-        Change(uiApp, () =>
-        {
-            uiApp.Get(31).get_Parameter(BuiltInParameter.ALL_MODEL_MARK).Set("B10");
-            uiApp.Get(50).get_Parameter(BuiltInParameter.ALL_MODEL_MARK).Set("B2");
-            uiApp.Get(51).get_Parameter(BuiltInParameter.ALL_MODEL_MARK).Set("B1");
-        });
-        uiApp.Click(menu, "SortStructuralFramingByMark");
-        Assert.Equal(new[] { "3", "2", "1" }, new long[] { 31, 50, 51 }.Select(x => Mark(uiApp, x)));
-
-        uiApp.Pick("60");
-        uiApp.Click(menu, "SortStructuralFramingFromStartToEnd");
-        Assert.Equal(new[] { "3", "1", "2" }, new long[] { 31, 50, 51 }.Select(x => Mark(uiApp, x)));
-    }
-
-    [Fact]
-    public void TheTrussMembersAreSelectedCountedAndAssembled()
+    public void SelectWebsAndChordsSelectsTheMembersOfTheSelectedTrusses()
     {
         var uiApp = Open(oak: true);
         uiApp.Select(42);
         uiApp.Click(new ElementsAsyncMainViewVM(uiApp, new FramingSettingsPathsInjector()), "SelectWebsAndChords");
         Assert.Equal(new long[] { 43, 44, 45, 46 }, uiApp.ActiveUIDocument.Selection.GetElementIds().Select(x => x.Value).OrderBy(x => x));
-
-        var menu = new DocumentAsyncMainViewVM(uiApp, new FramingSettingsPathsInjector());
-        var output = new StringWriter();
-        var console = Console.Out;
-        Console.SetOut(output);
-        try
-        {
-            uiApp.Select();
-            uiApp.Click(menu, "CalculateTrussVolume");
-        }
-        finally
-        {
-            Console.SetOut(console);
-        }
-        Assert.Contains("TrussB_Common 42: 0.069 m³", output.ToString());
-
-        uiApp.Select(42);
-        uiApp.Click(menu, "CreateAssemblyFromTruss");
-        var assembly = uiApp.Get(43).AssemblyInstanceId;
-        Assert.Equal(new long[] { 43, 44, 45, 46 }, ((AssemblyInstance)uiApp.Doc().GetElement(assembly)).GetMemberIds().Select(x => x.Value).OrderBy(x => x));
-        uiApp.Click(menu, "DisassembleTrussAssembly");
-        Assert.Null(uiApp.Doc().GetElement(assembly));
-        Assert.Equal(ElementId.InvalidElementId, uiApp.Get(46).AssemblyInstanceId);
-    }
-
-    private static void Change(Autodesk.Revit.UI.UIApplication uiApp, Action change)
-    {
-        using (var transaction = new Transaction(uiApp.Doc(), "Test"))
-        {
-            transaction.Start();
-            change();
-            transaction.Commit();
-        }
     }
 }

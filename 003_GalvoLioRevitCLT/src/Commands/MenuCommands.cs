@@ -26,7 +26,6 @@ public abstract class MenuCommand : IExternalCommand
     }
 }
 
-#if false
 public class cCreateFrameMainView : MenuCommand
 {
     protected override bool MenuClosed() => FrameAsyncMainViewVM.Disposed;
@@ -58,12 +57,3 @@ public class cFinishing : MenuCommand
     protected override IMovableMenuViewMainVM CreateMenuView(UIApplication uiApp, FramingSettingsPathsInjector framingSettingsPathsInjector) =>
         new FinishingViewModel(framingSettingsPathsInjector);
 }
-
-public class cDocumentMainView : MenuCommand
-{
-    protected override bool MenuClosed() => DocumentAsyncMainViewVM.Disposed;
-
-    protected override IMovableMenuViewMainVM CreateMenuView(UIApplication uiApp, FramingSettingsPathsInjector framingSettingsPathsInjector) =>
-        new DocumentAsyncMainViewVM(uiApp, framingSettingsPathsInjector);
-}
-#endif

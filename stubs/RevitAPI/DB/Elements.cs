@@ -197,8 +197,19 @@ namespace Autodesk.Revit.DB
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
-    public partial class ElementSet
+    public partial class ElementSet : System.Collections.IEnumerable
     {
+        private readonly List<Element> _items = new List<Element>();
+
+        public bool Insert(Element element)
+        {
+            if (_items.Contains(element))
+                return false;
+            _items.Add(element);
+            return true;
+        }
+
+        public System.Collections.IEnumerator GetEnumerator() => _items.GetEnumerator();
     }
 
     public partial class CategorySet

@@ -11,7 +11,6 @@ using GalvoLio.Revit.FramingExtensions4D.Classes.DataClasses;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Selection;
 using GalvoLio.Revit.RoofPlus.Commands.Studs;
 using GalvoLio.Revit.SortMark.Commands;
-using GalvoLio.Revit.SortMark.Commands.ElementNumbering;
 using GalvoLio.Revit.WallPlus.Commands;
 using GalvoLio.Revit.WallPlus.Commands.AddAdditional;
 using GalvoLio.Revit.WallPlus.Commands.Modify;
@@ -43,9 +42,9 @@ public class FrameAsyncMainViewVM : IMovableMenuViewMainVM, IDisposable
     {
         _framingSettingsPathsInjectorCLT = framingSettingsPathsIncestorCLT;
         Title = Localization.GetString("CreateFrameMainView");
-        _disposed = false;
         if (createInsideNewCollapsableView)
         {
+            _disposed = false;
             var odenAsyncView = new OpenAsyncCollapsableSubView(uiApp);
             _myOpenAsyncView = odenAsyncView;
         }
