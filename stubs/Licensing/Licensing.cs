@@ -17,6 +17,8 @@ namespace GalvoLio.Licensing
 
         public static bool CheckForSmartDimensionsLicense() => Refuse("SmartDimensions");
 
+        public static bool CheckForCLTLicense() => Refuse("CLT");
+
         private static bool Refuse(string product)
         {
             LicencingValidation.Message = "No valid licence for " + product + " was found.";
