@@ -9,7 +9,15 @@ namespace GalvoLio.Licensing
 
         public static bool CheckForTrussRTLicense() => Refuse("TrussRT");
 
+        public static bool CheckForSortMarkLicense() => Refuse("SortMark");
+
+        public static bool CheckForSmartDetailsLicense() => Refuse("SmartDetails");
+
         public static bool CheckForSmartSheetsLicense() => Refuse("SmartSheets");
+
+        public static bool CheckForSmartDimensionsLicense() => Refuse("SmartDimensions");
+
+        public static bool CheckForCLTLicense() => Refuse("CLT");
 
         private static bool Refuse(string product)
         {

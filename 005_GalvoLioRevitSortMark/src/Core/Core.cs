@@ -6,22 +6,14 @@ using System.Windows.Forms;
 using Tallenex.Mui;
 using Ac.Products;
 using GalvoLio.CollectionExtensions;
-using GalvoLio.Common.DTO;
-using GalvoLio.Common.HelperClasses;
 using GalvoLio.Common.UI;
-using GalvoLio.CommonControls.License;
 using GalvoLio.CommonControls.Notification;
 using GalvoLio.CommonControls.Resources;
 using GalvoLio.CommonControls.UI.DialogService;
 using GalvoLio.CommonControls.UI.GetValueViews;
 using GalvoLio.CommonControls.UI.RepositoriesUI.RepositoryPath.View;
-using GalvoLio.CommonControls.UI.RepositoriesUI.RepositoryManager.ViewModels;
-using GalvoLio.CommonControls.Services;
 using GalvoLio.Criticals.Generic.MessageHandling;
-using GalvoLio.Criticals.Message;
 using GalvoLio.DataAnalytics.GoogleAnalytics;
-using GalvoLio.Diagnostic.UI.View;
-using GalvoLio.Diagnostic.ViewModel;
 using GalvoLio.ElementExtentions;
 using GalvoLio.ElementUtils;
 using GalvoLio.ElementUtils.ExtensibleStorageUtils;
@@ -31,7 +23,6 @@ using GalvoLio.ProgressBar;
 using GalvoLio.Revit.Extentions.Common.Controls.Modify2MenuCommands;
 using GalvoLio.Revit.Extentions.Common.Controls.SortGrids;
 using GalvoLio.Licensing;
-using GalvoLio.Revit.Extentions.Common.Controls.SortMarkClasses.Config;
 using GalvoLio.Revit.Extentions.Common.Controls.SortMarkClasses.Controllers;
 using GalvoLio.Revit.Extentions.Common.Controls.SortMarkClasses.ElementData;
 using GalvoLio.Revit.Extentions.Common.Controls.SortMarkClasses.HellperClasses;
@@ -65,12 +56,9 @@ using Autodesk.Revit.DB.ExtensibleStorage;
 using Autodesk.Revit.UI;
 using Autodesk.Revit.UI.Selection;
 using Prism.Events;
-using GalvoLio.BimCore.Models.BimElement;
-using GalvoLio.Common.Filtering.Interfaces;
 using GalvoLio.BimCore.Filtering.ElementFilters;
 using GalvoLio.BimCore.Services.ElementFilterProviders;
 using GalvoLio.BimCore.Services.ElementProviders;
-using GalvoLio.Common.ValueProviders.Interfaces;
 using GalvoLio.Common.Excecutors.Implementations;
 using GalvoLio.Licensing;
 using GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.OneByOneMarking.Persistance;
@@ -78,16 +66,13 @@ using GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.OneByOneMarking.
 using GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.OneByOneMarking.Services;
 using GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.OneByOneMarking.Views;
 using GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.OneByOneMarking.ViewModels;
-using GalvoLio.Common.Excecutors.Interfaces;
 using GalvoLio.ModalContentPresenter;
 using GalvoLio.Revit.Extentions.Common.Controls.SortMarkClasses.Controllers;
 using GalvoLio.CommonControls.UI.GetValueViews;
 using GalvoLio.Common.Model;
 using GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.BatchNumbering.Persistance;
 using GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.QrBarcode;
-using GalvoLio.BimCore.Models.Parameters;
 using GalvoLio.Wpf.Extensions.Base;
-using Prism.Ioc;
 
 namespace GalvoLio.Revit.SortMark.Core
 {
@@ -691,12 +676,11 @@ namespace GalvoLio.Revit.SortMark.Core
                 return Autodesk.Revit.UI.Result.Cancelled;
 
 
-            // Grids never reach the marking dialog. They go to the grid sorter, and this path
-            // reports Cancelled.
+            // Grids never reach the marking dialog. They go to the grid sorter.
             if (((BuiltInCategory)catParamData.Cat.Id.IntOrLong()) == BuiltInCategory.OST_Grids)
             {
                 GalvoLio.Revit.Extentions.Common.Controls.SortGrids.SortGrids.Sort(UiApp.ActiveUIDocument.Document, false, TransactionGroupName);
-                return Autodesk.Revit.UI.Result.Cancelled;
+                return Autodesk.Revit.UI.Result.Succeeded;
             }
 
             string defaultConfigurationLocation = GetDefaultConfigurationLocation(UiApp.ActiveUIDocument.Document.DisplayUnitSystem);

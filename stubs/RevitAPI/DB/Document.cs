@@ -32,8 +32,12 @@ namespace Autodesk.Revit.DB
         public ProjectInfo ProjectInformation => Elements.OfType<ProjectInfo>().FirstOrDefault();
 
         internal View _activeView;
+        internal readonly List<View> _openViews = new List<View>();
 
         public View ActiveView => _activeView != null && Contains(_activeView) ? _activeView : Elements.OfType<View>().FirstOrDefault();
+
+        /// <summary>The model's project location, or the shared coordinates' own origin when the model names none.</summary>
+        public ProjectLocation ActiveProjectLocation => Elements.OfType<ProjectLocation>().FirstOrDefault() ?? new ProjectLocation();
 
         internal IEnumerable<Element> Elements => _elements.Values.ToList();
 
@@ -58,8 +62,13 @@ namespace Autodesk.Revit.DB
             element.Id = new ElementId(_nextId++);
             element.Document = this;
             _elements[element.Id.Value] = element;
+            foreach (var binding in _bindings.Where(b => b.Category == element.Category?.BuiltInCategory && element.LookupParameter(b.Name) == null))
+                element.AddParameter(binding.Name, binding.StorageType, null);
             return element;
         }
+
+        /// <summary>The project parameters: the elements of the category have them, new ones too.</summary>
+        internal readonly List<(string Name, BuiltInCategory Category, StorageType StorageType)> _bindings = new List<(string, BuiltInCategory, StorageType)>();
 
         /// <summary>Deletes the element and what depends on it (a family's types, a type's instances, a host's inserts).</summary>
         public ICollection<ElementId> Delete(ElementId id)
@@ -121,6 +130,7 @@ namespace Autodesk.Revit.DB
         internal void Load(XElement model)
         {
             _elements.Clear();
+            _bindings.Clear();
             ModelFile.Read(this, model);
             _nextId = _elements.Count == 0 ? 1 : _elements.Keys.Max() + 1;
         }
@@ -144,6 +154,11 @@ namespace Autodesk.Revit.DB
 
         protected abstract bool AllowsChanges { get; }
 
+        private static int _started;
+
+        /// <summary>True while a transaction or transaction group of any document is open.</summary>
+        internal static bool AnyStarted => _started > 0;
+
         public TransactionStatus GetStatus() => _status;
 
         public TransactionStatus Start()
@@ -151,6 +166,7 @@ namespace Autodesk.Revit.DB
             if (_status == TransactionStatus.Started)
                 throw new Exceptions.InvalidOperationException("The transaction has already been started.");
             _document.PushSnapshot();
+            System.Threading.Interlocked.Increment(ref _started);
             if (AllowsChanges)
                 _document._openTransactions++;
             return _status = TransactionStatus.Started;
@@ -160,20 +176,25 @@ namespace Autodesk.Revit.DB
         {
             End();
             _document.DropSnapshot();
-            return _status = TransactionStatus.Committed;
+            _status = TransactionStatus.Committed;
+            UI.ExternalEvent.RunRaised();
+            return _status;
         }
 
         public TransactionStatus RollBack()
         {
             End();
             _document.RestoreSnapshot();
-            return _status = TransactionStatus.RolledBack;
+            _status = TransactionStatus.RolledBack;
+            UI.ExternalEvent.RunRaised();
+            return _status;
         }
 
         private void End()
         {
             if (_status != TransactionStatus.Started)
                 throw new Exceptions.InvalidOperationException("The transaction has not been started.");
+            System.Threading.Interlocked.Decrement(ref _started);
             if (AllowsChanges)
                 _document._openTransactions--;
         }
@@ -187,15 +208,64 @@ namespace Autodesk.Revit.DB
 
     public partial class Transaction : TransactionBase
     {
+        private FailureHandlingOptions _failureHandlingOptions = new FailureHandlingOptions();
+
         public Transaction(Document document) : base(document) { }
         public Transaction(Document document, string name) : base(document) { Name = name; }
         public string Name { get; set; }
         protected override bool AllowsChanges => true;
+
+        public FailureHandlingOptions GetFailureHandlingOptions() => _failureHandlingOptions;
+
+        public void SetFailureHandlingOptions(FailureHandlingOptions options) => _failureHandlingOptions = options;
+
+        /// <summary>The stand-in's model raises no warnings or errors: the preprocessor sees an empty list.</summary>
+        public new TransactionStatus Commit()
+        {
+            if (GetStatus() == TransactionStatus.Started && _failureHandlingOptions.GetFailuresPreprocessor() is IFailuresPreprocessor preprocessor
+                && preprocessor.PreprocessFailures(new FailuresAccessor()) == FailureProcessingResult.ProceedWithRollBack)
+                return RollBack();
+            return base.Commit();
+        }
         public TransactionStatus Start(string name)
         {
             Name = name;
             return Start();
         }
+    }
+
+    public enum FailureProcessingResult { Continue = 0, ProceedWithRollBack = 1, ProceedWithCommit = 2 }
+
+    public interface IFailuresPreprocessor
+    {
+        FailureProcessingResult PreprocessFailures(FailuresAccessor failuresAccessor);
+    }
+
+    public partial class FailuresAccessor
+    {
+        internal FailuresAccessor() { }
+        public IList<FailureMessageAccessor> GetFailureMessages() => new List<FailureMessageAccessor>();
+        public void DeleteWarning(FailureMessageAccessor failure) { }
+    }
+
+    public partial class FailureMessageAccessor
+    {
+        public FailureSeverity GetSeverity() => FailureSeverity.Warning;
+    }
+
+    public enum FailureSeverity { None = 0, Warning = 1, Error = 2, DocumentCorruption = 3 }
+
+    public partial class FailureHandlingOptions
+    {
+        private IFailuresPreprocessor _preprocessor;
+
+        public FailureHandlingOptions SetFailuresPreprocessor(IFailuresPreprocessor preprocessor)
+        {
+            _preprocessor = preprocessor;
+            return this;
+        }
+
+        public IFailuresPreprocessor GetFailuresPreprocessor() => _preprocessor;
     }
 
     public partial class SubTransaction : TransactionBase
@@ -211,6 +281,11 @@ namespace Autodesk.Revit.DB
         public string Name { get; set; }
         protected override bool AllowsChanges => false;
         public TransactionStatus Assimilate() => Commit();
+        public TransactionStatus Start(string name)
+        {
+            Name = name;
+            return Start();
+        }
     }
 
     public abstract partial class ElementFilter
@@ -222,7 +297,36 @@ namespace Autodesk.Revit.DB
     {
         private readonly BuiltInCategory _category;
         public ElementCategoryFilter(BuiltInCategory category) { _category = category; }
+        public ElementCategoryFilter(ElementId categoryId) : this((BuiltInCategory)categoryId.Value) { }
         internal override bool Passes(Element element) => element.Category?.BuiltInCategory == _category;
+    }
+
+    public partial class ElementMulticategoryFilter : ElementFilter
+    {
+        private readonly ICollection<BuiltInCategory> _categories;
+        public ElementMulticategoryFilter(ICollection<BuiltInCategory> categories) { _categories = categories.ToList(); }
+        internal override bool Passes(Element element) => element.Category != null && _categories.Contains(element.Category.BuiltInCategory);
+    }
+
+    public partial class ElementIsElementTypeFilter : ElementFilter
+    {
+        private readonly bool _inverted;
+        public ElementIsElementTypeFilter(bool inverted) { _inverted = inverted; }
+        internal override bool Passes(Element element) => element is ElementType != _inverted;
+    }
+
+    public partial class LogicalAndFilter : ElementFilter
+    {
+        private readonly ElementFilter _first, _second;
+        public LogicalAndFilter(ElementFilter first, ElementFilter second) { _first = first; _second = second; }
+        internal override bool Passes(Element element) => _first.Passes(element) && _second.Passes(element);
+    }
+
+    public partial class LogicalOrFilter : ElementFilter
+    {
+        private readonly List<ElementFilter> _filters;
+        public LogicalOrFilter(IList<ElementFilter> filters) { _filters = filters.ToList(); }
+        internal override bool Passes(Element element) => _filters.Any(f => f.Passes(element));
     }
 
     public partial class FilteredElementCollector : IEnumerable<Element>
@@ -234,7 +338,8 @@ namespace Autodesk.Revit.DB
 
         public FilteredElementCollector(Document document, ElementId viewId) : this(document)
         {
-            _filters.Add(e => !(e is ElementType) && !(e is Family) && !(e is View));
+            var view = document.GetElement(viewId) as View;
+            _filters.Add(e => !(e is ElementType) && !(e is Family) && !(e is View) && (view == null || view.Shows(e)));
         }
 
         private FilteredElementCollector Add(Func<Element, bool> filter)
@@ -246,6 +351,7 @@ namespace Autodesk.Revit.DB
         public FilteredElementCollector OfClass(Type type) => Add(type.IsInstanceOfType);
         public FilteredElementCollector OfCategory(BuiltInCategory category) => Add(e => e.Category?.BuiltInCategory == category);
         public FilteredElementCollector WhereElementIsNotElementType() => Add(e => !(e is ElementType));
+        public FilteredElementCollector WherePasses(ElementFilter filter) => Add(filter.Passes);
 
         public IList<Element> ToElements() => this.ToList();
         public ICollection<ElementId> ToElementIds() => this.Select(e => e.Id).ToList();
@@ -268,6 +374,9 @@ namespace Autodesk.Revit.Creation
 
         public FamilyInstance NewFamilyInstance(Curve curve, FamilySymbol symbol, Level level, StructuralType structuralType) =>
             Place(symbol, level, structuralType, new LocationCurve(curve));
+
+        public FamilyInstance NewFamilyInstance(XYZ location, FamilySymbol symbol, StructuralType structuralType) =>
+            Place(symbol, null, structuralType, new LocationPoint(location));
 
         private FamilyInstance Place(FamilySymbol symbol, Level level, StructuralType structuralType, Location location)
         {

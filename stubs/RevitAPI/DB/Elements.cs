@@ -197,7 +197,22 @@ namespace Autodesk.Revit.DB
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
-    public partial class ElementSet
+    public partial class ElementSet : System.Collections.IEnumerable
+    {
+        private readonly List<Element> _items = new List<Element>();
+
+        public bool Insert(Element element)
+        {
+            if (_items.Contains(element))
+                return false;
+            _items.Add(element);
+            return true;
+        }
+
+        public System.Collections.IEnumerator GetEnumerator() => _items.GetEnumerator();
+    }
+
+    public partial class CategorySet
     {
     }
 
@@ -271,6 +286,28 @@ namespace Autodesk.Revit.DB
     {
         internal Solid(IEnumerable<Face> faces) { Faces = new FaceArray(faces); }
         public FaceArray Faces { get; }
+
+        /// <summary>The volume closed by the faces (their loops wound counter-clockwise seen from outside).</summary>
+        public double Volume => Math.Abs(Tetrahedra().Sum(t => t.Volume));
+
+        public XYZ ComputeCentroid()
+        {
+            var tetrahedra = Tetrahedra().ToList();
+            var volume = tetrahedra.Sum(t => t.Volume);
+            return Math.Abs(volume) < 1e-12 ? XYZ.Zero : tetrahedra.Aggregate(XYZ.Zero, (c, t) => c + t.Centroid * t.Volume) / volume;
+        }
+
+        /// <summary>The tetrahedra from the origin to the fan triangles of each face's loops.</summary>
+        private IEnumerable<(double Volume, XYZ Centroid)> Tetrahedra()
+        {
+            foreach (var face in Faces.OfType<PlanarFace>())
+                for (var l = 0; l < face.Loops.Count; l++)
+                {
+                    var loop = face.Loops[l];
+                    for (var i = 1; i + 1 < loop.Count; i++)
+                        yield return (loop[0].TripleProduct(loop[i], loop[i + 1]) / 6, (loop[0] + loop[i] + loop[i + 1]) / 4);
+                }
+        }
     }
 
     public partial class FaceArray : IEnumerable<Face>
@@ -297,6 +334,9 @@ namespace Autodesk.Revit.DB
         private Location _location;
         internal readonly List<Parameter> _parameters = new List<Parameter>();
         internal readonly List<IList<IList<XYZ>>> _faces = new List<IList<IList<XYZ>>>();
+
+        /// <summary>The loops of the element's faces: those of the model file, or those an element computes from its shape.</summary>
+        internal virtual IList<IList<IList<XYZ>>> FaceLoops => _faces;
 
         internal Element() { }
 
@@ -354,16 +394,16 @@ namespace Autodesk.Revit.DB
         /// <summary>The element's faces as one solid; faces get references when asked for.</summary>
         public GeometryElement get_Geometry(Options options)
         {
-            if (_faces.Count == 0)
+            if (FaceLoops.Count == 0)
                 return null;
             return new GeometryElement(new GeometryObject[] { new Solid(GetFaces()) });
         }
 
         public GeometryObject GetGeometryObjectFromReference(Reference reference) =>
-            reference.FaceIndex >= 0 && reference.FaceIndex < _faces.Count ? GetFaces()[reference.FaceIndex] : null;
+            reference.FaceIndex >= 0 && reference.FaceIndex < FaceLoops.Count ? GetFaces()[reference.FaceIndex] : null;
 
         internal IList<Face> GetFaces() =>
-            _faces.Select((loops, i) => (Face)new PlanarFace(loops) { Reference = new Reference(Id, i) }).ToList();
+            FaceLoops.Select((loops, i) => (Face)new PlanarFace(loops) { Reference = new Reference(Id, i) }).ToList();
 
         /// <summary>Adds a parameter to the element (the stand-in's way of describing a model).</summary>
         internal Parameter AddParameter(string name, StorageType storageType, object value, BuiltInParameter builtIn = BuiltInParameter.INVALID, bool isReadOnly = false)
@@ -492,6 +532,28 @@ namespace Autodesk.Revit.DB
         internal ElementId HostId { get; set; } = ElementId.InvalidElementId;
         public Element Host => Document?.GetElement(HostId);
         public StructuralType StructuralType { get; internal set; }
+        public bool HandFlipped { get; internal set; }
+        public bool FacingFlipped { get; internal set; }
+        public bool Mirrored { get; internal set; }
+
+        /// <summary>The instance's x axis turned by its rotation, reversed when its hand is flipped.</summary>
+        public XYZ HandOrientation => Turned(1, 0) * (HandFlipped ? -1 : 1);
+
+        /// <summary>The instance's y axis turned by its rotation, reversed when its facing is flipped.</summary>
+        public XYZ FacingOrientation => Turned(0, 1) * (FacingFlipped ? -1 : 1);
+
+        private XYZ Turned(double x, double y)
+        {
+            var angle = (Location as LocationPoint)?.Rotation ?? 0;
+            return new XYZ(x * Math.Cos(angle) - y * Math.Sin(angle), x * Math.Sin(angle) + y * Math.Cos(angle), 0);
+        }
+
+        /// <summary>The family instance this one is nested in (model attribute superComponent); null for one placed on its own.</summary>
+        internal ElementId SuperComponentId { get; set; } = ElementId.InvalidElementId;
+        public Element SuperComponent => Document?.GetElement(SuperComponentId);
+
+        public ICollection<ElementId> GetSubComponentIds() =>
+            Document.Elements.OfType<FamilyInstance>().Where(f => f.SuperComponentId == Id).Select(f => f.Id).ToList();
 
         protected override BuiltInCategory DefaultCategory => Symbol?.Category?.BuiltInCategory ?? BuiltInCategory.INVALID;
 
@@ -499,13 +561,21 @@ namespace Autodesk.Revit.DB
         {
             base.CopyFrom(source);
             HostId = ((FamilyInstance)source).HostId;
+            SuperComponentId = ((FamilyInstance)source).SuperComponentId;
             StructuralType = ((FamilyInstance)source).StructuralType;
+            HandFlipped = ((FamilyInstance)source).HandFlipped;
+            FacingFlipped = ((FamilyInstance)source).FacingFlipped;
+            Mirrored = ((FamilyInstance)source).Mirrored;
         }
 
         internal override void ReadXml(XElement xml)
         {
             HostId = new ElementId(int.Parse((string)xml.Attribute("host") ?? "-1"));
+            SuperComponentId = new ElementId(int.Parse((string)xml.Attribute("superComponent") ?? "-1"));
             StructuralType = (StructuralType)Enum.Parse(typeof(StructuralType), (string)xml.Attribute("structuralType") ?? "NonStructural");
+            HandFlipped = (bool?)xml.Attribute("handFlipped") ?? false;
+            FacingFlipped = (bool?)xml.Attribute("facingFlipped") ?? false;
+            Mirrored = (bool?)xml.Attribute("mirrored") ?? false;
             ReadEndReferences(xml);
             if (StructuralType == StructuralType.Beam)
                 AddFramingParameters();
@@ -515,9 +585,23 @@ namespace Autodesk.Revit.DB
         {
             if (HostId != ElementId.InvalidElementId)
                 xml.SetAttributeValue("host", HostId.Value);
+            if (SuperComponentId != ElementId.InvalidElementId)
+                xml.SetAttributeValue("superComponent", SuperComponentId.Value);
             xml.SetAttributeValue("structuralType", StructuralType);
+            if (HandFlipped)
+                xml.SetAttributeValue("handFlipped", true);
+            if (FacingFlipped)
+                xml.SetAttributeValue("facingFlipped", true);
+            if (Mirrored)
+                xml.SetAttributeValue("mirrored", true);
             WriteEndReferences(xml);
         }
+    }
+
+    /// <summary>A material; its density and the like are parameters of its own in the model file.</summary>
+    public partial class Material : Element
+    {
+        protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Materials;
     }
 
     public partial class Level : Element
@@ -540,6 +624,25 @@ namespace Autodesk.Revit.DB
         protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_ProjectInformation;
     }
 
+    /// <summary>
+    /// Where the project stands in the shared coordinates: its point is the shared position of the model's
+    /// origin, its rotation the angle from the model's north to true north.
+    /// </summary>
+    public partial class ProjectLocation : Element
+    {
+        /// <summary>Takes shared coordinates into the model's; its inverse gives a model point's shared coordinates.</summary>
+        public Transform GetTotalTransform()
+        {
+            var point = Location as LocationPoint;
+            var angle = point?.Rotation ?? 0;
+            var shared = Transform.Identity;
+            shared.BasisX = new XYZ(Math.Cos(angle), Math.Sin(angle), 0);
+            shared.BasisY = new XYZ(-Math.Sin(angle), Math.Cos(angle), 0);
+            shared.Origin = point?.Point ?? XYZ.Zero;
+            return shared.Inverse;
+        }
+    }
+
     public partial class HostObject : Element
     {
     }
@@ -550,6 +653,9 @@ namespace Autodesk.Revit.DB
 
         /// <summary>The wall's thickness, read from its "Width" parameter.</summary>
         public double Width => LookupParameter("Width")?.AsDouble() ?? 0;
+
+        /// <summary>The side its exterior faces: square to its line, to the left of the way it was drawn.</summary>
+        public XYZ Orientation => (Location as LocationCurve)?.Curve is Line line ? XYZ.BasisZ.CrossProduct(line.Direction) : XYZ.BasisY;
     }
 
     public partial class CeilingAndFloor : HostObject

@@ -36,7 +36,7 @@ namespace Autodesk.Revit.DB
         /// <summary>The box around the element's faces and location, in model coordinates.</summary>
         public virtual BoundingBoxXYZ get_BoundingBox(View view)
         {
-            var points = _faces.SelectMany(f => f.SelectMany(loop => loop)).ToList();
+            var points = FaceLoops.SelectMany(f => f.SelectMany(loop => loop)).ToList();
             if (Location is LocationPoint lp)
                 points.Add(lp.Point);
             if (Location is LocationCurve lc && lc.Curve.IsBound)
@@ -83,6 +83,15 @@ namespace Autodesk.Revit.DB
         public XYZ UpDirection { get; internal set; } = XYZ.BasisY;
         public XYZ ViewDirection => RightDirection.CrossProduct(UpDirection);
         public bool IsTemplate { get; internal set; }
+
+        /// <summary>The view's work plane: a plan has its level's plane, a section or elevation none until one is set.</summary>
+        public SketchPlane SketchPlane
+        {
+            get => Document?.GetElement(_sketchPlaneId) as SketchPlane;
+            set { Document.CheckModifiable(); _sketchPlaneId = value?.Id ?? ElementId.InvalidElementId; }
+        }
+
+        private ElementId _sketchPlaneId = ElementId.InvalidElementId;
         public ElementId AssociatedAssemblyInstanceId { get; internal set; } = ElementId.InvalidElementId;
 
         public ViewDiscipline Discipline =>
@@ -248,6 +257,7 @@ namespace Autodesk.Revit.DB
             Origin = xml.Attribute("origin") != null ? XYZ.Parse((string)xml.Attribute("origin")) : Origin;
             RightDirection = xml.Attribute("right") != null ? XYZ.Parse((string)xml.Attribute("right")) : RightDirection;
             UpDirection = xml.Attribute("up") != null ? XYZ.Parse((string)xml.Attribute("up")) : UpDirection;
+            _sketchPlaneId = new ElementId(int.Parse((string)xml.Attribute("sketchPlane") ?? "-1"));
             if (xml.Attribute("crop") != null)
             {
                 var crop = ((string)xml.Attribute("crop")).Split(',').Select(t => double.Parse(t, CultureInfo.InvariantCulture)).ToArray();
@@ -261,6 +271,8 @@ namespace Autodesk.Revit.DB
             _viewTemplateId = new ElementId((long?)xml.Attribute("template") ?? -1);
             _primaryViewId = new ElementId((long?)xml.Attribute("primary") ?? -1);
             AssociatedAssemblyInstanceId = new ElementId((long?)xml.Attribute("assembly") ?? -1);
+            if (xml.Attribute("hidden") != null)
+                _hidden.UnionWith(((string)xml.Attribute("hidden")).Split(',').Select(t => new ElementId(long.Parse(t, CultureInfo.InvariantCulture))));
         }
 
         internal override void WriteXml(XElement xml)
@@ -270,6 +282,8 @@ namespace Autodesk.Revit.DB
             xml.SetAttributeValue("origin", Origin.ToText());
             xml.SetAttributeValue("right", RightDirection.ToText());
             xml.SetAttributeValue("up", UpDirection.ToText());
+            if (_sketchPlaneId != ElementId.InvalidElementId)
+                xml.SetAttributeValue("sketchPlane", _sketchPlaneId.Value);
             xml.SetAttributeValue("crop", string.Join(",", new[] { _cropMin.X, _cropMin.Y, _cropMax.X, _cropMax.Y }.Select(d => d.ToString("R", CultureInfo.InvariantCulture))));
             xml.SetAttributeValue("cropActive", _cropBoxActive);
             xml.SetAttributeValue("cropVisible", _cropBoxVisible);
@@ -282,6 +296,8 @@ namespace Autodesk.Revit.DB
                 xml.SetAttributeValue("primary", _primaryViewId.Value);
             if (AssociatedAssemblyInstanceId != ElementId.InvalidElementId)
                 xml.SetAttributeValue("assembly", AssociatedAssemblyInstanceId.Value);
+            if (_hidden.Count > 0)
+                xml.SetAttributeValue("hidden", string.Join(",", _hidden.Select(id => id.Value)));
         }
     }
 
@@ -310,12 +326,95 @@ namespace Autodesk.Revit.DB
         }
     }
 
+    /// <summary>A section, elevation or detail view: the views Revit makes of an assembly.</summary>
+    public partial class ViewSection : View
+    {
+        internal ViewSection()
+        {
+            ViewType = ViewType.Section;
+        }
+
+        /// <summary>
+        /// A section of a type of the Section family, looking along the box's Z axis through its origin, cropped to
+        /// the box, named "Section N".
+        /// </summary>
+        public static ViewSection CreateSection(Document document, ElementId viewFamilyTypeId, BoundingBoxXYZ sectionBox)
+        {
+            document.CheckModifiable();
+            if (!(document.GetElement(viewFamilyTypeId) is ViewFamilyType type) || type.ViewFamily != ViewFamily.Section)
+                throw new Exceptions.ArgumentException("The view family type is not a section type.");
+            var view = document.AddElement(new ViewSection
+            {
+                Origin = sectionBox.Transform.Origin,
+                RightDirection = sectionBox.Transform.BasisX,
+                UpDirection = sectionBox.Transform.BasisY
+            });
+            view.SetTypeId(viewFamilyTypeId);
+            view.CropBox = sectionBox;
+            var number = 1;
+            while (document.Elements.OfType<View>().Any(v => v.ViewType == ViewType.Section && v.Name == "Section " + number))
+                number++;
+            view.Name = "Section " + number;
+            return view;
+        }
+    }
+
+    public enum ViewFamily { Section }
+
+    /// <summary>A type views are made of (the model file's types are of the Section family).</summary>
+    public partial class ViewFamilyType : ElementType
+    {
+        public ViewFamily ViewFamily => ViewFamily.Section;
+    }
+
+    public enum TemporaryViewMode { TemporaryHideIsolate = 1 }
+
+    public partial class View
+    {
+        private List<ElementId> _isolated;
+        internal readonly HashSet<ElementId> _hidden = new HashSet<ElementId>();
+
+        /// <summary>Shows only these elements (and what the view owns) until the temporary mode is ended; Revit keeps no such mode in the model.</summary>
+        public void IsolateElementsTemporary(ICollection<ElementId> elementIds) => _isolated = elementIds.ToList();
+
+        public bool IsInTemporaryViewMode(TemporaryViewMode mode) => _isolated != null;
+
+        public void DisableTemporaryViewMode(TemporaryViewMode mode) => _isolated = null;
+
+        public void HideElements(ICollection<ElementId> elementIds)
+        {
+            Document.CheckModifiable();
+            _hidden.UnionWith(elementIds);
+        }
+
+        public void UnhideElements(ICollection<ElementId> elementIds)
+        {
+            Document.CheckModifiable();
+            _hidden.ExceptWith(elementIds);
+        }
+
+        public bool IsElementHidden(ElementId elementId) => _hidden.Contains(elementId);
+
+        /// <summary>
+        /// What the view shows: a view of an assembly its members, any other view the model elements; not what is
+        /// hidden in it or left out by an isolation, nor what another view owns.
+        /// </summary>
+        internal bool Shows(Element element) =>
+            (element.OwnerViewId == ElementId.InvalidElementId
+                ? AssociatedAssemblyInstanceId == ElementId.InvalidElementId || element.AssemblyInstanceId == AssociatedAssemblyInstanceId
+                : element.OwnerViewId == Id)
+            && !_hidden.Contains(element.Id) && (_isolated == null || _isolated.Contains(element.Id) || element.OwnerViewId == Id);
+    }
+
     public partial class ViewSchedule : View
     {
         internal ViewSchedule()
         {
             ViewType = ViewType.Schedule;
         }
+
+        /// <summary>The stand-in's schedules have no table of their own to refresh.</summary>
+        public void RefreshData() { }
     }
 
     public partial class ViewSheet : View
@@ -515,6 +614,27 @@ namespace Autodesk.Revit.DB
                 viewport.SetBoxCenter(viewport.GetBoxCenter() + translation);
             else
                 element.Location.Move(translation);
+        }
+
+        /// <summary>Turns the element about the axis by the angle (radians): a section view turns its direction and crop with it.</summary>
+        public static void RotateElement(Document document, ElementId elementId, Line axis, double angle)
+        {
+            document.CheckModifiable();
+            var element = document.GetElement(elementId);
+            var turn = Transform.CreateRotationAtPoint(axis.Direction, angle, axis.Origin);
+            if (element is View view)
+            {
+                view.Origin = turn.OfPoint(view.Origin);
+                view.RightDirection = turn.OfVector(view.RightDirection);
+                view.UpDirection = turn.OfVector(view.UpDirection);
+            }
+            else if (element.Location is LocationPoint point)
+            {
+                point.Point = turn.OfPoint(point.Point);
+                point.Rotation += angle;
+            }
+            else if (element.Location is LocationCurve curve)
+                curve.Curve = curve.Curve.CreateTransformed(turn);
         }
     }
 }

@@ -15,6 +15,11 @@ namespace Autodesk.Revit.UI
         Result Execute(ExternalCommandData commandData, ref string message, ElementSet elements);
     }
 
+    public interface IExternalCommandAvailability
+    {
+        bool IsCommandAvailable(UIApplication applicationData, CategorySet selectedCategories);
+    }
+
     public interface IExternalApplication
     {
         Result OnStartup(UIControlledApplication application);
@@ -29,14 +34,25 @@ namespace Autodesk.Revit.UI
 
     public partial class UIApplication
     {
-        public UIApplication(ApplicationServices.Application application) { Application = application; }
+        public UIApplication(ApplicationServices.Application application)
+        {
+            Application = application;
+            _session = this;
+        }
 
         public ApplicationServices.Application Application { get; }
         public UIDocument ActiveUIDocument { get; private set; }
 
+        /// <summary>Revit raises Idling between commands; the stand-in's host runs one command and raises none.</summary>
+        public event EventHandler<Events.IdlingEventArgs> Idling;
+
+        /// <summary>Raised when a view of another document, or of the same, becomes the active one.</summary>
+        public event EventHandler<Events.ViewActivatedEventArgs> ViewActivated;
+
         public UIDocument OpenAndActivateDocument(string path)
         {
             ActiveUIDocument = new UIDocument(Application.OpenDocumentFile(path));
+            ViewActivated?.Invoke(this, new Events.ViewActivatedEventArgs(ActiveUIDocument.Document));
             return ActiveUIDocument;
         }
     }
@@ -54,11 +70,42 @@ namespace Autodesk.Revit.UI
         public View ActiveView
         {
             get => Document.ActiveView;
-            set => Document._activeView = value;
+            set
+            {
+                Document._activeView = value;
+                Document._openViews.Add(value);
+            }
         }
+
+        /// <summary>The views opened in windows: each view made active that is still in the model.</summary>
+        public IList<UIView> GetOpenUIViews() =>
+            Document._openViews.Append(Document.ActiveView).Where(v => v != null && Document.Contains(v)).Distinct().Select(v => new UIView(Document, v.Id)).ToList();
         public void RefreshActiveView() { }
         public void ShowElements(ElementId elementId) { }
     }
+    public partial class UIView
+    {
+        private readonly Document _document;
+
+        internal UIView(Document document, ElementId viewId)
+        {
+            _document = document;
+            ViewId = viewId;
+        }
+
+        public ElementId ViewId { get; }
+
+        /// <summary>Closes the view's window; the active view's is not closed.</summary>
+        public void Close()
+        {
+            if (_document.ActiveView?.Id != ViewId)
+                _document._openViews.RemoveAll(v => v.Id == ViewId);
+        }
+
+        /// <summary>The stand-in draws no windows: there is nothing to zoom.</summary>
+        public void ZoomAndCenterRectangle(XYZ viewCorner1, XYZ viewCorner2) { }
+    }
+
     public enum TaskDialogResult { None = 0, Ok = 1, Cancel = 2, Yes = 6, No = 7, Close = 8 }
 
     /// <summary>Writes the dialog to the console, where nobody can answer it: it closes.</summary>
@@ -69,6 +116,26 @@ namespace Autodesk.Revit.UI
             Console.WriteLine("[TaskDialog] " + title + ": " + mainInstruction);
             return TaskDialogResult.Close;
         }
+    }
+}
+
+namespace Autodesk.Revit.UI.Events
+{
+    public partial class IdlingEventArgs : EventArgs
+    {
+    }
+
+    public partial class ViewActivatedEventArgs : EventArgs
+    {
+        internal ViewActivatedEventArgs(Document document)
+        {
+            Document = document;
+            CurrentActiveView = document.ActiveView;
+        }
+
+        public Document Document { get; }
+        public View PreviousActiveView { get; internal set; }
+        public View CurrentActiveView { get; internal set; }
     }
 }
 
@@ -85,7 +152,7 @@ namespace Autodesk.Revit.UI.Selection
     /// <summary>
     /// Picks are answered from a queue that the host (or a test) fills: "12" is element 12, "12/0" face 0 of
     /// element 12, "12/0@1:2:3" a point on that face, "12,13" several elements for PickObjects, and "1:2:3"
-    /// a point for PickPoint. An empty queue is the user pressing Esc.
+    /// a point for PickPoint. "Esc", or an empty queue, is the user pressing Esc.
     /// </summary>
     public partial class Selection
     {
@@ -115,13 +182,25 @@ namespace Autodesk.Revit.UI.Selection
         public IList<Reference> PickObjects(ObjectType objectType, ISelectionFilter filter, string statusPrompt) =>
             ReadReferences(Next(statusPrompt), objectType).Where(r => Allows(filter, r)).ToList();
 
-        public XYZ PickPoint(string statusPrompt) => ReadPoint(Next(statusPrompt));
+        public IList<Reference> PickObjects(ObjectType objectType, string statusPrompt) => PickObjects(objectType, null, statusPrompt);
+
+        public XYZ PickPoint(string statusPrompt)
+        {
+            var view = _document.ActiveView;
+            if ((view?.ViewType == ViewType.Section || view?.ViewType == ViewType.Elevation) && view.SketchPlane == null)
+                throw new Exceptions.InvalidOperationException("The active view has no work plane.");
+            return ReadPoint(Next(statusPrompt));
+        }
 
         private string Next(string prompt)
         {
             Console.WriteLine("[Pick] " + prompt);
-            if (_picks.Count == 0)
+            if (_picks.Count == 0 || _picks.Peek() == "Esc")
+            {
+                if (_picks.Count > 0)
+                    _picks.Dequeue();
                 throw new Exceptions.OperationCanceledException("The user aborted the pick operation.");
+            }
             return _picks.Dequeue();
         }
 
@@ -130,7 +209,8 @@ namespace Autodesk.Revit.UI.Selection
             if (filter == null)
                 return true;
             var element = _document.GetElement(reference.ElementId);
-            var allowed = reference.FaceIndex >= 0 ? filter.AllowReference(reference, reference.GlobalPoint) || filter.AllowElement(element) : filter.AllowElement(element);
+            // As in Revit, a picked face must pass both the element and the reference check.
+            var allowed = filter.AllowElement(element) && (reference.FaceIndex < 0 || filter.AllowReference(reference, reference.GlobalPoint));
             if (!allowed)
                 Console.WriteLine("[Pick] element " + reference.ElementId + " is not allowed here");
             return allowed;

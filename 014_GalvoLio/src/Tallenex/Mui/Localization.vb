@@ -24,30 +24,36 @@ Namespace Tallenex.Mui
         ''' argument of a code without a text is its default, else the code itself is returned.
         ''' </summary>
         <MethodImpl(MethodImplOptions.NoInlining)>
-        Public Shared Function GetString(code As String, ParamArray args As String()) As String
+        Public Shared Function GetString(ByVal code As String, ParamArray args As String()) As String
             Dim text As String = Find(Assembly.GetCallingAssembly(), code)
-            If text Is Nothing Then Return If(args.Length = 1, args(0), code)
+            If text Is Nothing Then
+                If args.Length = 1 Then Return args(0)
+                Return code
+            End If
             Try
                 Return String.Format(text, args)
-            Catch ex As FormatException
+            Catch ex As Exception
                 ' The argument was a default, not a format value, for a text with placeholders.
-                Return text
+                If TypeOf ex Is FormatException Then Return text
+                Throw
             End Try
         End Function
 
-        Public Shared Function GetString(asm As Assembly, code As String, defaultValue As String) As String
-            Return If(Find(asm, code), defaultValue)
+        Public Shared Function GetString(ByVal asm As Assembly, ByVal code As String, ByVal defaultValue As String) As String
+            Dim text As String = Find(asm, code)
+            If text Is Nothing Then Return defaultValue
+            Return text
         End Function
 
         ''' <summary>
         ''' Sets the text of the container and of every control in it that has a text keyed by its
         ''' name in the container's assembly; the others keep their designer text.
         ''' </summary>
-        Public Shared Sub SetControlsText(container As Control)
+        Public Shared Sub SetControlsText(ByVal container As Control)
             SetControlsText(container, container.GetType().Assembly)
         End Sub
 
-        Private Shared Sub SetControlsText(ctrl As Control, asm As Assembly)
+        Private Shared Sub SetControlsText(ByVal ctrl As Control, ByVal asm As Assembly)
             Dim text As String = Find(asm, ctrl.Name)
             If text IsNot Nothing Then ctrl.Text = text
             For Each child As Control In ctrl.Controls
@@ -55,7 +61,7 @@ Namespace Tallenex.Mui
             Next
         End Sub
 
-        Private Shared Function Find(asm As Assembly, code As String) As String
+        Private Shared Function Find(ByVal asm As Assembly, ByVal code As String) As String
             Dim manager As ResourceManager = Nothing
             SyncLock m_managers
                 If Not m_managers.TryGetValue(asm, manager) Then
@@ -67,8 +73,9 @@ Namespace Tallenex.Mui
             If code <> "" Then
                 Try
                     text = manager.GetString(code, CultureInfo.GetCultureInfo(Language))
-                Catch ex As MissingManifestResourceException
-                Catch ex As CultureNotFoundException
+                Catch ex As Exception
+                    ' An assembly without the set, or an unknown language, has no text.
+                    If Not (TypeOf ex Is MissingManifestResourceException OrElse TypeOf ex Is CultureNotFoundException) Then Throw
                 End Try
             End If
             If text Is Nothing AndAlso DebugMode Then Trace.WriteLine("Localization: no text for '" & code & "' in " & asm.GetName().Name)
