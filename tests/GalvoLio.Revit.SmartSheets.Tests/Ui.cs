@@ -21,7 +21,8 @@ namespace GalvoLio.Revit.SmartSheets.Tests;
 internal static class Ui
 {
     // Sheet A101 "Plans": title block, viewport 22 of plan "Level 1" (main view), legend viewport 23, schedule 24.
-    // Sheet A102 "Sections": viewport 32 of "Section 1". Not placed: plan "Level 2", ceiling plan "Level 1", "Section 2".
+    // Sheet A102 "Sections": viewport 32 of "Section 1". Sheet B101: viewport 42 of the assembly's 3D view 18.
+    // Not placed: plan "Level 2", ceiling plan "Level 1", "Section 2", the assembly's 3D view 19.
     private const string Model = @"<model title='Sheets' units='Metric'>
 <element id='1' class='Level' name='Level 1' elevation='0'/>
 <element id='3' class='Family' name='A1 metric' category='OST_TitleBlocks'/>
@@ -45,6 +46,10 @@ internal static class Ui
 <element id='24' class='ScheduleSheetInstance' ownerView='20' schedule='17' at='2.2,1.6,0'/>
 <element id='30' class='ViewSheet' name='Sections' number='A102'><param name='Scale' storage='String' value=''/></element>
 <element id='32' class='Viewport' type='5' ownerView='30' view='13' center='1,1,0'/>
+<element id='18' class='View3D' name='Assembly 1' assembly='1' crop='-5,-5,5,5'/>
+<element id='19' class='View3D' name='Assembly 2' assembly='1' crop='-5,-5,5,5'/>
+<element id='40' class='ViewSheet' name='Assembly' number='B101'/>
+<element id='42' class='Viewport' ownerView='40' view='18' center='1,1,0'/>
 </model>";
 
     public static UIApplication OpenModel()
@@ -113,16 +118,24 @@ internal static class Ui
         int next = 0;
         Form answered = null;
         Exception failure = null;
+        DateTime progress = DateTime.Now;
         using (var timer = new Timer { Interval = 20 })
         {
             timer.Tick += (sender, e) =>
             {
-                if (next == steps.Length)
-                    return;
                 Form form = Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Visible);
-                if (form == null || form == answered || !steps[next].Fits(form))
+                if (form != null && DateTime.Now - progress > TimeSpan.FromSeconds(10))
+                {
+                    // A window no step answers is closed, so that the run ends and the failure shows.
+                    failure = failure ?? new Exception("Unanswered window " + form.GetType().Name + " \"" + form.Text + "\" at step " + next);
+                    next = steps.Length;
+                    form.Close();
+                    return;
+                }
+                if (next == steps.Length || form == null || form == answered || !steps[next].Fits(form))
                     return;
                 answered = form;
+                progress = DateTime.Now;
                 try
                 {
                     steps[next++].Answer(form);
@@ -165,7 +178,14 @@ internal static class Ui
             if ((row.Cells["AGAElementHid"].Value as ElementInfoCS) is ElementInfoCS info && ids.Contains(info.Element.Id.Value))
                 foreach (DataGridViewCell cell in row.Cells)
                     cell.Selected = cell.Visible;
+        grid.SelectionDone();
     }
+
+    /// <summary>
+    /// Tells the grid's listeners that its selection changed, as a click does (Mono's grid doesn't when code selects).
+    /// </summary>
+    public static void SelectionDone(this DataGridView grid) =>
+        typeof(DataGridView).GetMethod("OnSelectionChanged", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(grid, new object[] { EventArgs.Empty });
 
     public static DataGridView Grid(this Form form, string name) => (DataGridView)form.Controls.Find(name, true).Single();
 }

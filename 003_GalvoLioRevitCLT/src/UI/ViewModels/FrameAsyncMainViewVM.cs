@@ -1,26 +1,18 @@
-using GalvoLio.Common.Images;
-using GalvoLio.Revit.CLT.BL;
 using GalvoLio.Revit.CLT.Commands;
 using GalvoLio.Revit.CLT.Commands.AddModifyElements;
 using GalvoLio.Revit.CLT.Core;
 using GalvoLio.Revit.CLT.Menu;
 using GalvoLio.Revit.CLT.UI.ViewModelsOAK;
 using GalvoLio.Revit.FloorPlus.Commands.Studs;
-using GalvoLio.Revit.FloorPlus.Commands.Walls;
-using GalvoLio.Revit.FramingDimensioning.Common.Executors;
 using GalvoLio.Revit.FramingDimensioning.Plugin.Providers;
 using GalvoLio.Revit.FramingDimensioning.Plugin.Starts;
 using GalvoLio.Revit.FramingExtensions4D;
 using GalvoLio.Revit.FramingExtensions4D.Classes.DataClasses;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Selection;
-using GalvoLio.Revit.FramingExtensions4D.Classes.Studs;
 using GalvoLio.Revit.RoofPlus.Commands.Studs;
-using GalvoLio.Revit.RoofPlus.Commands.Walls;
 using GalvoLio.Revit.SortMark.Commands;
-using GalvoLio.Revit.SortMark.Commands.ElementNumbering;
 using GalvoLio.Revit.WallPlus.Commands;
 using GalvoLio.Revit.WallPlus.Commands.AddAdditional;
-using GalvoLio.Revit.WallPlus.Commands.Interconecting;
 using GalvoLio.Revit.WallPlus.Commands.Modify;
 using GalvoLio.Revit.WallPlus.Commands.Sheathing;
 using GalvoLio.Revit.WallPlus.Commands.Studs;
@@ -50,9 +42,9 @@ public class FrameAsyncMainViewVM : IMovableMenuViewMainVM, IDisposable
     {
         _framingSettingsPathsInjectorCLT = framingSettingsPathsIncestorCLT;
         Title = Localization.GetString("CreateFrameMainView");
-        _disposed = false;
         if (createInsideNewCollapsableView)
         {
+            _disposed = false;
             var odenAsyncView = new OpenAsyncCollapsableSubView(uiApp);
             _myOpenAsyncView = odenAsyncView;
         }
