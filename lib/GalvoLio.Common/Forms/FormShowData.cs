@@ -40,19 +40,23 @@ namespace GalvoLio.Revit.Extentions.Common.Forms
             InitializeComponent();
             Text = title;
             dataGrid.SelectionMode = selectionMode;
-            dataGrid.DataSource = dataView;
-            for (int i = 0; i < dataGrid.Columns.Count; i++)
+            // The columns are made when the grid binds, which may be again when it shows.
+            dataGrid.DataBindingComplete += (sender, e) =>
             {
-                DataGridViewColumn column = dataGrid.Columns[i];
-                if (i < columnsVisible.Length)
-                    column.Visible = columnsVisible[i];
-                if (i < columnsWidth.Length)
-                    column.Width = columnsWidth[i];
-                if (i < columnsHeader.Length)
-                    column.HeaderText = columnsHeader[i];
-            }
-            if (dataGrid.Columns.Count > 0)
-                dataGrid.Columns[dataGrid.Columns.Count - 1].AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill;
+                for (int i = 0; i < dataGrid.Columns.Count; i++)
+                {
+                    DataGridViewColumn column = dataGrid.Columns[i];
+                    if (i < columnsVisible.Length)
+                        column.Visible = columnsVisible[i];
+                    if (i < columnsWidth.Length)
+                        column.Width = columnsWidth[i];
+                    if (i < columnsHeader.Length)
+                        column.HeaderText = columnsHeader[i];
+                }
+                if (dataGrid.Columns.Count > 0)
+                    dataGrid.Columns[dataGrid.Columns.Count - 1].AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill;
+            };
+            dataGrid.DataSource = dataView;
             dataGrid.SelectionChanged += (sender, e) => SetStatisticsEvent?.Invoke(this, EventArgs.Empty);
         }
 
@@ -153,6 +157,7 @@ namespace GalvoLio.Revit.Extentions.Common.Forms
             this.flowLayoutPanelButtons.Controls.Add(this.buttonOK);
             this.flowLayoutPanelButtons.FlowDirection = FlowDirection.RightToLeft;
             this.flowLayoutPanelButtons.Name = "flowLayoutPanelButtons";
+            this.flowLayoutPanelButtons.WrapContents = false;
             // 
             // buttonOK
             // 
