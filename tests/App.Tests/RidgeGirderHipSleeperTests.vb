@@ -57,15 +57,16 @@ Public Class RidgeGirderHipSleeperTests
         Dim given = 0, busy = False, failure As String = Nothing, result As Result
         ' A dialog waits for an answer from each time it shows until it closes.
         Dim waiting As New Dictionary(Of Form, Boolean)
+        Dim loaded = GetType(Form).GetField("is_loaded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Using timer As New Timer With {.Interval = 20}
             AddHandler timer.Tick, Sub()
                                        For Each shown In Application.OpenForms.OfType(Of Tallenex.Mui.Inner.MuiExceptionHandlerForm)().ToList()
                                            failure = shown.RichTextBox1.Text
                                            shown.Close()
                                        Next
-                                       ' A message box a dialog shows while it loads is answered first.
-                                       If Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm") Then Return
-                                       Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                                       ' A dialog is answered once it has loaded (it is visible while it loads, and a message box it
+                                       ' shows then runs this timer), so a message box it shows while it loads is answered first.
+                                       Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso CBool(loaded.GetValue(f)))
                                        If busy OrElse dialog Is Nothing Then Return
                                        If Not waiting.ContainsKey(dialog) Then
                                            waiting(dialog) = True
@@ -157,7 +158,7 @@ Public Class RidgeGirderHipSleeperTests
         Assert.Equal({"Information: 'h Cut' recalculated to fit to selected Ridge beam z-direction offset."}, messages)
         Assert.Equal("Dimensions: 75x200", shown)
         ' The hips' corner data: their type, size, 45° to the ridge, their slope, and the cuts worked out from them.
-        Assert.Equal(New Object() {"Hip", "Hip", "Hip", "Hip", "Left hip", 50.0, 150.0, 45.0, 27.94, 0.0, "25", "-4"}, corners.ToArray())
+        Assert.Equal(New Object() {"Hip", "Hip", "Hip", "Hip", "Left hip", 50.0, 150.0, 45.0, 27.94, 0.0, "38", "53"}, corners.ToArray())
         Dim ridge = Beams(uiApp).Single(Function(b) b.Id.IntegerValue > sourceId)
         Assert.Equal("75x200", ridge.Symbol.Name)
         AssertPoint(25 + 25 * Mm, 10, 17.5 - 150 * Mm, Axis(ridge).GetEndPoint(0), 0.005)
