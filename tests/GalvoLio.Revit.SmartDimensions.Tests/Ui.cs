@@ -128,6 +128,10 @@ internal static class Ui
                 if (next == steps.Length)
                     return;
                 Form form = Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Visible);
+                // A window closed by its answer leaves the open windows at once, but the code that showed it goes
+                // on only once its ShowDialog has returned (it is modal until then): the next window waits for that.
+                if (answered != null && answered.Modal && !Application.OpenForms.Cast<Form>().Contains(answered))
+                    return;
                 if (form == null || form == answered || !steps[next].Fits(form))
                     return;
                 answered = form;
