@@ -132,6 +132,10 @@ internal static class Ui
                     form.Close();
                     return;
                 }
+                // A window closed by its answer leaves the open windows at once, but the code that showed it goes
+                // on only once its ShowDialog has returned (it is modal until then): the next window waits for that.
+                if (answered != null && answered.Modal && !Application.OpenForms.Cast<Form>().Contains(answered))
+                    return;
                 if (next == steps.Length || form == null || form == answered || !steps[next].Fits(form))
                     return;
                 answered = form;
