@@ -258,8 +258,11 @@ namespace Autodesk.Revit.DB
         public XYZ GlobalPoint { get; }
         internal int FaceIndex { get; }
 
+        /// <summary>The number of the edge in its element's solid; -1 for any other reference.</summary>
+        internal int EdgeIndex { get; set; } = -1;
+
         public string ConvertToStableRepresentation(Document document) =>
-            document.GetElement(ElementId).UniqueId + (FaceIndex >= 0 ? ":" + FaceIndex + ":SURFACE" : "");
+            document.GetElement(ElementId).UniqueId + (FaceIndex >= 0 ? ":" + FaceIndex + ":SURFACE" : "") + (EdgeIndex >= 0 ? ":" + EdgeIndex + ":LINEAR" : "");
     }
 
     public partial class Options
@@ -384,8 +387,24 @@ namespace Autodesk.Revit.DB
         public GeometryObject GetGeometryObjectFromReference(Reference reference) =>
             reference.FaceIndex >= 0 && reference.FaceIndex < _faces.Count ? GetFaces()[reference.FaceIndex] : null;
 
-        internal IList<Face> GetFaces() =>
-            _faces.Select((loops, i) => (Face)new PlanarFace(loops) { Reference = new Reference(Id, i) }).ToList();
+        /// <summary>The faces of the element's solid, the same ones until its shape or material changes.</summary>
+        internal IList<Face> GetFaces()
+        {
+            var material = (get_Parameter(BuiltInParameter.STRUCTURAL_MATERIAL_PARAM) ?? Document?.GetElement(GetTypeId())?.get_Parameter(BuiltInParameter.STRUCTURAL_MATERIAL_PARAM))?.AsElementId()
+                ?? ElementId.InvalidElementId;
+            var shape = string.Join(";", _faces.SelectMany(f => f.SelectMany(l => l)).Select(p => p.ToText())) + "|" + material.Value;
+            if (_solidFaces == null || _solidShape != shape)
+            {
+                _solidFaces = PlanarFace.SolidFaces(Id, _faces);
+                foreach (var face in _solidFaces)
+                    face.MaterialElementId = material;
+                _solidShape = shape;
+            }
+            return _solidFaces;
+        }
+
+        private IList<Face> _solidFaces;
+        private string _solidShape;
 
         /// <summary>Adds a parameter to the element (the stand-in's way of describing a model).</summary>
         internal Parameter AddParameter(string name, StorageType storageType, object value, BuiltInParameter builtIn = BuiltInParameter.INVALID, bool isReadOnly = false)

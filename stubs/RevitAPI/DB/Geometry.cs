@@ -236,17 +236,26 @@ namespace Autodesk.Revit.DB
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
+    /// <summary>An edge of a face; in an element's solid the two faces that meet at it share it.</summary>
     public partial class Edge : GeometryObject
     {
         private readonly Curve _curve;
+        internal readonly Face[] _faces = new Face[2];
         internal Edge(Curve curve) { _curve = curve; }
         public Curve AsCurve() => _curve;
+
+        /// <summary>The face the edge bounds (0), or the other face that meets it there (1); null when there is none.</summary>
+        public Face GetFace(int index) => _faces[index];
+
+        public Reference Reference { get; internal set; }
     }
 
     public partial class EdgeArray : IEnumerable<Edge>
     {
         private readonly List<Edge> _items;
+        public EdgeArray() { _items = new List<Edge>(); }
         internal EdgeArray(IEnumerable<Edge> edges) { _items = edges.ToList(); }
+        public void Append(Edge edge) => _items.Add(edge);
         public int Size => _items.Count;
         public bool IsEmpty => _items.Count == 0;
         public Edge get_Item(int index) => _items[index];
@@ -269,6 +278,12 @@ namespace Autodesk.Revit.DB
         public abstract EdgeArrayArray EdgeLoops { get; }
         public abstract double Area { get; }
         public Reference Reference { get; internal set; }
+
+        /// <summary>The face's material: its element's structural material.</summary>
+        public ElementId MaterialElementId { get; internal set; } = ElementId.InvalidElementId;
+
+        public abstract BoundingBoxUV GetBoundingBox();
+        public abstract XYZ Evaluate(UV parameters);
     }
 
     /// <summary>A flat face bounded by polygon loops (the first loop is the outer one).</summary>
@@ -299,8 +314,55 @@ namespace Autodesk.Revit.DB
         public XYZ XVector { get; }
         public XYZ YVector { get; }
 
-        public override EdgeArrayArray EdgeLoops => new EdgeArrayArray(Loops.Select(loop =>
-            new EdgeArray(loop.Select((p, i) => new Edge(Line.CreateBound(p, loop[(i + 1) % loop.Count]))))));
+        private List<EdgeArray> _edgeLoops;
+
+        public override EdgeArrayArray EdgeLoops => new EdgeArrayArray(_edgeLoops ?? (_edgeLoops = Loops.Select(loop =>
+            new EdgeArray(loop.Select((p, i) => new Edge(Line.CreateBound(p, loop[(i + 1) % loop.Count])) { _faces = { [0] = this } }))).ToList()));
+
+        /// <summary>The box of the outer loop in the face's own axes (XVector, YVector from Origin).</summary>
+        public override BoundingBoxUV GetBoundingBox()
+        {
+            var uv = Loops[0].Select(p => new UV((p - Origin).DotProduct(XVector), (p - Origin).DotProduct(YVector))).ToList();
+            return new BoundingBoxUV(uv.Min(p => p.U), uv.Min(p => p.V), uv.Max(p => p.U), uv.Max(p => p.V));
+        }
+
+        public override XYZ Evaluate(UV parameters) => Origin + XVector * parameters.U + YVector * parameters.V;
+
+        /// <summary>
+        /// The faces of one solid: an edge that two faces share (the same two corners) is one edge, and each face
+        /// knows the other across it. An edge's reference is its element's, numbered in the solid.
+        /// </summary>
+        internal static IList<Face> SolidFaces(ElementId elementId, IList<IList<IList<XYZ>>> faceLoops)
+        {
+            var faces = faceLoops.Select((loops, i) => new PlanarFace(loops) { Reference = new Reference(elementId, i) }).ToList();
+            var edges = new List<Edge>();
+            foreach (var face in faces)
+            {
+                face._edgeLoops = new List<EdgeArray>();
+                foreach (var loop in face.Loops)
+                {
+                    var array = new EdgeArray();
+                    for (var i = 0; i < loop.Count; i++)
+                    {
+                        XYZ a = loop[i], b = loop[(i + 1) % loop.Count];
+                        var shared = edges.FirstOrDefault(e => e._faces[1] == null && e._faces[0] != face
+                            && (e.AsCurve().GetEndPoint(0).IsAlmostEqualTo(b) && e.AsCurve().GetEndPoint(1).IsAlmostEqualTo(a)
+                                || e.AsCurve().GetEndPoint(0).IsAlmostEqualTo(a) && e.AsCurve().GetEndPoint(1).IsAlmostEqualTo(b)));
+                        if (shared != null)
+                            shared._faces[1] = face;
+                        else
+                        {
+                            shared = new Edge(Line.CreateBound(a, b)) { Reference = new Reference(elementId, -1) { EdgeIndex = edges.Count } };
+                            shared._faces[0] = face;
+                            edges.Add(shared);
+                        }
+                        array.Append(shared);
+                    }
+                    face._edgeLoops.Add(array);
+                }
+            }
+            return faces.Cast<Face>().ToList();
+        }
 
         public override double Area
         {
