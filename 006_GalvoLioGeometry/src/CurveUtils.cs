@@ -8,4 +8,9 @@ public static class CurveUtils
     {
         return curve.GetEndPoint(index);
     }
+
+    public static XYZ GetMiddlePointOfCurve(this Curve curve)
+    {
+        return curve.Evaluate(0.5, true);
+    }
 }

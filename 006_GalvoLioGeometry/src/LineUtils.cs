@@ -25,4 +25,23 @@ public static class LineUtils
     {
         return Line.CreateUnbound(origin, direction);
     }
+
+    public static Line NewLineBound(XYZ start, XYZ end)
+    {
+        return Line.CreateBound(start, end);
+    }
+
+    /// <summary>
+    /// The bound line stretched along itself so that it reaches the point's foot on it.
+    /// </summary>
+    public static Line LengthenLineToPoint(Line line, XYZ point)
+    {
+        XYZ start = line.GetEndPoint(0), end = line.GetEndPoint(1);
+        double t = (point - start).DotProduct(line.Direction);
+        if (t < 0)
+            return Line.CreateBound(start + line.Direction * t, end);
+        if (t > line.Length)
+            return Line.CreateBound(start, start + line.Direction * t);
+        return line;
+    }
 }
