@@ -10,7 +10,7 @@ namespace GalvoLio.Utilities
 			return collection == null || !collection.Any();
 		}
 
-		public static bool IsNullOrEmptyIList(System.Collections.IList list)
+		public static bool IsNullOrEmptyIList(this System.Collections.IList list)
 		{
 			return list == null || list.Count == 0;
 		}

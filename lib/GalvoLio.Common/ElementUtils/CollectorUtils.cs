@@ -46,6 +46,17 @@ namespace GalvoLio.ElementUtils
         }
 
         /// <summary>
+        /// The materials of the element's faces.
+        /// </summary>
+        public static List<Material> GetMaterials(Element element)
+        {
+            var solid = element.get_Geometry(new Options())?.OfType<Solid>().FirstOrDefault();
+            if (solid == null)
+                return new List<Material>();
+            return solid.Faces.Select(x => element.Document.GetElement(x.MaterialElementId)).OfType<Material>().GroupBy(x => x.Id).Select(x => x.First()).ToList();
+        }
+
+        /// <summary>
         /// True when the document holds an element (not a type) of the category.
         /// </summary>
         public static bool CheckElementsOfCategory(Document document, BuiltInCategory category)

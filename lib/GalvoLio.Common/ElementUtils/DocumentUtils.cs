@@ -37,6 +37,14 @@ namespace GalvoLio.ElementUtils
         {
             return instance.Host;
         }
+
+        /// <summary>
+        /// The element of the face the instance is placed on; null for an instance not placed on a face.
+        /// </summary>
+        public static Element GetHostFromHostFace(FamilyInstance instance)
+        {
+            return instance.HostFace == null ? null : instance.Document.GetElement(instance.HostFace.ElementId);
+        }
     }
 
     public static class SubComponentsUtils

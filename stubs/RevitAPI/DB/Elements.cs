@@ -551,6 +551,9 @@ namespace Autodesk.Revit.DB
 
         /// <summary>The family instance this one is nested in (model attribute superComponent); null for one placed on its own.</summary>
         internal ElementId SuperComponentId { get; set; } = ElementId.InvalidElementId;
+
+        /// <summary>The face of its host the instance is placed on (model attribute hostFace, e.g. "20/3"); null otherwise.</summary>
+        public Reference HostFace { get; internal set; }
         public Element SuperComponent => Document?.GetElement(SuperComponentId);
 
         public ICollection<ElementId> GetSubComponentIds() =>
@@ -563,6 +566,7 @@ namespace Autodesk.Revit.DB
             base.CopyFrom(source);
             HostId = ((FamilyInstance)source).HostId;
             SuperComponentId = ((FamilyInstance)source).SuperComponentId;
+            HostFace = ((FamilyInstance)source).HostFace;
             StructuralType = ((FamilyInstance)source).StructuralType;
             HandFlipped = ((FamilyInstance)source).HandFlipped;
             FacingFlipped = ((FamilyInstance)source).FacingFlipped;
@@ -573,6 +577,11 @@ namespace Autodesk.Revit.DB
         {
             HostId = new ElementId(int.Parse((string)xml.Attribute("host") ?? "-1"));
             SuperComponentId = new ElementId(int.Parse((string)xml.Attribute("superComponent") ?? "-1"));
+            if (xml.Attribute("hostFace") != null)
+            {
+                var face = ((string)xml.Attribute("hostFace")).Split('/');
+                HostFace = new Reference(new ElementId(int.Parse(face[0])), int.Parse(face[1]));
+            }
             StructuralType = (StructuralType)Enum.Parse(typeof(StructuralType), (string)xml.Attribute("structuralType") ?? "NonStructural");
             HandFlipped = (bool?)xml.Attribute("handFlipped") ?? false;
             FacingFlipped = (bool?)xml.Attribute("facingFlipped") ?? false;
@@ -588,6 +597,8 @@ namespace Autodesk.Revit.DB
                 xml.SetAttributeValue("host", HostId.Value);
             if (SuperComponentId != ElementId.InvalidElementId)
                 xml.SetAttributeValue("superComponent", SuperComponentId.Value);
+            if (HostFace != null)
+                xml.SetAttributeValue("hostFace", HostFace.ElementId.Value + "/" + HostFace.FaceIndex);
             xml.SetAttributeValue("structuralType", StructuralType);
             if (HandFlipped)
                 xml.SetAttributeValue("handFlipped", true);
