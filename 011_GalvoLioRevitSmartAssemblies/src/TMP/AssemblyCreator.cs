@@ -58,7 +58,7 @@ using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.CreateUpdate;
 using GalvoLio.Revit.SmartAssemblies.Classes;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Utils.SmartAssemblySpecific;
 using static GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Utils.FramingAssemblyUtils;
-using static GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure.CutParser;
+using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure.CutParser;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure;
 using GalvoLio.WorkshopDrawings.Model;
 using GalvoLio.WorkshopDrawings.Assembly.Log;

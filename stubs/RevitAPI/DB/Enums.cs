@@ -21,6 +21,7 @@ namespace Autodesk.Revit.DB
         OST_Viewports = -2000510,
         OST_Materials = -2000700,
         OST_TextNotes = -2000300,
+        OST_Tags = -2005003,
         OST_ScheduleGraphics = -2000570,
         OST_Parts = -2001270,
         OST_StructuralFraming = -2001320,

@@ -134,14 +134,30 @@ namespace Autodesk.Revit.DB
 
     public partial class Outline
     {
+        /// <summary>The box of the two points (Revit keeps them as given; the stand-in orders them per axis).</summary>
         public Outline(XYZ minimumPoint, XYZ maximumPoint)
         {
-            MinimumPoint = minimumPoint;
-            MaximumPoint = maximumPoint;
+            MinimumPoint = new XYZ(Math.Min(minimumPoint.X, maximumPoint.X), Math.Min(minimumPoint.Y, maximumPoint.Y), Math.Min(minimumPoint.Z, maximumPoint.Z));
+            MaximumPoint = new XYZ(Math.Max(minimumPoint.X, maximumPoint.X), Math.Max(minimumPoint.Y, maximumPoint.Y), Math.Max(minimumPoint.Z, maximumPoint.Z));
         }
 
-        public XYZ MinimumPoint { get; }
-        public XYZ MaximumPoint { get; }
+        public XYZ MinimumPoint { get; private set; }
+        public XYZ MaximumPoint { get; private set; }
+
+        public void AddPoint(XYZ point)
+        {
+            MinimumPoint = new XYZ(Math.Min(MinimumPoint.X, point.X), Math.Min(MinimumPoint.Y, point.Y), Math.Min(MinimumPoint.Z, point.Z));
+            MaximumPoint = new XYZ(Math.Max(MaximumPoint.X, point.X), Math.Max(MaximumPoint.Y, point.Y), Math.Max(MaximumPoint.Z, point.Z));
+        }
+
+        /// <summary>True when the boxes overlap by more than the tolerance on every axis (a flat axis only has to meet).</summary>
+        public bool Intersects(Outline other, double tolerance) =>
+            Overlap(MinimumPoint.X, MaximumPoint.X, other.MinimumPoint.X, other.MaximumPoint.X, tolerance)
+            && Overlap(MinimumPoint.Y, MaximumPoint.Y, other.MinimumPoint.Y, other.MaximumPoint.Y, tolerance)
+            && Overlap(MinimumPoint.Z, MaximumPoint.Z, other.MinimumPoint.Z, other.MaximumPoint.Z, tolerance);
+
+        private static bool Overlap(double a0, double a1, double b0, double b1, double tolerance) =>
+            a1 - a0 < 1e-9 || b1 - b0 < 1e-9 ? a0 <= b1 + 1e-9 && b0 <= a1 + 1e-9 : a0 < b1 - tolerance && b0 < a1 - tolerance;
     }
 
     public abstract partial class Curve : GeometryObject

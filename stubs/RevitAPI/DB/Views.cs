@@ -568,6 +568,8 @@ namespace Autodesk.Revit.DB
             var element = document.GetElement(elementId);
             if (element is Viewport viewport)
                 viewport.SetBoxCenter(viewport.GetBoxCenter() + translation);
+            else if (element is View view)
+                view.Origin += translation;
             else
                 element.Location.Move(translation);
         }

@@ -13,6 +13,7 @@ using GalvoLio.Revit.SmartAssemblies.TMP.DimensionSystem.Faces;
 using GalvoLio.Utilities;
 using GalvoLio.Utilities.EnumUtils;
 using GalvoLio.WorkshopDrawings.TextNote;
+using TextNote = GalvoLio.WorkshopDrawings.TextNote;
 
 namespace GalvoLio.Revit.SmartAssemblies.TMP.DimensionSystem.GeometryParsing
 {

@@ -2,7 +2,13 @@ using System.Collections.Generic;
 using System.ComponentModel;
 using System.Linq;
 using System.Runtime.CompilerServices;
+using System.IO;
 using System.Xml.Serialization;
+using Autodesk.Revit.DB;
+using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.DimensionMarks;
+using GalvoLio.Utilities.SerializationUtils;
+using GalvoLio.WorkshopDrawings.TextNote;
+using GalvoLio.WorkshopDrawings.TextNote.Settings;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Enumerations;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure;
 using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.Priority;
@@ -53,7 +59,119 @@ namespace GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.DimensioningC
         /// A cut larger than this is taken as an opening.
         /// </summary>
         public double CutIsOpeningIfBiggerThen { get => _cutIsOpeningIfBiggerThen; set => Set(ref _cutIsOpeningIfBiggerThen, value); }
+
+        public const string ConfigFileName = "SmartAssembliesSettings.xml";
+
+        /// <summary>
+        /// The settings kept in the tool's shop-drawing folder; the defaults when none are kept.
+        /// </summary>
+        public static SmartAssembliesSettingsVM GetConfig()
+        {
+            var path = Path.Combine(GLOBAL_PARAMETERS.GetRootFolderOfWorkshopAndDimensioning(), ConfigFileName);
+            return Serializer.DeserializeXml(typeof(SmartAssembliesSettingsVM), path, true, false) as SmartAssembliesSettingsVM ?? new SmartAssembliesSettingsVM();
+        }
+
+        public void Persist()
+        {
+            Serializer.SerializeXml(this, Path.Combine(GLOBAL_PARAMETERS.GetRootFolderOfWorkshopAndDimensioning(), ConfigFileName));
+        }
     }
+
+    public class SplitOnEqualityVM : SettingsVMBase
+    {
+        private bool _splitDimensionsOnEquality;
+
+        public bool SplitDimensionsOnEquality { get => _splitDimensionsOnEquality; set => Set(ref _splitDimensionsOnEquality, value); }
+    }
+
+    /// <summary>
+    /// The order in which the kinds of item are dimensioned, and where the dimensions' notes go.
+    /// </summary>
+    public class DimensionPrioritysVM
+    {
+        public List<PriorityItemOnOff<DimensionableItemType>> Priority { get; set; } = new List<PriorityItemOnOff<DimensionableItemType>>
+        {
+            new PriorityItemOnOff<DimensionableItemType>(1, DimensionableItemType.HorisontalElement, true),
+            new PriorityItemOnOff<DimensionableItemType>(2, DimensionableItemType.OtherHorisontalElement, true),
+            new PriorityItemOnOff<DimensionableItemType>(3, DimensionableItemType.OtherOpenings, true),
+            new PriorityItemOnOff<DimensionableItemType>(4, DimensionableItemType.HorizontalHoleyElement, true),
+            new PriorityItemOnOff<DimensionableItemType>(5, DimensionableItemType.Intersections, true),
+            new PriorityItemOnOff<DimensionableItemType>(6, DimensionableItemType.StandartCut, true),
+            new PriorityItemOnOff<DimensionableItemType>(7, DimensionableItemType.NonStandartCut, true),
+            new PriorityItemOnOff<DimensionableItemType>(8, DimensionableItemType.Reinforcement_Backing, true),
+            new PriorityItemOnOff<DimensionableItemType>(9, DimensionableItemType.WorkingStep, true),
+            new PriorityItemOnOff<DimensionableItemType>(10, DimensionableItemType.PositionCode, true)
+        };
+
+        public NotePositioningSettingsVM NotePositioningSettings { get; set; } = new NotePositioningSettingsVM();
+
+        /// <summary>
+        /// Notes are made for the dimensions, with the marks chosen, of the text note type saved.
+        /// </summary>
+        public bool CreateTextNotes { get; set; } = true;
+        public DimensionMarksVm MarkComments { get; set; } = new DimensionMarksVm();
+        public SavedElementType DimensionTextNoteType { get; set; } = new SavedElementType();
+        public TextNotePosition TextNotePositionType { get; set; } = TextNotePosition.BesideDimension;
+
+        /// <summary>
+        /// The gap between a dimension's end and its note, in paper feet.
+        /// </summary>
+        public double Offset { get; set; }
+    }
+
+    /// <summary>
+    /// An element type kept by its name.
+    /// </summary>
+    public class SavedElementType
+    {
+        public string Name { get; set; } = "";
+
+        /// <summary>
+        /// The document's type of that name; with firstIfMissing the first of its kind when none has it.
+        /// </summary>
+        public T GetSavedType<T>(Document doc, bool firstIfMissing) where T : ElementType
+        {
+            var types = new FilteredElementCollector(doc).OfClass(typeof(T)).Cast<T>().ToList();
+            return types.FirstOrDefault(x => x.Name == Name) ?? (firstIfMissing ? types.FirstOrDefault() : null);
+        }
+    }
+
+    /// <summary>
+    /// Which sides of the dimension notes are underlined, and whether the dimensions' corners are joined.
+    /// </summary>
+    public class NotePositioningSettingsVM : SettingsVMBase
+    {
+        private bool _putNoteUnderlines;
+        private bool _noteUnderlineTop;
+        private bool _noteUnderlineBottom;
+        private bool _noteUnderlineLeft;
+        private bool _noteUnderlineRight;
+        private bool _joinDimensionCorners;
+
+        public bool PutNoteUnderlines { get => _putNoteUnderlines; set => Set(ref _putNoteUnderlines, value); }
+        public bool NoteUnderlineTop { get => _noteUnderlineTop; set => Set(ref _noteUnderlineTop, value); }
+        public bool NoteUnderlineBottom { get => _noteUnderlineBottom; set => Set(ref _noteUnderlineBottom, value); }
+        public bool NoteUnderlineLeft { get => _noteUnderlineLeft; set => Set(ref _noteUnderlineLeft, value); }
+        public bool NoteUnderlineRight { get => _noteUnderlineRight; set => Set(ref _noteUnderlineRight, value); }
+        public bool JoinDimensionCorners { get => _joinDimensionCorners; set => Set(ref _joinDimensionCorners, value); }
+        public bool JoinTopRightCorner { get; set; } = true;
+        public bool JoinTopLeftCorner { get; set; }
+        public bool JoinBottomRightCorner { get; set; } = true;
+        public bool JoinBottomLeftCorner { get; set; }
+        public TextNotePositionSetings TextNotePositionSetings { get; set; } = new TextNotePositionSetings();
+    }
+
+    public class TextNotePositionSetings
+    {
+        public TextNotePlacementMode TextNotePlacementMode { get; set; } = TextNotePlacementMode.Default;
+        public bool DoNotPlaceVerticalTextNotes { get; set; }
+        public bool DeleteVerticalIfJoinedByCornerWithHorizontal { get; set; }
+    }
+}
+
+namespace GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.Priority
+{
+    using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.DimensioningConfig;
 
     /// <summary>
     /// The views of an element, by which its measuring priorities are listed.
@@ -114,54 +232,5 @@ namespace GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.DimensioningC
         public void SettingsChangeed(object sender, PropertyChangedEventArgs e)
         {
         }
-    }
-
-    public class SplitOnEqualityVM : SettingsVMBase
-    {
-        private bool _splitDimensionsOnEquality;
-
-        public bool SplitDimensionsOnEquality { get => _splitDimensionsOnEquality; set => Set(ref _splitDimensionsOnEquality, value); }
-    }
-
-    /// <summary>
-    /// The order in which the kinds of item are dimensioned, and where the dimensions' notes go.
-    /// </summary>
-    public class DimensionPrioritysVM
-    {
-        public List<PriorityItemOnOff<DimensionableItemType>> Priority { get; set; } = new List<PriorityItemOnOff<DimensionableItemType>>
-        {
-            new PriorityItemOnOff<DimensionableItemType>(1, DimensionableItemType.HorisontalElement, true),
-            new PriorityItemOnOff<DimensionableItemType>(2, DimensionableItemType.OtherHorisontalElement, true),
-            new PriorityItemOnOff<DimensionableItemType>(3, DimensionableItemType.OtherOpenings, true),
-            new PriorityItemOnOff<DimensionableItemType>(4, DimensionableItemType.HorizontalHoleyElement, true),
-            new PriorityItemOnOff<DimensionableItemType>(5, DimensionableItemType.Intersections, true),
-            new PriorityItemOnOff<DimensionableItemType>(6, DimensionableItemType.StandartCut, true),
-            new PriorityItemOnOff<DimensionableItemType>(7, DimensionableItemType.NonStandartCut, true),
-            new PriorityItemOnOff<DimensionableItemType>(8, DimensionableItemType.Reinforcement_Backing, true),
-            new PriorityItemOnOff<DimensionableItemType>(9, DimensionableItemType.WorkingStep, true),
-            new PriorityItemOnOff<DimensionableItemType>(10, DimensionableItemType.PositionCode, true)
-        };
-
-        public NotePositioningSettingsVM NotePositioningSettings { get; set; } = new NotePositioningSettingsVM();
-    }
-
-    /// <summary>
-    /// Which sides of the dimension notes are underlined, and whether the dimensions' corners are joined.
-    /// </summary>
-    public class NotePositioningSettingsVM : SettingsVMBase
-    {
-        private bool _putNoteUnderlines;
-        private bool _noteUnderlineTop;
-        private bool _noteUnderlineBottom;
-        private bool _noteUnderlineLeft;
-        private bool _noteUnderlineRight;
-        private bool _joinDimensionCorners;
-
-        public bool PutNoteUnderlines { get => _putNoteUnderlines; set => Set(ref _putNoteUnderlines, value); }
-        public bool NoteUnderlineTop { get => _noteUnderlineTop; set => Set(ref _noteUnderlineTop, value); }
-        public bool NoteUnderlineBottom { get => _noteUnderlineBottom; set => Set(ref _noteUnderlineBottom, value); }
-        public bool NoteUnderlineLeft { get => _noteUnderlineLeft; set => Set(ref _noteUnderlineLeft, value); }
-        public bool NoteUnderlineRight { get => _noteUnderlineRight; set => Set(ref _noteUnderlineRight, value); }
-        public bool JoinDimensionCorners { get => _joinDimensionCorners; set => Set(ref _joinDimensionCorners, value); }
     }
 }
