@@ -48,10 +48,18 @@ public static class VectorUtils
     /// <summary>
     /// As IsVectorsEqualAnySide, comparing the tips of the unit vectors within the tolerance.
     /// </summary>
-    public static bool IsVectorsEqualAnySideByPointCompare(this XYZ a, XYZ b, double tolerance = 1e-6)
+    public static bool IsVectorsEqualAnySideByPointCompare(XYZ a, XYZ b, double tolerance)
     {
         XYZ u = a.Normalize(), v = b.Normalize();
         return u.DistanceTo(v) < tolerance || u.DistanceTo(v.Negate()) < tolerance;
+    }
+}
+
+public static class XYZExtensions
+{
+    public static bool IsVectorsEqualAnySideByPointCompare(this XYZ a, XYZ b)
+    {
+        return VectorUtils.IsVectorsEqualAnySideByPointCompare(a, b, 1e-6);
     }
 }
 

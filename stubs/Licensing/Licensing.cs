@@ -13,6 +13,8 @@ namespace GalvoLio.Licensing
 
         public static bool CheckForSmartSheetsLicense() => Refuse("SmartSheets");
 
+        public static bool CheckForSmartAssembliesLicense() => Refuse("SmartAssemblies");
+
         private static bool Refuse(string product)
         {
             LicencingValidation.Message = "No valid licence for " + product + " was found.";

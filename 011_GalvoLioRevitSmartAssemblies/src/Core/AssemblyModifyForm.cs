@@ -15,7 +15,6 @@ using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ExtendedData;
 using GalvoLio.Revit.FramingExtensions4D.Classes.XmlConfigurations;
 using GalvoLio.Revit.FramingDimensioning.DataAccess.Repositories;
 using GalvoLio.Revit.SmartAssemblies.Forms.Controls;
-using GalvoLio.Revit.SmartAssemblies.Migrate2014;
 using GalvoLio.Utilities.Extensions;
 using Autodesk.Revit.DB;
 using Autodesk.Revit.UI;

@@ -12,7 +12,7 @@ using GalvoLio.Revit.Extentions.GravityPoint;
 using GalvoLio.Revit.Extentions.Utilities;
 using GalvoLio.Revit.FramingDimensioning.DataAccess.Repositories;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Utils.SmartAssemblySpecific;
-using GalvoLio.Revit.FramingExtensions4D.Classes.Selection;
+using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.AssemblyPartialUpdate;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ExtendedData;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.Managers.xx;

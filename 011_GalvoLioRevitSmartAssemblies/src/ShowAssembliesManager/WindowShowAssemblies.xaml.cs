@@ -1,5 +1,4 @@
 using Tallenex.Mui;
-using GalvoLio.CollectionExtensions;
 using GalvoLio.ElementExtentions;
 using GalvoLio.ElementUtils;
 using GalvoLio.Global;

@@ -1,5 +1,4 @@
 using Tallenex.Mui;
-using GalvoLio.CollectionExtensions;
 using GalvoLio.ElementUtils;
 using GalvoLio.Revit.Extentions.BIDGUI.ElementViewController;
 using GalvoLio.Revit.Extentions.Utilities;

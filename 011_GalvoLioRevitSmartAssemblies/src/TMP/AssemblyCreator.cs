@@ -8,7 +8,6 @@ using GalvoLio.Revit.FramingDimensioning.DataAccess.Repositories;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.CreateUpdate;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Services;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Utils;
-using GalvoLio.Revit.FramingExtensions4D.Classes.Selection;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Views.MakeshiftAssembly;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.AssemblyPartialUpdate;
@@ -21,7 +20,6 @@ using GalvoLio.Revit.SmartAssemblies.Classes;
 using GalvoLio.Utilities.Extensions;
 using GalvoLio.Revit.SmartAssemblies.TMP.Rebars;
 using GalvoLio.Revit.Extentions.Utilities;
-using GalvoLio.ElementUtils.StorageClasses;
 using GalvoLio.ElementUtils;
 using GalvoLio.ElementExtentions;
 
@@ -29,30 +27,20 @@ using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ViewManagement.ViewerManagement;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ViewManagement;
 
-using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.Wall.Units.Common;
-using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ViewManagement.Common;
-using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ViewManagement.DetailView;
 
 
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.Managers;
-using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.Scheduling;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ViewManagement;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.AssemblyPartialUpdate;
-using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.Sheets;
-using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ViewManagement.GeneralManagement;
 
-using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.Detailing;
-using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.Wall_V2;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.Managers.xx;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.AssemblyPartialUpdate;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Utils;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.CreateUpdate;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Views.Annotations;
-using GalvoLio.Revit.FramingExtensions4D.Classes.Selection;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Services;
 using GalvoLio.Revit.FramingExtensions4D.Forms.AssemblyErrorReport;
-using GalvoLio.Revit.FramingExtensions4D.Forms.LireFormExtendedTester;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Views;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.CreateUpdate;
 using GalvoLio.Revit.SmartAssemblies.Classes;
@@ -62,7 +50,6 @@ using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure;
 using GalvoLio.WorkshopDrawings.Model;
 using GalvoLio.WorkshopDrawings.Assembly.Log;
-using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.AssemblyServies;
 
 #endregion
 
@@ -168,7 +155,7 @@ namespace GalvoLio.Revit.SmartAssemblies.TMP
                       dimensionManager._tr = tr;
                       Element mainElement = AssemblyUtils.GetMainElementOfAssembly(instance, out List<Element> assemblyFraming);
                       dimensionManager.SetAllMeasureRuleConfigs(_allMeasureRuleConfigs);
-                      dimensionManager.CreateDimensionsAndTags(_conf, assemblyFraming, mainElement, allViews, instance, true);
+                      dimensionManager.CreateDimensionsAndTags(_conf, assemblyFraming, mainElement, allViews, instance, true, false);
 
                       if(config.ShrinkViewers)
                       {

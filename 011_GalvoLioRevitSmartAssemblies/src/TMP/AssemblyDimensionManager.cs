@@ -13,21 +13,16 @@ using System.Collections.Generic;
 using GalvoLio.Revit.Extentions;
 
 
-using GalvoLio.GlobalConstants;
 
 using GalvoLio.Revit.UnitUtilities;
 
 using static GalvoLio.ProgressBar.Progress;
 using GalvoLio.Revit.FramingExtensions4D;
-using GalvoLio.GeometryAnalyzer.WallUtilities;
-using GalvoLio.Revit.FramingExtensions4D.Helpers;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Dimensions;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Manager;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Measure;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Measure.ElementMeasurers;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Services;
-using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.SmartViews;
-using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure.CutLocator;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model;
 using System;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly;
@@ -36,11 +31,8 @@ using GalvoLio.Revit.FramingExtensions4D.Classes.Dimensions.SmartDimensionsInteg
 using GalvoLio.Revit.SmartAssemblies.TMP.DimensionSystem;
 using GalvoLio.Utilities;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule;
-using GalvoLio.Revit.FramingExtensions4D.Classes.Dimensions.Tags;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Framing.FramingServices;
-using GalvoLio.Revit.FramingExtensions4D.Classes.Framing.Services.SmartTags3D;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop;
-using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.VM;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.AssemblyPartialUpdate;
 using GalvoLio.Revit.FramingDimensioning.DataAccess.EntityRepository;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.DTOs;
@@ -49,7 +41,6 @@ using GalvoLio.Revit.FramingDimensioning.DataAccess.Repositories;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Geometry.Utilities;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.Managers.xx;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.SmartTags;
-using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ViewTemplates;
 
 namespace GalvoLio.Revit.SmartAssemblies.TMP
 {

@@ -1,7 +1,6 @@
 using Autodesk.Revit.DB;
 using Autodesk.Revit.DB.Structure;
 using Autodesk.Revit.UI;
-using GalvoLio.Common.Enums.ElementGravityParameterValue;
 using GalvoLio.ElementExtentions;
 using GalvoLio.ElementUtils;
 using GalvoLio.Revit.Extentions.GravityPoint;
@@ -11,19 +10,14 @@ using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure
 using GalvoLio.Revit.Extentions;
 using GalvoLio.Revit.FramingExtensions4D;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly;
-using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.AssemblyElementDescription;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Manager;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.CreateUpdate;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Utils;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Utils.SmartAssemblySpecific;
-using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.View;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Views;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Views.Annotations;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Views.MakeshiftAssembly;
-using GalvoLio.Revit.FramingExtensions4D.Classes.Views.Templates;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop;
-using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.AssemblyParameters;
-using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.AssemblyParameters.SheetManagement;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.AssemblyPartialUpdate;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ExtendedData;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.Helpers;
@@ -32,26 +26,19 @@ using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.Managers.xx;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ViewManagement;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ViewManagement.Rotate;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ViewManagement.ViewerManagement;
-using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ViewManagement.ViewSectionManagment.ViewSectionSplit;
 using GalvoLio.Revit.FramingExtensions4D.Classes.XmlConfigurations;
 using GalvoLio.Revit.FramingExtensions4D.Forms.AssemblyErrorReport;
 using GalvoLio.Revit.SmartAssemblies.Classes.GravityAndMass;
 using GalvoLio.Revit.SmartAssemblies.Classes.GravityAndMass.NoSolidRebars;
 using GalvoLio.Revit.SmartAssemblies.Core;
 using GalvoLio.Revit.FramingExtensions4D.Forms;
-using GalvoLio.Revit.FramingExtensions4D.Forms.DimensionPanel;
-using GalvoLio.Revit.SmartAssemblies.TMP.SmartAssmeblyTag;
 using GalvoLio.Revit.SmartAssemblies.TMP.Rebars;
 using GalvoLio.Revit.SmartAssemblies.Classes;
-using GalvoLio.Revit.SmartAssemblies.Structures.StructFramingExtensions4D;
 using GalvoLio.WorkshopDrawings;
 using GalvoLio.WorkshopDrawings.Assembly;
 using GalvoLio.WorkshopDrawings.Assembly.Log;
 using GalvoLio.WorkshopDrawings.Model;
-using GalvoLio.WorkshopDrawings.Tag;
-using GalvoLio.WorkshopDrawings.TakeOffAssembly;
 using Autodesk.Revit.Attributes;
-using Autodesk.Revit.DB.Mechanical;
 using Autodesk.Revit.UI.Selection;
 using Brite.Controls;
 using System;
@@ -68,7 +55,6 @@ using Progress = GalvoLio.ProgressBar.Progress;
 using Tallenex.Mui;
 using GalvoLio.Repository;
 using GalvoLio.Repository.Configuration;
-using GalvoLio.Common.Constants;
 using System.Windows.Media.Imaging;
 
 namespace GalvoLio.Revit.SmartAssemblies.TMP
@@ -442,7 +428,7 @@ namespace GalvoLio.Revit.SmartAssemblies.TMP
                         _tr = tr
                     };
 
-                    assemblyDimensionManager.CreateDimensionsAndTags(conf, members, mainAssemblyElement, allViewsToDimension, assembly, forceAllSectionsIfPersitedFails: true, false, updateByDc, updateSettings);
+                    assemblyDimensionManager.CreateDimensionsAndTags(conf, members, mainAssemblyElement, allViewsToDimension, assembly, true, false, updateByDc, updateSettings);
 
                     // 5.1. As we do multipassembly update after we created new View, transaction closes.
                     try

@@ -1,4 +1,3 @@
-using GalvoLio.CollectionExtensions;
 using GalvoLio.ElementExtentions;
 using GalvoLio.ElementUtils;
 using GalvoLio.LoggingUtility;

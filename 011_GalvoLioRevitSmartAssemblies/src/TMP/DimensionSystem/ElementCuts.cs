@@ -1,9 +1,6 @@
 using GalvoLio.Geometry;
 using GalvoLio.Geometry.DataClasses;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure.CutParser.Model;
-using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure.Info;
-using GalvoLio.Revit.SmartAssemblies.Model.Cuts.Lib;
-using GalvoLio.Revit.SmartAssemblies.TMP.DimensionSystem.CDNData;
 using GalvoLio.Revit.SmartAssemblies.TMP.DimensionSystem.Edges;
 using GalvoLio.Utilities;
 using GalvoLio.WorkshopDrawings.TextNote;

@@ -1,5 +1,4 @@
 using Autodesk.Revit.DB;
-using GalvoLio.CollectionExtensions;
 using GalvoLio.Utilities.Extensions;
 
 namespace GalvoLio.Revit.SmartAssemblies.TMP.DimensionSystem

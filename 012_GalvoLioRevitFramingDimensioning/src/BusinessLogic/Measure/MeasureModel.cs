@@ -18,7 +18,10 @@ namespace GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model
         Frming_DIMENSION_ALONG_SHAPE,
         Frming_DIMENSION_ACROSS_SHAPE
     }
+}
 
+namespace GalvoLio.Revit.FramingDimensioning.BusinessLogic.Measure
+{
     /// <summary>
     /// The settings of the dimensioning rule a dimension was made by: whether it is a total, and its note.
     /// </summary>
@@ -55,22 +58,6 @@ namespace GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model
         /// </summary>
         public string Id { get; set; }
     }
-}
-
-namespace GalvoLio.Revit.FramingDimensioning.BusinessLogic.Measure
-{
-    /// <summary>
-    /// A dimension of a dimensioning rule, and how it is measured.
-    /// </summary>
-    public class DimensionMeasure
-    {
-        public Measurement Measurement { get; set; } = new Measurement();
-    }
-
-    public class Measurement
-    {
-        public bool CreateTextNotes { get; set; } = true;
-    }
 
     /// <summary>
     /// Reads the rule settings a dimension keeps (those a dimensioning rule wrote on it); null for any other.
@@ -101,6 +88,22 @@ namespace GalvoLio.Revit.FramingDimensioning.BusinessLogic.Measure
                 }
             };
         }
+    }
+}
+
+namespace GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.DTOs
+{
+    /// <summary>
+    /// A dimension of a dimensioning rule, and how it is measured.
+    /// </summary>
+    public class DimensionMeasure
+    {
+        public Measurement Measurement { get; set; } = new Measurement();
+    }
+
+    public class Measurement
+    {
+        public bool CreateTextNotes { get; set; } = true;
     }
 }
 
@@ -269,6 +272,11 @@ namespace GalvoLio.WorkshopDrawings.TextNote.TextNoteFormula
                 .Replace("{Text}", text ?? "");
         }
     }
+}
+
+namespace GalvoLio.WorkshopDrawings.TextNote
+{
+    using GalvoLio.WorkshopDrawings.TextNote.TextNoteFormula;
 
     public class TextNoteFormuleEvaluatorFactory
     {

@@ -22,7 +22,7 @@ namespace GalvoLio.Revit.FramingExtensions4D.Classes.Dimensions
         /// with avoidOverlap a tag whose head would cover another is moved up until it does not. The tags join the group.
         /// </summary>
         public static List<IndependentTag> CreateTags(Document doc, View view, TagMode tagMode, bool addLeader, TagOrientation orientation, List<Element> elements, bool tagNestedElements,
-            Func<Element, XYZ> headPosition, ref List<Outline> occupied, SmartTags.ViewTagGroupsPersister groups, bool placeAbove, bool placeBelow, bool avoidOverlap)
+            Func<Element, XYZ> headPosition, ref List<Outline> occupied, WorkShop.SmartTags.ViewTagGroupsPersister groups, bool placeAbove, bool placeBelow, bool avoidOverlap)
         {
             var tags = new List<IndependentTag>();
             var toTag = tagNestedElements ? elements.SelectMany(x => new[] { x }.Concat((x as FamilyInstance)?.GetSubComponentIds().Select(doc.GetElement) ?? Enumerable.Empty<Element>())).ToList() : elements;
@@ -46,7 +46,7 @@ namespace GalvoLio.Revit.FramingExtensions4D.Classes.Dimensions
                 occupied.Add(new Outline(head - half, head + half));
                 tags.Add(tag);
             }
-            groups?.Add(SmartTags.ViewTagGroupsPersister.ElementTagsGroup, tags.Select(x => x.Id));
+            groups?.Add(WorkShop.SmartTags.ViewTagGroupsPersister.ElementTagsGroup, tags.Select(x => x.Id));
             groups?.Persist();
             return tags;
         }

@@ -7,7 +7,7 @@ using Autodesk.Revit.UI.Selection;
 using GalvoLio.ElementUtils;
 using GalvoLio.Revit.Extentions.Utilities;
 
-namespace GalvoLio.Revit.FramingExtensions4D.Classes.Selection
+namespace GalvoLio.Revit.FramingExtensions4D.Classes.Assembly
 {
     /// <summary>
     /// The assemblies the user means: those of the selected elements, else those of the elements the user picks.

@@ -1,8 +1,6 @@
-using GalvoLio.CollectionExtensions;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure.CutParser.Model;
 using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.DimensioningConfig;
-using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.Gutter.Classes;
 using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.Priority;
 using GalvoLio.WorkshopDrawings.TextNote;
 using GalvoLio.WorkshopDrawings.TextNote.TextNoteFormula.TextNoteFormultmp;

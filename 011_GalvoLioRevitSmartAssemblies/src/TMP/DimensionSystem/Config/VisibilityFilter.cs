@@ -1,9 +1,7 @@
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure.CutParser.Model;
 using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.Priority;
-using GalvoLio.Revit.SmartAssemblies.TMP.ToExtensions;
 using GalvoLio.Utilities.EnumUtils;
 using GalvoLio.WorkshopDrawings.TextNote;
-using ApiObjects;
 using Autodesk.Revit.DB;
 using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies;
 

@@ -1,16 +1,12 @@
 using GalvoLio.Common.ValueProviders.Interfaces;
-using GalvoLio.GlobalConstants;
-using GalvoLio.Licensing.Interceptors.Attributes;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Manager;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Measure;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure.CutParser.Model;
 using GalvoLio.Revit.FramingDimensioning.DataAccess.Repositories;
 using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.DimensioningConfig;
-using GalvoLio.Revit.SmartTags.SmartTags.Simple.Draw;
 using GalvoLio.Utilities.EnumUtils;
 using GalvoLio.WorkshopDrawings.TextNote;
-using GalvoLio.Wpf.Security.Attributes;
 using Autodesk.Revit.DB;
 using System;
 using System.Collections.Generic;

@@ -1,7 +1,6 @@
 using GalvoLio.Geometry.DataClasses;
 using Autodesk.Revit.DB;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure;
-using GalvoLio.GeometryAnalyzer.DataClasses;
 using GalvoLio.Geometry;
 
 namespace GalvoLio.Revit.SmartAssemblies.TMP.DimensionSystem.HostedElements.Comparers

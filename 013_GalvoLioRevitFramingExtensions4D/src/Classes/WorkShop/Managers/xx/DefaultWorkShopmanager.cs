@@ -1,4 +1,5 @@
 using System;
+using Autodesk.Revit.DB;
 using GalvoLio.Repository.Configuration;
 
 namespace GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.Managers.xx
@@ -10,6 +11,18 @@ namespace GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.Managers.xx
     [Serializable]
     public class DefaultWorkShopmanager : IConfigurationItem
     {
+        public DefaultWorkShopmanager()
+        {
+        }
+
+        /// <summary>
+        /// A configuration whose views take the view templates of the document.
+        /// </summary>
+        public DefaultWorkShopmanager(Document doc)
+        {
+            AssemblyViewsConfig.SetAllViewTemplates(doc);
+        }
+
         public string ConfigurationName { get; set; } = "";
 
         public DateTime Date { get; set; } = DateTime.Now;
