@@ -15,6 +15,8 @@ namespace GalvoLio.Licensing
 
         public static bool CheckForSmartAssembliesLicense() => Refuse("SmartAssemblies");
 
+        public static bool CheckForSmartDimensionsLicense() => Refuse("SmartDimensions");
+
         private static bool Refuse(string product)
         {
             LicencingValidation.Message = "No valid licence for " + product + " was found.";

@@ -323,6 +323,9 @@ namespace Autodesk.Revit.DB
         internal readonly List<Parameter> _parameters = new List<Parameter>();
         internal readonly List<IList<IList<XYZ>>> _faces = new List<IList<IList<XYZ>>>();
 
+        /// <summary>The loops of the element's faces: those of the model file, or those an element computes from its shape.</summary>
+        internal virtual IList<IList<IList<XYZ>>> FaceLoops => _faces;
+
         internal Element() { }
 
         public ElementId Id { get; internal set; }
@@ -379,23 +382,23 @@ namespace Autodesk.Revit.DB
         /// <summary>The element's faces as one solid; faces get references when asked for.</summary>
         public GeometryElement get_Geometry(Options options)
         {
-            if (_faces.Count == 0)
+            if (FaceLoops.Count == 0)
                 return null;
             return new GeometryElement(new GeometryObject[] { new Solid(GetFaces()) });
         }
 
         public GeometryObject GetGeometryObjectFromReference(Reference reference) =>
-            reference.FaceIndex >= 0 && reference.FaceIndex < _faces.Count ? GetFaces()[reference.FaceIndex] : null;
+            reference.FaceIndex >= 0 && reference.FaceIndex < FaceLoops.Count ? GetFaces()[reference.FaceIndex] : null;
 
         /// <summary>The faces of the element's solid, the same ones until its shape or material changes.</summary>
         internal IList<Face> GetFaces()
         {
             var material = (get_Parameter(BuiltInParameter.STRUCTURAL_MATERIAL_PARAM) ?? Document?.GetElement(GetTypeId())?.get_Parameter(BuiltInParameter.STRUCTURAL_MATERIAL_PARAM))?.AsElementId()
                 ?? ElementId.InvalidElementId;
-            var shape = string.Join(";", _faces.SelectMany(f => f.SelectMany(l => l)).Select(p => p.ToText())) + "|" + material.Value;
+            var shape = string.Join(";", FaceLoops.SelectMany(f => f.SelectMany(l => l)).Select(p => p.ToText())) + "|" + material.Value;
             if (_solidFaces == null || _solidShape != shape)
             {
-                _solidFaces = PlanarFace.SolidFaces(Id, _faces);
+                _solidFaces = PlanarFace.SolidFaces(Id, FaceLoops);
                 foreach (var face in _solidFaces)
                     face.MaterialElementId = material;
                 _solidShape = shape;

@@ -24,7 +24,7 @@ Namespace Tallenex.Mui.Forms
         ''' <summary>
         ''' The title is set before the Load handlers run, so a handler may still replace it.
         ''' </summary>
-        Protected Overrides Sub OnLoad(e As EventArgs)
+        Protected Overrides Sub OnLoad(ByVal e As EventArgs)
             SetMuiText()
             MyBase.OnLoad(e)
         End Sub
@@ -38,7 +38,7 @@ Namespace Tallenex.Mui.Forms
             MuiRefreshControls(Me)
         End Sub
 
-        Private Sub MuiRefreshControls(container As Control)
+        Private Sub MuiRefreshControls(ByVal container As Control)
             For Each ctrl As Control In container.Controls
                 If TypeOf ctrl Is MuiControlInterface Then CType(ctrl, MuiControlInterface).MuiRefresh()
                 MuiRefreshControls(ctrl)
@@ -49,7 +49,7 @@ Namespace Tallenex.Mui.Forms
             GuiRefreshControls(Me)
         End Sub
 
-        Private Sub GuiRefreshControls(container As Control)
+        Private Sub GuiRefreshControls(ByVal container As Control)
             For Each ctrl As Control In container.Controls
                 If TypeOf ctrl Is GuiControlInterface Then CType(ctrl, GuiControlInterface).GuiRefresh()
                 GuiRefreshControls(ctrl)
@@ -66,7 +66,7 @@ Namespace Tallenex.Mui.Forms
             Return GuiCheckControls(Me, showError, ignoreSoftLimits, ignoreReadOnly)
         End Function
 
-        Private Function GuiCheckControls(container As Control, showError As Boolean, ignoreSoftLimits As Boolean, ignoreReadOnly As Boolean) As Boolean
+        Private Function GuiCheckControls(ByVal container As Control, ByVal showError As Boolean, ByVal ignoreSoftLimits As Boolean, ByVal ignoreReadOnly As Boolean) As Boolean
             Dim result As Boolean = True
             For Each ctrl As Control In container.Controls
                 If TypeOf ctrl Is GuiControlInterface Then
@@ -85,7 +85,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiName
             End Get
             Set
-                m_MuiName = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiName = ""
+                Else
+                    m_MuiName = Value.Trim()
+                End If
                 SetMuiText()
             End Set
         End Property
@@ -96,7 +100,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiVariant
             End Get
             Set
-                m_MuiVariant = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiVariant = ""
+                Else
+                    m_MuiVariant = Value.Trim()
+                End If
                 SetMuiText()
             End Set
         End Property
@@ -110,7 +118,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiResource
             End Get
             Set
-                m_MuiResource = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiResource = ""
+                Else
+                    m_MuiResource = Value.Trim()
+                End If
                 SetMuiText()
             End Set
         End Property
@@ -121,7 +133,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiFormat
             End Get
             Set
-                m_MuiFormat = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiFormat = ""
+                Else
+                    m_MuiFormat = Value.Trim()
+                End If
                 If Not m_MuiFormat.Contains(m_MuiFormat_Default) Then m_MuiFormat = m_MuiFormat_Default
                 SetMuiText()
             End Set
@@ -133,7 +149,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiArg0
             End Get
             Set
-                m_MuiArg0 = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiArg0 = ""
+                Else
+                    m_MuiArg0 = Value.Trim()
+                End If
                 SetMuiText()
             End Set
         End Property
@@ -144,7 +164,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiArg1
             End Get
             Set
-                m_MuiArg1 = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiArg1 = ""
+                Else
+                    m_MuiArg1 = Value.Trim()
+                End If
                 SetMuiText()
             End Set
         End Property
@@ -155,7 +179,11 @@ Namespace Tallenex.Mui.Forms
                 Return m_MuiArg2
             End Get
             Set
-                m_MuiArg2 = If(Value, "").Trim()
+                If Value Is Nothing Then
+                    m_MuiArg2 = ""
+                Else
+                    m_MuiArg2 = Value.Trim()
+                End If
                 SetMuiText()
             End Set
         End Property
