@@ -74,3 +74,41 @@ namespace GalvoLio.Repository.Repositories.Implementations
         }
     }
 }
+
+namespace GalvoLio.Repository.Configuration
+{
+    /// <summary>
+    /// The default configuration's name as one repository file keeps it; Persist writes it back into the file.
+    /// </summary>
+    public class PersistableDefaultConfigInfo : DefaultConfigInfo
+    {
+        private readonly string _path;
+
+        public PersistableDefaultConfigInfo(string path)
+        {
+            _path = path;
+            var name = File.Exists(path) ? System.Xml.Linq.XDocument.Load(path).Root?.Element(nameof(DefaultConfigInfo))?.Element(nameof(ConfigurationName))?.Value : null;
+            ConfigurationName = name ?? "";
+        }
+
+        public void Persist()
+        {
+            if (!File.Exists(_path))
+                return;
+            var document = System.Xml.Linq.XDocument.Load(_path);
+            var info = document.Root.Element(nameof(DefaultConfigInfo));
+            if (info == null)
+                document.Root.Add(info = new System.Xml.Linq.XElement(nameof(DefaultConfigInfo)));
+            info.SetElementValue(nameof(ConfigurationName), ConfigurationName);
+            document.Save(_path);
+        }
+    }
+
+    public static class DefaultConfigurationNameProvider
+    {
+        public static PersistableDefaultConfigInfo GetDefaultConfigInfo(string repositoryPath)
+        {
+            return new PersistableDefaultConfigInfo(repositoryPath);
+        }
+    }
+}

@@ -25,6 +25,7 @@ namespace Autodesk.Revit.DB
         OST_Materials = -2000700,
         OST_TextNotes = -2000300,
         OST_Tags = -2005003,
+        OST_RasterImages = -2000560,
         OST_ScheduleGraphics = -2000570,
         OST_Casework = -2001000,
         OST_MechanicalEquipment = -2001140,
