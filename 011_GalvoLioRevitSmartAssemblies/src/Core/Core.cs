@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.IO;
 using System.Linq;
 using Autodesk.Revit.DB;
 using Autodesk.Revit.UI;
@@ -11,8 +12,10 @@ using GalvoLio.ProgressBar;
 using GalvoLio.Revit.Extentions.GravityPoint;
 using GalvoLio.Revit.Extentions.Utilities;
 using GalvoLio.Revit.FramingDimensioning.DataAccess.Repositories;
+using GalvoLio.Revit.FramingExtensions4D;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Utils.SmartAssemblySpecific;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Assembly;
+using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.AssemblyPartialUpdate;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ExtendedData;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.Managers.xx;
@@ -72,9 +75,15 @@ namespace GalvoLio.Revit.SmartAssemblies.Core
             Result = Result.Failed;
             CoreStatic.UiAppStatic = UiApp;
             CommonUiApplication.Application = UiApp;
+            GLOBAL_SETTINGS.IsSmartAssembliesTool = true;
+            AssemblyViewConfigItem.ViewTypeReader = AssemblyViewTypeInfo.GetAssemblyViewType;
+            AssemblyViewConfigItem.ViewTypeWriter = AssemblyViewTypeInfo.SetAssemblyViewType;
             CalledFromCLT?.Invoke();
             UIDocument uiDoc = UiApp.ActiveUIDocument;
             Document doc = uiDoc.Document;
+            if (string.IsNullOrEmpty(ConfigAppDomain.GetComponentLibaryPath()))
+                ConfigAppDomain.SetComponentLibaryPath(Path.Combine(Path.GetDirectoryName(typeof(Core).Assembly.Location), "Library"));
+            LibraryUtilities.GetLibraryLocation(doc.DisplayUnitSystem, ConfigAppDomain.GetComponentLibaryPath(), true);
             try
             {
                 switch (Action)
@@ -93,14 +102,14 @@ namespace GalvoLio.Revit.SmartAssemblies.Core
                         Result = Dissasemble(uiDoc);
                         break;
                     case ActionShowAssemblies:
-                        new ShowManager().ShowFloatingMenu(UiApp, Localization.GetString("FormShowAssemblies", "Show Assemblies"));
+                        ShowAssemblies(UiApp);
                         Result = Result.Succeeded;
                         break;
                     case ActionPartialUpdate:
                         Result = PartialUpdate(UiApp);
                         break;
                     case ActionRebarImagesOptions:
-                        ImageGeneratorOptionsSevice.ShowConfigurationWindow();
+                        ShowRebarImagesOptions();
                         Result = Result.Succeeded;
                         break;
                 }
@@ -110,6 +119,19 @@ namespace GalvoLio.Revit.SmartAssemblies.Core
                 Console.WriteLine("[SmartAssemblies] " + Action + ": " + ex.Message);
                 Result = Result.Failed;
             }
+        }
+
+        /// <summary>
+        /// The Show Assemblies window (WPF: the windows are touched only here, so that the other commands run where WPF does not).
+        /// </summary>
+        private static void ShowAssemblies(UIApplication uiApp)
+        {
+            new ShowManager().ShowFloatingMenu(uiApp, Localization.GetString("FormShowAssemblies", "Show Assemblies"));
+        }
+
+        private static void ShowRebarImagesOptions()
+        {
+            ImageGeneratorOptionsSevice.ShowConfigurationWindow();
         }
 
         /// <summary>

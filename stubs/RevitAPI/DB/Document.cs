@@ -62,9 +62,14 @@ namespace Autodesk.Revit.DB
             element.Id = new ElementId(_nextId++);
             element.Document = this;
             _elements[element.Id.Value] = element;
+            ApplyBindings(element);
+            return element;
+        }
+
+        internal void ApplyBindings(Element element)
+        {
             foreach (var binding in _bindings.Where(b => b.Category == element.Category?.BuiltInCategory && element.LookupParameter(b.Name) == null))
                 element.AddParameter(binding.Name, binding.StorageType, null);
-            return element;
         }
 
         /// <summary>The project parameters: the elements of the category have them, new ones too.</summary>

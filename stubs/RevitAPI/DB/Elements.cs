@@ -119,6 +119,7 @@ namespace Autodesk.Revit.DB
     {
         private static readonly Dictionary<BuiltInParameter, string> Labels = new Dictionary<BuiltInParameter, string>
         {
+            { BuiltInParameter.ALL_MODEL_MARK, "Mark" },
             { BuiltInParameter.VIEW_DISCIPLINE, "Discipline" },
             { BuiltInParameter.VIEW_TYPE_SCHEDULES, "View Type" },
             { BuiltInParameter.VIEW_DESCRIPTION, "Title on Sheet" },

@@ -140,7 +140,11 @@ namespace Autodesk.Revit.DB
             foreach (var entity in xml.Elements("entity"))
             {
                 var fields = entity.Elements("field").ToList();
-                _entities[Guid.Parse((string)entity.Attribute("schema"))] = new Entity(null,
+                var guid = Guid.Parse((string)entity.Attribute("schema"));
+                // A model knows the schemas of the data it keeps, as a Revit document does.
+                if (Schema.Lookup(guid) == null)
+                    Schema.Register(new Schema(guid, ""));
+                _entities[guid] = new Entity(null,
                     fields.Where(f => f.Attribute("value") != null).ToDictionary(f => (string)f.Attribute("name"), f => (string)f.Attribute("value")),
                     fields.Where(f => f.Attribute("value") == null).ToDictionary(f => (string)f.Attribute("name"),
                         f => f.Elements("item").ToDictionary(i => (string)i.Attribute("key"), i => (string)i.Attribute("value"))));

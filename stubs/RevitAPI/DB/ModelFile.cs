@@ -36,6 +36,8 @@ namespace Autodesk.Revit.DB
             foreach (var xml in model.Elements("binding"))
                 document._bindings.Add(((string)xml.Attribute("name"), (BuiltInCategory)Enum.Parse(typeof(BuiltInCategory), (string)xml.Attribute("category")),
                     (StorageType)Enum.Parse(typeof(StorageType), (string)xml.Attribute("storage") ?? "String")));
+            foreach (var element in document.Elements)
+                document.ApplyBindings(element);
         }
 
         public static XElement Write(Document document)
