@@ -4,6 +4,7 @@ using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Enumerations;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure;
 using GalvoLio.Revit.FramingExtensions4D.Forms;
 using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.DimensioningConfig;
+using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.Priority;
 using Xunit;
 
 namespace GalvoLio.Revit.FramingExtensions4D.Tests;

@@ -390,10 +390,25 @@ namespace GalvoLio.Revit.SmartAssemblies.Core
         /// </summary>
         public static void ChangeTo(List<AssemblyInstance> assemblies, ISmartDimensionsAvailableParameterFilters documentParameterProvider)
         {
+            if (assemblies.Count == 0)
+                return;
             var form = InitWorkshopDrawingForm("", sdcEditOnly: false);
-            if (form.ShowDialog() == true && form.SelectedConfiguration != null)
+            if (form.ShowDialog() != true || form.SelectedConfiguration == null)
+                return;
+            DefaultWorkShopmanager conf = form.SelectedConfiguration;
+            if (!assemblies[0].Document.IsModifiable)
             {
-                UpdateTo(assemblies, form.SelectedConfiguration, documentParameterProvider, null, false, true, true);
+                UpdateTo(assemblies, conf, documentParameterProvider, null, false, true, true);
+                return;
+            }
+            // Asked by an update, inside its transaction, where Revit starts no other one: the assemblies take the
+            // configuration and are updated by it there.
+            foreach (var assembly in assemblies)
+            {
+                AssemblyInfo.DeleteField(assembly, AssemblyPersistence.ConfigurationFieldName);
+                AssemblyInfo info = AssemblyInfo.Get(assembly);
+                new AssemblyInfo(info?.Updated ?? DateTime.Now, info?.ConfigurationDate ?? DateTime.MinValue, conf.ConfigurationName, info?.DimensioningConfigurationId ?? "-1").Persist(assembly);
+                AssmeblyUpdater.Update(assembly, null, documentParameterProvider);
             }
         }
 

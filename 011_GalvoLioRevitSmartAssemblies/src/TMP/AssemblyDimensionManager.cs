@@ -62,7 +62,7 @@ namespace GalvoLio.Revit.SmartAssemblies.TMP
         public List<MeasureConfiguration> AllMeasureRuleConfigs;
 
 
-        public void SetAllMeasureRuleConfigs(List<MeasureConfiguration> allMeasureRuleConfigs) { }
+        public void SetAllMeasureRuleConfigs(List<MeasureConfiguration> allMeasureRuleConfigs) { AllMeasureRuleConfigs = allMeasureRuleConfigs; }
 
 
         public AssemblyDimensionManager(ISmartDimensionsAvailableParameterFilters documentParameterProvider)

@@ -181,7 +181,7 @@ namespace GalvoLio.Revit.SmartAssemblies.TMP
             info = AssemblyInfo.Get(assembly);
             if (assemblyInstanceConfig == null)
             {
-                if(string.IsNullOrWhiteSpace(info.ConfigurationName))
+                if(string.IsNullOrWhiteSpace(info?.ConfigurationName))
                 {
                     return assemblyInstanceConfig;
                 }

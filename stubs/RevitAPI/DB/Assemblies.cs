@@ -45,6 +45,8 @@ namespace Autodesk.Revit.DB
             get => (Document?.GetElement(GetTypeId()) as AssemblyType)?.Name ?? base.Name;
             set
             {
+                if (!NamingUtils.IsValidName(value))
+                    throw new Exceptions.ArgumentException("The name '" + value + "' contains prohibited characters.");
                 var type = Document?.GetElement(GetTypeId()) as AssemblyType;
                 if (type == null)
                 {
@@ -257,5 +259,11 @@ namespace Autodesk.Revit.DB
     public partial class Element
     {
         public ElementId AssemblyInstanceId { get; internal set; } = ElementId.InvalidElementId;
+    }
+
+    /// <summary>Revit's rule for the names of elements: not empty, and none of the characters \ : { } [ ] | ; &lt; &gt; ? ` ~.</summary>
+    public static class NamingUtils
+    {
+        public static bool IsValidName(string name) => !string.IsNullOrEmpty(name) && name.IndexOfAny("\\:{}[]|;<>?`~".ToCharArray()) < 0;
     }
 }

@@ -49,12 +49,14 @@ namespace GalvoLio.Revit.FramingExtensions4D.Classes.Assembly
     public static class AssemblyViewExtensions
     {
         /// <summary>
-        /// The type the view was made as by the assembly tools; null for a view they did not make.
+        /// The type the view was made as from an item of the assembly view configuration; null for a view the tools
+        /// did not make so, among them the assembly's sheet and level view, which no item makes.
         /// </summary>
         public static RevitAssemblyViewType? GetPersisted(this View view)
         {
             var viewType = AssemblyViewConfigItem.GetViewType(view);
-            return viewType == RevitAssemblyViewType.None ? (RevitAssemblyViewType?)null : viewType;
+            return viewType == RevitAssemblyViewType.None || viewType == RevitAssemblyViewType.AssemblyDrawingSheetView || viewType == RevitAssemblyViewType.Level
+                ? (RevitAssemblyViewType?)null : viewType;
         }
     }
 }
