@@ -258,6 +258,9 @@ namespace Autodesk.Revit.DB
         private readonly Curve _curve;
         internal readonly Face[] _faces = new Face[2];
         internal Edge(Curve curve) { _curve = curve; }
+
+        /// <summary>The same edge as met from its other face: along that face's loop, the faces shared.</summary>
+        internal Edge(Curve curve, Face[] faces) { _curve = curve; _faces = faces; }
         public Curve AsCurve() => _curve;
 
         /// <summary>The face the edge bounds (0), or the other face that meets it there (1); null when there is none.</summary>
@@ -365,7 +368,11 @@ namespace Autodesk.Revit.DB
                             && (e.AsCurve().GetEndPoint(0).IsAlmostEqualTo(b) && e.AsCurve().GetEndPoint(1).IsAlmostEqualTo(a)
                                 || e.AsCurve().GetEndPoint(0).IsAlmostEqualTo(a) && e.AsCurve().GetEndPoint(1).IsAlmostEqualTo(b)));
                         if (shared != null)
+                        {
                             shared._faces[1] = face;
+                            array.Append(new Edge(Line.CreateBound(a, b), shared._faces) { Reference = shared.Reference });
+                            continue;
+                        }
                         else
                         {
                             shared = new Edge(Line.CreateBound(a, b)) { Reference = new Reference(elementId, -1) { EdgeIndex = edges.Count } };
