@@ -81,6 +81,27 @@ public class DocumentMenuTests
         Assert.Equal(ElementId.InvalidElementId, uiApp.Get(46).AssemblyInstanceId);
     }
 
+    [Fact]
+    public void InsertTagsTagsTheSelectedPanelsOnly()
+    {
+        var uiApp = Open();
+        uiApp.Select(10, 16, 50);
+        uiApp.Click(new DocumentAsyncMainViewVM(uiApp, new FramingSettingsPathsInjector()), "InsertTags");
+        Assert.Equal(new long[] { 10, 16 }, uiApp.ActiveUIDocument.Selection.GetElementIds().Select(x => x.Value));
+        var tags = new FilteredElementCollector(uiApp.Doc()).OfClass(typeof(FamilyInstance)).Cast<FamilyInstance>().Where(x => x.Symbol.Name == "CLT Tags");
+        Assert.Equal(new[] { new XYZ(0, 0, 0), new XYZ(20, 0, 0) }.Select(x => x.ToString()), tags.Select(x => ((LocationPoint)x.Location).Point.ToString()));
+    }
+
+    [Fact]
+    public void PlaceOnSheetStartsSmartViewsWithItsSettings()
+    {
+        var uiApp = Open();
+        var menu = new DocumentAsyncMainViewVM(uiApp, new FramingSettingsPathsInjector());
+        uiApp.Click(menu, "InsertTags");
+        uiApp.Click(new DocumentAsyncMainViewVM(uiApp, new FramingSettingsPathsInjector()), "PlaceOnSheet");
+        Assert.Equal("SmartViews", ConfigAppDomain.GetValue("ApplicationData_SubProductG25CLT", ""));
+    }
+
     private static void AssertButtons(GalvoLio.Revit.FramingDimensioning.Plugin.Providers.IMovableMenuViewMainVM menu, string keys)
     {
         Assert.Equal(keys.Split(' ').Select(Text), Texts(menu));

@@ -538,6 +538,7 @@ internal class DocumentAsyncMainViewVM : IMovableMenuViewMainVM, IDisposable
 
     private void PlaceOnSheet(UIApplication uiApp)
     {
+        _framingSettingsPathsInjectorCLT.SetSmartViewsToolSettingsPath();
         new cPlaceSheet().Start(uiApp);
     }
 
