@@ -5,6 +5,9 @@ using Autodesk.Revit.DB;
 using Autodesk.Revit.UI;
 using GalvoLio.ElementUtils;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule;
+using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure;
+using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.DimensioningConfig;
+using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.Priority;
 using GalvoLio.Revit.FramingDimensioning.DataAccess.Repositories;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.AssemblyPartialUpdate;
 using GalvoLio.Revit.SmartAssemblies.Forms;
@@ -90,6 +93,13 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
             Assert.Equal(new[] { "0.5", "20" }, DimensionLengths(Ui.View(assembly, "Top")));
             Assert.Empty(Ui.Dimensions(Ui.View(assembly, "3D")));
 
+            // The front view's configuration tags the members other than the main one, and places spot elevations.
+            var front = Ui.View(assembly, "Front");
+            var ownedByFront = new FilteredElementCollector(document).WhereElementIsNotElementType().Where(x => x.OwnerViewId == front.Id).ToList();
+            Assert.Equal(new[] { Ui.Window, gravityPoint.Id.Value }, ownedByFront.OfType<IndependentTag>().SelectMany(x => x.GetTaggedLocalElementIds()).Select(x => x.Value).OrderBy(x => x));
+            Assert.Equal(2, ownedByFront.OfType<SpotDimension>().Count());
+            Assert.Empty(ownedByFront.OfType<TextNote>());
+
             var sheet = (ViewSheet)Ui.Views(assembly).Single(x => x is ViewSheet);
             var onSheet = new FilteredElementCollector(document).WhereElementIsNotElementType().Where(x => x.OwnerViewId == sheet.Id).ToList();
             Assert.Equal("A3", onSheet.OfType<FamilyInstance>().Single().Symbol.Name);
@@ -113,6 +123,38 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
 
             Assert.Equal(new[] { "10", "20" }, DimensionLengths(Ui.View(assembly, "Front")));
             Assert.DoesNotContain(Ui.Views(assembly), x => x is ViewSheet);
+        }
+
+        [Fact]
+        public void TheSmartAssembliesSettingsAddNotesUnderlinedAndJoinTheDimensionsAtTheCorners()
+        {
+            Document document = Open(out _);
+            var settings = SmartAssembliesSettingsVM.GetConfig();
+            var notes = settings.DimesnionPrioritys.NotePositioningSettings;
+            notes.PutNoteUnderlines = notes.NoteUnderlineTop = notes.NoteUnderlineBottom = true;
+            notes.JoinDimensionCorners = true;
+            settings.DimesnionPrioritys.Priority.Add(new PriorityItemOnOff<DimensionableItemType>(11, DimensionableItemType.All, true));
+            settings.DimesnionPrioritys.Priority.Add(new PriorityItemOnOff<DimensionableItemType>(12, DimensionableItemType.Opening, true) { DimensionName = "Window" });
+            settings.Persist();
+            settings.Persist();
+            Assert.Equal(12, SmartAssembliesSettingsVM.GetConfig().DimesnionPrioritys.Priority.Count);
+            Assert.Equal(3, SmartAssembliesSettingsVM.GetConfig().DimesnionPrioritys.MarkComments.SelectedItems.Count);
+
+            Create(document, Ui.W1);
+
+            var assembly = (AssemblyInstance)document.GetElement(document.Get(Ui.W1).AssemblyInstanceId);
+            var front = Ui.View(assembly, "Front");
+            var owned = new FilteredElementCollector(document).WhereElementIsNotElementType().Where(x => x.OwnerViewId == front.Id).ToList();
+            // A note under the bottom length (one wall) and over the window's places (one window), each underlined;
+            // the top and bottom dimension lines run on to the right-hand one and meet it.
+            Assert.Equal(new[] { "1x", "1x Window" }, owned.OfType<TextNote>().Select(x => x.Text.Trim()).OrderBy(x => x));
+            var lines = owned.OfType<DetailLine>().Select(x => x.GeometryCurve).ToList();
+            Assert.Equal(6, lines.Count);
+            // The dimension lines stand 8 mm of paper (at 1:20) off the wall.
+            double off = Math.Round(8 / 304.8 * 20, 4);
+            Assert.Contains(lines, x => Math.Abs(x.GetEndPoint(0).X - 12) < 1e-6 && Math.Abs(x.GetEndPoint(0).Z - (10 + off)) < 1e-4
+                && Math.Abs(x.GetEndPoint(1).X - (20 + off)) < 1e-4 && Math.Abs(x.GetEndPoint(1).Z - (10 + off)) < 1e-4);
+            Assert.Single(new FilteredElementCollector(document).OfClass(typeof(TextNote)).Cast<TextNote>().Where(x => x.OwnerViewId == Ui.View(assembly, "Top").Id));
         }
 
         [Fact]
@@ -164,6 +206,7 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
             });
 
             Assert.Equal(front, DimensionIds(Ui.View(assembly, "Front")));
+            Assert.Equal(2, new FilteredElementCollector(document).OfClass(typeof(SpotDimension)).Cast<SpotDimension>().Count(x => x.OwnerViewId == Ui.View(assembly, "Front").Id));
             Assert.Equal(2, DimensionIds(Ui.View(assembly, "Top")).Count);
             Assert.Empty(DimensionIds(Ui.View(assembly, "Top")).Intersect(top));
             Assert.Empty(uiApp.ActiveUIDocument.Selection.GetElementIds());

@@ -60,7 +60,7 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
         public static View View(AssemblyInstance assembly, string name) => Views(assembly).Single(x => x.Name == assembly.Name + " - " + name);
 
         public static List<Dimension> Dimensions(View view) =>
-            new FilteredElementCollector(view.Document).OfClass(typeof(Dimension)).Cast<Dimension>().Where(x => x.OwnerViewId == view.Id).ToList();
+            new FilteredElementCollector(view.Document).OfClass(typeof(Dimension)).Cast<Dimension>().Where(x => x.OwnerViewId == view.Id && !(x is SpotDimension)).ToList();
 
         /// <summary>The lengths a dimension measures: its value, or those of its segments.</summary>
         public static List<double> Lengths(Dimension dimension) =>

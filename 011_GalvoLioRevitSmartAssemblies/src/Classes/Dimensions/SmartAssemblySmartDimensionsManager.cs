@@ -70,8 +70,8 @@ namespace GalvoLio.Revit.FramingExtensions4D.Classes.Dimensions.SmartDimensionsI
 
             if (measure.OverallDimensions)
             {
-                Add(horizontal, Create(section, right, up, below, planes.Left.Faces[0], planes.Right.Faces[0]), DimensioningType.TotalFramingLength, PositionType.Bottom, null);
-                Add(vertical, Create(section, up, right, rightOf, planes.Bottom.Faces[0], planes.Top.Faces[0]), DimensioningType.TotalFramingLength, PositionType.Right, null);
+                Add(horizontal, Create(section, right, up, below, planes.Left.Faces[0], planes.Right.Faces[0]), DimensioningType.TotalFramingLength, PositionType.Bottom, new List<Element> { main });
+                Add(vertical, Create(section, up, right, rightOf, planes.Bottom.Faces[0], planes.Top.Faces[0]), DimensioningType.TotalFramingLength, PositionType.Right, new List<Element> { main });
             }
             if (measure.OpeningDimensions)
             {
@@ -149,6 +149,9 @@ namespace GalvoLio.Revit.FramingExtensions4D.Classes.Dimensions.SmartDimensionsI
                     break;
                 case List<Cut> cuts:
                     info = new DimensionInfo(dimension, type, cuts, position);
+                    break;
+                case List<Element> elements:
+                    info = new DimensionInfo(dimension, type, elements, position);
                     break;
                 default:
                     info = new DimensionInfo(dimension, type, new List<Element>(), position);

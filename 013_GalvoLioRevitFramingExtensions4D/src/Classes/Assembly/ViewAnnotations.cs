@@ -109,7 +109,7 @@ namespace GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Views.Annotations
     }
 
     /// <summary>
-    /// Spot elevations of the main element's bottom and top faces, in the front elevations.
+    /// Spot elevations of the main element's bottom and top faces, in the front elevations, where they have none.
     /// </summary>
     public class SpotElevationManager
     {
@@ -129,9 +129,13 @@ namespace GalvoLio.Revit.FramingExtensions4D.Classes.Assembly.Views.Annotations
                 return;
             var bottom = faces.Where(x => x.FaceNormal.IsAlmostEqualTo(XYZ.BasisZ.Negate())).OrderBy(x => x.Origin.Z).FirstOrDefault();
             var top = faces.Where(x => x.FaceNormal.IsAlmostEqualTo(XYZ.BasisZ)).OrderByDescending(x => x.Origin.Z).FirstOrDefault();
+            var doc = _mainElement.Document;
             foreach (var view in _views.OfType<ViewSection>().Where(x => AssemblyViewConfigItem.GetViewType(x) == RevitAssemblyViewType.ElevationFront))
             {
-                foreach (var face in new[] { bottom, top }.Where(x => x != null))
+                // A face the view has a spot elevation of already (its dimensions were kept by a partial update) gets no second one.
+                var placed = new FilteredElementCollector(doc).OfClass(typeof(SpotDimension)).Cast<SpotDimension>().Where(x => x.OwnerViewId == view.Id)
+                    .SelectMany(x => x.References.Cast<Reference>()).Select(x => x.ConvertToStableRepresentation(doc)).ToList();
+                foreach (var face in new[] { bottom, top }.Where(x => x != null && !placed.Contains(x.Reference.ConvertToStableRepresentation(doc))))
                 {
                     XYZ point = GalvoLio.Geometry.FaceUtils.GetFaceCenter(face);
                     double outward = (view.CropBox.Max.X - view.CropBox.Min.X) / 2;

@@ -89,6 +89,10 @@ namespace GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.DimensioningC
     /// </summary>
     public class DimensionPrioritysVM
     {
+        /// <summary>
+        /// Kept as the array below: XmlSerializer would add the kept items to these defaults.
+        /// </summary>
+        [XmlIgnore]
         public List<PriorityItemOnOff<DimensionableItemType>> Priority { get; set; } = new List<PriorityItemOnOff<DimensionableItemType>>
         {
             new PriorityItemOnOff<DimensionableItemType>(1, DimensionableItemType.HorisontalElement, true),
@@ -102,6 +106,9 @@ namespace GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.DimensioningC
             new PriorityItemOnOff<DimensionableItemType>(9, DimensionableItemType.WorkingStep, true),
             new PriorityItemOnOff<DimensionableItemType>(10, DimensionableItemType.PositionCode, true)
         };
+
+        [XmlArray(nameof(Priority))]
+        public PriorityItemOnOff<DimensionableItemType>[] PriorityKept { get => Priority.ToArray(); set => Priority = value?.ToList() ?? new List<PriorityItemOnOff<DimensionableItemType>>(); }
 
         public NotePositioningSettingsVM NotePositioningSettings { get; set; } = new NotePositioningSettingsVM();
 

@@ -132,6 +132,9 @@ namespace GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Mea
                     }
                     if (around.Count == 0)
                         continue;
+                    // A hole through the element is an inner loop of the faces on both sides: one opening.
+                    if (result.Any(x => x.Faces.Count == around.Count && around.All(a => x.Faces.Any(b => b.IsEqualTo(a, _doc)))))
+                        continue;
                     bool through = around.All(x => _faces.Any(y => !y.IsEqualTo(face, _doc) && y.Face is PlanarFace && VectorUtils.IsVectorsEqualAnySide(y.GetNormal(), plane.Normal)
                         && x.Face.EdgeLoops.Cast<EdgeArray>().SelectMany(l => l.Cast<Edge>()).Any(e => e.GetFace(0) == y.Face || e.GetFace(1) == y.Face)));
                     var type = through ? TypeOfCut.Opening : TypeOfCut.SideHole;
