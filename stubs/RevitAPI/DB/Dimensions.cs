@@ -105,6 +105,15 @@ namespace Autodesk.Revit.DB
         public Curve Curve => (Location as LocationCurve)?.Curve;
         public View View => Document?.GetElement(OwnerViewId) as View;
 
+        /// <summary>The dimension's type (the DimensionType its type attribute names).</summary>
+        public DimensionType DimensionType
+        {
+            get => Document?.GetElement(GetTypeId()) as DimensionType;
+            set => ChangeTypeId(value.Id);
+        }
+
+        public bool IsHidden(View view) => view.IsElementHidden(Id);
+
         public ReferenceArray References
         {
             get
@@ -153,6 +162,10 @@ namespace Autodesk.Revit.DB
             foreach (var reference in _references)
                 xml.Add(new XElement("ref", new XAttribute("to", reference.ToText())));
         }
+    }
+
+    public partial class DimensionType : ElementType
+    {
     }
 
     public partial class Grid : Element

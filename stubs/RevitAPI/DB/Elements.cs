@@ -119,6 +119,7 @@ namespace Autodesk.Revit.DB
     {
         private static readonly Dictionary<BuiltInParameter, string> Labels = new Dictionary<BuiltInParameter, string>
         {
+            { BuiltInParameter.ALL_MODEL_MARK, "Mark" },
             { BuiltInParameter.VIEW_DISCIPLINE, "Discipline" },
             { BuiltInParameter.VIEW_TYPE_SCHEDULES, "View Type" },
             { BuiltInParameter.VIEW_DESCRIPTION, "Title on Sheet" },
@@ -273,8 +274,11 @@ namespace Autodesk.Revit.DB
         public XYZ GlobalPoint { get; }
         internal int FaceIndex { get; }
 
+        /// <summary>The number of the edge in its element's solid; -1 for any other reference.</summary>
+        internal int EdgeIndex { get; set; } = -1;
+
         public string ConvertToStableRepresentation(Document document) =>
-            document.GetElement(ElementId).UniqueId + (FaceIndex >= 0 ? ":" + FaceIndex + ":SURFACE" : "");
+            document.GetElement(ElementId).UniqueId + (FaceIndex >= 0 ? ":" + FaceIndex + ":SURFACE" : "") + (EdgeIndex >= 0 ? ":" + EdgeIndex + ":LINEAR" : "");
     }
 
     public partial class Options
@@ -402,8 +406,24 @@ namespace Autodesk.Revit.DB
         public GeometryObject GetGeometryObjectFromReference(Reference reference) =>
             reference.FaceIndex >= 0 && reference.FaceIndex < FaceLoops.Count ? GetFaces()[reference.FaceIndex] : null;
 
-        internal IList<Face> GetFaces() =>
-            FaceLoops.Select((loops, i) => (Face)new PlanarFace(loops) { Reference = new Reference(Id, i) }).ToList();
+        /// <summary>The faces of the element's solid, the same ones until its shape or material changes.</summary>
+        internal IList<Face> GetFaces()
+        {
+            var material = (get_Parameter(BuiltInParameter.STRUCTURAL_MATERIAL_PARAM) ?? Document?.GetElement(GetTypeId())?.get_Parameter(BuiltInParameter.STRUCTURAL_MATERIAL_PARAM))?.AsElementId()
+                ?? ElementId.InvalidElementId;
+            var shape = string.Join(";", FaceLoops.SelectMany(f => f.SelectMany(l => l)).Select(p => p.ToText())) + "|" + material.Value;
+            if (_solidFaces == null || _solidShape != shape)
+            {
+                _solidFaces = PlanarFace.SolidFaces(Id, FaceLoops);
+                foreach (var face in _solidFaces)
+                    face.MaterialElementId = material;
+                _solidShape = shape;
+            }
+            return _solidFaces;
+        }
+
+        private IList<Face> _solidFaces;
+        private string _solidShape;
 
         /// <summary>Adds a parameter to the element (the stand-in's way of describing a model).</summary>
         internal Parameter AddParameter(string name, StorageType storageType, object value, BuiltInParameter builtIn = BuiltInParameter.INVALID, bool isReadOnly = false)
@@ -550,6 +570,9 @@ namespace Autodesk.Revit.DB
 
         /// <summary>The family instance this one is nested in (model attribute superComponent); null for one placed on its own.</summary>
         internal ElementId SuperComponentId { get; set; } = ElementId.InvalidElementId;
+
+        /// <summary>The face of its host the instance is placed on (model attribute hostFace, e.g. "20/3"); null otherwise.</summary>
+        public Reference HostFace { get; internal set; }
         public Element SuperComponent => Document?.GetElement(SuperComponentId);
 
         public ICollection<ElementId> GetSubComponentIds() =>
@@ -562,6 +585,7 @@ namespace Autodesk.Revit.DB
             base.CopyFrom(source);
             HostId = ((FamilyInstance)source).HostId;
             SuperComponentId = ((FamilyInstance)source).SuperComponentId;
+            HostFace = ((FamilyInstance)source).HostFace;
             StructuralType = ((FamilyInstance)source).StructuralType;
             HandFlipped = ((FamilyInstance)source).HandFlipped;
             FacingFlipped = ((FamilyInstance)source).FacingFlipped;
@@ -572,6 +596,11 @@ namespace Autodesk.Revit.DB
         {
             HostId = new ElementId(int.Parse((string)xml.Attribute("host") ?? "-1"));
             SuperComponentId = new ElementId(int.Parse((string)xml.Attribute("superComponent") ?? "-1"));
+            if (xml.Attribute("hostFace") != null)
+            {
+                var face = ((string)xml.Attribute("hostFace")).Split('/');
+                HostFace = new Reference(new ElementId(int.Parse(face[0])), int.Parse(face[1]));
+            }
             StructuralType = (StructuralType)Enum.Parse(typeof(StructuralType), (string)xml.Attribute("structuralType") ?? "NonStructural");
             HandFlipped = (bool?)xml.Attribute("handFlipped") ?? false;
             FacingFlipped = (bool?)xml.Attribute("facingFlipped") ?? false;
@@ -587,6 +616,8 @@ namespace Autodesk.Revit.DB
                 xml.SetAttributeValue("host", HostId.Value);
             if (SuperComponentId != ElementId.InvalidElementId)
                 xml.SetAttributeValue("superComponent", SuperComponentId.Value);
+            if (HostFace != null)
+                xml.SetAttributeValue("hostFace", HostFace.ElementId.Value + "/" + HostFace.FaceIndex);
             xml.SetAttributeValue("structuralType", StructuralType);
             if (HandFlipped)
                 xml.SetAttributeValue("handFlipped", true);
