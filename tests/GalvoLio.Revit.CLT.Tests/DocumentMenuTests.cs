@@ -102,6 +102,19 @@ public class DocumentMenuTests
         Assert.Equal("SmartViews", ConfigAppDomain.GetValue("ApplicationData_SubProductG25CLT", ""));
     }
 
+    [Fact]
+    public void DisassembleAssemblyTakesTheAssemblyOfTheSelectedMemberApart()
+    {
+        var uiApp = Open();
+        AssemblyInstance assembly = null;
+        Change(uiApp, () => assembly = AssemblyInstance.Create(uiApp.Doc(), new[] { new ElementId(50), new ElementId(51) }, new ElementId(BuiltInCategory.OST_StructuralFraming)));
+        uiApp.Select(assembly.Id.Value);
+        uiApp.Click(new DocumentAsyncMainViewVM(uiApp, new FramingSettingsPathsInjector()), "DisassembleAssembly");
+        Assert.Null(uiApp.Doc().GetElement(assembly.Id));
+        Assert.Equal(ElementId.InvalidElementId, uiApp.Get(50).AssemblyInstanceId);
+        Assert.Equal("SmartAssemblies", ConfigAppDomain.GetValue("ApplicationData_SubProductG25CLT", ""));
+    }
+
     private static void AssertButtons(GalvoLio.Revit.FramingDimensioning.Plugin.Providers.IMovableMenuViewMainVM menu, string keys)
     {
         Assert.Equal(keys.Split(' ').Select(Text), Texts(menu));

@@ -1,4 +1,6 @@
 using System.Linq;
+using Autodesk.Revit.ApplicationServices;
+using Autodesk.Revit.UI;
 using GalvoLio.Revit.CLT.Core;
 using GalvoLio.Revit.CLT.UI.ViewModels;
 using GalvoLio.Revit.FramingDimensioning.Plugin.Providers;
@@ -50,5 +52,20 @@ public class MenuTests
             "InsertTrussByModelLine CreateSectionViewFromModelLine CreateTrussTypeByModelLine ModifyTrussType ReplaceTrussFromDatabase ReplaceTrussFromModelLine TrimExtendTruss UpdateTruss CopyArrayAutoArrayTruss AutoCopyTwoTrusses");
         AssertButtons(new FinishingViewModel(new FramingSettingsPathsInjector()),
             "AddSecondaryFrame AddNailers AddFinish SplitParts ModifyParts UpdatePartParameters ResetParts");
+    }
+
+    [Fact]
+    public void TheStartBuildsAPanelWithAButtonForEachMenuOfTheProduct()
+    {
+        foreach (var oak in new[] { false, true })
+        {
+            Open(oak);
+            var application = new UIControlledApplication(new ControlledApplication());
+            Assert.Equal(Result.Succeeded, new StartUp().OnStartup(application));
+            var panel = application.GetRibbonPanels().Single();
+            Assert.Equal(oak ? "OAK" : "CLT", panel.Title);
+            Assert.Equal(oak ? "cCreateFrameMainView cTruss cElementsMainView cFinishing cDocumentMainView" : "cCreateFrameMainView cElementsMainView cDocumentMainView",
+                string.Join(" ", panel.GetItems().Cast<PushButton>().Select(x => x.ClassName.Split('.').Last())));
+        }
     }
 }

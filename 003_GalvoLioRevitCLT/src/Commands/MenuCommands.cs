@@ -57,3 +57,11 @@ public class cFinishing : MenuCommand
     protected override IMovableMenuViewMainVM CreateMenuView(UIApplication uiApp, FramingSettingsPathsInjector framingSettingsPathsInjector) =>
         new FinishingViewModel(framingSettingsPathsInjector);
 }
+
+public class cDocumentMainView : MenuCommand
+{
+    protected override bool MenuClosed() => DocumentAsyncMainViewVM.Disposed;
+
+    protected override IMovableMenuViewMainVM CreateMenuView(UIApplication uiApp, FramingSettingsPathsInjector framingSettingsPathsInjector) =>
+        new DocumentAsyncMainViewVM(uiApp, framingSettingsPathsInjector);
+}

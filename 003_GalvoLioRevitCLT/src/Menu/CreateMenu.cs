@@ -30,11 +30,13 @@ public class CreateMenu
             AddButton(panel, typeof(cTruss), "cTruss", ResourcesOAK.cTruss32);
             AddButton(panel, typeof(cElementsMainView), "cElementsMainView", ResourcesOAK.cElementsOAKMainView32);
             AddButton(panel, typeof(cFinishing), "cFinishing", ResourcesOAK.cFinishing32);
+            AddButton(panel, typeof(cDocumentMainView), "cDocumentMainView", ResourcesOAK.cDocumentMainView32);
         }
         else
         {
             AddButton(panel, typeof(cCreateFrameMainView), "CreateFrameMainView", Resources.cCreateFrameMainView32);
             AddButton(panel, typeof(cElementsMainView), "cElementsMainView", Resources.cElementsMainView32);
+            AddButton(panel, typeof(cDocumentMainView), "cDocumentMainView", Resources.cDocumentMainView32);
         }
     }
 
