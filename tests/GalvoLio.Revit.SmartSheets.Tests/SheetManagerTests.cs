@@ -39,7 +39,7 @@ public class SheetManagerTests
                 f.Press("buttonOK");
             }),
             On<FormViewMapping>(f => f.Press("buttonOK")),
-            On<FormManageSheeets>(f => f.Close()));
+            Reopened<FormManageSheeets>(f => f.Close()));
 
         var sheets = uiApp.Sheets().Where(s => s.SheetNumber.StartsWith("A")).ToList();
         Assert.Equal(new[] { "A101", "A102", "A103", "A104" }, sheets.Select(s => s.SheetNumber));
@@ -64,7 +64,7 @@ public class SheetManagerTests
                 f.Grid("dataGridView").Select(20);
                 f.Press("buttonDuplicateSheet");
             }),
-            On<FormManageSheeets>(f => f.Close()));
+            Reopened<FormManageSheeets>(f => f.Close()));
 
         var copy = uiApp.Sheets().Single(s => s.SheetNumber == "A103");
         Assert.Equal("Plans", copy.Name);
@@ -84,7 +84,7 @@ public class SheetManagerTests
                 f.Grid("dataGridView").Select(20, 30);
                 f.Press("buttonRenameByView");
             }),
-            On<FormManageSheeets>(f => f.Close()));
+            Reopened<FormManageSheeets>(f => f.Close()));
 
         Assert.Equal(new[] { "Level 1", "Section 1" }, new[] { uiApp.Get<ViewSheet>(20).Name, uiApp.Get<ViewSheet>(30).Name });
     }

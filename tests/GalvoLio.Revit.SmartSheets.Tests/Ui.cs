@@ -85,9 +85,16 @@ internal static class Ui
     {
         public Func<Form, bool> Fits;
         public Action<Form> Answer;
+
+        /// <summary>
+        /// Only a window that no earlier step answered: the one shown again once the first has closed.
+        /// </summary>
+        public bool Reopened;
     }
 
     public static Step On<T>(Action<T> answer) where T : Form => new Step { Fits = f => f is T, Answer = f => answer((T)f) };
+
+    public static Step Reopened<T>(Action<T> answer) where T : Form => new Step { Fits = f => f is T, Answer = f => answer((T)f), Reopened = true };
 
     public static Step OnNamed(string name, Action<Form> answer) => new Step { Fits = f => f.Name == name, Answer = answer };
 
@@ -117,6 +124,7 @@ internal static class Ui
     {
         int next = 0;
         Form answered = null;
+        var answeredForms = new HashSet<Form>();
         Exception failure = null;
         DateTime progress = DateTime.Now;
         using (var timer = new Timer { Interval = 20 })
@@ -132,9 +140,11 @@ internal static class Ui
                     form.Close();
                     return;
                 }
-                if (next == steps.Length || form == null || form == answered || !steps[next].Fits(form))
+                if (next == steps.Length || form == null || form == answered || !steps[next].Fits(form)
+                    || (steps[next].Reopened && answeredForms.Contains(form)))
                     return;
                 answered = form;
+                answeredForms.Add(form);
                 progress = DateTime.Now;
                 try
                 {

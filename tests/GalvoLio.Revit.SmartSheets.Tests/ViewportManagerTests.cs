@@ -44,7 +44,7 @@ public class ViewportManagerTests
         f.Press(button);
     });
 
-    private static Step Close() => On<FormModifyElementsGroupingByParameters>(f => f.Close());
+    private static Step Close() => Reopened<FormModifyElementsGroupingByParameters>(f => f.Close());
 
     /// <summary>
     /// Where a model point shows on the viewport's sheet.
@@ -170,7 +170,7 @@ public class ViewportManagerTests
         Run(model.App, Core.Core.ActionManageViewports,
             Press("buttonPlaceNewViewports", 22),
             On<FormRuleParameters>(f => f.Close()),
-            Close());
+            On<FormModifyElementsGroupingByParameters>(f => f.Close()));
 
         Assert.Equal(count, new FilteredElementCollector(model.App.Doc()).GetElementCount());
     }

@@ -321,7 +321,7 @@ public class SheetManager
     /// <summary>
     /// The number at the end of a sheet number: "A101" gives Index 1, Number "101".
     /// </summary>
-    internal static StringEndNumber GetStringEndNumber(string sheetNumber)
+    private static StringEndNumber GetStringEndNumber(string sheetNumber)
     {
         int index = sheetNumber.Length;
         while (index > 0 && char.IsDigit(sheetNumber[index - 1]))
