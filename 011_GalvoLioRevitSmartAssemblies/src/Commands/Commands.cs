@@ -19,11 +19,6 @@ namespace GalvoLio.Revit.SmartAssemblies.Commands
             return Start(commandData.Application);
         }
 
-        public Result Start(UIApplication uiApp)
-        {
-            return Start(uiApp, null);
-        }
-
         public Result Start(UIApplication uiApp, Action toolSetupInjection = null, bool checkForLicence = true)
         {
             var core = new Core.Core { UiApp = uiApp, Action = Action, CalledFromCLT = toolSetupInjection };

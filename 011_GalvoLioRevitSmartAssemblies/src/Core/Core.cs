@@ -357,15 +357,7 @@ namespace GalvoLio.Revit.SmartAssemblies.Core
             if (showProgress)
                 UpdateAssemblies(assemblies, refresh, documentParameterProvider);
             else
-            {
-                var tr = new Transaction(assemblies[0].Document, conf.ConfigurationName);
-                AssemblyCreator.SetAssemblyTransactionPreprocessor(ref tr);
-                tr.Start();
-                UpdateAssemblies(assemblies, tr, documentParameterProvider, false, null);
-                if (tr.GetStatus() == TransactionStatus.Started)
-                    tr.Commit();
-                refresh?.Invoke(null, null);
-            }
+                RecalculateAssemblies(assemblies, documentParameterProvider, refresh, false, null);
         }
 
         /// <summary>
@@ -396,11 +388,6 @@ namespace GalvoLio.Revit.SmartAssemblies.Core
             if (form.ShowDialog() != true || form.SelectedConfiguration == null)
                 return;
             DefaultWorkShopmanager conf = form.SelectedConfiguration;
-            if (!assemblies[0].Document.IsModifiable)
-            {
-                UpdateTo(assemblies, conf, documentParameterProvider, null, false, true, true);
-                return;
-            }
             // Asked by an update, inside its transaction, where Revit starts no other one: the assemblies take the
             // configuration and are updated by it there.
             foreach (var assembly in assemblies)

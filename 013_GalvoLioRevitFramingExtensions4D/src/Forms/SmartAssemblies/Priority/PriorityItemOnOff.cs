@@ -63,8 +63,6 @@ namespace GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.Priority
     /// </summary>
     public class PrioritySuffix
     {
-        public const int OpeningWidthHeight = -888;
-
         public int CustomBuiltinParameter { get; set; } = (int)BuiltInParameter.INVALID;
         public string ParameterName { get; set; } = "";
 
