@@ -1,5 +1,3 @@
-using Autodesk.Revit.DB;
-
 namespace GalvoLio.Revit.FramingExtensions4D.Classes.Parts.Split.Modify
 {
     /// <summary>
@@ -7,7 +5,5 @@ namespace GalvoLio.Revit.FramingExtensions4D.Classes.Parts.Split.Modify
     /// </summary>
     public class PartLayerMetadata
     {
-        public ElementId HostId { get; set; }
-        public int LayerIndex { get; set; }
     }
 }
