@@ -40,7 +40,6 @@ namespace GalvoLio.Revit.SortMark
         public static readonly InstalledComponent InstalledComponent = new InstalledComponent
         {
             LibraryLocation = Path.Combine(Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location), "Library"),
-            Package = CurrentPackage.InstalledPackage,
         };
 
         private static Component CreateComponent()

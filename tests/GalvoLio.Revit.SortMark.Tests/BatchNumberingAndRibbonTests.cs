@@ -32,7 +32,9 @@ namespace GalvoLio.Revit.SortMark.Tests
         {
             var uiApp = Model.Open();
             var document = uiApp.ActiveUIDocument.Document;
-            var batch = new ElementBatchNumberingConfig(new DocumentContainer(uiApp)) { CustomRepositoryPath = Model.TempFolder() };
+            var folder = Model.TempFolder();
+            QrBarcodeConfiguration.AcRevitSortMarkCoreCoreGetActiveConfigurationsLocation = () => folder;
+            var batch = new ElementBatchNumberingConfig(new DocumentContainer(uiApp));
 
             AddRules(new SMConfig { Category = "OST_Rooms", ParameterName = "Number", Prefix = "R" },
                 new SMConfig { Category = "OST_Sheets", ParameterName = "Sheet Number", Prefix = "A", StartNumber = 101 });

@@ -1,9 +1,12 @@
+using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 using Autodesk.Revit.DB;
 using GalvoLio.ElementExtentions;
+using GalvoLio.ElementUtils;
+using GalvoLio.ElementUtils.ExtensibleStorageUtils;
 using GalvoLio.Global;
 using GalvoLio.Revit.Extentions.Common.Controls.SortMarkClasses.Controllers;
 using GalvoLio.Revit.Extentions.Common.Controls.SortMarkClasses.ElementData;
@@ -13,7 +16,7 @@ namespace GalvoLio.Revit.SortMark.Tests
 {
     /// <summary>
     /// Sorting rooms, spaces, sheets and chosen elements: what to mark is asked for, then the sort
-    /// dialog numbers the elements and each keeps its sort data.
+    /// dialog numbers the elements and each keeps its sort data, until it is cleared.
     /// </summary>
     public class MarkingTests
     {
@@ -57,7 +60,10 @@ namespace GalvoLio.Revit.SortMark.Tests
         {
             var uiApp = Model.Open();
             var document = uiApp.ActiveUIDocument.Document;
+            Model.Select(uiApp, 12, 40);
+            Assert.True(SelectionUtils.IsMultipleCategoriesSelected(uiApp));
             Model.Select(uiApp, 40, 42);
+            Assert.False(SelectionUtils.IsMultipleCategoriesSelected(uiApp));
 
             Ui.Pick("<By configuration>");
             var data = MarkingController.Init(new DocumentContainer(uiApp)).InitializeDataForMarking();
@@ -78,6 +84,29 @@ namespace GalvoLio.Revit.SortMark.Tests
             Assert.Equal("2", Model.Text(document, 40, "Number"));
             Assert.Equal("", Model.Text(document, 41, "Number"));
             Assert.True(File.Exists(Path.Combine(configurations, "OST_Rooms", "Rooms by floor.xml")));
+        }
+
+        [Fact]
+        public void ClearingTakesTheSortDataOffTheSelectedElementsOnly()
+        {
+            var uiApp = Model.Open();
+            var document = uiApp.ActiveUIDocument.Document;
+            Model.Change(document, () =>
+            {
+                foreach (var id in new[] { 40, 41 })
+                    new SMElementData { Number = 1, Mark = "R1", ParameterName = "Number" }.Save(document.GetElement(new ElementId(id)));
+            });
+            Model.Select(uiApp, 40, 42);
+
+            Model.Change(document, () =>
+            {
+                foreach (var element in SelectionUtils.GetSelectionElements(uiApp.ActiveUIDocument).Where(e => SMElementData.Load(e) != null))
+                    element.DeleteEntity(SchemaUtils.GetSchema(new Guid(SMElementData.Schema_GUID)));
+            });
+
+            var saved = Model.Saved(uiApp);
+            Assert.Null(SMElementData.Load(saved.GetElement(new ElementId(40))));
+            Assert.NotNull(SMElementData.Load(saved.GetElement(new ElementId(41))));
         }
 
         [Fact]

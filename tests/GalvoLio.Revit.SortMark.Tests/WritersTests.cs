@@ -19,7 +19,7 @@ namespace GalvoLio.Revit.SortMark.Tests
         {
             var document = Model.Open().ActiveUIDocument.Document;
 
-            SortGrids.Sort(document, false, "Sort Grids");
+            Model.Change(document, () => SortGrids.Sort(document, false, "Sort Grids"));
 
             Assert.Equal(new[] { "2", "1", "B", "A" }, new[] { 55, 56, 57, 58 }.Select(id => document.GetElement(new ElementId(id)).Name));
         }

@@ -1,6 +1,5 @@
 using Autodesk.Revit.Attributes;
 using Autodesk.Revit.UI;
-using Tallenex.Mui;
 
 namespace GalvoLio.Revit.SortMark.Commands
 {
@@ -14,17 +13,11 @@ namespace GalvoLio.Revit.SortMark.Commands
 
       /// <summary>
       /// Another add-in's set-up of batch numbering (the CLT's, with its own licence) runs the action it
-      /// names without this add-in's licence check, as cElementsBatchNumberingExecCltTypes does.
+      /// names without this add-in's licence check, through cElementsBatchNumberingExecCltTypes.
       /// </summary>
       public Result Start( UIApplication uiApp, string actionName, System.Action calledFromCLT )
       {
-         var core = new Core.Core();
-         Core.Core.UiApp = uiApp;
-         core.Action = actionName;
-         Core.Core.TransactionGroupName = Localization.GetString( "cElementsBatchNumberingSetup" );
-         core.CalledFromCLT = calledFromCLT;
-         core.StartProtected();
-         return core.Result;
+         return new cElementsBatchNumberingExecCltTypes().Start( uiApp, calledFromCLT, actionName );
       }
    }
 }

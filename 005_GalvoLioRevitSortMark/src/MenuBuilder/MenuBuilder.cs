@@ -84,7 +84,7 @@ namespace GalvoLio.Revit.MenuBuilder
     public static class MenuCreator
     {
         /// <summary>
-        /// Makes the panel on the tab (made when it isn't there yet), with its buttons and pull-downs.
+        /// Makes the panel on the tab (made when it isn't there yet), with its pull-downs.
         /// </summary>
         public static void Create(UIControlledApplication application, Panel panel, string tabName)
         {
@@ -101,11 +101,7 @@ namespace GalvoLio.Revit.MenuBuilder
             ribbonPanel.Title = panel.Name;
             foreach (var item in panel.Items)
             {
-                if (item is Command command)
-                {
-                    ribbonPanel.AddItem(command.ToButtonData());
-                }
-                else if (item is DropDownButton dropDown)
+                if (item is DropDownButton dropDown)
                 {
                     var pulldown = (PulldownButton)ribbonPanel.AddItem(new PulldownButtonData(dropDown.Id, dropDown.Text) { Image = dropDown.Image, LargeImage = dropDown.Image });
                     foreach (var subItem in dropDown.Items)
