@@ -40,11 +40,6 @@ namespace GalvoLio.ElementUtils
                 .FirstOrDefault(x => !x.IsTemplate && x.AssociatedAssemblyInstanceId == ElementId.InvalidElementId);
         }
 
-        public static List<Material> GetMaterials(Document document)
-        {
-            return new FilteredElementCollector(document).OfClass(typeof(Material)).Cast<Material>().ToList();
-        }
-
         /// <summary>
         /// The materials of the element's faces.
         /// </summary>

@@ -10,11 +10,9 @@ namespace Autodesk.Revit.DB
         public ImageTypeOptions(string path, bool useRelativePath, ImageTypeSource sourceType)
         {
             Path = path;
-            SourceType = sourceType;
         }
 
         public string Path { get; set; }
-        public ImageTypeSource SourceType { get; set; }
     }
 
     public partial class ImageType : ElementType

@@ -9,11 +9,9 @@ namespace Autodesk.Revit.DB
         public ImagePlacementOptions(XYZ location, BoxPlacement placementPoint)
         {
             Location = location;
-            PlacementPoint = placementPoint;
         }
 
         public XYZ Location { get; set; }
-        public BoxPlacement PlacementPoint { get; set; }
     }
 
     public partial class ImageInstance : Element

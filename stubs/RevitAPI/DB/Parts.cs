@@ -29,8 +29,6 @@ namespace Autodesk.Revit.DB
 
         protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Parts;
 
-        public ICollection<ElementId> GetSourceElementIds() => new List<ElementId> { HostId };
-
         /// <summary>The box of the piece of the host's face (its line's side of the wall).</summary>
         public override BoundingBoxXYZ get_BoundingBox(View view)
         {

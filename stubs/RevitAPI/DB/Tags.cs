@@ -1,4 +1,4 @@
-// Stand-in for the Revit API: tags of elements. A tag shows its element's Mark, at its head in the view that owns it.
+// Stand-in for the Revit API: tags of elements, each at its head in the view that owns it.
 //   <element id="40" class="IndependentTag" ownerView="10" tagged="20" head="1,0,2" leader="false"/>
 using System.Collections.Generic;
 using System.Xml.Linq;
@@ -20,9 +20,6 @@ namespace Autodesk.Revit.DB
         public TagOrientation TagOrientation { get; set; }
 
         public ICollection<ElementId> GetTaggedLocalElementIds() => new List<ElementId> { _taggedId };
-
-        /// <summary>The tagged element's Mark.</summary>
-        public string TagText => Document?.GetElement(_taggedId)?.get_Parameter(BuiltInParameter.ALL_MODEL_MARK)?.AsString() ?? "";
 
         public static IndependentTag Create(Document document, ElementId ownerViewId, Reference referenceToTag, bool addLeader, TagMode tagMode, TagOrientation tagOrientation, XYZ pnt)
         {

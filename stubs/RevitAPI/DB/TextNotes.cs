@@ -46,8 +46,6 @@ namespace Autodesk.Revit.DB
             set { Document?.CheckModifiable(); _text = value ?? ""; }
         }
 
-        public XYZ Coord => (Location as LocationPoint)?.Point;
-
         public TextNoteType TextNoteType => Document?.GetElement(GetTypeId()) as TextNoteType;
 
         /// <summary>The note's height on paper: a line of its type's text size for each line of text.</summary>

@@ -56,12 +56,7 @@ namespace Autodesk.Revit.UI
     {
         public ContextualHelp(ContextualHelpType helpType, string helpPath)
         {
-            HelpType = helpType;
-            HelpPath = helpPath;
         }
-
-        public ContextualHelpType HelpType { get; }
-        public string HelpPath { get; set; }
     }
 
     public abstract partial class RibbonItemData
@@ -77,8 +72,6 @@ namespace Autodesk.Revit.UI
         public string ToolTip { get; set; }
         public string LongDescription { get; set; }
         public Image ToolTipImage { get; set; }
-        internal ContextualHelp ContextualHelp { get; private set; }
-        public void SetContextualHelp(ContextualHelp help) => ContextualHelp = help;
     }
 
     public abstract partial class ButtonData : RibbonItemData
@@ -114,7 +107,6 @@ namespace Autodesk.Revit.UI
             ToolTip = data?.ToolTip;
             LongDescription = data?.LongDescription;
             ToolTipImage = data?.ToolTipImage;
-            ContextualHelp = data?.ContextualHelp;
         }
 
         public string Name { get; }
@@ -196,18 +188,6 @@ namespace Autodesk.Revit.UI
             var item = Create(data);
             _items.Add(item);
             return item;
-        }
-
-        public IList<RibbonItem> AddStackedItems(RibbonItemData item1, RibbonItemData item2) => AddStackedItems(new[] { item1, item2 });
-
-        public IList<RibbonItem> AddStackedItems(RibbonItemData item1, RibbonItemData item2, RibbonItemData item3) =>
-            AddStackedItems(new[] { item1, item2, item3 });
-
-        private IList<RibbonItem> AddStackedItems(RibbonItemData[] data)
-        {
-            var items = data.Select(Create).ToList();
-            _items.AddRange(items);
-            return items;
         }
 
         public IList<RibbonItem> GetItems() => _items.ToList();
