@@ -7,6 +7,7 @@ using System.Windows.Forms;
 using Autodesk.Revit.DB;
 using Autodesk.Revit.UI;
 using GalvoLio.ElementExtentions;
+using GalvoLio.ElementUtils;
 using GalvoLio.Revit.Extentions.Common.Interfaces;
 using Tallenex.Mui;
 
@@ -123,25 +124,14 @@ namespace GalvoLio.Revit.Extentions.Common.Controls
             Document document = element.Document;
             if (document.IsModifiable || !TryToUseTransactionForChangeValue)
             {
-                SetParameter(parameter, value);
+                ParameterUtilsAc.SetParameterValue(parameter, value);
                 return;
             }
             using (var transaction = new Transaction(document, Localization.GetString("transactionChangeValue", "Change value")))
             {
                 transaction.Start();
-                SetParameter(parameter, value);
+                ParameterUtilsAc.SetParameterValue(parameter, value);
                 transaction.Commit();
-            }
-        }
-
-        private static void SetParameter(Parameter parameter, object value)
-        {
-            switch (parameter.StorageType)
-            {
-                case StorageType.Double: parameter.Set(Convert.ToDouble(value)); break;
-                case StorageType.Integer: parameter.Set(Convert.ToInt32(value)); break;
-                case StorageType.ElementId: parameter.Set(new ElementId(Convert.ToInt64(value))); break;
-                default: parameter.Set(value is DBNull ? "" : Convert.ToString(value)); break;
             }
         }
 
