@@ -15,6 +15,8 @@ namespace GalvoLio.Licensing
 
         public static bool CheckForSmartSheetsLicense() => Refuse("SmartSheets");
 
+        public static bool CheckForSmartAssembliesLicense() => Refuse("SmartAssemblies");
+
         public static bool CheckForSmartDimensionsLicense() => Refuse("SmartDimensions");
 
         public static bool CheckForCLTLicense() => Refuse("CLT");

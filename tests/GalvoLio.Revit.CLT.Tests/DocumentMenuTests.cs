@@ -81,6 +81,40 @@ public class DocumentMenuTests
         Assert.Equal(ElementId.InvalidElementId, uiApp.Get(46).AssemblyInstanceId);
     }
 
+    [Fact]
+    public void InsertTagsTagsTheSelectedPanelsOnly()
+    {
+        var uiApp = Open();
+        uiApp.Select(10, 16, 50);
+        uiApp.Click(new DocumentAsyncMainViewVM(uiApp, new FramingSettingsPathsInjector()), "InsertTags");
+        Assert.Equal(new long[] { 10, 16 }, uiApp.ActiveUIDocument.Selection.GetElementIds().Select(x => x.Value));
+        var tags = new FilteredElementCollector(uiApp.Doc()).OfClass(typeof(FamilyInstance)).Cast<FamilyInstance>().Where(x => x.Symbol.Name == "CLT Tags");
+        Assert.Equal(new[] { new XYZ(0, 0, 0), new XYZ(20, 0, 0) }.Select(x => x.ToString()), tags.Select(x => ((LocationPoint)x.Location).Point.ToString()));
+    }
+
+    [Fact]
+    public void PlaceOnSheetStartsSmartViewsWithItsSettings()
+    {
+        var uiApp = Open();
+        var menu = new DocumentAsyncMainViewVM(uiApp, new FramingSettingsPathsInjector());
+        uiApp.Click(menu, "InsertTags");
+        uiApp.Click(new DocumentAsyncMainViewVM(uiApp, new FramingSettingsPathsInjector()), "PlaceOnSheet");
+        Assert.Equal("SmartViews", ConfigAppDomain.GetValue("ApplicationData_SubProductG25CLT", ""));
+    }
+
+    [Fact]
+    public void DisassembleAssemblyTakesTheAssemblyOfTheSelectedMemberApart()
+    {
+        var uiApp = Open();
+        AssemblyInstance assembly = null;
+        Change(uiApp, () => assembly = AssemblyInstance.Create(uiApp.Doc(), new[] { new ElementId(50), new ElementId(51) }, new ElementId(BuiltInCategory.OST_StructuralFraming)));
+        uiApp.Select(assembly.Id.Value);
+        uiApp.Click(new DocumentAsyncMainViewVM(uiApp, new FramingSettingsPathsInjector()), "DisassembleAssembly");
+        Assert.Null(uiApp.Doc().GetElement(assembly.Id));
+        Assert.Equal(ElementId.InvalidElementId, uiApp.Get(50).AssemblyInstanceId);
+        Assert.Equal("SmartAssemblies", ConfigAppDomain.GetValue("ApplicationData_SubProductG25CLT", ""));
+    }
+
     private static void AssertButtons(GalvoLio.Revit.FramingDimensioning.Plugin.Providers.IMovableMenuViewMainVM menu, string keys)
     {
         Assert.Equal(keys.Split(' ').Select(Text), Texts(menu));

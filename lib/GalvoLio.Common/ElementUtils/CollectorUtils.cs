@@ -40,9 +40,15 @@ namespace GalvoLio.ElementUtils
                 .FirstOrDefault(x => !x.IsTemplate && x.AssociatedAssemblyInstanceId == ElementId.InvalidElementId);
         }
 
-        public static List<Material> GetMaterials(Document document)
+        /// <summary>
+        /// The materials of the element's faces.
+        /// </summary>
+        public static List<Material> GetMaterials(Element element)
         {
-            return new FilteredElementCollector(document).OfClass(typeof(Material)).Cast<Material>().ToList();
+            var solid = element.get_Geometry(new Options())?.OfType<Solid>().FirstOrDefault();
+            if (solid == null)
+                return new List<Material>();
+            return solid.Faces.Select(x => element.Document.GetElement(x.MaterialElementId)).OfType<Material>().GroupBy(x => x.Id).Select(x => x.First()).ToList();
         }
 
         /// <summary>

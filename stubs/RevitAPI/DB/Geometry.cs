@@ -46,9 +46,6 @@ namespace Autodesk.Revit.DB
 
         public static Transform operator *(Transform left, Transform right) => left.Multiply(right);
 
-        public bool AlmostEqual(Transform other) =>
-            Origin.IsAlmostEqualTo(other.Origin) && BasisX.IsAlmostEqualTo(other.BasisX) && BasisY.IsAlmostEqualTo(other.BasisY) && BasisZ.IsAlmostEqualTo(other.BasisZ);
-
         public XYZ OfPoint(XYZ p) => Origin + OfVector(p);
 
         public XYZ OfVector(XYZ v) => BasisX * v.X + BasisY * v.Y + BasisZ * v.Z;
@@ -134,14 +131,30 @@ namespace Autodesk.Revit.DB
 
     public partial class Outline
     {
+        /// <summary>The box of the two points (Revit keeps them as given; the stand-in orders them per axis).</summary>
         public Outline(XYZ minimumPoint, XYZ maximumPoint)
         {
-            MinimumPoint = minimumPoint;
-            MaximumPoint = maximumPoint;
+            MinimumPoint = new XYZ(Math.Min(minimumPoint.X, maximumPoint.X), Math.Min(minimumPoint.Y, maximumPoint.Y), Math.Min(minimumPoint.Z, maximumPoint.Z));
+            MaximumPoint = new XYZ(Math.Max(minimumPoint.X, maximumPoint.X), Math.Max(minimumPoint.Y, maximumPoint.Y), Math.Max(minimumPoint.Z, maximumPoint.Z));
         }
 
-        public XYZ MinimumPoint { get; }
-        public XYZ MaximumPoint { get; }
+        public XYZ MinimumPoint { get; private set; }
+        public XYZ MaximumPoint { get; private set; }
+
+        public void AddPoint(XYZ point)
+        {
+            MinimumPoint = new XYZ(Math.Min(MinimumPoint.X, point.X), Math.Min(MinimumPoint.Y, point.Y), Math.Min(MinimumPoint.Z, point.Z));
+            MaximumPoint = new XYZ(Math.Max(MaximumPoint.X, point.X), Math.Max(MaximumPoint.Y, point.Y), Math.Max(MaximumPoint.Z, point.Z));
+        }
+
+        /// <summary>True when the boxes overlap by more than the tolerance on every axis (a flat axis only has to meet).</summary>
+        public bool Intersects(Outline other, double tolerance) =>
+            Overlap(MinimumPoint.X, MaximumPoint.X, other.MinimumPoint.X, other.MaximumPoint.X, tolerance)
+            && Overlap(MinimumPoint.Y, MaximumPoint.Y, other.MinimumPoint.Y, other.MaximumPoint.Y, tolerance)
+            && Overlap(MinimumPoint.Z, MaximumPoint.Z, other.MinimumPoint.Z, other.MaximumPoint.Z, tolerance);
+
+        private static bool Overlap(double a0, double a1, double b0, double b1, double tolerance) =>
+            a1 - a0 < 1e-9 || b1 - b0 < 1e-9 ? a0 <= b1 + 1e-9 && b0 <= a1 + 1e-9 : a0 < b1 - tolerance && b0 < a1 - tolerance;
     }
 
     public abstract partial class Curve : GeometryObject
@@ -236,17 +249,29 @@ namespace Autodesk.Revit.DB
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
+    /// <summary>An edge of a face; in an element's solid the two faces that meet at it share it.</summary>
     public partial class Edge : GeometryObject
     {
         private readonly Curve _curve;
+        internal readonly Face[] _faces = new Face[2];
         internal Edge(Curve curve) { _curve = curve; }
+
+        /// <summary>The same edge as met from its other face: along that face's loop, the faces shared.</summary>
+        internal Edge(Curve curve, Face[] faces) { _curve = curve; _faces = faces; }
         public Curve AsCurve() => _curve;
+
+        /// <summary>The face the edge bounds (0), or the other face that meets it there (1); null when there is none.</summary>
+        public Face GetFace(int index) => _faces[index];
+
+        public Reference Reference { get; internal set; }
     }
 
     public partial class EdgeArray : IEnumerable<Edge>
     {
         private readonly List<Edge> _items;
+        public EdgeArray() { _items = new List<Edge>(); }
         internal EdgeArray(IEnumerable<Edge> edges) { _items = edges.ToList(); }
+        public void Append(Edge edge) => _items.Add(edge);
         public int Size => _items.Count;
         public bool IsEmpty => _items.Count == 0;
         public Edge get_Item(int index) => _items[index];
@@ -269,6 +294,12 @@ namespace Autodesk.Revit.DB
         public abstract EdgeArrayArray EdgeLoops { get; }
         public abstract double Area { get; }
         public Reference Reference { get; internal set; }
+
+        /// <summary>The face's material: its element's structural material.</summary>
+        public ElementId MaterialElementId { get; internal set; } = ElementId.InvalidElementId;
+
+        public abstract BoundingBoxUV GetBoundingBox();
+        public abstract XYZ Evaluate(UV parameters);
     }
 
     /// <summary>A flat face bounded by polygon loops (the first loop is the outer one).</summary>
@@ -299,8 +330,59 @@ namespace Autodesk.Revit.DB
         public XYZ XVector { get; }
         public XYZ YVector { get; }
 
-        public override EdgeArrayArray EdgeLoops => new EdgeArrayArray(Loops.Select(loop =>
-            new EdgeArray(loop.Select((p, i) => new Edge(Line.CreateBound(p, loop[(i + 1) % loop.Count]))))));
+        private List<EdgeArray> _edgeLoops;
+
+        public override EdgeArrayArray EdgeLoops => new EdgeArrayArray(_edgeLoops ?? (_edgeLoops = Loops.Select(loop =>
+            new EdgeArray(loop.Select((p, i) => new Edge(Line.CreateBound(p, loop[(i + 1) % loop.Count])) { _faces = { [0] = this } }))).ToList()));
+
+        /// <summary>The box of the outer loop in the face's own axes (XVector, YVector from Origin).</summary>
+        public override BoundingBoxUV GetBoundingBox()
+        {
+            var uv = Loops[0].Select(p => new UV((p - Origin).DotProduct(XVector), (p - Origin).DotProduct(YVector))).ToList();
+            return new BoundingBoxUV(uv.Min(p => p.U), uv.Min(p => p.V), uv.Max(p => p.U), uv.Max(p => p.V));
+        }
+
+        public override XYZ Evaluate(UV parameters) => Origin + XVector * parameters.U + YVector * parameters.V;
+
+        /// <summary>
+        /// The faces of one solid: an edge that two faces share (the same two corners) is one edge, and each face
+        /// knows the other across it. An edge's reference is its element's, numbered in the solid.
+        /// </summary>
+        internal static IList<Face> SolidFaces(ElementId elementId, IList<IList<IList<XYZ>>> faceLoops)
+        {
+            var faces = faceLoops.Select((loops, i) => new PlanarFace(loops) { Reference = new Reference(elementId, i) }).ToList();
+            var edges = new List<Edge>();
+            foreach (var face in faces)
+            {
+                face._edgeLoops = new List<EdgeArray>();
+                foreach (var loop in face.Loops)
+                {
+                    var array = new EdgeArray();
+                    for (var i = 0; i < loop.Count; i++)
+                    {
+                        XYZ a = loop[i], b = loop[(i + 1) % loop.Count];
+                        var shared = edges.FirstOrDefault(e => e._faces[1] == null && e._faces[0] != face
+                            && (e.AsCurve().GetEndPoint(0).IsAlmostEqualTo(b) && e.AsCurve().GetEndPoint(1).IsAlmostEqualTo(a)
+                                || e.AsCurve().GetEndPoint(0).IsAlmostEqualTo(a) && e.AsCurve().GetEndPoint(1).IsAlmostEqualTo(b)));
+                        if (shared != null)
+                        {
+                            shared._faces[1] = face;
+                            array.Append(new Edge(Line.CreateBound(a, b), shared._faces) { Reference = shared.Reference });
+                            continue;
+                        }
+                        else
+                        {
+                            shared = new Edge(Line.CreateBound(a, b)) { Reference = new Reference(elementId, -1) { EdgeIndex = edges.Count } };
+                            shared._faces[0] = face;
+                            edges.Add(shared);
+                        }
+                        array.Append(shared);
+                    }
+                    face._edgeLoops.Add(array);
+                }
+            }
+            return faces.Cast<Face>().ToList();
+        }
 
         public override double Area
         {
