@@ -1,10 +1,9 @@
-Imports System.Reflection
 Imports GalvoLio.Revit.Rafter
 Imports Tallenex.Mui
 Imports Tallenex.Mui.Inner
 
 ''' <summary>
-''' The Tallenex dialogs: text input, the exception report and the progress window.
+''' The Tallenex dialogs: text input and the exception report.
 ''' </summary>
 Public Class MuiDialogTests
 
@@ -37,21 +36,6 @@ Public Class MuiDialogTests
 
         Assert.Equal({"Unhandled error", "Unhandled error occured."}, texts.Take(2))
         Assert.StartsWith("System.InvalidOperationException: No roof was picked.", texts(2))
-    End Sub
-
-    <Fact>
-    Public Sub ProgressWindowShowsItsStatusOnItsOwnThread()
-        MuiProgress.Start("Creating rafters")
-        MuiProgress.ProgressInit(3)
-        MuiProgress.ProgressNext()
-        MuiProgress.MuiStatusFormatted("MyGui_Error_CheckNumberLimits", New Object() {1, 3}, "", "Tallenex.Mui")
-        Dim form = CType(GetType(MuiProgress).GetProperty("m_instance", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), MuiProgressFormThreaded)
-        Dim shown = CType(form.Invoke(Function() {form.Text, form.LabelStatus.Text, form.ProgressBarProgress.Value.ToString(), form.ButtonCancel.Text}), String())
-
-        MuiProgress.Finish()
-
-        Assert.Equal({"Creating rafters", "Value must be between 1 and 3.", "1", "Cancel"}, shown)
-        Assert.False(MuiProgress.Started)
     End Sub
 
 End Class

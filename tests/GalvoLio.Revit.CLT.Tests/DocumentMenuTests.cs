@@ -76,6 +76,14 @@ public class DocumentMenuTests
         uiApp.Click(menu, "CreateAssemblyFromTruss");
         var assembly = uiApp.Get(43).AssemblyInstanceId;
         Assert.Equal(new long[] { 43, 44, 45, 46 }, ((AssemblyInstance)uiApp.Doc().GetElement(assembly)).GetMemberIds().Select(x => x.Value).OrderBy(x => x));
+        using (var transaction = new Transaction(uiApp.Doc(), "Remove"))
+        {
+            transaction.Start();
+            ((AssemblyInstance)uiApp.Doc().GetElement(assembly)).RemoveMemberIds(new[] { new ElementId(46) });
+            transaction.Commit();
+        }
+        uiApp.Click(menu, "UpdateTrussAssembly");
+        Assert.Equal(assembly, uiApp.Get(46).AssemblyInstanceId);
         uiApp.Click(menu, "DisassembleTrussAssembly");
         Assert.Null(uiApp.Doc().GetElement(assembly));
         Assert.Equal(ElementId.InvalidElementId, uiApp.Get(46).AssemblyInstanceId);

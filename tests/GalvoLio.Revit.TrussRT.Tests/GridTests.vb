@@ -264,6 +264,21 @@ Public Class GridTests
     End Sub
 
     ''' <summary>
+    ''' Delete Trusses By Grid, as part 003 starts it, deletes the trusses of the picked grid and
+    ''' keeps the grid.
+    ''' </summary>
+    <Fact>
+    Public Sub DeleteTrussesByGridLeavesThePickedGridWithoutTrusses()
+        Dim uiApp = TrussModelTests.GridModel()
+        Assert.NotEmpty(Core.GridTrusses(Grid(uiApp.ActiveUIDocument.Document)))
+        uiApp.ActiveUIDocument.Selection.QueuePick(Grid(uiApp.ActiveUIDocument.Document).Id.ToString())
+
+        Assert.Equal(Result.Succeeded, New DeleteTrussesByGrid().Start(uiApp, Nothing, False))
+
+        Assert.Empty(Core.GridTrusses(Grid(Model.Saved(uiApp))))
+    End Sub
+
+    ''' <summary>
     ''' The roof and floor truss families and the grid family come into a model without them, with
     ''' their types and the profiles these use, but for the family the dialog leaves out; a second
     ''' load finds them there.
