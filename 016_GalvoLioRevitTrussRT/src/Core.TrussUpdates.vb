@@ -79,12 +79,7 @@ Partial Friend Class Core
     ''' line, then along it, each way from west to east (south to north where it runs so).
     ''' </summary>
     Private Function SortTrusses() As Result
-        Dim lstTrusses As New List(Of FamilyInstance)
-        For Each oId As ElementId In uiApp.ActiveUIDocument.Selection.GetElementIds()
-            Dim oElement As Element = m_doc.GetElement(oId)
-            If IsTruss(oElement) Then lstTrusses.Add(CType(oElement, FamilyInstance))
-        Next
-        If lstTrusses.Count = 0 Then lstTrusses = Trusses(m_doc)
+        Dim lstTrusses As List(Of FamilyInstance) = SelectedOrAllTrusses()
         If lstTrusses.Count = 0 Then
             message = "The model holds no trusses."
             Return Result.Failed

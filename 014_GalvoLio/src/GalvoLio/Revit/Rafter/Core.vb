@@ -7,8 +7,8 @@ Imports Autodesk.Revit.UI
 
 Namespace GalvoLio.Revit.Rafter
 ''' <summary>
-''' Runs the action a command names on the active document. Each area of actions adds its own
-''' Case lines below and its own Core.&lt;Area&gt;.vb part.
+''' Runs the action a command names on the active document; each area of actions is a
+''' Core.&lt;Area&gt;.vb part.
 ''' </summary>
 Partial Friend Class Core
 
