@@ -65,14 +65,7 @@ Partial Friend Class Core
 
         Using t As New Transaction(doc, action)
             t.Start()
-            Dim oSymbol As FamilySymbol = Nothing
-            For Each oType As FamilySymbolExt In beamTypes
-                If oType.ToString() = data("BeamType") Then
-                    oSymbol = oType.Symbol
-                    Exit For
-                End If
-            Next
-            Dim beamType As FamilySymbol = GetBeamType(oSymbol, data("b"), data("h"))
+            Dim beamType As FamilySymbol = GetBeamType(FindBeamTypeByName(beamTypes, data("BeamType")).Symbol, data("b"), data("h"))
             For Each face As KeyValuePair(Of Element, PlanarFace) In faces
                 CreateBeamSystem(face.Key, face.Value, beamType, data)
             Next

@@ -54,12 +54,7 @@ Partial Friend Class Core
         If updateMode Then
             currentBeamType = FindBeamType(beamTypes, collars(0).Symbol)
         Else
-            For Each oType As FamilySymbolExt In beamTypes
-                If oType.ToString() = last("BeamType") Then
-                    currentBeamType = oType
-                    Exit For
-                End If
-            Next
+            currentBeamType = FindBeamTypeByName(beamTypes, last("BeamType"))
         End If
         ' The size shown first: the current type's, else the first type's.
         Dim sizeOf As FamilySymbol = beamTypes(0).Symbol

@@ -47,6 +47,16 @@ Partial Friend Class Core
     End Function
 
     ''' <summary>
+    ''' The entry of beamTypes of the name the forms show and save, Nothing when there is none.
+    ''' </summary>
+    Public Shared Function FindBeamTypeByName(ByVal beamTypes As List(Of FamilySymbolExt), ByVal name As String) As FamilySymbolExt
+        For Each oType As FamilySymbolExt In beamTypes
+            If oType.ToString() = name Then Return oType
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
     ''' Replaces each value of the form's data by the one last saved for it; data holds the defaults.
     ''' </summary>
     Public Shared Sub LoadLastValues(ByVal formName As String, ByVal data As Dictionary(Of String, Object))

@@ -26,13 +26,7 @@ Partial Friend Class Core
         Dim config As New Dictionary(Of String, Object) From {
             {"BeamB", 0.0}, {"BeamH", 0.0}, {"FrameOpeningLastUsedBeamSymbol", ""}}
         LoadLastValues(action, config)
-        Dim lastUsed As FamilySymbolExt = Nothing
-        For Each oType As FamilySymbolExt In beamTypes
-            If oType.ToString() = config("FrameOpeningLastUsedBeamSymbol") Then
-                lastUsed = oType
-                Exit For
-            End If
-        Next
+        Dim lastUsed As FamilySymbolExt = FindBeamTypeByName(beamTypes, config("FrameOpeningLastUsedBeamSymbol"))
         Using form As New FormFrameTwoBeams(config, twoBeamsConfig:=False) With {.beamTypes = beamTypes, .CurrentBeamType = lastUsed}
             If form.ShowDialog() <> DialogResult.OK Then
                 Result = Result.Cancelled
@@ -53,14 +47,7 @@ Partial Friend Class Core
 
         Using t As New Transaction(doc, action)
             t.Start()
-            Dim symbol As FamilySymbol = Nothing
-            For Each oType As FamilySymbolExt In beamTypes
-                If oType.ToString() = config("FrameOpeningLastUsedBeamSymbol") Then
-                    symbol = oType.Symbol
-                    Exit For
-                End If
-            Next
-            Dim beamType As FamilySymbol = GetBeamType(symbol, config("BeamB"), config("BeamH"))
+            Dim beamType As FamilySymbol = GetBeamType(FindBeamTypeByName(beamTypes, config("FrameOpeningLastUsedBeamSymbol")).Symbol, config("BeamB"), config("BeamH"))
             For Each faceRef As Reference In faces
                 Dim host As Element = doc.GetElement(faceRef)
                 Dim face As PlanarFace = CType(host.GetGeometryObjectFromReference(faceRef), PlanarFace)

@@ -63,13 +63,7 @@ Partial Friend Class Core
         data("GirderBeamZ") = GuiUnits.FeetToUserUnits((slope.Low.Z + slope.High.Z) / 2) - (rafterH - data("RafterHCut")) / Math.Cos(slope.Angle)
         SetGirderCornerBeams(data, rafter, rafters, left)
 
-        Dim current As FamilySymbolExt = Nothing
-        For Each oType As FamilySymbolExt In beamTypes
-            If oType.ToString() = data("BeamType") Then
-                current = oType
-                Exit For
-            End If
-        Next
+        Dim current As FamilySymbolExt = FindBeamTypeByName(beamTypes, data("BeamType"))
         Dim controlData As Dictionary(Of String, Object) = Nothing
         Dim form As FormGirder
         Do

@@ -44,12 +44,7 @@ Partial Friend Class Core
             Next
             Dim current As FamilySymbolExt = Nothing
             If existing Is Nothing Then
-                For Each oType As FamilySymbolExt In beamTypes
-                    If oType.ToString() = data("BeamType") Then
-                        current = oType
-                        Exit For
-                    End If
-                Next
+                current = FindBeamTypeByName(beamTypes, data("BeamType"))
             Else
                 current = FindBeamType(beamTypes, existing.Symbol)
             End If

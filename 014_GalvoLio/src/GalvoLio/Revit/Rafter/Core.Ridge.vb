@@ -59,13 +59,8 @@ Partial Friend Class Core
             {"BeamType", ""}, {"isTop", False}, {"isTopExtension", False}, {"isTopCut", False}, {"isCentered", True}, {"z_offset", 0.0}, {"Ch_Top", 0.0},
             {"h_Cut_Left", 0.0}, {"h_Cut_Right", 0.0}}
         LoadLastValues("FormRidge", data)
-        Dim current As FamilySymbolExt = beamTypes(0)
-        For Each oType As FamilySymbolExt In beamTypes
-            If oType.ToString() = data("BeamType") Then
-                current = oType
-                Exit For
-            End If
-        Next
+        Dim current As FamilySymbolExt = FindBeamTypeByName(beamTypes, data("BeamType"))
+        If current Is Nothing Then current = beamTypes(0)
         data("SourceRidgeDefined") = False
         data("SourceRidgeB") = 0.0
         data("SourceRidgeH") = 0.0

@@ -33,13 +33,7 @@ Partial Friend Class Core
             {"BeamType", ""}, {"BeamB", MyParameter.GetValue(beamTypes(0).Symbol, "b")}, {"BeamH", MyParameter.GetValue(beamTypes(0).Symbol, "h", "d")},
             {"RotationAngle", 0.0}, {"LayOnSlopeAngle", 0.0}, {"CutAngleStart", 0.0}, {"CutAngleEnd", 0.0}}
         LoadLastValues("FormSleeper", config)
-        Dim current As FamilySymbolExt = Nothing
-        For Each oType As FamilySymbolExt In beamTypes
-            If oType.ToString() = config("BeamType") Then
-                current = oType
-                Exit For
-            End If
-        Next
+        Dim current As FamilySymbolExt = FindBeamTypeByName(beamTypes, config("BeamType"))
         Dim startPoint, endPoint As XYZ
         If insertMode Then
             startPoint = uiDoc.Selection.PickPoint(Mui.GetMuiText("Prompt_PickSleeperStart"))

@@ -44,13 +44,7 @@ Partial Friend Class Core
         config("RotationVerticalOnlyOnStart") = level OrElse a.Direction.Z < 0
         config("RotationVerticalOnlyOnEnd") = level OrElse a.Direction.Z > 0
 
-        Dim current As FamilySymbolExt = Nothing
-        For Each oType As FamilySymbolExt In beamTypes
-            If oType.ToString() = config("BeamType") Then
-                current = oType
-                Exit For
-            End If
-        Next
+        Dim current As FamilySymbolExt = FindBeamTypeByName(beamTypes, config("BeamType"))
         Dim form As New FormTrimmer(True, config) With {.beamTypes = beamTypes, .CurrentBeamType = current}
         Do
             Select Case form.ShowDialog()
