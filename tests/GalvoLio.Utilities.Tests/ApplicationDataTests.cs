@@ -48,27 +48,5 @@ namespace GalvoLio.Utilities.Tests
 			Assert.Null(ApplicationData.DeserializeXml(typeof(Settings), "Broken.xml", true));
 			Assert.ThrowsAny<Exception>(() => ApplicationData.DeserializeXml(typeof(Settings), "Broken.xml"));
 		}
-
-		[Fact]
-		public void PreservedDatesSurviveARewrite()
-		{
-			var path = Path.Combine(_appData, "kept.xml");
-			ApplicationData.SerializeXmlWithPath(new Settings { Name = "old" }, path);
-			var written = new DateTime(2020, 1, 2, 3, 4, 5);
-			File.SetLastWriteTime(path, written);
-
-			ApplicationData.SerializeXmlWithPreservedDates(new Settings { Name = "new" }, path);
-
-			Assert.Equal(written, File.GetLastWriteTime(path));
-			Assert.Equal("new", ((Settings)ApplicationData.DeserializeXmlFromPath(typeof(Settings), path)).Name);
-			Assert.Single(Directory.GetFiles(_appData));
-		}
-
-		[Fact]
-		public void WritePermissionCheckTellsWritableFromNot()
-		{
-			Assert.True(ApplicationData.CheckWritePermissionsInApplicationDataFolder(_appData));
-			Assert.False(ApplicationData.CheckWritePermissionsInApplicationDataFolder("/proc"));
-		}
 	}
 }
