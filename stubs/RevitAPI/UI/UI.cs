@@ -46,13 +46,14 @@ namespace Autodesk.Revit.UI
         /// <summary>Revit raises Idling between commands; the stand-in's host runs one command and raises none.</summary>
         public event EventHandler<Events.IdlingEventArgs> Idling;
 
-        /// <summary>Raised when a view of another document, or of the same, becomes the active one.</summary>
+        /// <summary>Raised when the view of a document that is opened becomes the active one.</summary>
         public event EventHandler<Events.ViewActivatedEventArgs> ViewActivated;
 
         public UIDocument OpenAndActivateDocument(string path)
         {
+            var previous = ActiveUIDocument?.Document.ActiveView;
             ActiveUIDocument = new UIDocument(Application.OpenDocumentFile(path));
-            ViewActivated?.Invoke(this, new Events.ViewActivatedEventArgs(ActiveUIDocument.Document));
+            ViewActivated?.Invoke(this, new Events.ViewActivatedEventArgs(ActiveUIDocument.Document) { PreviousActiveView = previous });
             return ActiveUIDocument;
         }
     }
