@@ -1,6 +1,6 @@
 using System;
 using System.Collections.Generic;
-using Autodesk.Revit.UI;
+using GalvoLio.Common.Excecutors.Implementations;
 
 namespace GalvoLio.Common.Excecutors.AppDomainBasedStatic
 {
@@ -11,8 +11,7 @@ namespace GalvoLio.Common.Excecutors.AppDomainBasedStatic
     public static class TaskExecutor
     {
         private static readonly Dictionary<string, Action<Action>> _executors = new Dictionary<string, Action<Action>>();
-        private static readonly Dictionary<string, ExternalEvent> _events = new Dictionary<string, ExternalEvent>();
-        private static readonly Dictionary<string, Queue<Action>> _eventTasks = new Dictionary<string, Queue<Action>>();
+        private static readonly Dictionary<string, ActionExecutor> _events = new Dictionary<string, ActionExecutor>();
 
         /// <summary>
         /// Registers the domain's queue, and an external event for the tasks that can't wait for it (called in the
@@ -23,8 +22,7 @@ namespace GalvoLio.Common.Excecutors.AppDomainBasedStatic
             lock (_executors)
             {
                 _executors[domain] = executor;
-                _eventTasks[domain] = new Queue<Action>();
-                _events[domain] = ExternalEvent.Create(new EventTasksHandler(domain));
+                _events[domain] = new ActionExecutor(null);
             }
         }
 
@@ -49,48 +47,13 @@ namespace GalvoLio.Common.Excecutors.AppDomainBasedStatic
         /// </summary>
         public static void ExecuteTaskModalOrModlessWithExternalEvent(Action task, string domain)
         {
-            ExternalEvent externalEvent;
+            ActionExecutor externalEvent;
             lock (_executors)
-            {
-                if (!_events.TryGetValue(domain ?? "", out externalEvent))
-                    externalEvent = null;
-                else
-                    _eventTasks[domain].Enqueue(task);
-            }
+                _events.TryGetValue(domain ?? "", out externalEvent);
             if (externalEvent != null)
-                externalEvent.Raise();
+                externalEvent.Execute(app => task());
             else
                 task();
-        }
-
-        private class EventTasksHandler : IExternalEventHandler
-        {
-            private readonly string _domain;
-
-            public EventTasksHandler(string domain)
-            {
-                _domain = domain;
-            }
-
-            public void Execute(UIApplication app)
-            {
-                while (true)
-                {
-                    Action task;
-                    lock (_executors)
-                    {
-                        if (_eventTasks[_domain].Count == 0)
-                            return;
-                        task = _eventTasks[_domain].Dequeue();
-                    }
-                    task();
-                }
-            }
-
-            public string GetName()
-            {
-                return _domain;
-            }
         }
     }
 }
