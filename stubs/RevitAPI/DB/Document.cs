@@ -149,7 +149,8 @@ namespace Autodesk.Revit.DB
 
     public enum TransactionStatus { Uninitialized = 0, Started = 1, RolledBack = 2, Committed = 3 }
 
-    /// <summary>Common part of the three kinds of transaction: each keeps a snapshot of the model to return to.</summary>
+    /// <summary>Common part of the three kinds of transaction: each keeps a snapshot of the model to return to. A transaction
+    /// or group starts only while no transaction is open, a sub-transaction only inside one.</summary>
     public abstract partial class TransactionBase : IDisposable
     {
         protected readonly Document _document;
@@ -170,6 +171,8 @@ namespace Autodesk.Revit.DB
         {
             if (_status == TransactionStatus.Started)
                 throw new Exceptions.InvalidOperationException("The transaction has already been started.");
+            if (this is SubTransaction ? !_document.IsModifiable : _document.IsModifiable)
+                throw new Exceptions.InvalidOperationException("Starting a new transaction is not permitted. It could be because another transaction already started and has not been completed yet, or the document is in a state in which it cannot start a new transaction.");
             _document.PushSnapshot();
             System.Threading.Interlocked.Increment(ref _started);
             if (AllowsChanges)
