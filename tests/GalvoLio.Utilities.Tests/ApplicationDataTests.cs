@@ -3,9 +3,6 @@ using System.IO;
 using GalvoLio.Utilities.AppDomainUtils;
 using Xunit;
 
-// Test classes run one after another: Mono's test host crashed now and then while two ran at once.
-[assembly: CollectionBehavior(DisableTestParallelization = true)]
-
 namespace GalvoLio.Utilities.Tests
 {
 	public class Settings
