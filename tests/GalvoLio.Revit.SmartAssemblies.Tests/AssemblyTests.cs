@@ -196,14 +196,14 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
             var top = DimensionIds(Ui.View(assembly, "Top"));
             uiApp.ActiveUIDocument.Selection.SetElementIds(new List<ElementId> { assembly.Id });
 
-            Ui.Answer<AssemblyPartialUpdateForm>(() => Assert.Equal(Result.Succeeded, new Commands.cPartialUpdateAssembly().Start(uiApp, null, false)), form =>
+            Answer(() => Assert.Equal(Result.Succeeded, new Commands.cPartialUpdateAssembly().Start(uiApp, null, false)), On<AssemblyPartialUpdateForm>(form =>
             {
                 Assert.Equal(new[] { "Front", "Top", "Section A", "3D", "Parts" }, form.dataGridViewViews.Rows.Cast<System.Windows.Forms.DataGridViewRow>().Select(x => (string)x.Cells["View"].Value));
                 foreach (System.Windows.Forms.DataGridViewRow row in form.dataGridViewViews.Rows)
                     if ((string)row.Cells["View"].Value != "Top")
                         row.Cells["Dimensions"].Value = false;
                 form.buttonOk.PerformClick();
-            });
+            }));
 
             Assert.Equal(front, DimensionIds(Ui.View(assembly, "Front")));
             Assert.Equal(2, new FilteredElementCollector(document).OfClass(typeof(SpotDimension)).Cast<SpotDimension>().Count(x => x.OwnerViewId == Ui.View(assembly, "Front").Id));
@@ -219,12 +219,12 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
             uiApp.ActiveUIDocument.Selection.SetElementIds(new List<ElementId> { new ElementId(Ui.MainAssembly), new ElementId(Ui.CopyAssembly) });
 
             // The copy has no configuration: the update asks for one, and is told none.
-            Ui.Answer<WorkshopDrawingForm>(() =>
-                Ui.Answer<AssemblyPartialUpdateForm>(() => Assert.Equal(Result.Succeeded, new Commands.cPartialUpdateAssembly().Start(uiApp, null, false)), form =>
+            Answer(() =>
+                Answer(() => Assert.Equal(Result.Succeeded, new Commands.cPartialUpdateAssembly().Start(uiApp, null, false)), On<AssemblyPartialUpdateForm>(form =>
                 {
                     Assert.Equal(new[] { "Default" }, form.dataGridViewViews.Rows.Cast<System.Windows.Forms.DataGridViewRow>().Select(x => (string)x.Cells["Configuration"].Value).Distinct());
                     form.buttonOk.PerformClick();
-                }), form => form.buttonCancel.PerformClick());
+                })), On<WorkshopDrawingForm>(form => form.buttonCancel.PerformClick()));
 
             Assert.Equal(new[] { "10", "12" }, DimensionLengths(Ui.View(document.Assembly(Ui.MainAssembly), "Front")));
             Assert.Empty(Ui.Views(document.Assembly(Ui.CopyAssembly)));
@@ -237,8 +237,7 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
             uiApp.ActiveUIDocument.Selection.SetElementIds(new List<ElementId> { new ElementId(Ui.MainAssembly) });
             int elements = new FilteredElementCollector(document).WhereElementIsNotElementType().Count();
 
-            Ui.Answer<AssemblyPartialUpdateForm>(() => Assert.Equal(Result.Cancelled, new Commands.cPartialUpdateAssembly().Start(uiApp, null, false)),
-                form => form.buttonCancel.PerformClick());
+            Answer(() => Assert.Equal(Result.Cancelled, new Commands.cPartialUpdateAssembly().Start(uiApp, null, false)), On<AssemblyPartialUpdateForm>(form => form.buttonCancel.PerformClick()));
 
             Assert.Equal(elements, new FilteredElementCollector(document).WhereElementIsNotElementType().Count());
             Assert.Equal(new DateTime(2025, 6, 1), Ui.Info(document.Assembly(Ui.MainAssembly)).Updated);
@@ -260,11 +259,11 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
             var assembly = document.Assembly(Ui.MainAssembly);
             Change(document, () => new GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ExtendedData.AssemblyInfo(new DateTime(2025, 6, 1), new DateTime(2025, 6, 1), "Gone", "-1").Persist(assembly));
 
-            Ui.Answer<WorkshopDrawingForm>(() => Update(document, Ui.MainAssembly), form =>
+            Answer(() => Update(document, Ui.MainAssembly), On<WorkshopDrawingForm>(form =>
             {
                 Assert.Equal("Default", form.comboBoxConfiguration.Text);
                 form.buttonOk.PerformClick();
-            });
+            }));
 
             Assert.Equal("Default", Ui.Info(assembly).ConfigurationName);
             Assert.Equal(new[] { "10", "12" }, DimensionLengths(Ui.View(assembly, "Front")));
@@ -278,7 +277,7 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
             Change(document, () => new GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.ExtendedData.AssemblyInfo(new DateTime(2025, 6, 1), new DateTime(2025, 6, 1), "Gone", "-1").Persist(assembly));
             int elements = new FilteredElementCollector(document).WhereElementIsNotElementType().Count();
 
-            Ui.Answer<WorkshopDrawingForm>(() => Update(document, Ui.MainAssembly), form => form.buttonCancel.PerformClick());
+            Answer(() => Update(document, Ui.MainAssembly), On<WorkshopDrawingForm>(form => form.buttonCancel.PerformClick()));
 
             Assert.Equal("Gone", Ui.Info(assembly).ConfigurationName);
             Assert.Equal(elements, new FilteredElementCollector(document).WhereElementIsNotElementType().Count());
@@ -317,11 +316,11 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
             Document document = Open(out _);
             Change(document, () => document.Get(Ui.W1).SetParameterValue(BuiltInParameter.ALL_MODEL_MARK, "W1:A"));
 
-            Ui.Answer(() => Create(document, Ui.W1, Ui.W4), f => f.Name == "MessageBoxEx", form =>
+            Answer(() => Create(document, Ui.W1, Ui.W4), OnNamed("MessageBoxEx", form =>
             {
                 Assert.Contains("W1:A", form.Controls[0].Controls[0].Text);
                 ((System.Windows.Forms.Button)form.Controls.Find("Cancel", true).Single()).PerformClick();
-            }, "The name question");
+            }));
 
             Assert.Equal(ElementId.InvalidElementId, document.Get(Ui.W4).AssemblyInstanceId);
         }
@@ -332,8 +331,7 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
             Document document = Open(out _);
             Change(document, () => document.Get(Ui.W1).SetParameterValue(BuiltInParameter.ALL_MODEL_MARK, "W1:A"));
 
-            Ui.Answer(() => Create(document, Ui.W1, Ui.W4), f => f.Name == "MessageBoxEx",
-                form => ((System.Windows.Forms.Button)form.Controls.Find("Continue", true).Single()).PerformClick(), "The name question");
+            Answer(() => Create(document, Ui.W1, Ui.W4), OnNamed("MessageBoxEx", form => ((System.Windows.Forms.Button)form.Controls.Find("Continue", true).Single()).PerformClick()));
 
             Assert.Equal("W4", ((AssemblyInstance)document.GetElement(document.Get(Ui.W4).AssemblyInstanceId)).AssemblyTypeName);
         }

@@ -121,7 +121,7 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
             UIDocument uiDoc = uiApp.ActiveUIDocument;
             uiDoc.Selection.QueuePick(Ui.W1.ToString());
 
-            Ui.AnswerMessage(() => WindowShowAssembliesLogic.ShowMainAssembly_Task(uiDoc), text => Assert.Equal("No assembly was selected.", text));
+            Answer(() => WindowShowAssembliesLogic.ShowMainAssembly_Task(uiDoc), OnMessage(text => Assert.Equal("No assembly was selected.", text)));
 
             Assert.Empty(uiDoc.Selection.GetElementIds());
         }

@@ -49,7 +49,7 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
                 typeof(AssemblyModifyForm).GetMethod("AddFloorManagementButtons", Private).Invoke(null, new object[] { form.elementBrowser });
                 form.elementBrowser.TryToUseTransactionForChangeValue = true;
             };
-            Ui.Answer<MODIFY2_TEST>(() => runner.ModifyElementsModal(new ElementInfoControlerModify2(), "", new HashSet<long> { (long)category }, false), form =>
+            Answer(() => runner.ModifyElementsModal(new ElementInfoControlerModify2(), "", new HashSet<long> { (long)category }, false), On<MODIFY2_TEST>(form =>
             {
                 try
                 {
@@ -59,7 +59,7 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
                 {
                     form.Close();
                 }
-            });
+            }));
         }
 
         public static List<DataGridViewRow> Rows(MODIFY2_TEST form) =>

@@ -97,11 +97,11 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
             Panel.Open(uiApp, true, BuiltInCategory.OST_Assemblies, (form, panel) =>
             {
                 Panel.Select(form, Ui.MainAssembly);
-                Ui.Answer<Forms.WorkshopDrawingForm>(() => panel.buttonEditWDCType.PerformClick(), dialog =>
+                Answer(() => panel.buttonEditWDCType.PerformClick(), On<Forms.WorkshopDrawingForm>(dialog =>
                 {
                     Assert.Equal("Default", dialog.comboBoxConfiguration.Text);
                     dialog.buttonCancel.PerformClick();
-                });
+                }));
                 Assert.Equal(AssemblyChangeType.NeedUpdate, Panel.Data(form, Ui.MainAssembly).ChangeType);
             });
             Assert.Equal(before, Ui.Info(document.Assembly(Ui.MainAssembly)).Updated);

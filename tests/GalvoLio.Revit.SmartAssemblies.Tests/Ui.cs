@@ -18,7 +18,7 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
 {
     /// <summary>
     /// The sample model (walls W1 without an assembly, W2 in the assembly 71 of an older configuration date, with its
-    /// front view 72, W3 in 73, a copy of 71, and W4 without an assembly), a fresh workshop folder, and the windows a test has to answer.
+    /// front view 72, W3 in 73, a copy of 71, and W4 without an assembly), and a fresh workshop folder.
     /// </summary>
     internal static class Ui
     {
@@ -68,59 +68,5 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
                 : dimension.Segments.Cast<DimensionSegment>().Select(x => x.Value ?? 0).ToList();
 
         public static AssemblyInfo Info(AssemblyInstance assembly) => AssemblyInfo.Get(assembly);
-
-        /// <summary>
-        /// Runs action, which shows a window of type T, and calls answer on the window once it shows (answer may
-        /// open and answer windows of its own).
-        /// </summary>
-        public static void Answer<T>(Action action, Action<T> answer) where T : Form =>
-            Answer(action, f => f is T, f => answer((T)f), typeof(T).Name);
-
-        /// <summary>
-        /// Runs action, which shows a message box, checks the box's text and closes it.
-        /// </summary>
-        public static void AnswerMessage(Action action, Action<string> check) =>
-            Answer(action, f => f.GetType().Name == "MessageBoxForm", f =>
-            {
-                try
-                {
-                    check((string)f.GetType().GetField("msgbox_text", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(f));
-                }
-                finally
-                {
-                    f.Close();
-                }
-            }, "The message box");
-
-        public static void Answer(Action action, Func<Form, bool> fits, Action<Form> answer, string name)
-        {
-            bool done = false;
-            Exception failure = null;
-            using (var timer = new Timer { Interval = 50 })
-            {
-                timer.Tick += (sender, e) =>
-                {
-                    Form form = Application.OpenForms.Cast<Form>().LastOrDefault(x => x.Visible && fits(x));
-                    if (form == null || done)
-                        return;
-                    done = true;
-                    timer.Stop();
-                    try
-                    {
-                        answer(form);
-                    }
-                    catch (Exception ex)
-                    {
-                        failure = ex;
-                        form.Close();
-                    }
-                };
-                timer.Start();
-                action();
-            }
-            if (failure != null)
-                System.Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw();
-            Assert.True(done, name + " was not shown");
-        }
     }
 }

@@ -26,15 +26,15 @@ namespace GalvoLio.Revit.SmartDetails.Tests
         {
             uiApp = uiApp ?? Ui.OpenSample();
             UIApplication app = uiApp;
-            Ui.Answer<MODIFY2_TEST>(() =>
+            Answer(() =>
             {
                 Result result = isUpdate ? new cSmartDetailsUpdateManager().Start(app, null, false) : new cSmartDetailsManager().Start(app, null, false);
                 Assert.Equal(Result.Succeeded, result);
-            }, form =>
+            }, On<MODIFY2_TEST>(form =>
             {
                 act(form, SmartDetailsModifyForm.sdManager);
                 form.Close();
-            });
+            }));
             return uiApp.ActiveUIDocument.Document;
         }
 
@@ -161,11 +161,11 @@ namespace GalvoLio.Revit.SmartDetails.Tests
             Document document = Run((form, panel) =>
             {
                 Select(form, "B3");
-                Ui.Answer<FormRuleParameters>(() => panel.buttonEditWDCType.PerformClick(), dialog =>
+                Answer(() => panel.buttonEditWDCType.PerformClick(), On<FormRuleParameters>(dialog =>
                 {
                     dialog.dgData.Rows[0].Cells[1].Value = "Post Base";
                     ((Button)dialog.Controls.Find("buttonOK", true)[0]).PerformClick();
-                });
+                }));
                 Assert.Equal(ElementChangeType.NeedUpdate, State(form, "B3"));
                 Select(form, "B3");
                 panel.buttonUpdateAssemblies.PerformClick();

@@ -60,7 +60,7 @@ public class CategoryDimensioningTests
             OnName("Grids"),
             On<FormCategoryShowDataForm>(f => f.Press("buttonRename")),
             OnName("Default"),
-            OnMessage("A configuration of that name exists already."),
+            OnMessage(text => Assert.Equal("A configuration of that name exists already.", text)),
             On<FormCategoryShowDataForm>(f => f.Close()));
 
         var saved = DataSetSerializationInfo.GetPersited();

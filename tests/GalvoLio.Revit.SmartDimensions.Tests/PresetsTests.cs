@@ -53,7 +53,7 @@ public class PresetsTests
             OnName("Mine"),
             On<WallDimensioningConfigurationForm>(f => f.Press("buttonRename")),
             OnName("Grids&Walls"),
-            OnMessage("A configuration of that name exists already."),
+            OnMessage(text => Assert.Equal("A configuration of that name exists already.", text)),
             On<WallDimensioningConfigurationForm>(f =>
             {
                 Assert.Equal("Mine", f.Find<ComboBox>("dimensionPresetComboBox").SelectedItem);
@@ -70,7 +70,7 @@ public class PresetsTests
                 f.Find<TextBox>("tbMeasuringHeight").Text = "-1";
                 f.BeginInvoke(new System.Action(() => f.ValidateChildren()));
             }),
-            OnMessage("Please enter a positive number."),
+            OnMessage(text => Assert.Equal("Please enter a positive number.", text)),
             On<WallDimensioningConfigurationForm>(f =>
             {
                 f.Find<TextBox>("tbMeasuringHeight").Text = "1500";

@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
-using System.Reflection;
 using System.Windows.Forms;
 using Autodesk.Revit.DB;
 using Autodesk.Revit.UI;
@@ -82,88 +81,12 @@ internal static class Ui
         Answer(() => new Core.Core { uiApp = uiApp, action = action }.StartProtected(), steps);
     }
 
-    public class Step
-    {
-        public Func<Form, bool> Fits;
-        public Action<Form> Answer;
-    }
-
-    public static Step On<T>(Action<T> answer) where T : Form => new Step { Fits = f => f is T, Answer = f => answer((T)f) };
-
-    /// <summary>
-    /// A message box: its text is checked, then it is closed.
-    /// </summary>
-    public static Step OnMessage(string text) => new Step
-    {
-        Fits = f => f.GetType().Name == "MessageBoxForm",
-        Answer = f =>
-        {
-            Assert.Equal(text, (string)f.GetType().GetField("msgbox_text", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(f));
-            f.Close();
-        }
-    };
-
     /// <summary>
     /// Types the name into the name window and presses OK.
     /// </summary>
-    public static Step OnName(string name) => new Step
+    public static Step OnName(string name) => OnNamed("FormGetValue", f =>
     {
-        Fits = f => f.Name == "FormGetValue",
-        Answer = f =>
-        {
-            f.Controls.Find("textBoxValue", true).Single().Text = name;
-            f.Press("buttonOK");
-        }
-    };
-
-    public static void Answer(Action action, params Step[] steps)
-    {
-        int next = 0;
-        Form answered = null;
-        Exception failure = null;
-        using (var timer = new Timer { Interval = 20 })
-        {
-            timer.Tick += (sender, e) =>
-            {
-                if (next == steps.Length)
-                    return;
-                Form form = Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Visible);
-                // A window closed by its answer leaves the open windows at once, but the code that showed it goes
-                // on only once its ShowDialog has returned (it is modal until then): the next window waits for that.
-                if (answered != null && answered.Modal && !Application.OpenForms.Cast<Form>().Contains(answered))
-                    return;
-                if (form == null || form == answered || !steps[next].Fits(form))
-                    return;
-                answered = form;
-                try
-                {
-                    steps[next++].Answer(form);
-                }
-                catch (Exception ex)
-                {
-                    // A failed check closes the window, so that the run ends and the failure shows.
-                    failure = ex;
-                    next = steps.Length;
-                    form.Close();
-                }
-            };
-            timer.Start();
-            action();
-        }
-        if (failure != null)
-            throw new Exception("Step failed", failure);
-        Assert.Equal(steps.Length, next);
-    }
-
-    /// <summary>
-    /// Clicks the button once the current answer is done, so that the windows it opens get their answers too.
-    /// </summary>
-    public static void Press(this Control container, string buttonName)
-    {
-        var button = (Button)container.Controls.Find(buttonName, true).Single();
-        Assert.True(button.Enabled, buttonName + " is disabled");
-        container.BeginInvoke(new Action(button.PerformClick));
-    }
-
-    public static T Find<T>(this Control container, string name) where T : Control => (T)container.Controls.Find(name, true).Single();
+        f.Find<TextBox>("textBoxValue").Text = name;
+        f.Press("buttonOK");
+    });
 }

@@ -29,7 +29,7 @@ public class SheetManagerTests
         Run(uiApp, Core.Core.ActionManageSheets,
             On<FormManageSheeets>(f =>
             {
-                f.Grid("dataGridView").Select(20);
+                f.Find<DataGridView>("dataGridView").Select(20);
                 f.Press("buttonCreateNewSheets");
             }),
             On<FormRuleParameters>(f => f.Press("buttonOK")),
@@ -61,7 +61,7 @@ public class SheetManagerTests
         Run(uiApp, Core.Core.ActionManageSheets,
             On<FormManageSheeets>(f =>
             {
-                f.Grid("dataGridView").Select(20);
+                f.Find<DataGridView>("dataGridView").Select(20);
                 f.Press("buttonDuplicateSheet");
             }),
             Reopened<FormManageSheeets>(f => f.Close()));
@@ -81,7 +81,7 @@ public class SheetManagerTests
         Run(uiApp, Core.Core.ActionManageSheets,
             On<FormManageSheeets>(f =>
             {
-                f.Grid("dataGridView").Select(20, 30);
+                f.Find<DataGridView>("dataGridView").Select(20, 30);
                 f.Press("buttonRenameByView");
             }),
             Reopened<FormManageSheeets>(f => f.Close()));
@@ -96,7 +96,7 @@ public class SheetManagerTests
         Run(uiApp, Core.Core.ActionManageSheets,
             On<FormManageSheeets>(f =>
             {
-                var grid = f.Grid("dataGridView");
+                var grid = f.Find<DataGridView>("dataGridView");
                 grid.ClearSelection();
                 foreach (DataGridViewRow row in grid.Rows)
                     row.Cells["Scale"].Selected = ((ElementInfoCS)row.Cells["AGAElementHid"].Value).Element.Id.Value != 40;
@@ -114,7 +114,7 @@ public class SheetManagerTests
         var uiApp = OpenModel();
         Run(uiApp, Core.Core.ActionManageSheets, On<FormManageSheeets>(f =>
         {
-            var grid = f.Grid("dataGridView");
+            var grid = f.Find<DataGridView>("dataGridView");
             grid.Select(20, 30);
             Assert.False(f.IsEnabled("buttonCreateNewSheets") || f.IsEnabled("buttonDuplicateSheet"));
             Assert.True(f.IsEnabled("buttonRenameByView"));

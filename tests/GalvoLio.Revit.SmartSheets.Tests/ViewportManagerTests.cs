@@ -40,7 +40,7 @@ public class ViewportManagerTests
     /// </summary>
     private static Step Press(string button, params long[] viewports) => On<FormModifyElementsGroupingByParameters>(f =>
     {
-        f.Grid("dataGridView").Select(viewports);
+        f.Find<DataGridView>("dataGridView").Select(viewports);
         f.Press(button);
     });
 
@@ -70,7 +70,7 @@ public class ViewportManagerTests
         var model = new UIApplicationHolder();
         Run(model.App, Core.Core.ActionManageViewports, On<FormModifyElementsGroupingByParameters>(f =>
         {
-            var grid = f.Grid("dataGridView");
+            var grid = f.Find<DataGridView>("dataGridView");
             var row = grid.Rows.Cast<DataGridViewRow>().Single(r => ((GalvoLio.ElementExtentions.ElementInfoCS)r.Cells["AGAElementHid"].Value).Element.Id.Value == 32);
             Assert.Equal(new object[] { "Section", "Section 1", "Sections", "A102" },
                 new[] { "View Type", "View Name", "Sheet Name", "Sheet Number" }.Select(c => row.Cells[c].Value));
@@ -111,7 +111,7 @@ public class ViewportManagerTests
             Rules(GlobalConstantsSS.RuleParameterName_PlacementMethodOrigin),
             On<FormViewAllMapping>(f =>
             {
-                var cell = (DataGridViewComboBoxCell)f.Grid("dgMap").Rows[1].Cells[1];
+                var cell = (DataGridViewComboBoxCell)f.Find<DataGridView>("dgMap").Rows[1].Cells[1];
                 cell.Value = ((DataGridViewComboBoxColumn)cell.OwningColumn).Items.Cast<ViewInfo>().Single(v => v.Name == "Section 2");
                 f.Press("buttonOK");
             }),
@@ -150,7 +150,7 @@ public class ViewportManagerTests
             OnMessage(text => refusal = text),
             On<ViewSheetForm_New>(f =>
             {
-                var row = f.Grid("mapGrid").Rows.Cast<DataGridViewRow>().Single(r => (string)r.Cells["ViewColumn"].Value == "Section (1:50) : Section 2");
+                var row = f.Find<DataGridView>("mapGrid").Rows.Cast<DataGridViewRow>().Single(r => (string)r.Cells["ViewColumn"].Value == "Section (1:50) : Section 2");
                 row.Cells["SheetColumn"].Value = "A102 - Sections";
                 row.Cells["ViewportColumn"].Value = model.App.Get<Viewport>(32).UniqueId;
                 f.Press("okButton");

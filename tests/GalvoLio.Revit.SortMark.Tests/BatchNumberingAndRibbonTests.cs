@@ -18,13 +18,10 @@ namespace GalvoLio.Revit.SortMark.Tests
     /// </summary>
     public class BatchNumberingAndRibbonTests
     {
-        private static void AddRules(params SMConfig[] rules)
+        private static void AddRules(Form form, params SMConfig[] rules)
         {
-            Ui.When("BatchNumberingForm", f =>
-            {
-                ((BatchNumberingConfiguration)Ui.Find<ComboBox>(f, "comboBoxConfigurations").SelectedItem).Rules.AddRange(rules);
-                Ui.Click(f, "buttonNumber");
-            });
+            ((BatchNumberingConfiguration)form.Find<ComboBox>("comboBoxConfigurations").SelectedItem).Rules.AddRange(rules);
+            form.Press("buttonNumber");
         }
 
         [Fact]
@@ -36,11 +33,10 @@ namespace GalvoLio.Revit.SortMark.Tests
             QrBarcodeConfiguration.AcRevitSortMarkCoreCoreGetActiveConfigurationsLocation = () => folder;
             var batch = new ElementBatchNumberingConfig(new DocumentContainer(uiApp));
 
-            AddRules(new SMConfig { Category = "OST_Rooms", ParameterName = "Number", Prefix = "R" },
-                new SMConfig { Category = "OST_Sheets", ParameterName = "Sheet Number", Prefix = "A", StartNumber = 101 });
             var numbered = false;
-            Model.Change(document, () => numbered = batch.ShowConfig());
-            Assert.True(Ui.Done());
+            Answer(() => Model.Change(document, () => numbered = batch.ShowConfig()), OnNamed("BatchNumberingForm", f =>
+                AddRules(f, new SMConfig { Category = "OST_Rooms", ParameterName = "Number", Prefix = "R" },
+                    new SMConfig { Category = "OST_Sheets", ParameterName = "Sheet Number", Prefix = "A", StartNumber = 101 })));
 
             Assert.True(numbered);
             Assert.Equal(new[] { "R1", "R2", "R3" }, new[] { 41, 42, 40 }.Select(id => Model.Text(document, id, "Number")));
@@ -59,10 +55,12 @@ namespace GalvoLio.Revit.SortMark.Tests
             Assert.Null(BatchNumberingDataContextForCLT.GetCltTypesGUID(kind));
 
             var shown = "";
-            Ui.When("BatchNumberingForm", f => shown = Ui.Find<ComboBox>(f, "comboBoxConfigurations").Text);
-            AddRules(new SMConfig { Category = "OST_Doors", ParameterName = "Mark", Prefix = "T" });
-            Model.Change(document, () => new ElementBatchNumberingConfig(new DocumentContainer(uiApp)).ShowConfigWoodFramingCLT(kind.GetDescription()));
-            Assert.True(Ui.Done());
+            Answer(() => Model.Change(document, () => new ElementBatchNumberingConfig(new DocumentContainer(uiApp)).ShowConfigWoodFramingCLT(kind.GetDescription())),
+                OnNamed("BatchNumberingForm", f =>
+                {
+                    shown = f.Find<ComboBox>("comboBoxConfigurations").Text;
+                    AddRules(f, new SMConfig { Category = "OST_Doors", ParameterName = "Mark", Prefix = "T" });
+                }));
 
             Assert.Equal("CLT Types", shown);
             Assert.Equal("CLT Types", BatchNumberingDataContextForCLT.GetCltTypesGUID(kind));

@@ -10,6 +10,7 @@ using GalvoLio.ElementUtils.ExtensibleStorageUtils;
 using GalvoLio.Global;
 using GalvoLio.Revit.Extentions.Common.Controls.SortMarkClasses.Controllers;
 using GalvoLio.Revit.Extentions.Common.Controls.SortMarkClasses.ElementData;
+using GalvoLio.Revit.FramingExtensions4D.SortMark.Dto;
 using Xunit;
 
 namespace GalvoLio.Revit.SortMark.Tests
@@ -28,20 +29,18 @@ namespace GalvoLio.Revit.SortMark.Tests
             var rooms = document.Settings.Categories.get_Item(BuiltInCategory.OST_Rooms);
             var configurations = Model.TempFolder();
 
-            Ui.Pick("Number");
-            var data = MarkingController.Init(new DocumentContainer(uiApp)).SetAnalysisCategory(rooms).InitializeDataForMarking();
-            Assert.True(Ui.Done());
-            Ui.When("FormSortMark", f =>
-            {
-                Ui.Find<TextBox>(f, "textBoxPrefix").Text = "R-";
-                Ui.Find<NumericUpDown>(f, "numericUpDownDigits").Value = 2;
-                Ui.Click(f, "buttonSort");
-            });
+            CategoryParameterData data = null;
+            Answer(() => data = MarkingController.Init(new DocumentContainer(uiApp)).SetAnalysisCategory(rooms).InitializeDataForMarking(), Ui.Pick("Number"));
             var parameter = "";
             List<Element> processed = null;
             var exitCode = FormExitCodes.Cancel;
-            Model.Change(document, () => exitCode = MarkingController.SortNew(uiApp, data, ref parameter, ref processed, Model.TempFolder(), configurations, false));
-            Assert.True(Ui.Done());
+            Answer(() => Model.Change(document, () => exitCode = MarkingController.SortNew(uiApp, data, ref parameter, ref processed, Model.TempFolder(), configurations, false)),
+                OnNamed("FormSortMark", f =>
+                {
+                    f.Find<TextBox>("textBoxPrefix").Text = "R-";
+                    f.Find<NumericUpDown>("numericUpDownDigits").Value = 2;
+                    f.Press("buttonSort");
+                }));
 
             Assert.Equal(FormExitCodes.SortElements, exitCode);
             Assert.Equal("Number", parameter);
@@ -65,20 +64,19 @@ namespace GalvoLio.Revit.SortMark.Tests
             Model.Select(uiApp, 40, 42);
             Assert.False(SelectionUtils.IsMultipleCategoriesSelected(uiApp));
 
-            Ui.Pick("<By configuration>");
-            var data = MarkingController.Init(new DocumentContainer(uiApp)).InitializeDataForMarking();
-            Ui.When("FormSortMark", f =>
-            {
-                Ui.Find<ComboBox>(f, "comboBoxConfiguration").Text = "Rooms by floor";
-                Ui.Find<ComboBox>(f, "comboBoxParameter").SelectedItem = "Number";
-                Ui.Find<ComboBox>(f, "comboBoxOrder").SelectedIndex = 1;
-                Ui.Click(f, "buttonSort");
-            });
+            CategoryParameterData data = null;
+            Answer(() => data = MarkingController.Init(new DocumentContainer(uiApp)).InitializeDataForMarking(), Ui.Pick("<By configuration>"));
             var parameter = "";
             List<Element> processed = null;
             var configurations = Model.TempFolder();
-            Model.Change(document, () => MarkingController.SortNew(uiApp, data, ref parameter, ref processed, Model.TempFolder(), configurations, false));
-            Assert.True(Ui.Done());
+            Answer(() => Model.Change(document, () => MarkingController.SortNew(uiApp, data, ref parameter, ref processed, Model.TempFolder(), configurations, false)),
+                OnNamed("FormSortMark", f =>
+                {
+                    f.Find<ComboBox>("comboBoxConfiguration").Text = "Rooms by floor";
+                    f.Find<ComboBox>("comboBoxParameter").SelectedItem = "Number";
+                    f.Find<ComboBox>("comboBoxOrder").SelectedIndex = 1;
+                    f.Press("buttonSort");
+                }));
 
             Assert.Equal("1", Model.Text(document, 42, "Number"));
             Assert.Equal("2", Model.Text(document, 40, "Number"));
@@ -118,9 +116,8 @@ namespace GalvoLio.Revit.SortMark.Tests
 
             Assert.Null(MarkingController.Init(container).SetAnalysisCategory(document.Settings.Categories.get_Item(BuiltInCategory.OST_Ceilings)).InitializeDataForMarking());
 
-            Ui.When("SelectItemWithListView", f => Ui.Click(f, "buttonCancel"));
-            Assert.Null(MarkingController.Init(container).SetAnalysisCategory(document.Settings.Categories.get_Item(BuiltInCategory.OST_Rooms)).InitializeDataForMarking());
-            Assert.True(Ui.Done());
+            Answer(() => Assert.Null(MarkingController.Init(container).SetAnalysisCategory(document.Settings.Categories.get_Item(BuiltInCategory.OST_Rooms)).InitializeDataForMarking()),
+                OnNamed("SelectItemWithListView", f => f.Press("buttonCancel")));
         }
     }
 }

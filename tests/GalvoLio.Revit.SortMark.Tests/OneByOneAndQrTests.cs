@@ -67,15 +67,14 @@ namespace GalvoLio.Revit.SortMark.Tests
             var configurations = Model.TempFolder();
             var images = Model.TempFolder();
             QrBarcodeConfiguration.AcRevitSortMarkCoreCoreGetActiveConfigurationsLocation = () => configurations;
-            Ui.When("ConfigurePaths", f =>
-            {
-                Ui.Find<RadioButton>(f, "radioButtonCompany").Checked = true;
-                Ui.Find<TextBox>(f, "textBoxCompany").Text = images;
-                Ui.Click(f, "buttonOk");
-            });
-            new ConfigurePathsShower().SetInitialPersonalPath(Path.GetDirectoryName(document.PathName)).SetCollapsedPersonalPath()
-                .SetRepositoryFullPath(ApplicationData.GetFileName(QrBarcodeConfiguration.QrBarcodeFileLocationFileNameInUserSettings)).ShowDialog();
-            Assert.True(Ui.Done());
+            Answer(() => new ConfigurePathsShower().SetInitialPersonalPath(Path.GetDirectoryName(document.PathName)).SetCollapsedPersonalPath()
+                .SetRepositoryFullPath(ApplicationData.GetFileName(QrBarcodeConfiguration.QrBarcodeFileLocationFileNameInUserSettings)).ShowDialog(),
+                OnNamed("ConfigurePaths", f =>
+                {
+                    f.Find<RadioButton>("radioButtonCompany").Checked = true;
+                    f.Find<TextBox>("textBoxCompany").Text = images;
+                    f.Press("buttonOk");
+                }));
 
             var container = new DocumentContainer(uiApp);
             var dataProvider = new MarkingDataProvider(container);
