@@ -70,6 +70,7 @@ public class ViewportManagerTests
         var model = new UIApplicationHolder();
         Run(model.App, Core.Core.ActionManageViewports, On<FormModifyElementsGroupingByParameters>(f =>
         {
+            Assert.Equal("Manage Viewports", f.Text);
             var grid = f.Find<DataGridView>("dataGridView");
             var row = grid.Rows.Cast<DataGridViewRow>().Single(r => ((GalvoLio.ElementExtentions.ElementInfoCS)r.Cells["AGAElementHid"].Value).Element.Id.Value == 32);
             Assert.Equal(new object[] { "Section", "Section 1", "Sections", "A102" },
@@ -118,6 +119,27 @@ public class ViewportManagerTests
             Close());
 
         Assert.Equal(SheetPoint(ViewportOf(model, 30, "Section 1"), XYZ.Zero).ToString(), SheetPoint(ViewportOf(model, 30, "Section 2"), XYZ.Zero).ToString());
+    }
+
+    [Fact]
+    public void ReplaceUsingAllViewportsPutsEachViewUnderItsOwnColumnsTemplate()
+    {
+        var model = new UIApplicationHolder();
+        Run(model.App, Core.Core.ActionManageViewports,
+            Press("buttonUsingAllViewports", 22, 32),
+            Rules(GlobalConstantsSS.RuleParameterName_DeleteViewport),
+            On<FormViewAllMapping>(f =>
+            {
+                var grid = f.Find<DataGridView>("dgMap");
+                var column = grid.Columns.Cast<DataGridViewColumn>().Single(c => c.HeaderText.Contains("Section 1"));
+                var cell = (DataGridViewComboBoxCell)grid.Rows[1].Cells[column.Index];
+                cell.Value = ((DataGridViewComboBoxColumn)column).Items.Cast<ViewInfo>().Single(v => v.Name == "Section 2");
+                f.Press("buttonOK");
+            }),
+            Close());
+
+        Assert.Equal(new[] { "Legend 1", "Level 1" }, model.App.Get<ViewSheet>(20).Viewports().Select(v => v.ViewOf().Name).OrderBy(n => n));
+        Assert.Equal(new[] { "Section 2" }, model.App.Get<ViewSheet>(30).Viewports().Select(v => v.ViewOf().Name));
     }
 
     [Fact]

@@ -108,6 +108,7 @@ internal class Core
             IList<Element> viewports = CollectorUtils.GetElementsOfClass(document, typeof(Viewport));
             using (var form = new FormModifyElementsGroupingByParameters(uiApp, new ViewportsController(), viewports))
             {
+                form.Text = Tallenex.Mui.Localization.GetString("miManageViewports");
                 form.ShowDialog();
                 exitCode = form.ExitCode;
             }

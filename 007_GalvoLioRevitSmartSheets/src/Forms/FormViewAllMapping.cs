@@ -123,10 +123,7 @@ internal partial class FormViewAllMapping : Form
 						}
 
 					}
-					if (!IsEmpty(view))
-					{
-						rowViews.Add(view);
-					}
+					rowViews.Add(IsEmpty(view) ? null : view);
 				}
 
 				result.Add(rowViews);
