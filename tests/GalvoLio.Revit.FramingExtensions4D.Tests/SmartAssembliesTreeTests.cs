@@ -52,6 +52,19 @@ public class SmartAssembliesTreeTests
     }
 
     [Fact]
+    public void AVisibilityChangeReachesTheSettingsTheTreeFollows()
+    {
+        var settings = new SmartAssembliesSettingsVM();
+        new SmartAssembliesTreeWindowVM(settings);
+        string changed = null;
+        settings.PropertyChanged += (sender, e) => changed = e.PropertyName;
+
+        settings.VisibilityMainElement.Side = false;
+
+        Assert.Equal(nameof(SmartAssembliesSettingsVM.VisibilityMainElement), changed);
+    }
+
+    [Fact]
     public void UnderlinesCountOnlyWhileNotesAreUnderlined()
     {
         var settings = new SmartAssembliesSettingsVM();

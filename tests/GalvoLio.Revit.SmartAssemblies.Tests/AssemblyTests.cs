@@ -7,7 +7,6 @@ using GalvoLio.ElementUtils;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule;
 using GalvoLio.Revit.FramingDimensioning.BusinessLogic.Model.Rule.Global.Measure;
 using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.DimensioningConfig;
-using GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.Priority;
 using GalvoLio.Revit.FramingDimensioning.DataAccess.Repositories;
 using GalvoLio.Revit.FramingExtensions4D.Classes.WorkShop.AssemblyPartialUpdate;
 using GalvoLio.Revit.SmartAssemblies.Forms;
@@ -133,11 +132,10 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
             var notes = settings.DimesnionPrioritys.NotePositioningSettings;
             notes.PutNoteUnderlines = notes.NoteUnderlineTop = notes.NoteUnderlineBottom = true;
             notes.JoinDimensionCorners = true;
-            settings.DimesnionPrioritys.Priority.Add(new PriorityItemOnOff<DimensionableItemType>(11, DimensionableItemType.All, true));
-            settings.DimesnionPrioritys.Priority.Add(new PriorityItemOnOff<DimensionableItemType>(12, DimensionableItemType.Opening, true) { DimensionName = "Window" });
+            settings.DimesnionPrioritys.Priority.Single(x => x.Item == DimensionableItemType.Opening).DimensionName = "Window";
             settings.Persist();
             settings.Persist();
-            Assert.Equal(12, SmartAssembliesSettingsVM.GetConfig().DimesnionPrioritys.Priority.Count);
+            Assert.Equal(13, SmartAssembliesSettingsVM.GetConfig().DimesnionPrioritys.Priority.Count);
             Assert.Equal(3, SmartAssembliesSettingsVM.GetConfig().DimesnionPrioritys.MarkComments.SelectedItems.Count);
 
             Create(document, Ui.W1);

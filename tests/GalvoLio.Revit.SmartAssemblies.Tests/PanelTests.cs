@@ -48,6 +48,7 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
             Panel.Open(uiApp, true, BuiltInCategory.OST_Assemblies, (form, panel) =>
             {
                 Assert.Equal(new[] { Ui.MainAssembly }, Panel.Listed(form));
+                Assert.Equal("W2", Panel.Rows(form).Single().Cells["Assembly Name"].Value);
                 Panel.Select(form, Ui.MainAssembly);
                 Assert.Equal("buttonUpdateAssemblies buttonEditWDCType buttonUpdateToCurentWDCType buttonRecalculateAssemblies", Panel.Enabled(panel));
 
@@ -86,6 +87,25 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
                 Assert.Equal("Default", Ui.Info(document.Assembly(Ui.MainAssembly)).ConfigurationName);
             });
             Assert.Single(Ui.Views(document.Assembly(Ui.MainAssembly)).OfType<ViewSheet>());
+        }
+
+        [Fact]
+        public void EditingTheConfigurationSavedShowsTheAssembliesItLeavesOutOfDate()
+        {
+            UIApplication uiApp = Ui.OpenSample();
+            Panel.Open(uiApp, true, BuiltInCategory.OST_Assemblies, (form, panel) =>
+            {
+                Panel.Select(form, Ui.MainAssembly);
+                panel.buttonRecalculateAssemblies.PerformClick();
+                Assert.Equal(AssemblyChangeType.UpToDate, Panel.Data(form, Ui.MainAssembly).ChangeType);
+
+                Panel.Select(form, Ui.MainAssembly);
+                Answer(() => panel.buttonEditWDCType.PerformClick(), On<Forms.WorkshopDrawingForm>(dialog => dialog.buttonOk.PerformClick()));
+
+                Assert.Equal(AssemblyChangeType.NeedUpdate, Panel.Data(form, Ui.MainAssembly).ChangeType);
+                Panel.Select(form, Ui.MainAssembly);
+                Assert.Contains("buttonUpdateAssemblies", Panel.Enabled(panel));
+            });
         }
 
         [Fact]

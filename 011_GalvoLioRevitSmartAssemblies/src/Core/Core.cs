@@ -263,14 +263,15 @@ namespace GalvoLio.Revit.SmartAssemblies.Core
         }
 
         /// <summary>
-        /// Opens the configuration of the assembly for editing; the panel then shows which assemblies it leaves out of date.
+        /// Opens the configuration of the assembly for editing; the panel then reloads the configurations and shows which
+        /// assemblies the saved one leaves out of date.
         /// </summary>
         public static void EditWdcType(AssemblyInstance assembly, DefaultWorkShopmanager conf, AssemblyInfo info, Action<object, EventArgs> refresh, ISmartDimensionsAvailableParameterFilters documentParameterProvider)
         {
             var form = InitWorkshopDrawingForm(conf?.ConfigurationName ?? info?.ConfigurationName ?? "", sdcEditOnly: true);
             if (form.ShowDialog() == true)
             {
-                refresh?.Invoke(null, null);
+                AssemblyModifyForm.UpdateWorkshopConfigs();
             }
         }
 

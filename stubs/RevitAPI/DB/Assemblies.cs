@@ -26,6 +26,11 @@ namespace Autodesk.Revit.DB
                 element.AssemblyInstanceId == id || element is View view && view.AssociatedAssemblyInstanceId == id);
         }
 
+        internal AssemblyInstance()
+        {
+            AddComputedParameter(BuiltInParameter.ASSEMBLY_NAME, StorageType.String, () => AssemblyTypeName);
+        }
+
         protected override BuiltInCategory DefaultCategory => BuiltInCategory.OST_Assemblies;
 
         public ElementId NamingCategoryId => (Document?.GetElement(GetTypeId()) as AssemblyType)?.Category?.Id ?? ElementId.InvalidElementId;

@@ -129,6 +129,7 @@ namespace Autodesk.Revit.DB
             { BuiltInParameter.VIEWPORT_VIEW_NAME, "View Name" },
             { BuiltInParameter.VIEWPORT_SHEET_NAME, "Sheet Name" },
             { BuiltInParameter.VIEWPORT_SHEET_NUMBER, "Sheet Number" },
+            { BuiltInParameter.ASSEMBLY_NAME, "Assembly Name" },
         };
 
         public static string GetLabelFor(BuiltInParameter parameter) =>

@@ -79,6 +79,7 @@ namespace Autodesk.Revit.DB
         VIEWPORT_SHEET_NAME,
         VIEWPORT_SHEET_NUMBER,
         WALL_USER_HEIGHT_PARAM,
+        ASSEMBLY_NAME,
     }
 
     public enum DisplayUnit { IMPERIAL = 0, METRIC = 1 }

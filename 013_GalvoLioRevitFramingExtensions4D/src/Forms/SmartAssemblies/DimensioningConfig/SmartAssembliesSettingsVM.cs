@@ -24,6 +24,11 @@ namespace GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.DimensioningC
         protected void Set<T>(ref T field, T value, [CallerMemberName] string propertyName = null)
         {
             field = value;
+            OnPropertyChanged(propertyName);
+        }
+
+        internal void OnPropertyChanged(string propertyName)
+        {
             PropertyChanged?.Invoke(this, new PropertyChangedEventArgs(propertyName));
         }
     }
@@ -40,12 +45,13 @@ namespace GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.DimensioningC
         private bool _joinStandartAndNonStandartCuts;
         private bool _joinOpeningsInOneLine;
         private double _cutIsOpeningIfBiggerThen;
+        private VisibilityVM _visibilityMainElement;
 
         [XmlIgnore]
         public IEventAggregator _eventAggregator;
 
         public ElementMeasureInViewPriorities MainElementPriorities { get; set; } = new ElementMeasureInViewPriorities();
-        public VisibilityVM VisibilityMainElement { get; set; } = new VisibilityVM();
+        public VisibilityVM VisibilityMainElement { get => _visibilityMainElement; set { _visibilityMainElement = value; value.Owner = this; } }
         public SplitOnEqualityVM MainElementSplitOnEquality { get; set; } = new SplitOnEqualityVM();
         public DimensionPrioritysVM DimesnionPrioritys { get; set; } = new DimensionPrioritysVM();
 
@@ -61,6 +67,11 @@ namespace GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.DimensioningC
         public double CutIsOpeningIfBiggerThen { get => _cutIsOpeningIfBiggerThen; set => Set(ref _cutIsOpeningIfBiggerThen, value); }
 
         public const string ConfigFileName = "SmartAssembliesSettings.xml";
+
+        public SmartAssembliesSettingsVM()
+        {
+            VisibilityMainElement = new VisibilityVM();
+        }
 
         /// <summary>
         /// The settings kept in the tool's shop-drawing folder; the defaults when none are kept.
@@ -104,7 +115,10 @@ namespace GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.DimensioningC
             new PriorityItemOnOff<DimensionableItemType>(7, DimensionableItemType.NonStandartCut, true),
             new PriorityItemOnOff<DimensionableItemType>(8, DimensionableItemType.Reinforcement_Backing, true),
             new PriorityItemOnOff<DimensionableItemType>(9, DimensionableItemType.WorkingStep, true),
-            new PriorityItemOnOff<DimensionableItemType>(10, DimensionableItemType.PositionCode, true)
+            new PriorityItemOnOff<DimensionableItemType>(10, DimensionableItemType.PositionCode, true),
+            new PriorityItemOnOff<DimensionableItemType>(11, DimensionableItemType.All, true),
+            new PriorityItemOnOff<DimensionableItemType>(12, DimensionableItemType.Opening, true),
+            new PriorityItemOnOff<DimensionableItemType>(13, DimensionableItemType.HorizontalElements, true)
         };
 
         [XmlArray(nameof(Priority))]
@@ -236,8 +250,17 @@ namespace GalvoLio.Revit.FramingExtensions4D.Forms.SmartAssemblies.Priority
         public bool Side { get => _side; set => Set(ref _side, value); }
         public bool Back { get => _back; set => Set(ref _back, value); }
 
+        /// <summary>
+        /// The settings the visibility belongs to.
+        /// </summary>
+        internal SettingsVMBase Owner;
+
+        /// <summary>
+        /// A change of the visibility is a change of the settings it belongs to.
+        /// </summary>
         public void SettingsChangeed(object sender, PropertyChangedEventArgs e)
         {
+            Owner?.OnPropertyChanged(nameof(SmartAssembliesSettingsVM.VisibilityMainElement));
         }
     }
 }
