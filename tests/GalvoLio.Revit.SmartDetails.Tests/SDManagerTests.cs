@@ -177,7 +177,7 @@ namespace GalvoLio.Revit.SmartDetails.Tests
         }
 
         [Fact]
-        public void AMissingFamilyTypeIsReportedAndInsertsNothing()
+        public void AnActionsWarningsShowAndHideWhenTheNextHasNone()
         {
             UIApplication uiApp = Ui.OpenSample();
             SmartDetailsConfigurationRepository repository = SmartDetailsConfigurationRepository.GetRepository();
@@ -188,9 +188,47 @@ namespace GalvoLio.Revit.SmartDetails.Tests
                 Select(form, "B1");
                 panel.buttonCreateAssemblies.PerformClick();
                 Assert.Equal("The family type is not in the model: 'Hanger 2'", panel.errorTextBox.Text);
+                Assert.True(panel.errorTextBox.Visible);
                 Assert.Null(State(form, "B1"));
+
+                panel.comboBoxCurrentWTC.SelectedValue = "Post bases";
+                Select(form, "B1");
+                panel.buttonCreateAssemblies.PerformClick();
+                Assert.False(panel.errorTextBox.Visible);
             }, false, uiApp);
-            Assert.Null(IHInfo.GetPersisted(document.Get(50)));
+            Assert.Equal("Post bases", IHInfo.GetPersisted(document.Get(50)).ConfigurationName);
+        }
+
+        [Fact]
+        public void InsertingOnAnElementWithDetailsReplacesItsDetailsAndGravityPoint()
+        {
+            UIApplication uiApp = Ui.OpenSample();
+            Document document = Run((form, panel) =>
+            {
+                Select(form, "B1");
+                panel.checkBoxGravityPoint.Checked = true;
+                panel.buttonCreateAssemblies.PerformClick();
+            }, false, uiApp);
+            var elements = new ElementSet();
+            elements.Insert(document.Get(50));
+            elements.Insert(document.Get(52));
+            string message = "";
+            Assert.Equal(Result.Succeeded, cInsertDetails.Start(uiApp, ref message, elements, null, false));
+            Assert.Empty(Instances(document, "Gravity Point"));
+            Assert.Null(document.Get(60));
+            Assert.Null(document.Get(61));
+            Assert.Equal(8, Instances(document, "Beam Hanger").Count);
+        }
+
+        [Fact]
+        public void DeletingAnElementsLastDetailsDeletesItsDetailsData()
+        {
+            UIApplication uiApp = Ui.OpenSample();
+            uiApp.ActiveUIDocument.Selection.SetElementIds(new List<ElementId> { new ElementId(60), new ElementId(61), new ElementId(62) });
+            Assert.Equal(Result.Succeeded, new cDeleteBySelected().Start(uiApp, null, false));
+            Document document = uiApp.ActiveUIDocument.Document;
+            Assert.Null(IHInfo.GetPersisted(document.Get(52)));
+            Assert.Equal(new[] { new ElementId(63) }, IHInfo.GetPersisted(document.Get(53)).DetailIds);
         }
 
         [Fact]

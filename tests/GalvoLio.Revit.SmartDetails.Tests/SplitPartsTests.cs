@@ -4,6 +4,7 @@ using System.Linq;
 using Autodesk.Revit.DB;
 using GalvoLio.Common.Excecutors.AppDomainBasedStatic;
 using GalvoLio.Revit.FramingExtensions4D.Forms.PartConfiguration.VM;
+using GalvoLio.Revit.FramingExtensions4D.Forms.PartConfiguration.VM.Tabs.Shared;
 using GalvoLio.Revit.SmartDetails.Commands.SplitParts;
 using Xunit;
 
@@ -35,6 +36,21 @@ namespace GalvoLio.Revit.SmartDetails.Tests
             Assert.Equal(new[] { "15x10", "9x10" }, Pieces(document, 20));
             Assert.Equal(new[] { "10x10", "15x10", "15x10" }, Pieces(document, 21));
             Assert.Equal(2, new FilteredElementCollector(document).OfClass(typeof(PartMaker)).GetElementCount());
+        }
+
+        [Fact]
+        public void ApplySplitsByTheSizeEnteredInTheDocumentsUnits()
+        {
+            Document document = Ui.OpenSample().ActiveUIDocument.Document;
+            var window = new PartOrSheathingConfigurationTreeWindowVM<PartConfigurationVM>(new PartConfigurationVM(), document);
+            var tab = (SplitSettingsTabProvider)window.TreeNodes[0].TabsProvider[0];
+            Assert.Equal(1219.2, tab.PanelWidth, 6);
+            tab.PanelWidth = 4572;
+            tab.PanelHeight = 3048;
+            Assert.Throws<ArgumentException>(() => tab.PanelWidth = 0);
+
+            new PartSplitterTool(document).ApplyConfiguration(window.EffectiveConfigurationVm);
+            Assert.Equal(new[] { "15x10", "9x10" }, Pieces(document, 20));
         }
 
         [Fact]

@@ -107,7 +107,8 @@ namespace GalvoLio.Revit.SmartDetails.Commands
     }
 
     /// <summary>
-    /// Deletes the selected details (inserted elements); their elements keep the others.
+    /// Deletes the selected details (inserted elements); their elements keep the others. An element left without
+    /// details loses its details data and gravity point.
     /// </summary>
     public class cDeleteBySelected
     {
@@ -128,7 +129,13 @@ namespace GalvoLio.Revit.SmartDetails.Commands
                         if (ids.Count == 0)
                             continue;
                         info.DetailIds = info.DetailIds.Except(ids).ToList();
-                        info.Persist(element);
+                        if (info.DetailIds.Count > 0)
+                            info.Persist(element);
+                        else
+                        {
+                            DetailsManager.DeleteInserted(element, info, true);
+                            element.DeleteEntity(IHInfo.GetSchema());
+                        }
                         deleted.AddRange(ids);
                     }
                     if (deleted.Count == 0)

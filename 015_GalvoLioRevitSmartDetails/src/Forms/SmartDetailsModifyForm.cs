@@ -138,6 +138,7 @@ namespace GalvoLio.Revit.SmartDetails.Forms
                     warnings = new List<string> { ex.Message };
                 }
                 sdManager.errorTextBox.Text = string.Join(Environment.NewLine, warnings.Distinct());
+                sdManager.errorTextBox.Visible = warnings.Count > 0;
                 o.modifyFormBimTreeModless.buttonAdjustView_Click(null, null);
             }, "");
         }

@@ -21,6 +21,9 @@ namespace GalvoLio.Revit.SmartDetails.HelperClasses
                 FamilySymbol symbol = GetSymbol(element.Document, configuration.DetailTypeName, warnings);
                 if (symbol == null)
                     return;
+                IHInfo info = IHInfo.GetPersisted(element);
+                if (info != null)
+                    DeleteInserted(element, info, true);
                 Insert(element, configuration, configuration.Revision, symbol);
                 if (insertGravityPoint)
                     InsertGravityPoint(element, configuration, warnings);
@@ -150,7 +153,7 @@ namespace GalvoLio.Revit.SmartDetails.HelperClasses
                 InsertGravityPoint(element, configuration, warnings);
         }
 
-        private static void DeleteInserted(Element element, IHInfo info, bool withGravityPoint)
+        internal static void DeleteInserted(Element element, IHInfo info, bool withGravityPoint)
         {
             if (!IsOwn(element, info))
                 return;

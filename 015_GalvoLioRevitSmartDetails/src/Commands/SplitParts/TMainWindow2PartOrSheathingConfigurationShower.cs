@@ -72,6 +72,7 @@ public class TMainWindow2PartOrSheathingConfigurationShower
         }
         // create tree with datatemplates in resources
         TreeConfigWindowHelper.SetTemplateDictionaries(shower.Form);
+        shower.Form.Resources.MergedDictionaries.Add(new ResourceDictionary { Source = new System.Uri("pack://application:,,,/GalvoLio.Revit.FramingExtensions4D;component/Forms/PartConfiguration/View/SplitSettingsTab.xaml") });
         PartOrSheathingConfigurationTreeWindowVM<PartConfigurationVM> mainVM =
             shower.ConfigManager.GetCurentConfigVM();
         shower.Form.BindCurrentConfig(mainVM);

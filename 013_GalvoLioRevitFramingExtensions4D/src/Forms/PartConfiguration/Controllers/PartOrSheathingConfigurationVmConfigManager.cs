@@ -24,7 +24,7 @@ namespace GalvoLio.Revit.FramingExtensions4D.Forms.PartConfiguration.Controllers
         {
             Repository = repository ?? GenericRepository<T>.Load<GenericRepository<T>>(Path.Combine(ApplicationData.GetApplicationDataAndToolFolder(), FileName_PartConfigurations));
             T configuration = Repository.GetConfigByName(string.IsNullOrEmpty(configurationName) ? Repository.DefaultConfigInfo.ConfigurationName : configurationName);
-            _currentConfigVm = new PartOrSheathingConfigurationTreeWindowVM<T>(configuration != null ? configuration : new T());
+            _currentConfigVm = new PartOrSheathingConfigurationTreeWindowVM<T>(configuration != null ? configuration : new T(), document);
         }
 
         public PartOrSheathingConfigurationTreeWindowVM<T> GetCurentConfigVM()

@@ -1,3 +1,4 @@
+using Autodesk.Revit.DB;
 using GalvoLio.CommonControls.UI.TreeConfiguration.Classes;
 using GalvoLio.CommonControls.UI.TreeConfiguration.Classes.Interfaces;
 using GalvoLio.Revit.FramingExtensions4D.Classes.Utils;
@@ -8,15 +9,15 @@ namespace GalvoLio.Revit.FramingExtensions4D.Forms.PartConfiguration.VM
 {
     /// <summary>
     /// The configuration window's model of a part or sheathing configuration: the configuration it edits, under
-    /// the split settings node.
+    /// the split settings node, its sizes shown in the document's length unit.
     /// </summary>
     public class PartOrSheathingConfigurationTreeWindowVM<T> : TreeWindowVM
     {
-        public PartOrSheathingConfigurationTreeWindowVM(T configuration) : base(configuration)
+        public PartOrSheathingConfigurationTreeWindowVM(T configuration, Document document) : base(configuration)
         {
             EffectiveConfigurationVm = configuration;
             TreeNodes.Add(new TreeViewNodeProvider(FramingLocalizationUtils.GetString("globalCaptionSpecialLayout", "Special Layout"),
-                new ObservableCollectionEx<ITreeViewTabProvider> { new SplitSettingsTabProvider() }, "SplitSettings"));
+                new ObservableCollectionEx<ITreeViewTabProvider> { new SplitSettingsTabProvider(configuration as PartConfigurationVM, document) }, "SplitSettings"));
         }
 
         public T EffectiveConfigurationVm { get; }

@@ -8,7 +8,7 @@ namespace GalvoLio.CommonControls.UI.TreeConfiguration.Classes
     public static class TreeConfigWindowHelper
     {
         /// <summary>
-        /// Gives the window the template by which a tab shows its caption.
+        /// Gives the window the template by which a tab without one of its own shows its caption in its page.
         /// </summary>
         public static void SetTemplateDictionaries(Window window)
         {
