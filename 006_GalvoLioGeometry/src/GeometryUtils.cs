@@ -174,14 +174,21 @@ public static class FaceUtils
     }
 
     /// <summary>
-    /// The faces of the element's solid; the stand-in's geometry is in the model's coordinates, so the transform is
-    /// the identity.
+    /// The faces of the element's solids and the transform that maps them into the model: the solids given directly
+    /// (the identity), else those of its symbol inside a GeometryInstance, with the instance's transform.
     /// </summary>
     public static List<Face> GetFacesAll(Element element, ref Transform transform, bool includeNonVisible, bool computeReferences)
     {
         transform = Transform.Identity;
-        var solid = element.get_Geometry(new Options { ComputeReferences = computeReferences })?.OfType<Solid>().FirstOrDefault();
-        return solid == null ? new List<Face>() : solid.Faces.ToList();
+        var geometry = element.get_Geometry(new Options { ComputeReferences = computeReferences, IncludeNonVisibleObjects = includeNonVisible })?.ToList() ?? new List<GeometryObject>();
+        var solids = geometry.OfType<Solid>().Where(x => x.Faces.Any()).ToList();
+        var instance = geometry.OfType<GeometryInstance>().FirstOrDefault();
+        if (solids.Count == 0 && instance != null)
+        {
+            transform = instance.Transform;
+            solids = instance.GetSymbolGeometry().OfType<Solid>().ToList();
+        }
+        return solids.SelectMany(x => x.Faces).ToList();
     }
 
     /// <summary>

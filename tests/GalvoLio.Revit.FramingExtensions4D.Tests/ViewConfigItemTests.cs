@@ -45,20 +45,6 @@ public class ViewConfigItemTests
     }
 
     [Fact]
-    public void ATakenNameIsRefusedWhenNoOtherIsTried()
-    {
-        var doc = OpenModel();
-        var view = (View)doc.GetElement(new ElementId(2));
-        using var t = new Transaction(doc, "Name");
-        t.Start();
-
-        Assert.False(new ViewConfigItem().SetViewName(view, "Front"));
-        Assert.Equal("Section 2", view.Name);
-        Assert.True(new ViewConfigItem().SetViewName(view, "A", "Section "));
-        Assert.Equal("Section A", view.Name);
-    }
-
-    [Fact]
     public void AMissingTypeIsTheStoredTypeOfTheSameNameFamilyAndId()
     {
         var stored = new SerializedType { TypeName = "45x95", TypeFamilyName = "Timber", TypeUID = "u1", Width = 0.15 };

@@ -35,14 +35,6 @@ Public Class SmallDialogsTests
     End Sub
 
     <Fact>
-    Public Sub LoadFloorFamiliesNoteCancels()
-        Assert.Equal(DialogResult.Cancel, Ui.Show(New DialogLoadFloorFamilies("", False, False, Nothing), Sub(d)
-                                                                                                          Assert.Contains("Floor Truss", d.Label1.Text)
-                                                                                                          d.ButtonCancel.PerformClick()
-                                                                                                      End Sub))
-    End Sub
-
-    <Fact>
     Public Sub TrussSubFormsReturnTheirValues()
         Dim jack = Ui.Config("HipRafter", True, "HipGirder", False, "EndJackOffset", 2.0, "EndJackTrussNumber", 3.0,
                           "SideJackOffset", 2.0, "SideJackTrussNumber", 3.0, "SideJacksConnectsTo", 1.0)

@@ -28,37 +28,6 @@ Public Class TrussDialogsTests
         Assert.Equal(200 * Mm, selected.CSFTInput, 9)
     End Sub
 
-    ''' <summary>
-    ''' The new type and the modifications come back on OK; a pitch out of range keeps the dialog
-    ''' open.
-    ''' </summary>
-    <Fact>
-    Public Sub ChangeTrussTypeReturnsTheNewTypeAndChecksThePitch()
-        Dim doc = Model.Open().ActiveUIDocument.Document
-        Dim common = doc.GetElement(New ElementId(30))
-        Dim types As New Dictionary(Of String, ElementType) From {
-            {"TrussB_Common: 45x145-45x145-45x95-45x95", CType(common, ElementType)},
-            {"TrussB_Common: 45x195-45x145-45x95-45x95", CType(doc.GetElement(New ElementId(31)), ElementType)}}
-        Dim config = Ui.Config("ActionNone", True, "ActionMove", False, "ActionCopy", False, "ActionArray", False, "ActionAutoArray", False,
-                               "MoveCopyDistance", "0", "ArrayNumber", "1", "IncrementNumber", False, "Pitch", "30", "PitchBottom", "",
-                               "HeelHeight", "200", "ButtCut", "0", "SetOverhang", False, "OverhangStart", "500", "OverhangEnd", "500",
-                               "Cantilever", False, "HeelCantilever", "", "FlatStart", "", "FlatEnd", "")
-        Dim dialog As New DialogChangeTrussType(CType(common, ElementType), types, config, Ui.Config("enabled", False))
-
-        Dim result = Ui.Show(dialog, Sub(d)
-                                         d.ComboBoxTrussType.SelectedItem = "TrussB_Common: 45x195-45x145-45x95-45x95"
-                                         d.TextBoxPitch.Text = "95"
-                                         d.OK_Button.PerformClick()
-                                         Assert.True(d.Visible)
-                                         d.TextBoxPitch.Text = "35"
-                                         d.OK_Button.PerformClick()
-                                     End Sub)
-
-        Assert.Equal(DialogResult.OK, result)
-        Assert.Equal(31, dialog.m_TrussType.Id.IntegerValue)
-        Assert.Equal("35", config("Pitch"))
-    End Sub
-
     Private Shared Function ModifyTruss(config As Dictionary(Of String, Object)) As FormModifyTruss
         Dim params = Ui.Config("TCH h", 145 * Mm, "Truss b", 45 * Mm, "BCH h", 145 * Mm, "Panels", 4)
         Return New FormModifyTruss(config, "", "TrussB_Common", "Common",

@@ -284,6 +284,8 @@ namespace Autodesk.Revit.DB
     public partial class Options
     {
         public bool ComputeReferences { get; set; }
+        public bool IncludeNonVisibleObjects { get; set; }
+        public View View { get; set; }
     }
 
     public partial class Solid : GeometryObject
@@ -328,6 +330,22 @@ namespace Autodesk.Revit.DB
         internal GeometryElement(IEnumerable<GeometryObject> items) { _items = items.ToList(); }
         public IEnumerator<GeometryObject> GetEnumerator() => _items.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+    }
+
+    /// <summary>A family symbol's geometry placed by a transform; the stand-in's own elements give their solids directly.</summary>
+    public partial class GeometryInstance : GeometryObject
+    {
+        private readonly GeometryElement _symbolGeometry;
+
+        internal GeometryInstance(GeometryElement symbolGeometry, Transform transform)
+        {
+            _symbolGeometry = symbolGeometry;
+            Transform = transform;
+        }
+
+        public Transform Transform { get; }
+
+        public GeometryElement GetSymbolGeometry() => _symbolGeometry;
     }
 
     public partial class Element

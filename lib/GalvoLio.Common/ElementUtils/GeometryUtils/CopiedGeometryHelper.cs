@@ -5,8 +5,9 @@ using Autodesk.Revit.DB;
 namespace GalvoLio.ElementUtils.GeometryUtils
 {
     /// <summary>
-    /// The faces of an element's solid as a view sees them, with the transform from their coordinates to the model's
-    /// (the stand-in's geometry is in the model's coordinates: the identity).
+    /// The faces of an element's solids as a view sees them, with the transform from their coordinates to the model's:
+    /// the solids given directly (the identity), else those of its symbol inside a GeometryInstance, with the
+    /// instance's transform.
     /// </summary>
     public class CopiedGeometryHelper
     {
@@ -21,9 +22,19 @@ namespace GalvoLio.ElementUtils.GeometryUtils
 
         public CopiedGeometryHelper(Element element, View view, bool computeReferences, bool includeNonVisibleObjects)
         {
-            var solids = element?.get_Geometry(new Options { ComputeReferences = computeReferences })?.OfType<Solid>() ?? Enumerable.Empty<Solid>();
-            Faces = solids.SelectMany(x => x.Faces).ToList();
+            var options = new Options { ComputeReferences = computeReferences, IncludeNonVisibleObjects = includeNonVisibleObjects };
+            if (view != null)
+                options.View = view;
+            var geometry = element?.get_Geometry(options)?.ToList() ?? new List<GeometryObject>();
+            var solids = geometry.OfType<Solid>().Where(x => x.Faces.Any()).ToList();
+            var instance = geometry.OfType<GeometryInstance>().FirstOrDefault();
             T = Transform.Identity;
+            if (solids.Count == 0 && instance != null)
+            {
+                T = instance.Transform;
+                solids = instance.GetSymbolGeometry().OfType<Solid>().ToList();
+            }
+            Faces = solids.SelectMany(x => x.Faces).ToList();
         }
 
         public List<Face> Faces { get; }
