@@ -18,9 +18,25 @@ namespace GalvoLio.Revit.SortMark.Tests
     /// </summary>
     public class BatchNumberingAndRibbonTests
     {
+        /// <summary>
+        /// Types each rule into the new-row line of the rules grid, then numbers.
+        /// </summary>
         private static void AddRules(Form form, params SMConfig[] rules)
         {
-            ((BatchNumberingConfiguration)form.Find<ComboBox>("comboBoxConfigurations").SelectedItem).Rules.AddRange(rules);
+            var grid = form.Find<DataGridView>("dataGridViewRules");
+            foreach (var rule in rules)
+            {
+                grid.CurrentCell = grid.Rows[grid.NewRowIndex].Cells[nameof(SMConfig.Category)];
+                var row = grid.CurrentCellAddress.Y;
+                foreach (var (column, text) in new[] { (nameof(SMConfig.Category), rule.Category), (nameof(SMConfig.ParameterName), rule.ParameterName),
+                    (nameof(SMConfig.Prefix), rule.Prefix), (nameof(SMConfig.StartNumber), rule.StartNumber.ToString()) })
+                {
+                    grid.CurrentCell = grid.Rows[row].Cells[column];
+                    grid.BeginEdit(true);
+                    grid.EditingControl.Text = text;
+                    Assert.True(grid.EndEdit());
+                }
+            }
             form.Press("buttonNumber");
         }
 

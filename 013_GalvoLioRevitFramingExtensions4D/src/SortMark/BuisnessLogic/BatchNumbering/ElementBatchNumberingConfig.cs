@@ -114,6 +114,8 @@ namespace GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.BatchNumberi
             {
                 if (form.ShowDialog() != DialogResult.OK)
                     return false;
+                // Under Mono every new-row line entered is a rule already: those left without a category are dropped.
+                form.Current.Rules.RemoveAll(r => string.IsNullOrEmpty(r.Category));
                 Save(form.Current);
                 return Number(form.Current) > 0;
             }
@@ -149,6 +151,10 @@ namespace GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.BatchNumberi
             _configurations.SelectedIndexChanged += (sender, args) => _rules.DataSource = new BindingList<SMConfig>(Current.Rules) { AllowNew = true };
             // A rule's own name is not asked for.
             _rules.DataBindingComplete += (sender, args) => _rules.Columns[nameof(SMConfig.Name)].Visible = false;
+            // Mono's grid adds a rule as soon as its new-row line is entered, and leaves it pending; when the current cell
+            // then leaves the line, the pending rule (the one typed) is taken out from under that cell, which the grid fails
+            // to leave. An added rule is kept at once.
+            _rules.UserAddedRow += (sender, args) => ((BindingList<SMConfig>)_rules.DataSource).EndNew(args.Row.Index);
             _configurations.Items.AddRange(configurations.ToArray<object>());
             _configurations.SelectedItem = current;
         }
