@@ -8,6 +8,7 @@ using GalvoLio.ElementExtentions;
 using GalvoLio.ElementUtils;
 using GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.QrBarcode;
 using GalvoLio.Revit.FramingExtensions4D.SortMark.Dto;
+using Tallenex.Mui;
 
 namespace GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic
 {
@@ -63,7 +64,7 @@ namespace GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic
             var categories = ModelElements(container.Document).Where(_elementsFilter).Select(e => e.Category)
                 .Where(c => c != null && _categoriesFilter(c)).GroupBy(c => c.Id).Select(g => g.First()).OrderBy(c => c.Name)
                 .Select(c => c.ToDisplayModel(c.Name)).ToList();
-            return new SelectItemWithListViewShower<Category>(new SelectItemViewModel<Category>(categories), "Category").Show();
+            return new SelectItemWithListViewShower<Category>(new SelectItemViewModel<Category>(categories), Localization.GetString("globalCaptionCategory")).Show();
         }
 
         public CategoryParameterData CollectDataForCategory(BuiltInCategory category)

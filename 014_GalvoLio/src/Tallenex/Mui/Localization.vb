@@ -53,7 +53,10 @@ Namespace Tallenex.Mui
             SetControlsText(container, container.GetType().Assembly)
         End Sub
 
-        Private Shared Sub SetControlsText(ByVal ctrl As Control, ByVal asm As Assembly)
+        ''' <summary>
+        ''' As SetControlsText, with the texts of asm: a shared dialog takes those of the add-in that opens it.
+        ''' </summary>
+        Public Shared Sub SetControlsText(ByVal ctrl As Control, ByVal asm As Assembly)
             Dim text As String = Find(asm, ctrl.Name)
             If text IsNot Nothing Then ctrl.Text = text
             For Each child As Control In ctrl.Controls

@@ -2,6 +2,7 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 using GalvoLio.Revit.FramingExtensions4D.SortMark.Dto;
+using Tallenex.Mui;
 
 namespace GalvoLio.Revit.Extentions.Common.Controls.SortMarkClasses.Controllers
 {
@@ -34,13 +35,13 @@ namespace GalvoLio.Revit.Extentions.Common.Controls.SortMarkClasses.Controllers
             var table = new TableLayoutPanel { Dock = DockStyle.Fill, ColumnCount = 2 };
             table.ColumnStyles.Add(new ColumnStyle(SizeType.AutoSize));
             table.ColumnStyles.Add(new ColumnStyle(SizeType.Percent, 100));
-            AddRow(table, "Configuration", _configurations);
-            AddRow(table, "Parameter", _parameter);
-            AddRow(table, "Prefix", _prefix);
-            AddRow(table, "First number", _start);
-            AddRow(table, "Digits", _digits);
-            AddRow(table, "Suffix", _suffix);
-            AddRow(table, "Order", _order);
+            AddRow(table, "labelConfiguration", "Configuration", _configurations);
+            AddRow(table, "labelParameter", "Parameter", _parameter);
+            AddRow(table, "labelPrefix", "Prefix", _prefix);
+            AddRow(table, "labelFirstNumber", "First number", _start);
+            AddRow(table, "labelDigits", "Digits", _digits);
+            AddRow(table, "labelSuffix", "Suffix", _suffix);
+            AddRow(table, "labelOrder", "Order", _order);
             var buttons = new FlowLayoutPanel { Dock = DockStyle.Bottom, FlowDirection = FlowDirection.RightToLeft, Height = 36 };
             var cancel = new Button { Name = "buttonCancel", Text = "Cancel", DialogResult = DialogResult.Cancel };
             var sort = new Button { Name = "buttonSort", Text = "Sort", DialogResult = DialogResult.OK };
@@ -49,9 +50,10 @@ namespace GalvoLio.Revit.Extentions.Common.Controls.SortMarkClasses.Controllers
             Controls.Add(buttons);
             AcceptButton = sort;
             CancelButton = cancel;
+            Localization.SetControlsText(this);
 
             _parameter.Items.AddRange(parameterNames.ToArray<object>());
-            _order.Items.AddRange(new object[] { "Left to right, then bottom to top", "Bottom to top, then left to right" });
+            _order.Items.AddRange(new object[] { Localization.GetString("orderLeftToRightThenBottomToTop"), Localization.GetString("orderBottomToTopThenLeftToRight") });
             _configurations.Items.AddRange(configs.Select(c => c.Name).ToArray<object>());
             _configurations.SelectedIndexChanged += (sender, args) => ShowConfig(_configs[_configurations.SelectedIndex], parameterName);
             _configurations.SelectedIndex = 0;
@@ -84,9 +86,9 @@ namespace GalvoLio.Revit.Extentions.Common.Controls.SortMarkClasses.Controllers
             _order.SelectedIndex = (int)config.Order;
         }
 
-        private static void AddRow(TableLayoutPanel table, string label, Control control)
+        private static void AddRow(TableLayoutPanel table, string name, string label, Control control)
         {
-            table.Controls.Add(new Label { Text = label, AutoSize = true, Anchor = AnchorStyles.Left | AnchorStyles.Top, Margin = new Padding(3, 6, 3, 0) });
+            table.Controls.Add(new Label { Name = name, Text = label, AutoSize = true, Anchor = AnchorStyles.Left | AnchorStyles.Top, Margin = new Padding(3, 6, 3, 0) });
             control.Dock = DockStyle.Fill;
             table.Controls.Add(control);
         }

@@ -11,6 +11,7 @@ using GalvoLio.Revit.FramingExtensions4D.SortMark.Dto;
 using GalvoLio.Utilities;
 using GalvoLio.Utilities.AppDomainUtils;
 using GalvoLio.Utilities.SerializationUtils;
+using Tallenex.Mui;
 
 namespace GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.BatchNumbering
 {
@@ -147,10 +148,16 @@ namespace GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.BatchNumberi
             Controls.Add(buttons);
             AcceptButton = number;
             CancelButton = cancel;
+            Localization.SetControlsText(this);
 
             _configurations.SelectedIndexChanged += (sender, args) => _rules.DataSource = new BindingList<SMConfig>(Current.Rules) { AllowNew = true };
-            // A rule's own name is not asked for.
-            _rules.DataBindingComplete += (sender, args) => _rules.Columns[nameof(SMConfig.Name)].Visible = false;
+            _rules.DataBindingComplete += (sender, args) =>
+            {
+                // A rule's own name is not asked for.
+                _rules.Columns[nameof(SMConfig.Name)].Visible = false;
+                foreach (DataGridViewColumn column in _rules.Columns)
+                    column.HeaderText = Localization.GetString("column" + column.Name);
+            };
             // Mono's grid adds a rule as soon as its new-row line is entered, and leaves it pending; when the current cell
             // then leaves the line, the pending rule (the one typed) is taken out from under that cell, which the grid fails
             // to leave. An added rule is kept at once.

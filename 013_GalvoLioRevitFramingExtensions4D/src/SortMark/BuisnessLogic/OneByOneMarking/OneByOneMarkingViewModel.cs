@@ -14,6 +14,7 @@ using GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.OneByOneMarking.
 using GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.OneByOneMarking.Providers;
 using GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.OneByOneMarking.Services;
 using GalvoLio.Wpf.Extensions.Base;
+using Tallenex.Mui;
 
 namespace GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.OneByOneMarking.ViewModels
 {
@@ -101,7 +102,7 @@ namespace GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.OneByOneMark
                 var number = CurrentConfig.LastNumber + 1;
                 if (!_marker.Mark(_currentElement, CurrentConfig.Config, number))
                 {
-                    _messageDialogService.ShowMessage("The element has no text parameter " + CurrentConfig.Config.ParameterName + ".", Title);
+                    _messageDialogService.ShowMessage(Localization.GetString("messageElementHasNoTextParameter", CurrentConfig.Config.ParameterName), Title);
                     return;
                 }
                 CurrentConfig.LastNumber = number;
@@ -111,7 +112,7 @@ namespace GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.OneByOneMark
             }
 
             _currentElement = SelectionUtils.PromptUserToSelectInModel(_container.UiApp, ObjectType.Element,
-                new SelectionFilterByCategory(new List<long> { _category.Id.Value }, false), "Select the next element to mark");
+                new SelectionFilterByCategory(new List<long> { _category.Id.Value }, false), Localization.GetString("messageSelectNextElementToMark"));
             Changed(nameof(CurrentElementName));
             Changed(nameof(NextMark));
         }

@@ -1,5 +1,8 @@
+using System.Reflection;
+using System.Runtime.CompilerServices;
 using System.Windows.Forms;
 using GalvoLio.Common.Model;
+using Tallenex.Mui;
 
 namespace GalvoLio.CommonControls.UI.GetValueViews
 {
@@ -18,6 +21,7 @@ namespace GalvoLio.CommonControls.UI.GetValueViews
             _title = title;
         }
 
+        [MethodImpl(MethodImplOptions.NoInlining)]
         public T Show()
         {
             using (var form = new Form { Name = "SelectItemWithListView", Text = _title, Width = 360, Height = 320, StartPosition = FormStartPosition.CenterScreen, MinimizeBox = false, MaximizeBox = false, ShowInTaskbar = false })
@@ -36,6 +40,7 @@ namespace GalvoLio.CommonControls.UI.GetValueViews
                 form.Controls.Add(buttons);
                 form.AcceptButton = ok;
                 form.CancelButton = cancel;
+                Localization.SetControlsText(form, Assembly.GetCallingAssembly());
 
                 if (form.ShowDialog() != DialogResult.OK || listView.SelectedItems.Count == 0)
                     return default;

@@ -1,5 +1,8 @@
+using System.Reflection;
+using System.Runtime.CompilerServices;
 using System.Windows.Forms;
 using GalvoLio.Utilities.WebUtils;
+using Tallenex.Mui;
 
 namespace GalvoLio.CommonControls.UI.RepositoriesUI.RepositoryPath.View
 {
@@ -84,6 +87,7 @@ namespace GalvoLio.CommonControls.UI.RepositoriesUI.RepositoryPath.View
         /// <summary>
         /// Shows the dialog; OK keeps the chosen location.
         /// </summary>
+        [MethodImpl(MethodImplOptions.NoInlining)]
         public bool ShowDialog()
         {
             var settings = _controller.Load();
@@ -113,6 +117,7 @@ namespace GalvoLio.CommonControls.UI.RepositoriesUI.RepositoryPath.View
                 form.Controls.Add(buttons);
                 form.AcceptButton = ok;
                 form.CancelButton = cancel;
+                Localization.SetControlsText(form, Assembly.GetCallingAssembly());
 
                 if (form.ShowDialog() != DialogResult.OK)
                     return false;
