@@ -11,6 +11,7 @@ using GalvoLio.Revit.FramingExtensions4D.SortMark.Dto;
 using GalvoLio.Utilities;
 using GalvoLio.Utilities.AppDomainUtils;
 using GalvoLio.Utilities.SerializationUtils;
+using Tallenex.Mui;
 
 namespace GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.BatchNumbering
 {
@@ -114,6 +115,8 @@ namespace GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.BatchNumberi
             {
                 if (form.ShowDialog() != DialogResult.OK)
                     return false;
+                // Under Mono every new-row line entered is a rule already: those left without a category are dropped.
+                form.Current.Rules.RemoveAll(r => string.IsNullOrEmpty(r.Category));
                 Save(form.Current);
                 return Number(form.Current) > 0;
             }
@@ -145,10 +148,20 @@ namespace GalvoLio.Revit.FramingExtensions4D.SortMark.BuisnessLogic.BatchNumberi
             Controls.Add(buttons);
             AcceptButton = number;
             CancelButton = cancel;
+            Localization.SetControlsText(this);
 
             _configurations.SelectedIndexChanged += (sender, args) => _rules.DataSource = new BindingList<SMConfig>(Current.Rules) { AllowNew = true };
-            // A rule's own name is not asked for.
-            _rules.DataBindingComplete += (sender, args) => _rules.Columns[nameof(SMConfig.Name)].Visible = false;
+            _rules.DataBindingComplete += (sender, args) =>
+            {
+                // A rule's own name is not asked for.
+                _rules.Columns[nameof(SMConfig.Name)].Visible = false;
+                foreach (DataGridViewColumn column in _rules.Columns)
+                    column.HeaderText = Localization.GetString("column" + column.Name);
+            };
+            // Mono's grid adds a rule as soon as its new-row line is entered, and leaves it pending; when the current cell
+            // then leaves the line, the pending rule (the one typed) is taken out from under that cell, which the grid fails
+            // to leave. An added rule is kept at once.
+            _rules.UserAddedRow += (sender, args) => ((BindingList<SMConfig>)_rules.DataSource).EndNew(args.Row.Index);
             _configurations.Items.AddRange(configurations.ToArray<object>());
             _configurations.SelectedItem = current;
         }
