@@ -176,15 +176,11 @@ Partial Friend Class Core
                 End If
             End If
         Next
-        ' Each truss takes the roof's values over it, then the pitch 0 and the coping asked for; the
-        ' coping distance comes back from the dialog in feet.
+        ' Each truss takes the roof's values over it, then the coping asked for; the coping distance
+        ' comes back from the dialog in feet.
         For Each oTruss As FamilyInstance In lstGenerated
             If CBool(config("UpdateFromRoof")) Then UpdateFromRoofOver(oTruss)
             Dim dicValues As New Dictionary(Of String, Object)
-            If CBool(config("NoPitch")) Then
-                dicValues("PitchLeft") = 0.0
-                dicValues("PitchRight") = 0.0
-            End If
             If CBool(config("CopeTrusses")) Then
                 dicValues("CopeTruss") = True
                 dicValues("CopingDistance") = config("CopingDistance")
@@ -209,8 +205,15 @@ Partial Friend Class Core
         Next
         If lstDropped.Count > 0 Then m_doc.Delete(lstDropped)
         Dim lstGenerated As List(Of FamilyInstance) = GenerateGridTrusses(grid, dicTypes)
+        ConnectGenerated(lstGenerated)
+    End Sub
+
+    ''' <summary>
+    ''' Connects trusses laid out again as the design settings ask, as their first generation does.
+    ''' </summary>
+    Private Shared Sub ConnectGenerated(ByVal generated As List(Of FamilyInstance))
         If CBool(MyConfigReg.LoadLastValue(LastValuesKey, "GenConfigUpdateConnections", CoreConst.Update_Truss_Connections)) Then
-            ConnectTrusses(lstGenerated, True, True)
+            ConnectTrusses(generated, CoreConst.Update_Truss_Elements, CBool(MyConfigReg.LoadLastValue(LastValuesKey, "GenConfigLengthenTrusses", CoreConst.Update_Truss_Elements)))
         End If
     End Sub
 

@@ -45,13 +45,7 @@ Partial Friend Class Core
         If oLine Is Nothing Then Return Result.Cancelled
         Dim oStart As XYZ = oLine.GeometryCurve.GetEndPoint(0)
         Dim oEnd As XYZ = oLine.GeometryCurve.GetEndPoint(1)
-        Dim config As New Dictionary(Of String, Object) From {
-            {"TrussType", sFamily}, {"ChangeType", True}, {"NewFamily", False}, {"UpdateFamily", False}, {"UpdateType", False},
-            {"CreateAllTypes", False}, {"UpdateTruss", True}, {"ReplaceWithNewFamily", True}, {"NewFamilyNameCustomPart", ""},
-            {"Length", oLine.GeometryCurve.Length}, {"SetOverhang", False}, {"OverhangStart_Default", 0.0}, {"OverhangEnd_Default", 0.0},
-            {"CutStart", False}, {"CutStartAngle", 0.0}, {"CutEnd", False}, {"CutEndAngle", 0.0}}
-        Dim oRoof As FootPrintRoof = RoofOver(m_doc, oLine.GeometryCurve.Evaluate(0.5, True))
-        If oRoof IsNot Nothing Then ReadRoofAtTruss(oRoof, oStart, oEnd, config)
+        Dim config As Dictionary(Of String, Object) = ProfileConfig(sFamily, oLine)
 
         Dim form As FormModifyTruss = ModifyTrussForm(config, group, "")
         If ShowModifyTruss(form, oStart, oEnd) <> DialogResult.OK Then Return Result.Cancelled
@@ -68,9 +62,42 @@ Partial Friend Class Core
     End Function
 
     ''' <summary>
+    ''' The truss editor's values for a new truss of the family along the line: its length and the
+    ''' values of the roof over the line.
+    ''' </summary>
+    Private Shared Function ProfileConfig(ByVal family As String, ByVal line As ModelLine) As Dictionary(Of String, Object)
+        Dim config As New Dictionary(Of String, Object) From {
+            {"TrussType", family}, {"ChangeType", True}, {"NewFamily", False}, {"UpdateFamily", False}, {"UpdateType", False},
+            {"CreateAllTypes", False}, {"UpdateTruss", True}, {"ReplaceWithNewFamily", True}, {"NewFamilyNameCustomPart", ""},
+            {"Length", line.GeometryCurve.Length}, {"SetOverhang", False}, {"OverhangStart_Default", 0.0}, {"OverhangEnd_Default", 0.0},
+            {"CutStart", False}, {"CutStartAngle", 0.0}, {"CutEnd", False}, {"CutEndAngle", 0.0}}
+        Dim oRoof As FootPrintRoof = RoofOver(line.Document, line.GeometryCurve.Evaluate(0.5, True))
+        If oRoof IsNot Nothing Then ReadRoofAtTruss(oRoof, line.GeometryCurve.GetEndPoint(0), line.GeometryCurve.GetEndPoint(1), config)
+        Return config
+    End Function
+
+    ''' <summary>
+    ''' The truss the profile editor creates along the line: of the type, with the pitches, heel
+    ''' and overhangs Create Truss From Profile starts from.
+    ''' </summary>
+    Friend Shared Function ProfileTruss(ByVal trussType As TrussType, ByVal line As ModelLine) As TrussGenData
+        Dim oGenData As New TrussGenData
+        oGenData.Document = line.Document
+        oGenData.TrussType = trussType
+        oGenData.Level = TryCast(line.Document.GetElement(line.LevelId), Level)
+        oGenData.Start = line.GeometryCurve.GetEndPoint(0)
+        oGenData.End = line.GeometryCurve.GetEndPoint(1)
+        Dim config As Dictionary(Of String, Object) = ProfileConfig(trussType.FamilyName, line)
+        For Each sName As String In {"PitchLeft", "PitchRight", "HeelHeight", "OverhangStart", "OverhangEnd"}
+            If config.ContainsKey(sName) Then oGenData.Profile(sName) = CDbl(config(sName))
+        Next
+        Return oGenData
+    End Function
+
+    ''' <summary>
     ''' The profile editor on a truss of the first common truss type along a picked model line,
-    ''' drawn with the pitches of the roof over it. Its OK raises the event, with the editor as its
-    ''' handler, that creates the truss once the API is free.
+    ''' with the profile of the roof over it, drawn with its pitches. Its OK raises the event, with
+    ''' the editor as its handler, that creates the truss once the API is free.
     ''' </summary>
     Private Function TrussProfileEditor() As Result
         Dim sFamily As String = FirstFamilyOfGroup("Common")
@@ -81,22 +108,14 @@ Partial Friend Class Core
         Dim oLine As ModelLine = TryCast(PickOne(AddressOf IsModelLine, "Pick the model line the truss spans"), ModelLine)
         If oLine Is Nothing Then Return Result.Cancelled
 
-        Dim oGenData As New TrussGenData
-        oGenData.Document = m_doc
-        oGenData.TrussType = CType(TrussTypes(m_doc)(sFamily).Values.First(), TrussType)
-        oGenData.Level = TryCast(m_doc.GetElement(oLine.LevelId), Level)
-        oGenData.Start = oLine.GeometryCurve.GetEndPoint(0)
-        oGenData.End = oLine.GeometryCurve.GetEndPoint(1)
+        Dim oGenData As TrussGenData = ProfileTruss(CType(TrussTypes(m_doc)(sFamily).Values.First(), TrussType), oLine)
         ' The profile: the span and, under a roof, the ridge where its two pitches meet.
         Dim dLength As Double = oLine.GeometryCurve.Length
         Dim oCanvas As New TrussCanvasVM
         oCanvas.ModelPoints.Add(New UnitPoint(0, 0))
-        Dim oRoof As FootPrintRoof = RoofOver(m_doc, oLine.GeometryCurve.Evaluate(0.5, True))
-        If oRoof IsNot Nothing Then
-            Dim dicRoof As New Dictionary(Of String, Object)
-            ReadRoofAtTruss(oRoof, oGenData.Start, oGenData.End, dicRoof)
-            Dim dLeft As Double = Math.Tan(dicRoof("PitchLeft"))
-            Dim dRight As Double = Math.Tan(dicRoof("PitchRight"))
+        If oGenData.Profile.ContainsKey("PitchLeft") Then
+            Dim dLeft As Double = Math.Tan(oGenData.Profile("PitchLeft"))
+            Dim dRight As Double = Math.Tan(oGenData.Profile("PitchRight"))
             If dLeft > 0 AndAlso dRight > 0 Then
                 oCanvas.ModelPoints.Add(New UnitPoint(dLength * dRight / (dLeft + dRight), dLength * dLeft * dRight / (dLeft + dRight)))
             End If
@@ -163,9 +182,16 @@ Partial Friend Class Core
             dicParams.Add(kvpFamily.Key, TrussTypeParameters(oType))
             lstFamilies.Add(kvpFamily.Value.Values.First().Family)
         Next
+        Dim dicSide As Dictionary(Of String, Integer) = WebProfiles(lstFamilies, WebProfilesSide)
+        Dim dicMiddle As Dictionary(Of String, Integer) = WebProfiles(lstFamilies, WebProfilesMiddle)
+        ' The form checks its values as it loads, before it hides the web profile lists: a list
+        ' the values leave empty starts at its first profile.
+        For Each sKey As String In {"WebProfile1Left", "WebProfile1Right", "WebProfile2Left", "WebProfile2Right", "WebProfile3Left", "WebProfile3Right"}
+            If Not config.ContainsKey(sKey) AndAlso dicSide.Count > 0 Then config(sKey) = dicSide.Keys.First()
+        Next
+        If Not config.ContainsKey("WebProfile1Middle") AndAlso dicMiddle.Count > 0 Then config("WebProfile1Middle") = dicMiddle.Keys.First()
         Return New FormModifyTruss(config, typeName, MyTrussTrussB.GetFamilyNamePartByGroup(group), group, dicParams,
-                                   lstAllLower, WebProfiles(lstFamilies, WebProfilesSide), WebProfiles(lstFamilies, WebProfilesMiddle),
-                                   MyTrussGrid.GetGroupList(), hidden)
+                                   lstAllLower, dicSide, dicMiddle, MyTrussGrid.GetGroupList(), hidden)
     End Function
 
     ''' <summary>
@@ -247,10 +273,15 @@ Partial Friend Class Core
             config(sName) = False
         Next
         config("NewFamilyNameCustomPart") = ""
-        ' The truss system the jacks and hip trusses are of: their grid's, else the first.
+        ' The truss system the jacks and hip trusses are of: their grid's, else the first; their
+        ' side and end pitches are their grid's.
         config("TrussSystem") = MyTrussGrid.GetGroupList()(0)
         Dim oGrid As FamilyInstance = TryCast(GridElement(truss, "Grid"), FamilyInstance)
-        If oGrid IsNot Nothing Then config("TrussSystem") = oGrid.Symbol.LookupParameter("System Type").AsString()
+        If oGrid IsNot Nothing Then
+            config("TrussSystem") = oGrid.Symbol.LookupParameter("System Type").AsString()
+            config("PitchSide") = oGrid.LookupParameter("SidePitch").AsDouble()
+            config("PitchEnd") = oGrid.LookupParameter("EndPitch").AsDouble()
+        End If
         Return config
     End Function
 

@@ -25,10 +25,7 @@ Partial Friend Class Core
             For Each oTruss As FamilyInstance In GridTrusses(oGrid)
                 If Not dicTypes.ContainsKey(TrussGroup(oTruss)) Then dicTypes(TrussGroup(oTruss)) = oTruss.Symbol
             Next
-            Dim lstGenerated As List(Of FamilyInstance) = GenerateGridTrusses(oGrid, dicTypes)
-            If CBool(MyConfigReg.LoadLastValue(LastValuesKey, "GenConfigUpdateConnections", CoreConst.Update_Truss_Connections)) Then
-                ConnectTrusses(lstGenerated, True, True)
-            End If
+            ConnectGenerated(GenerateGridTrusses(oGrid, dicTypes))
         Next
         Return Result.Succeeded
     End Function

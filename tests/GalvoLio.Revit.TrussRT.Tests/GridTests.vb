@@ -102,7 +102,7 @@ Public Class GridTests
     ''' By default the trusses take the roof over them (the right pitch), the end jacks that run
     ''' past the girder are cut back to it and the side jacks short of the end jacks are lengthened
     ''' to them; the other way round, the trusses keep the grid's pitch and their lengths and are
-    ''' coped at the coping distance given; with no pitch, none has one.
+    ''' coped at the coping distance given. Pitch 0 is not offered.
     ''' </summary>
     <Fact>
     Public Sub GeneratedTrussesTakeTheOptionsChosen()
@@ -111,7 +111,10 @@ Public Class GridTests
         Dim jack = Function(trusses As List(Of FamilyInstance), x As Double, y As Double) Core.SpanLine(trusses.Single(
                        Function(t) Core.TrussGroup(t) = "Jack" AndAlso Core.SpanLine(t).GetEndPoint(0).IsAlmostEqualTo(New XYZ(x, y, 9.84251968503937))))
 
-        Dim byDefault = Generated(Sub(d) Assert.False(d.CheckBoxCopeTrusses.Checked))
+        Dim byDefault = Generated(Sub(d)
+                                      Assert.False(d.CheckBoxCopeTrusses.Checked)
+                                      Assert.False(d.CheckBoxNoPitch.Visible)
+                                  End Sub)
         Dim other = Generated(Sub(d)
                                   d.CheckBoxUpdateFromRoof.Checked = False
                                   d.CheckBoxCopeTrusses.Checked = True
@@ -119,11 +122,9 @@ Public Class GridTests
                                   d.CheckBoxCutTrussElements.Checked = False
                                   d.CheckBoxLengthenTruss.Checked = False
                               End Sub)
-        Dim flat = Generated(Sub(d) d.CheckBoxNoPitch.Checked = True)
 
         Assert.Equal(40 * Math.PI / 180, pitch(common(byDefault)), 9)
         Assert.Equal(30 * Math.PI / 180, pitch(common(other)), 9)
-        Assert.All(flat, Sub(t) Assert.Equal(0, pitch(t)))
         Assert.All(byDefault, Sub(t) Assert.Equal(0, t.LookupParameter("CopeTruss").AsInteger()))
         Assert.All(other, Sub(t) Assert.Equal(1, t.LookupParameter("CopeTruss").AsInteger()))
         Assert.All(other, Sub(t) Assert.Equal(50 * Mm, t.LookupParameter("CopingDistance").AsDouble(), 9))
@@ -131,6 +132,83 @@ Public Class GridTests
         Assert.Equal(1200 * Mm - 45 / 2 * Mm, jack(other, 30, 1200 * Mm).Length, 9)
         Assert.Equal(2.283464567, jack(byDefault, 600 * Mm, 0).Length, 6)
         Assert.Equal(600 * Mm, jack(other, 600 * Mm, 0).Length, 9)
+    End Sub
+
+    ''' <summary>
+    ''' With its grid on the 35° roof, a hip girder takes the hip pitch on its left and the roof's
+    ''' pitch on its right, when generated and when updated from the roof; the editor shows it with
+    ''' the roof's side and end pitches.
+    ''' </summary>
+    <Fact>
+    Public Sub HipGirderTakesTheHipPitch()
+        Dim uiApp = Model.Open()
+        Dim doc = uiApp.ActiveUIDocument.Document
+        Using t As New Transaction(doc, "Roof and girders")
+            t.Start()
+            doc.LoadFamily(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Core).Assembly.Location), "Families", "Roof", "TrussB_HipGirder.rfa"), Nothing)
+            Dim roof = CType(doc.GetElement(New ElementId(50)), FootPrintRoof)
+            For Each id In {51, 52, 53, 54}
+                roof.set_SlopeAngle(CType(doc.GetElement(New ElementId(id)), ModelCurve), 35 * Math.PI / 180)
+            Next
+            t.Commit()
+        End Using
+        PickRoofAndEndLine(uiApp)
+        Ui.When(Of DialogGenerateTrusses)(Sub(d) d.ButtonOK.PerformClick())
+        Assert.Equal(Result.Succeeded, New InsertTruss().Start(uiApp, Nothing, False))
+        Assert.True(Ui.Done())
+        Dim girders = Function() Core.Trusses(Model.Saved(uiApp)).Where(Function(t) Core.TrussGroup(t) = "HipGirder").ToList()
+        Dim hip = Math.Atan(Math.Tan(35 * Math.PI / 180) / Math.Sqrt(2))
+        Assert.Equal(26.3, hip * 180 / Math.PI, 1)
+        Assert.Equal(2, girders().Count)
+        Assert.All(girders(), Sub(t) Assert.Equal(hip, t.LookupParameter("PitchLeft").AsDouble(), 4))
+        Assert.All(girders(), Sub(t) Assert.Equal(35 * Math.PI / 180, t.LookupParameter("PitchRight").AsDouble(), 9))
+
+        Dim girder = girders()(0).Id
+        uiApp.ActiveUIDocument.Selection.SetElementIds({girder})
+        Assert.Equal(Result.Succeeded, New UpdateMultiPanelTruss().Start(uiApp, Nothing, False))
+        Assert.Equal(hip, Model.Saved(uiApp).GetElement(girder).LookupParameter("PitchLeft").AsDouble(), 4)
+        Dim shown As Double() = Nothing
+        Ui.When(Of FormModifyTruss)(Sub(f)
+                                        shown = {f.TextBoxPitchLeft.GuiValue, f.TextBoxPitchSide.GuiValue, f.TextBoxPitchEnd.GuiValue}
+                                        f.ButtonCancel.PerformClick()
+                                    End Sub)
+        Assert.Equal(Result.Cancelled, New ModifyTrussReplaceWithNew().Start(uiApp, Nothing, False))
+        Assert.True(Ui.Done())
+        Assert.Equal(hip, shown(0), 4)
+        Assert.Equal(35 * Math.PI / 180, shown(1), 4)
+        Assert.Equal(35 * Math.PI / 180, shown(2), 4)
+    End Sub
+
+    ''' <summary>
+    ''' Updated from its roof and changed, the grid's trusses are laid out again with the design
+    ''' settings: with lengthening off, the side jack short of the end jacks keeps its length.
+    ''' </summary>
+    <Fact>
+    Public Sub RegenerationFollowsTheLengthenSetting()
+        Dim uiApp = Model.Open()
+        PickRoofAndEndLine(uiApp)
+        Ui.When(Of DialogGenerateTrusses)(Sub(d) d.ButtonOK.PerformClick())
+        Assert.Equal(Result.Succeeded, New InsertTruss().Start(uiApp, Nothing, False))
+        Assert.True(Ui.Done())
+        Dim gridId = Grid(uiApp.ActiveUIDocument.Document).Id
+        Dim sideJack = Function() Core.SpanLine(Core.GridTrusses(Grid(Model.Saved(uiApp))).Single(Function(t) Core.TrussGroup(t) = "Jack" AndAlso
+                           Core.SpanLine(t).GetEndPoint(0).IsAlmostEqualTo(New XYZ(600 * Mm, 0, 9.84251968503937)))).Length
+        Assert.Equal(2.283464567, sideJack(), 6)
+        Dim key = CurrentPackage.Package.Definition.Id & "\" & CurrentComponent.Component.Definition.Id
+        Tallenex.Revit.Libs.MyConfigReg.SaveLastValue(key, "GenConfigLengthenTrusses", False)
+        Try
+            uiApp.ActiveUIDocument.Selection.SetElementIds({gridId})
+            Assert.Equal(Result.Succeeded, TrussModelTests.Run(uiApp, "Modify3DGridAutoB").Result)
+            Assert.Equal(600 * Mm, sideJack(), 9)
+
+            uiApp.ActiveUIDocument.Selection.QueuePick(gridId.ToString())
+            Ui.When(Of DialogConfigGrid)(Sub(d) d.OK_Button.PerformClick())
+            Assert.Equal(Result.Succeeded, TrussModelTests.Run(uiApp, "Modify3DGridB").Result)
+            Assert.True(Ui.Done())
+            Assert.Equal(600 * Mm, sideJack(), 9)
+        Finally
+            Tallenex.Revit.Libs.MyConfigReg.SaveLastValue(key, "GenConfigLengthenTrusses", True)
+        End Try
     End Sub
 
     ''' <summary>

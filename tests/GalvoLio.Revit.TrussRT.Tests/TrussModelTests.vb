@@ -251,6 +251,35 @@ Public Class TrussModelTests
         Assert.Equal(30 * Math.PI / 180, Value(truss, "PitchLeft"), 9)
     End Sub
 
+    ''' <summary>
+    ''' The truss the profile editor's event creates takes the profile of the roof over its line,
+    ''' here 35° with a 400 mm offset.
+    ''' </summary>
+    <Fact>
+    Public Sub ProfileEditorTrussTakesTheRoofProfile()
+        Dim doc = Model.Open().ActiveUIDocument.Document
+        Dim line As ModelLine
+        Using t As New Transaction(doc, "Roof and line")
+            t.Start()
+            Dim roof = CType([Get](doc, 50), FootPrintRoof)
+            For Each id In {51, 52, 53, 54}
+                roof.set_SlopeAngle(CType([Get](doc, id), ModelCurve), 35 * Math.PI / 180)
+            Next
+            roof.get_Parameter(BuiltInParameter.ROOF_LEVEL_OFFSET_PARAM).Set(400 * Mm)
+            line = CType(doc.Create.NewModelCurve(Autodesk.Revit.DB.Line.CreateBound(New XYZ(5, 0, Z), New XYZ(5, 20, Z)), Nothing), ModelLine)
+            t.Commit()
+        End Using
+
+        Core.ProfileTruss(CType([Get](doc, 30), Autodesk.Revit.DB.Structure.TrussType), line).Go()
+
+        Dim truss = Core.Trusses(doc).Single()
+        Assert.Equal(35 * Math.PI / 180, Value(truss, "PitchLeft"), 9)
+        Assert.Equal(35 * Math.PI / 180, Value(truss, "PitchRight"), 9)
+        Assert.Equal(400 * Mm, Value(truss, "HeelHeight"), 9)
+        Assert.Equal(500 * Mm, Value(truss, "OverhangStart"), 9)
+        Assert.Equal(500 * Mm, Value(truss, "OverhangEnd"), 9)
+    End Sub
+
     <Fact>
     Public Sub TrussEndsTakeTheEndTypeChosen()
         Dim uiApp = Model.Open()

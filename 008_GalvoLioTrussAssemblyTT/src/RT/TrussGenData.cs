@@ -1,10 +1,11 @@
+using System.Collections.Generic;
 using Autodesk.Revit.DB;
 using Autodesk.Revit.DB.Structure;
 
 namespace GalvoLio.Truss.AssemblyTT.RT
 {
     /// <summary>
-    /// A truss to create: its type, its level and the line it spans.
+    /// A truss to create: its type, its level, the line it spans and its profile.
     /// </summary>
     public class TrussGenData
     {
@@ -15,7 +16,12 @@ namespace GalvoLio.Truss.AssemblyTT.RT
         public XYZ End;
 
         /// <summary>
-        /// Places the truss on the document in a transaction of its own.
+        /// The values of its profile (pitches, heel, overhangs) by the names of its parameters, in feet and radians.
+        /// </summary>
+        public Dictionary<string, double> Profile = new Dictionary<string, double>();
+
+        /// <summary>
+        /// Places the truss, with its profile, on the document in a transaction of its own.
         /// </summary>
         public FamilyInstance Go()
         {
@@ -27,6 +33,10 @@ namespace GalvoLio.Truss.AssemblyTT.RT
                     TrussType.Activate();
                 }
                 var truss = Document.Create.NewFamilyInstance(Line.CreateBound(Start, End), TrussType, Level, StructuralType.Beam);
+                foreach (var value in Profile)
+                {
+                    truss.LookupParameter(value.Key)?.Set(value.Value);
+                }
                 transaction.Commit();
                 return truss;
             }
