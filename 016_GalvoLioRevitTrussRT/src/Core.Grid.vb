@@ -130,18 +130,15 @@ Partial Friend Class Core
         Next
         Dim dicChosen As Dictionary(Of String, FamilySymbol) = LayoutTrussTypes(grid)
 
-        Dim sKey As String = LastValuesKey
         Dim oGridType As FamilySymbol = grid.Symbol
-        Dim config As New Dictionary(Of String, Object) From {
+        Dim config As Dictionary(Of String, Object) = SavedFinishConfig()
+        For Each kvp In New Dictionary(Of String, Object) From {
             {"TrussSystemName", oGridType.Name}, {"TopChordB", GuiUnits.FeetToUserUnits(oGridType.LookupParameter("Truss b").AsDouble())},
             {"TopChordH", GuiUnits.FeetToUserUnits(oGridType.LookupParameter("Top Chord h").AsDouble())}, {"SetBack", GuiUnits.FeetToUserUnits(oGridType.LookupParameter("Set Back").AsDouble())},
-            {"Span", GuiUnits.FeetToUserUnits(grid.LookupParameter("Width").AsDouble())}, {"CopingDistance", 0.0},
-            {"Cantilever", MyConfigReg.LoadLastValue(sKey, "GenConfigCantilivered", CoreConst.Cantilivered_Truss)}, {"NoPitch", False},
-            {"GenerateJacksOnLeft", True}, {"GenerateJacksOnRight", True},
-            {"UpdateFromRoof", MyConfigReg.LoadLastValue(sKey, "GenConfigUpdateFromRoof", CoreConst.Update_From_Roof_Default)},
-            {"UpdateConnections", MyConfigReg.LoadLastValue(sKey, "GenConfigUpdateConnections", CoreConst.Update_Truss_Connections)},
-            {"CopeTrusses", DialogTrussDesignSettings.GetCopeTrussesByParams() <> 0}, {"CutTrussElements", CoreConst.Update_Truss_Elements},
-            {"LengthenTrusses", MyConfigReg.LoadLastValue(sKey, "GenConfigLengthenTrusses", CoreConst.Update_Truss_Elements)}}
+            {"Span", GuiUnits.FeetToUserUnits(grid.LookupParameter("Width").AsDouble())}, {"NoPitch", False},
+            {"GenerateJacksOnLeft", True}, {"GenerateJacksOnRight", True}}
+            config(kvp.Key) = kvp.Value
+        Next
         For Each sGroup As String In GenerateGroups
             config("Generate" & sGroup) = dicChosen.ContainsKey(sGroup)
             config("TrussType" & sGroup) = ""
@@ -166,7 +163,30 @@ Partial Friend Class Core
                 lstGenerated.Remove(oTruss)
             End If
         Next
-        For Each oTruss As FamilyInstance In lstGenerated
+        FinishGenerated(lstGenerated, config)
+        Return Result.Succeeded
+    End Function
+
+    ''' <summary>
+    ''' The values that finish generated trusses, as last saved: the generate dialog starts from
+    ''' them, and trusses laid out again are finished with them.
+    ''' </summary>
+    Private Shared Function SavedFinishConfig() As Dictionary(Of String, Object)
+        Dim sKey As String = LastValuesKey
+        Return New Dictionary(Of String, Object) From {
+            {"CopingDistance", 0.0}, {"Cantilever", MyConfigReg.LoadLastValue(sKey, "GenConfigCantilivered", CoreConst.Cantilivered_Truss)},
+            {"UpdateFromRoof", MyConfigReg.LoadLastValue(sKey, "GenConfigUpdateFromRoof", CoreConst.Update_From_Roof_Default)},
+            {"UpdateConnections", MyConfigReg.LoadLastValue(sKey, "GenConfigUpdateConnections", CoreConst.Update_Truss_Connections)},
+            {"CopeTrusses", DialogTrussDesignSettings.GetCopeTrussesByParams() <> 0}, {"CutTrussElements", CoreConst.Update_Truss_Elements},
+            {"LengthenTrusses", MyConfigReg.LoadLastValue(sKey, "GenConfigLengthenTrusses", CoreConst.Update_Truss_Elements)}}
+    End Function
+
+    ''' <summary>
+    ''' Finishes generated trusses: their cantilever, then each takes the roof's values over it and
+    ''' the coping asked for (the coping distance in feet), then their connections.
+    ''' </summary>
+    Private Sub FinishGenerated(ByVal generated As List(Of FamilyInstance), ByVal config As Dictionary(Of String, Object))
+        For Each oTruss As FamilyInstance In generated
             Dim oCantilever As Parameter = oTruss.LookupParameter("Cantilever")
             If oCantilever IsNot Nothing Then
                 If CBool(config("Cantilever")) Then
@@ -176,9 +196,7 @@ Partial Friend Class Core
                 End If
             End If
         Next
-        ' Each truss takes the roof's values over it, then the coping asked for; the coping distance
-        ' comes back from the dialog in feet.
-        For Each oTruss As FamilyInstance In lstGenerated
+        For Each oTruss As FamilyInstance In generated
             If CBool(config("UpdateFromRoof")) Then UpdateFromRoofOver(oTruss)
             Dim dicValues As New Dictionary(Of String, Object)
             If CBool(config("CopeTrusses")) Then
@@ -188,14 +206,14 @@ Partial Friend Class Core
             WriteParameters(oTruss, dicValues)
         Next
         If CBool(config("UpdateConnections")) Then
-            ConnectTrusses(lstGenerated, CBool(config("CutTrussElements")), CBool(config("LengthenTrusses")))
+            ConnectTrusses(generated, CBool(config("CutTrussElements")), CBool(config("LengthenTrusses")))
         End If
-        Return Result.Succeeded
-    End Function
+    End Sub
 
     ''' <summary>
     ''' Lays the grid's trusses out again, each group with the type it had (a group new to the
-    ''' layout with its first type); the trusses of a group the layout no longer has go.
+    ''' layout with its first type), finished with the saved settings; the trusses of a group the
+    ''' layout no longer has go.
     ''' </summary>
     Private Sub RegenerateGridTrusses(ByVal grid As FamilyInstance)
         Dim dicTypes As Dictionary(Of String, FamilySymbol) = LayoutTrussTypes(grid)
@@ -204,17 +222,7 @@ Partial Friend Class Core
             If Not dicTypes.ContainsKey(TrussGroup(oTruss)) Then lstDropped.Add(oTruss.Id)
         Next
         If lstDropped.Count > 0 Then m_doc.Delete(lstDropped)
-        Dim lstGenerated As List(Of FamilyInstance) = GenerateGridTrusses(grid, dicTypes)
-        ConnectGenerated(lstGenerated)
-    End Sub
-
-    ''' <summary>
-    ''' Connects trusses laid out again as the design settings ask, as their first generation does.
-    ''' </summary>
-    Private Shared Sub ConnectGenerated(ByVal generated As List(Of FamilyInstance))
-        If CBool(MyConfigReg.LoadLastValue(LastValuesKey, "GenConfigUpdateConnections", CoreConst.Update_Truss_Connections)) Then
-            ConnectTrusses(generated, CoreConst.Update_Truss_Elements, CBool(MyConfigReg.LoadLastValue(LastValuesKey, "GenConfigLengthenTrusses", CoreConst.Update_Truss_Elements)))
-        End If
+        FinishGenerated(GenerateGridTrusses(grid, dicTypes), SavedFinishConfig())
     End Sub
 
     ''' <summary>

@@ -6,7 +6,8 @@ Partial Friend Class Core
 
     ''' <summary>
     ''' Updates the selected grids from their roof without asking: the locked values take the
-    ''' roof's, and each grid's trusses are laid out again with the types they had.
+    ''' roof's, and each grid's trusses are laid out again with the types they had and finished
+    ''' with the saved settings.
     ''' </summary>
     Private Function Modify3DGridAuto() As Result
         Dim lstGrids As List(Of Element) = SelectedOrPicked(AddressOf IsGrid, "Select the 3D truss system grids to update from their roof")
@@ -25,7 +26,7 @@ Partial Friend Class Core
             For Each oTruss As FamilyInstance In GridTrusses(oGrid)
                 If Not dicTypes.ContainsKey(TrussGroup(oTruss)) Then dicTypes(TrussGroup(oTruss)) = oTruss.Symbol
             Next
-            ConnectGenerated(GenerateGridTrusses(oGrid, dicTypes))
+            FinishGenerated(GenerateGridTrusses(oGrid, dicTypes), SavedFinishConfig())
         Next
         Return Result.Succeeded
     End Function

@@ -136,8 +136,8 @@ Public Class GridTests
 
     ''' <summary>
     ''' With its grid on the 35° roof, a hip girder takes the hip pitch on its left and the roof's
-    ''' pitch on its right, when generated and when updated from the roof; the editor shows it with
-    ''' the roof's side and end pitches.
+    ''' pitch on its right, when generated, updated from the roof and laid out again by Modify Grid;
+    ''' the editor shows it with the roof's side and end pitches.
     ''' </summary>
     <Fact>
     Public Sub HipGirderTakesTheHipPitch()
@@ -177,6 +177,17 @@ Public Class GridTests
         Assert.Equal(hip, shown(0), 4)
         Assert.Equal(35 * Math.PI / 180, shown(1), 4)
         Assert.Equal(35 * Math.PI / 180, shown(2), 4)
+
+        uiApp.ActiveUIDocument.Selection.QueuePick(Grid(uiApp.ActiveUIDocument.Document).Id.ToString())
+        Ui.When(Of DialogConfigGrid)(Sub(d)
+                                         d.TextBoxSpacing.Text = "1200"
+                                         d.OK_Button.PerformClick()
+                                     End Sub)
+        Assert.Equal(Result.Succeeded, TrussModelTests.Run(uiApp, "Modify3DGridB").Result)
+        Assert.True(Ui.Done())
+        Assert.Equal(2, girders().Count)
+        Assert.All(girders(), Sub(t) Assert.Equal(hip, t.LookupParameter("PitchLeft").AsDouble(), 4))
+        Assert.All(girders(), Sub(t) Assert.Equal(35 * Math.PI / 180, t.LookupParameter("PitchRight").AsDouble(), 9))
     End Sub
 
     ''' <summary>
