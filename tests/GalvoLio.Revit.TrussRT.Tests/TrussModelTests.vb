@@ -72,7 +72,7 @@ Public Class TrussModelTests
 
     ''' <summary>
     ''' The grid takes the roof's new pitch, which is locked, and keeps its heel, which is not; its
-    ''' trusses are laid out again with the new pitch.
+    ''' trusses are laid out again with the new pitch and, updated from the roof, take its heel.
     ''' </summary>
     <Fact>
     Public Sub GridUpdatesFromItsRoof()
@@ -96,7 +96,8 @@ Public Class TrussModelTests
         Dim trusses = Core.GridTrusses(Grid(saved))
         Assert.Equal(15, trusses.Count)
         Assert.All(trusses, Sub(t) Assert.Equal(35 * Math.PI / 180, Value(t, "PitchLeft"), 9))
-        Assert.All(trusses, Sub(t) Assert.Equal(250 * Mm, Value(t, "HeelHeight"), 9))
+        Assert.Equal(250 * Mm, Value(Grid(saved), "HeelHeight"), 9)
+        Assert.All(trusses, Sub(t) Assert.Equal(400 * Mm, Value(t, "HeelHeight"), 9))
         Assert.All(trusses, Sub(t) Assert.Equal(500 * Mm, Value(t, "OverhangStart"), 9))
     End Sub
 
