@@ -229,7 +229,7 @@ namespace GalvoLio.Utilities.AppDomainUtils
 							int index = 1;
 							do
 							{
-								string newFile = Path.GetFileNameWithoutExtension(FileName) + index.ToString() + Path.GetExtension(FileName);
+								string newFile = Path.Combine(Path.GetDirectoryName(FileName) ?? string.Empty, Path.GetFileNameWithoutExtension(FileName) + index.ToString() + Path.GetExtension(FileName));
 								result = Path.Combine(folder, newFile);
 								index++;
 							} while (File.Exists(result));
@@ -240,7 +240,7 @@ namespace GalvoLio.Utilities.AppDomainUtils
 							int index = 1;
 							do
 							{
-								string newFile = Path.GetFileNameWithoutExtension(FileName) + index.ToString() + Path.GetExtension(FileName);
+								string newFile = Path.Combine(Path.GetDirectoryName(FileName) ?? string.Empty, Path.GetFileNameWithoutExtension(FileName) + index.ToString() + Path.GetExtension(FileName));
 								result = Path.Combine(folder, newFile);
 								index++;
 							} while (File.Exists(result));
@@ -599,12 +599,13 @@ namespace GalvoLio.Utilities.AppDomainUtils
 				try
 				{
 					var fileNameOld = GetFileName(pathOld, false);
-					var fileNameNew = GetFileName(pathNew, true);
-					File.Copy(fileNameOld, fileNameNew);
+					var fileNameNew = GetFileName(pathNew, false);
+					File.Copy(fileNameOld, fileNameNew, true);
 					File.Delete(fileNameOld);
 				}
 				catch ( System.Exception )
 				{
+					throw;
 				}
 
 
