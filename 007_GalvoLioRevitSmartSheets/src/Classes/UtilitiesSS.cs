@@ -58,7 +58,7 @@ public class UtilitiesSS
             if (templateViewport != null)
             {
                 var document = templateView.Document;
-                var boundingBoxMinTemplateViewport = templateViewport.get_BoundingBox(newSheet).Min;
+                var boundingBoxMinTemplateViewport = templateViewport.get_BoundingBox(templateSheet).Min;
 
                 Line lineTemplateViewRightDirection = LineUtils.NewLineUnbound(templateView.Origin, templateView.RightDirection);
                 Line lineNewViewRightDirection = LineUtils.NewLineUnbound(newView.Origin, newView.RightDirection);
