@@ -677,10 +677,13 @@ namespace GalvoLio.Revit.SmartSheets.Controllers
                     st.RollBack();
                 }
             }
-            catch (Exception)
+            catch (Exception ex)
             {
+                SheetsSmartAc.Classes.SheetManager.Silent = false;
+                SheetsSmartAc.Classes.SheetManager.Logging = false;
                 if (st.GetStatus() == TransactionStatus.Started)
                     st.RollBack();
+                System.Windows.Forms.MessageBox.Show(ex.Message);
             }
         }
 
@@ -780,10 +783,13 @@ namespace GalvoLio.Revit.SmartSheets.Controllers
                 }
 
             }
-            catch (Exception)
+            catch (Exception ex)
             {
+                SheetsSmartAc.Classes.SheetManager.Silent = false;
+                SheetsSmartAc.Classes.SheetManager.Logging = false;
                 if (st.GetStatus() == TransactionStatus.Started)
                     st.RollBack();
+                System.Windows.Forms.MessageBox.Show(ex.Message);
             }
         }
         private void miProceedViewportsByAllViews_Click(object sender, EventArgs e)
@@ -884,10 +890,13 @@ namespace GalvoLio.Revit.SmartSheets.Controllers
                     st.RollBack();
                 }
             }
-            catch (Exception)
+            catch (Exception ex)
             {
+                SheetsSmartAc.Classes.SheetManager.Silent = false;
+                SheetsSmartAc.Classes.SheetManager.Logging = false;
                 if (st.GetStatus() == TransactionStatus.Started)
                     st.RollBack();
+                System.Windows.Forms.MessageBox.Show(ex.Message);
             }
         }
         private void miProceedViewportsViews_Click(object sender, EventArgs e)
@@ -958,10 +967,13 @@ namespace GalvoLio.Revit.SmartSheets.Controllers
                     st.RollBack();
                 }
             }
-            catch (Exception)
+            catch (Exception ex)
             {
+                SheetsSmartAc.Classes.SheetManager.Silent = false;
+                SheetsSmartAc.Classes.SheetManager.Logging = false;
                 if (st.GetStatus() == TransactionStatus.Started)
                     st.RollBack();
+                System.Windows.Forms.MessageBox.Show(ex.Message);
             }
 
 
