@@ -226,6 +226,10 @@ internal class ViewSheetForm : Form
                     DocumentRefreshUtils.RegenerateDocument(CommonUiApplication.Application.ActiveUIDocument.Document);
                     st.Commit();
                 }
+                else
+                {
+                    st.RollBack();
+                }
             }
 
             if (!hadError)
