@@ -57,8 +57,8 @@ namespace GalvoLio.Revit.SmartSheets.Forms {
 
 
             // init comboboxes in grid with values
-            object sheetValue = SheetColumn.Items[0];
-            object viewportValue = dv[0][GlobalConstantsSS.ColumnName_Value];
+            object sheetValue = SheetColumn.Items.Count > 0 ? SheetColumn.Items[0] : null;
+            object viewportValue = dv.Count > 0 ? dv[0][GlobalConstantsSS.ColumnName_Value] : null;
             foreach (DataGridViewRow row in mapGrid.Rows) {
                 try {
                     row.Cells[GlobalConstantsSS.ColumnName_SheetColumn].Value = sheetValue;
