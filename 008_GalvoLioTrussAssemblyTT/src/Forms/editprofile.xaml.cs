@@ -64,8 +64,9 @@ namespace GalvoLio.Truss.AssemblyTT.Forms
                 {
                     genData.Go();
                 }
-                catch (Exception)
+                catch (Exception ex)
                 {
+                    TaskDialog.Show("Error", ex.Message);
                 }
             }
             catch (Exception)
