@@ -903,6 +903,7 @@ namespace GalvoLio.Revit.SmartAssemblies.Forms.Controls
                 }
                 catch
                 {
+                    throw;
                 }
             }
         }
