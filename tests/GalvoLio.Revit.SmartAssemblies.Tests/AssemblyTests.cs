@@ -97,7 +97,8 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
             var ownedByFront = new FilteredElementCollector(document).WhereElementIsNotElementType().Where(x => x.OwnerViewId == front.Id).ToList();
             Assert.Equal(new[] { Ui.Window, gravityPoint.Id.Value }, ownedByFront.OfType<IndependentTag>().SelectMany(x => x.GetTaggedLocalElementIds()).Select(x => x.Value).OrderBy(x => x));
             Assert.Equal(2, ownedByFront.OfType<SpotDimension>().Count());
-            Assert.Empty(ownedByFront.OfType<TextNote>());
+            // A note of its count on each of the view's four dimensions.
+            Assert.Equal(new[] { "1x", "1x", "1x", "1x" }, ownedByFront.OfType<TextNote>().Select(x => x.Text.Trim()).OrderBy(x => x));
 
             var sheet = (ViewSheet)Ui.Views(assembly).Single(x => x is ViewSheet);
             var onSheet = new FilteredElementCollector(document).WhereElementIsNotElementType().Where(x => x.OwnerViewId == sheet.Id).ToList();

@@ -53,7 +53,7 @@ namespace GalvoLio.Revit.SmartAssemblies.TMP.Annotate
                 {
                     if (!_settings.DimesnionPrioritys.NotePositioningSettings.TextNotePositionSetings.TextNotePlacementMode.IsDefaultSmartAssemblies())
                         createdElements = HorizontalOnLeftJoinCornersWay(mainElement, all, allHor, allVer);
-                    else if (_settings.DimesnionPrioritys.NotePositioningSettings.PutNoteUnderlines || _settings.DimesnionPrioritys.NotePositioningSettings.JoinDimensionCorners)
+                    else
                         createdElements = StandartWay(mainElement, all, allHor, allVer);
                 }
             }
