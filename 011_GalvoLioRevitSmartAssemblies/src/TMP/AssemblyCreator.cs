@@ -114,7 +114,7 @@ namespace GalvoLio.Revit.SmartAssemblies.TMP
             }
             finally
             {
-              if(!doFullClean)
+              if(!doFullClean && instance != null)
               {
                 transGroupMain.Start();
                 try
