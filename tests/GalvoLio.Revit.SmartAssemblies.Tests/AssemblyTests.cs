@@ -92,10 +92,10 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
             Assert.Equal(new[] { "0.5", "20" }, DimensionLengths(Ui.View(assembly, "Top")));
             Assert.Empty(Ui.Dimensions(Ui.View(assembly, "3D")));
 
-            // The front view's configuration tags the members other than the main one, and places spot elevations.
+            // The front view's configuration tags the members, and places spot elevations.
             var front = Ui.View(assembly, "Front");
             var ownedByFront = new FilteredElementCollector(document).WhereElementIsNotElementType().Where(x => x.OwnerViewId == front.Id).ToList();
-            Assert.Equal(new[] { Ui.Window, gravityPoint.Id.Value }, ownedByFront.OfType<IndependentTag>().SelectMany(x => x.GetTaggedLocalElementIds()).Select(x => x.Value).OrderBy(x => x));
+            Assert.Equal(new[] { Ui.W1, Ui.Window, gravityPoint.Id.Value }, ownedByFront.OfType<IndependentTag>().SelectMany(x => x.GetTaggedLocalElementIds()).Select(x => x.Value).OrderBy(x => x));
             Assert.Equal(2, ownedByFront.OfType<SpotDimension>().Count());
             // A note of its count on each of the view's four dimensions.
             Assert.Equal(new[] { "1x", "1x", "1x", "1x" }, ownedByFront.OfType<TextNote>().Select(x => x.Text.Trim()).OrderBy(x => x));

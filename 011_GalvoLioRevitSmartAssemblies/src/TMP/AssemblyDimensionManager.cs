@@ -118,16 +118,20 @@ namespace GalvoLio.Revit.SmartAssemblies.TMP
 
                     foreach (ViewSection view in assemblyInstanceView.GetAllDimensionableViews())
                     {
-                        var viewType = assemblyViewConfigurations.GetViewParameters(view);
+                        try
+                        {
+                            var viewType = assemblyViewConfigurations.GetViewParameters(view);
 
-                        ProgressMessage(string.Format(Localization.GetString("messageCreatingViewDimensions"),
-                         ((Autodesk.Revit.DB.Element)view).Name), showProgressMessages);
+                            ProgressMessage(string.Format(Localization.GetString("messageCreatingViewDimensions"),
+                             ((Autodesk.Revit.DB.Element)view).Name), showProgressMessages);
 
-                        SetActiveView(view);
+                            SetActiveView(view);
 
-                        CreateDetailSectionDimension(view, viewType.SmartDimensionsConfiguration, updateSettings);
+                            CreateDetailSectionDimension(view, viewType.SmartDimensionsConfiguration, updateSettings);
 
-                        TagElements(elements, view, viewType, assemblyViewConfigurations.TagWithLeaders, assemblyViewConfigurations.AvoidTagOverlap, updateSettings);
+                            TagElements(elements, view, viewType, assemblyViewConfigurations.TagWithLeaders, assemblyViewConfigurations.AvoidTagOverlap, updateSettings);
+                        }
+                        catch { }
                     }
 
                     DoSmartTagging(assemblyInstanceView.AllViews, assemblyViewConfigurations, updateSettings);
@@ -303,7 +307,7 @@ namespace GalvoLio.Revit.SmartAssemblies.TMP
                         List<Outline> outlines = new List<Outline>();
                         try
                         {
-                            FramingExtensions4D.Classes.Dimensions.AssemblyDimensionManager.CreateTags(v.Document, v, TagMode.TM_ADDBY_CATEGORY, tagWithLeaders, TagOrientation.Horizontal, elements2.Skip(1).Take(1).ToList(), false, null, ref outlines, null, true, false, avoidTagOverlap);
+                            FramingExtensions4D.Classes.Dimensions.AssemblyDimensionManager.CreateTags(v.Document, v, TagMode.TM_ADDBY_CATEGORY, tagWithLeaders, TagOrientation.Horizontal, elements2.Take(1).ToList(), false, null, ref outlines, null, true, false, avoidTagOverlap);
                         }
                         catch { }
 
@@ -311,7 +315,7 @@ namespace GalvoLio.Revit.SmartAssemblies.TMP
                         {
                             var tgp = new ViewTagGroupsPersister(v);
 
-                            FramingExtensions4D.Classes.Dimensions.AssemblyDimensionManager.CreateTags(v.Document, v, TagMode.TM_ADDBY_CATEGORY, tagWithLeaders, TagOrientation.Horizontal, elements2.Skip(2).ToList(), false, null, ref outlines, tgp, false, false, avoidTagOverlap);
+                            FramingExtensions4D.Classes.Dimensions.AssemblyDimensionManager.CreateTags(v.Document, v, TagMode.TM_ADDBY_CATEGORY, tagWithLeaders, TagOrientation.Horizontal, elements2.Skip(1).ToList(), false, null, ref outlines, tgp, false, false, avoidTagOverlap);
 
                         }
                         catch { }
