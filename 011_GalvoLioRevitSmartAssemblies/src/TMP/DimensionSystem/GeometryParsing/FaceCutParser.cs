@@ -201,6 +201,7 @@ public class FaceCutParser : ElementBoundingPlanes
             joinedFaces = joinedFaces.FindAll(x => allFaces.Any(y => y.IsEqualTo(x.JoinedFace, doc)));
             joinedFaces = joinedFaces.FindAll(x => GalvoLio.Geometry.VectorUtils.GetVectorOnPlane(x.JoinedFace.GetNormal(), planePerpendicularToFacesToSearchFor).IsAlmostEqualTo(x.JoinedFace.GetNormal()));
             joinedFaces = joinedFaces.FindAll(x => !currentFacesInCut.Any(y => y.Face == x.JoinedFace.Face));
+            joinedFaces = joinedFaces.FindAll(x => x.JoinedFace.Face != currentFace.MainFace?.Face);
             joinedFaces = joinedFaces.OrderByDescending(x => x.JoinedFace.Face.Area).ToList();
             if (joinedFaces.Count > 2)
             {
