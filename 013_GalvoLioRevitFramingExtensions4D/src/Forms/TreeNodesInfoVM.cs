@@ -31,7 +31,7 @@ namespace GalvoLio.Revit.FramingExtensions4D.Forms
 		TreeNodeInfoVM _windowFraming = new(FramingLocalizationUtils.GetString("globalCaptionWindowFraming", ""),
 			"pack://application:,,,/GalvoLio.Revit.FramingExtensions4D;component\\Forms\\Resources\\Images\\Tree\\Window_Framing.png",
 			"WindowFraming",
-			"pack://application:,,,/GalvoLio.Revit.FramingExtensions4D;component\\Forms\\Resources\\Images\\Tree\\Window_Framing.png");
+			"OpeningFrame");
 
 		TreeNodeInfoVM _doorFraming = new(FramingLocalizationUtils.GetString("globalCaptionDoorFraming", ""),
 			"pack://application:,,,/GalvoLio.Revit.FramingExtensions4D;component\\Forms\\Resources\\Images\\Tree\\Door_Framing.png",
