@@ -101,8 +101,9 @@ public class ApplySplitPartsConfigurationManager
                             var splitter = new PartSplitterTool(_uiDoc.Document);
                             splitter.ApplyConfiguration(_shower.ConfigManager.GetCurentConfigVM().EffectiveConfigurationVm);
                     }
-                    catch
+                    catch (System.Exception ex)
                     {
+                        TaskDialog.Show(FramingLocalizationUtils.GetString("buttonApply", ""), ex.Message);
                     }
 
                     RevitOwnerWindowHandler.SetOwner(_window);
