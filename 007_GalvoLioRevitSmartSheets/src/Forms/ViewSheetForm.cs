@@ -290,7 +290,7 @@ internal class ViewSheetForm : Form
     {
         if (DefaultSheetName != null)
         {
-            foreach (DataGridViewRow item in (IEnumerable)mapGrid.Rows)
+            foreach (DataGridViewRow item in mapGrid.Rows)
             {
                 try
                 {

@@ -55,7 +55,7 @@ namespace GalvoLio.Revit.SmartSheets.Forms.UserControls
             
 
             FilteredElementCollector collector = new FilteredElementCollector(document);
-            views = collector.OfClass(typeof(View)).ToElements() as IList<Element>;
+            views = collector.OfClass(typeof(View)).ToElements();
 
            
             #region DataGrid sorting
@@ -218,7 +218,7 @@ namespace GalvoLio.Revit.SmartSheets.Forms.UserControls
 
             if (comboBoxSelectViewForDependent.SelectedIndex >= 0)
             {              
-                var viewParent = availableViewsForDependent.ElementAt<KeyValuePair<View, int>>(comboBoxSelectViewForDependent.SelectedIndex).Key as View;
+                var viewParent = availableViewsForDependent.ElementAt<KeyValuePair<View, int>>(comboBoxSelectViewForDependent.SelectedIndex).Key;
                 ICollection<ElementId> dependentViews = viewParent.GetDependentViewIds();
                 availableViewsDep.Clear();
 
@@ -504,7 +504,7 @@ namespace GalvoLio.Revit.SmartSheets.Forms.UserControls
         }        
         private void buttonClose_Click(object sender, RoutedEventArgs e)
         {
-            Window wnd = Window.GetWindow(this as DependencyObject);
+            Window wnd = Window.GetWindow(this);
             if (wnd != null)
                 wnd.Close();
         }
@@ -696,7 +696,7 @@ namespace GalvoLio.Revit.SmartSheets.Forms.UserControls
 
             System.Windows.MessageBox.Show("Dependent View(s): " + duplicatedDependent + "\n\nsuccessfully created on View(s): " + duplicatedStandardViews);
             
-            Window wnd = Window.GetWindow(this as DependencyObject);
+            Window wnd = Window.GetWindow(this);
             if (wnd != null)
                 wnd.Close();
         }
