@@ -105,9 +105,7 @@ namespace GalvoLio.Revit.SmartAssemblies.TMP
 
                 if (assemblyViewConfigurations != null)
                 {
-                    var element = mainAssemblyElement as Autodesk.Revit.DB.Element;
-
-                    _active = element.Document.ActiveView;
+                    _active = mainAssemblyElement.Document.ActiveView;
 
                     AssemblyInstanceViews assemblyInstanceView = new AssemblyInstanceViews(allViews);
 
@@ -123,7 +121,7 @@ namespace GalvoLio.Revit.SmartAssemblies.TMP
                             var viewType = assemblyViewConfigurations.GetViewParameters(view);
 
                             ProgressMessage(string.Format(Localization.GetString("messageCreatingViewDimensions"),
-                             ((Autodesk.Revit.DB.Element)view).Name), showProgressMessages);
+                             view.Name), showProgressMessages);
 
                             SetActiveView(view);
 
@@ -160,7 +158,7 @@ namespace GalvoLio.Revit.SmartAssemblies.TMP
                 {
                     persister = null;
 
-                    var createdDimensions = new FramingExtensions4D.Classes.Dimensions.SmartDimensionsIntegration.SmartAssemblySmartDimensionsManager<View>(new Autodesk.Revit.UI.UIDocument(((Autodesk.Revit.DB.Element)view).Document), smartDimensionsConfiguration, _documentParameterProvider, AllMeasureRuleConfigs)
+                    var createdDimensions = new FramingExtensions4D.Classes.Dimensions.SmartDimensionsIntegration.SmartAssemblySmartDimensionsManager<View>(new Autodesk.Revit.UI.UIDocument(view.Document), smartDimensionsConfiguration, _documentParameterProvider, AllMeasureRuleConfigs)
     .CreateDimensions(view, ref dimensionsAndTags, ref persister).Select((x) => x.Item1).Where(x => x != null).ToList();
 
                     PesistDimensionsToView(view, createdDimensions, new List<Autodesk.Revit.DB.Element>());

@@ -304,7 +304,7 @@ namespace GalvoLio.Revit.SmartAssemblies.TMP
 
                 conf.AssemblyViewsConfig.SetAllViewTemplates(assembly.Document);
 
-                AssemblyViewConfig assemblyConfig = ((AssemblyViewConfig)conf.AssemblyViewsConfig);
+                AssemblyViewConfig assemblyConfig = conf.AssemblyViewsConfig;
                 // 0. Udpate assembly orientation
                 // Get assembly main member index.Depending on that element we create assemblies in specific directions
 
@@ -879,7 +879,7 @@ namespace GalvoLio.Revit.SmartAssemblies.TMP
                         if (wasOk == true)
                         {
                             // Provide new config
-                            conf = (DefaultWorkShopmanager)GetDefaultConfig(assembly.Document);
+                            conf = GetDefaultConfig(assembly.Document);
                             return CheckConfig(ref conf, assembly, dimesniningConfigs, ref somethingChanged);
                         }
                     }

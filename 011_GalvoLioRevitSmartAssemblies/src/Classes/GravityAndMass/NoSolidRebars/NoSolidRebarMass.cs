@@ -34,7 +34,7 @@ namespace GalvoLio.Revit.SmartAssemblies.Classes.GravityAndMass.NoSolidRebars
 
         public double? GetMass(Element element)
         {
-            return _masses.TryGetValue(element.Id, out var mass) ? mass : (double?)null;
+            return _masses.TryGetValue(element.Id, out var mass) ? mass : null;
         }
 
         public void PostGravityMassCalculation()

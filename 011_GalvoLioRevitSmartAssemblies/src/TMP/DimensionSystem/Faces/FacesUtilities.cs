@@ -348,7 +348,7 @@ namespace GalvoLio.Revit.SmartAssemblies.TMP.DimensionSystem.Faces
                     List<EdgeArray> l = new List<EdgeArray>();
                     foreach (var loop in mainFace.Face.EdgeLoops)
                     {
-                        l.Add(loop as EdgeArray);
+                        l.Add(loop);
                     }
 
                     List<Tuple<Outline, EdgeArray>> ol = new List<Tuple<Outline, EdgeArray>>();
@@ -428,11 +428,11 @@ namespace GalvoLio.Revit.SmartAssemblies.TMP.DimensionSystem.Faces
                     string stableRef = mainFace.EdgeJoin.Edge.Item.Reference.ConvertToStableRepresentation(DOCUMENT);
                     foreach (var loop in mainFace.JoinedFace.Face.EdgeLoops)
                     {
-                        foreach (Edge edge in loop as EdgeArray)
+                        foreach (Edge edge in loop)
                         {
                             if (edge.Reference.ConvertToStableRepresentation(DOCUMENT) == stableRef)
                             {
-                                result = loop as EdgeArray;
+                                result = loop;
                                 foundOnJoined = true;
                                 return result;
                             }
@@ -465,11 +465,11 @@ namespace GalvoLio.Revit.SmartAssemblies.TMP.DimensionSystem.Faces
                     string stableRef = mainFace.EdgeJoin.Edge.Item.Reference.ConvertToStableRepresentation(DOCUMENT);
                     foreach (var loop in mainFace.MainFace.Face.EdgeLoops)
                     {
-                        foreach (Edge edge in loop as EdgeArray)
+                        foreach (Edge edge in loop)
                         {
                             if (edge.Reference.ConvertToStableRepresentation(DOCUMENT) == stableRef)
                             {
-                                result.Add(loop as EdgeArray);
+                                result.Add(loop);
                                 return result;
                             }
 
