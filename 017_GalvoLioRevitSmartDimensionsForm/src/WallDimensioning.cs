@@ -110,10 +110,10 @@ namespace GalvoLio.Revit.SmartDimensions.Forms
             foreach (DimensionCategoriesInfo item in selectedList)
             {
                 ElementCategoryFilter categoryFilter =
-                    new ElementCategoryFilter(GalvoLio.Utilities.Extensions.ElementIdWrapper.Create((long)item.CategoryId));
+                    new ElementCategoryFilter(GalvoLio.Utilities.Extensions.ElementIdWrapper.Create(item.CategoryId));
                 filtersList.Add(categoryFilter);
                 cetegoriesIdList.Add(item.CategoryId);
-                selectedCategoriesDictionary.Add(GalvoLio.Utilities.Extensions.ElementIdWrapper.Create((long)item.CategoryId), item.DimensionMode);
+                selectedCategoriesDictionary.Add(GalvoLio.Utilities.Extensions.ElementIdWrapper.Create(item.CategoryId), item.DimensionMode);
             }
 
             filtersList.Clear();

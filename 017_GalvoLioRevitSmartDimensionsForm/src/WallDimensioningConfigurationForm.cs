@@ -1132,7 +1132,7 @@ namespace GalvoLio.Revit.SmartDimensions.Forms
             form.ShowDialog();
 
             if (form.DialogResult == DialogResult.OK)
-                return form.ReturnValue as string;
+                return form.ReturnValue;
             else
                 return "";
         }

@@ -39,7 +39,7 @@ namespace GalvoLio.Revit.SmartAssemblies.Tests
             runner.enableMultipleCategories = false;
             runner.IncludeSharedParametersCreationMenuItem = false;
             runner.CollectAdditionalInfoForElement = AssemblyModifyForm.CollectAditionalAssembliesInfo;
-            runner.FilterElementFunction = isUpdate ? (Func<Element, bool>)AssemblyModifyForm.FilterOutElements : AssemblyModifyForm.FilterOutElementsCreateAssembly;
+            runner.FilterElementFunction = isUpdate ? AssemblyModifyForm.FilterOutElements : AssemblyModifyForm.FilterOutElementsCreateAssembly;
             runner.CellFormatting += (DataGridViewCellFormattingEventHandler)Delegate.CreateDelegate(typeof(DataGridViewCellFormattingEventHandler),
                 typeof(AssemblyModifyForm).GetMethod("DataGridView_CellFormattingRooms", Private));
             runner.BeforeShowModal = form =>

@@ -56,7 +56,7 @@ namespace GalvoLio.Revit.FramingExtensions4D.Classes.Assembly
         {
             var viewType = AssemblyViewConfigItem.GetViewType(view);
             return viewType == RevitAssemblyViewType.None || viewType == RevitAssemblyViewType.AssemblyDrawingSheetView || viewType == RevitAssemblyViewType.Level
-                ? (RevitAssemblyViewType?)null : viewType;
+                ? null : viewType;
         }
     }
 }
