@@ -135,9 +135,9 @@ Friend Class FormCollar
         End If
 
         Me.ComboBoxConnection.GuiInit()
-        ' Type 3 would be out of range once the first image is removed, so it is clamped to index
-        ' 2.
-        If MetalRafterBuild And m_CollarType = 3 Then m_CollarType = 2
+        ' The metal build stores index + 1, so a stored type is shifted back by one to its combo
+        ' index.
+        If MetalRafterBuild And m_CollarType > 0 Then m_CollarType = CByte(m_CollarType - 1)
         Me.ComboBoxConnection.SelectedIndex = Me.m_CollarType
 
         Me.TextBoxB.Text = Me.m_CollarB
