@@ -352,7 +352,7 @@ Namespace GalvoLio.Revit.Rafter.Forms
             End If
 
             ' With no earlier selection, index 0 is the empty entry, which means no fix.
-            If selIndex = -1 Then selIndex = 0
+            If selIndex = -1 OrElse selIndex >= ComboBoxFrameLengthByPickBeamFix.Items.Count Then selIndex = 0
             ComboBoxFrameLengthByPickBeamFix.SelectedIndex = selIndex
 
         End Sub
