@@ -231,7 +231,7 @@ Partial Friend Class FormGirder
       If m_CornerBeamLeftType = "Common" Then
         TextBoxLeftBeamHCut.Text = TextBoxRafterHCut.Text
       Else
-        If m_GirderBeamZDefined And CheckField(TextBoxRafterHCut, False, True) And CheckField(TextBoxRafterH, False, True) And CheckField(TextBoxLeftBeamH, False, True) Then
+        If m_GirderBeamZDefined And CheckField(TextBoxRafterHCut, False, True) And CheckField(TextBoxRafterH, False, True) And CheckField(TextBoxLeftBeamH, False, True) And CheckField(TextBoxLeftBeamB, False, True) Then
           Dim A12, S11, S12, Z11, Z12, ZB11 As Double
           Z11 = 0 'Ridge level
           ' Z12 is the girder height above the corner beam bottom, with Z11 as the zero reference.
@@ -278,7 +278,7 @@ Partial Friend Class FormGirder
       If m_CornerBeamRightType = "Common" Then
         TextBoxRightBeamHCut.Text = TextBoxRafterHCut.Text
       Else
-        If m_GirderBeamZDefined And CheckField(TextBoxRafterHCut, False, True) And CheckField(TextBoxRafterH, False, True) And CheckField(TextBoxRightBeamH, False, True) Then
+        If m_GirderBeamZDefined And CheckField(TextBoxRafterHCut, False, True) And CheckField(TextBoxRafterH, False, True) And CheckField(TextBoxRightBeamH, False, True) And CheckField(TextBoxRightBeamB, False, True) Then
           Dim A12, S11, S12, Z11, Z12, ZB11 As Double
           Z11 = 0 'Ridge level
           Z12 = m_GirderBeamZ - m_CornerBeamRightBottomZ 'Dimension L
