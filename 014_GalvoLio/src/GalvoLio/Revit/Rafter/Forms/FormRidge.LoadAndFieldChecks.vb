@@ -141,6 +141,7 @@ Partial Friend Class FormRidge
 
             If m_SourceRidgeIsTop Or m_SourceRidgeIsTopExtension Or m_SourceRidgeIsTopCut Then
                 RadioButtonCentered.Checked = m_SourceRidgeIsCentered
+                RadioButtonOffseted.Checked = Not m_SourceRidgeIsCentered
             Else
                 RadioButtonOffseted.Checked = True
             End If
