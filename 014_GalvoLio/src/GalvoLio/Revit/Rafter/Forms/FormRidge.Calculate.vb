@@ -149,7 +149,7 @@ Namespace GalvoLio.Revit.Rafter.Forms
                             Me.TextBoxTopExtensionRight.Text = 0
                             Me.CheckField(Me.TextBoxZDirectionOffset, False, True)
                             Me.CheckField(Me.TextBoxTopExtensionRight, False, True)
-                            Return res
+                            Return False
                         End If
 
                         Dim Top_Extension_Left As Double = CDbl(Me.TextBoxTopExtensionLeft.Text)
@@ -167,8 +167,8 @@ Namespace GalvoLio.Revit.Rafter.Forms
                             Me.TextBoxZDirectionOffset.Text = 0
                             Me.TextBoxTopExtensionLeft.Text = 0
                             Me.CheckField(Me.TextBoxZDirectionOffset, False, True)
-                            Me.CheckField(Me.TextBoxTopExtensionRight, False, True)
-                            Return res
+                            Me.CheckField(Me.TextBoxTopExtensionLeft, False, True)
+                            Return False
                         End If
 
                         Dim Top_Extension_Right As Double = CDbl(Me.TextBoxTopExtensionRight.Text)
