@@ -45,8 +45,10 @@ Partial Friend Class FormRidge
             GroupBoxEndHipValleyBeams.Visible = ComboBoxBeamType.SelectedIndex = 0 And CheckBoxAdvancedCornerRafterBeams.Checked
             GroupBoxStartHipValleyBeams.Visible = ComboBoxBeamType.SelectedIndex = 0 And CheckBoxAdvancedCornerRafterBeams.Checked
 
-            ' In this build, the calculated-by-left option is cleared on every refresh.
-            RadioButtonHCalculatedByLeft.Checked = False
+            ' In this build, the calculated-by-left option is cleared unless type 1 shows it.
+            If ComboBoxBeamType.SelectedIndex <> 1 Then
+                RadioButtonHCalculatedByLeft.Checked = False
+            End If
             ' Type 0 has no calculated height option here, so the fixed height must be the source.
             If ComboBoxBeamType.SelectedIndex = 0 And RadioButtonH.Checked = False Then
                 RadioButtonH.Checked = True
