@@ -108,8 +108,8 @@ Partial Friend Class FormRidge
         End If
 
         ' Every top variant forces both height cuts to zero. A centered ridge reads the CL/CR
-        ' boxes and a non-centered one reads the Left/Right boxes. These boxes are not passed
-        ' through CheckField.
+        ' boxes, which Calculate fills; a non-centered one reads the Left/Right boxes, which are
+        ' checked first unless z-offset priority mode locks them.
         If (m_isTop Or m_isTopExtension Or m_isTopCut) Then
             m_h_Cut_Left = 0.0
             m_h_Cut_Right = 0.0
@@ -117,6 +117,11 @@ Partial Friend Class FormRidge
             m_h_Cut_Left = TextBoxHCutCL.Text
             m_h_Cut_Right = TextBoxHCutCR.Text
         Else
+            If Not m_z_offset_priority_mode AndAlso
+               (Not Me.CheckField(TextBoxHCutLeft, True, False) OrElse
+                Not Me.CheckField(TextBoxHCutRight, True, False)) Then
+                Exit Sub
+            End If
             m_h_Cut_Left = TextBoxHCutLeft.Text
             m_h_Cut_Right = TextBoxHCutRight.Text
         End If
