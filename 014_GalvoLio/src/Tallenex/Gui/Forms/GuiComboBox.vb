@@ -211,6 +211,7 @@ Namespace Tallenex.Gui.Forms
                             Dim imgY As Integer = e.Bounds.Top + (e.Bounds.Height - itemHeight) \ 2
                             'drawing image
                             e.Graphics.DrawImage(img, imgX, imgY)
+                            img.Dispose()
                             'fill other space by backColor
                             Dim imgRightW As Integer = e.Bounds.Width
                             Dim imgLeftW As Integer = imgX - e.Bounds.Left
@@ -237,6 +238,8 @@ Namespace Tallenex.Gui.Forms
                         ' Hide-items mode paints only the background, with no image or text.
                         e.Graphics.FillRectangle(backBrush, e.Bounds)
                     End If
+                    textBrush.Dispose()
+                    backBrush.Dispose()
                 End If
             End If
         End Sub
