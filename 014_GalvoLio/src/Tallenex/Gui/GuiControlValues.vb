@@ -49,13 +49,15 @@ Namespace Tallenex.Gui
 				strName = strName.Replace("ComboBox", "")
 				If config.ContainsKey(strName) = True Then
 					SetControlValue(oControl, config.Item(strName))
+					If oControl.ForeColor = System.Drawing.Color.Red Then
+						oControl.ResetForeColor()
+					End If
 				Else
 					If ignoreMissingValues = False Then
 						GuiMessageBox.ShowError("SetControlValues missing config key '" & strName & "' for '" & oControl.Name & "'.")
 					End If
 					If markMissingValues = True Then
-						' The red fore colour is never reset here, so it remains after a later
-						' successful load.
+						' The red fore colour is reset when a later load finds the key.
 						oControl.ForeColor = System.Drawing.Color.Red
 					End If
 				End If
