@@ -49,6 +49,13 @@ Namespace Tallenex.Mui.Forms
             AddHandler MuiHot.MuiHotCultureChanged, AddressOf MuiRefresh
         End Sub
 
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then
+                RemoveHandler MuiHot.MuiHotCultureChanged, AddressOf MuiRefresh
+            End If
+            MyBase.Dispose(disposing)
+        End Sub
+
         ''' <summary>
         ''' This also refreshes when the binding context changes, which can happen before the page
         ''' is created.
