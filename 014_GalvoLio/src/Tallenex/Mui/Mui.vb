@@ -158,7 +158,7 @@ Friend Class Mui
         ' String.Format throw. For example, "Open {0}" with "File" gives "Open File".
         If value <> "" Then value = String.Format(value, args)
 
-        If value = "" And Not canReturnEmptyString Then value = "$" & name & "(" & args.ToString & ")"
+        If value = "" And Not canReturnEmptyString Then value = "$" & name & "(" & String.Join(", ", args) & ")"
 
         Return value
 
@@ -316,7 +316,7 @@ Friend Class Mui
 
             If strText = "" Then
                 If m_debugNotFoundControlNames(GetManager(strFormResource).BaseName).Contains(lstCtrlText(0)) = False Then
-                    File.AppendAllText(m_debugControlFileNames(GetManager(strFormResource).BaseName), lstCtrlText(1) & vbTab & frm.Text.Replace(vbCrLf, "\n") & vbCrLf, System.Text.Encoding.UTF8)
+                    File.AppendAllText(m_debugControlFileNames(GetManager(strFormResource).BaseName), lstCtrlText(0) & vbTab & frm.Text.Replace(vbCrLf, "\n") & vbCrLf, System.Text.Encoding.UTF8)
                     m_debugNotFoundControlNames(GetManager(strFormResource).BaseName).Add(lstCtrlText(0))
                 End If
             End If
