@@ -11,8 +11,9 @@ Friend Class MuiExceptionHandler
             MuiProgress.Finish()
         Catch mex As Exception
         End Try
-        Dim form As New MuiExceptionHandlerForm(ex)
-        form.ShowDialog()
+        Using form As New MuiExceptionHandlerForm(ex)
+            form.ShowDialog()
+        End Using
     End Sub
 
 End Class
