@@ -122,6 +122,7 @@ Friend Class MuiMessageBox
         dlg.ShowDialog()
         Dim result As DialogResult = dlg.DialogResult
         input = dlg.DialogInput
+        dlg.Dispose()
         dlg = Nothing
         Return result
 
