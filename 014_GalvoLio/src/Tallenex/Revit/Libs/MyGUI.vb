@@ -19,6 +19,8 @@ Namespace Tallenex.Revit.Libs
 
         Public Shared Function Format(ByVal num As Object, ByVal digitsBeforeDecimal As Integer, ByVal digitsAfterDecimal As Integer) As String
             Dim Result As String = Format(num, digitsAfterDecimal)
+            Dim sign As String = ""
+            If Result.StartsWith("-") Then sign = "-" : Result = Result.Substring(1)
 
             If digitsAfterDecimal > 0 Then
                 ' Pads to a fixed width: (2.5, 5, 5) gives "00002.50000".
@@ -27,7 +29,7 @@ Namespace Tallenex.Revit.Libs
                 Result = Result.PadLeft(digitsBeforeDecimal, "0")
             End If
 
-            Return Result
+            Return sign & Result
         End Function
 
         Public Shared Function GetNumber(ByRef tb As TextBox, ByVal digitsAfterDecimal As Integer) As Double
@@ -109,20 +111,21 @@ Namespace Tallenex.Revit.Libs
             'disegno item selezionato
             If (e.State And DrawItemState.Focus) = DrawItemState.Focus Then
                 g.FillRectangle(brushText, e.Bounds)
-                Dim image As Image = images.Images(e.Index)
+                Dim image As Image = itemImage
                 ' Centres the image vertically with integer division: a 20 px row and a 16 px
                 ' image give an offset of 2.
                 g.DrawImage(image, 3, e.Bounds.Top + CInt((e.Bounds.Height - image.Height) \ 2))
                 g.DrawString(text, combo.Font, brushBackground, e.Bounds.Left + image.Width + 5, e.Bounds.Top)
             Else
                 g.FillRectangle(brushBackground, e.Bounds)
-                Dim image As Image = images.Images(e.Index)
+                Dim image As Image = itemImage
                 g.DrawImage(image, 3, e.Bounds.Top + CInt((e.Bounds.Height - image.Height) \ 2))
                 g.DrawString(text, combo.Font, brushText, e.Bounds.Left + image.Width + 5, e.Bounds.Top)
             End If
             'rilascio risorse
             brushText.Dispose()
             brushBackground.Dispose()
+            itemImage.Dispose()
             brushText = Nothing
             brushBackground = Nothing
             'gestione immagini con combobox - fine
