@@ -2,6 +2,7 @@ Imports Autodesk.Revit
 Imports Autodesk.Revit.ApplicationServices
 Imports Autodesk.Revit.DB
 Imports Autodesk.Revit.UI
+Imports System
 Imports System.Collections.Generic
 
 Namespace Tallenex.Revit.Libs
@@ -31,7 +32,7 @@ Namespace Tallenex.Revit.Libs
         'Ritorna l'elenco dei livelli ordinato per quota
         Public Shared Function LevelList2(ByVal oDocument As Autodesk.Revit.DB.Document) As Dictionary(Of String, Autodesk.Revit.DB.Level)
 
-            Dim dicLevel As New SortedDictionary(Of String, Autodesk.Revit.DB.Level)
+            Dim dicLevel As New SortedDictionary(Of Tuple(Of Double, Integer), Autodesk.Revit.DB.Level)
 
             'Estraggo i livelli tramite collector
             Dim collector As ICollection(Of Autodesk.Revit.DB.Element) _
@@ -40,10 +41,10 @@ Namespace Tallenex.Revit.Libs
 
             'Aggiungo al dicLevel
             For Each oLevel As Autodesk.Revit.DB.Level In collector
-                'Imposto come stringa ma aumento la cifra finché ci saranno doppioni, così posso ordinarli senza massimo dei digit
-                Dim sElev As String = MyGUI.Format(oLevel.ProjectElevation, 5, 5)
+                'Chiave numerica sulla quota, con un contatore che aumenta finché ci saranno doppioni, così l'ordinamento segue la quota
+                Dim sElev As Tuple(Of Double, Integer) = Tuple.Create(oLevel.ProjectElevation, 0)
                 Do While dicLevel.ContainsKey(sElev)
-                    sElev += "X"
+                    sElev = Tuple.Create(oLevel.ProjectElevation, sElev.Item2 + 1)
                 Loop
                 dicLevel(sElev) = oLevel
             Next
