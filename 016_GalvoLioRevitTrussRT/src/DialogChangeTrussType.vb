@@ -160,7 +160,7 @@ Public Class DialogChangeTrussType
         Dim errorOk As TriState = TriState.UseDefault
         If forCalc Then errorOk = TriState.False
         If showError Then errorOk = TriState.True
-        If ctrl.Visible And ctrl.Enabled Then
+        If Not (ctrl.Visible And ctrl.Enabled And Not ctrl.ReadOnly) Then
             errorOk = TriState.False
         End If
 
