@@ -114,14 +114,14 @@ Public Class DialogConfigGridHip
         ' AndAlso stops at the first failing field, so only one field is reported per check. The
         ' derived read-only fields are checked without asking for an error.
         Return True AndAlso
-            CheckField(TextBoxJackOffsetEnd, False) AndAlso
-            CheckField(TextBoxCornerRafterOffsetEnd, False) AndAlso
             CheckField(TextBoxJackOffsetSideCalculated, False) AndAlso
             CheckField(TextBoxJackOffsetSideDefinable, showError) AndAlso
             CheckField(TextBoxCornerRafterOffsetSide, showError) AndAlso
             CheckField(TextBoxEndJackTrussNumber, showError) AndAlso
             CheckField(TextBoxSideJackTrussNumber, showError) AndAlso
-            CheckField(TextBoxSideJacksConnectTo, showError)
+            CheckField(TextBoxSideJacksConnectTo, showError) AndAlso
+            CheckField(TextBoxJackOffsetEnd, False) AndAlso
+            CheckField(TextBoxCornerRafterOffsetEnd, False)
     End Function
 
     Private Function CheckField(ctrl As TextBox, Optional showError As Boolean = False, Optional forCalc As Boolean = False) As Boolean
