@@ -307,9 +307,9 @@ Public Class DialogConfigTrussSystem
                 Me.PictureBoxTypeImage.Visible = True
             Else
                 ' If no image exists for the exact combination, a second lookup is made with the
-                ' jack truss flag True. If both fail, the picture is hidden and the "NO IMAGE
+                ' jack truss flag False. If both fail, the picture is hidden and the "NO IMAGE
                 ' AVAILABLE" label behind it shows.
-                Dim imgNoJackTruss As System.Drawing.Bitmap = MyTrussGrid.GetPreviewImageForForm(sSystemType, sEndType, bHipGirder, True)
+                Dim imgNoJackTruss As System.Drawing.Bitmap = MyTrussGrid.GetPreviewImageForForm(sSystemType, sEndType, bHipGirder, False)
                 If imgNoJackTruss IsNot Nothing Then
                     Me.PictureBoxTypeImage.Image = imgNoJackTruss
                     Me.PictureBoxTypeImage.Visible = True
@@ -516,8 +516,9 @@ Public Class DialogConfigTrussSystem
                 ComboBoxTopChord.SelectedItem.ToString.Replace(" (not found)", "")
             End If
 
-            Dim dlgDB As New DialogTrussDatabaseManager(m_uiApp, m_trussmode)
-            dlgDB.ShowDialog()
+            Using dlgDB As New DialogTrussDatabaseManager(m_uiApp, m_trussmode)
+                dlgDB.ShowDialog()
+            End Using
             ' Top chords are reloaded after the database dialog, so new chords appear. RefreshType
             ' keeps the current selection where it still exists.
             m_worker.LoadTopChords()
