@@ -366,6 +366,14 @@ Public Class DialogGenerateTrusses
         RefreshFields()
     End Sub
 
+    Private Sub CheckBoxGenerateJackRafter_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxGenerateJackRafter.CheckedChanged
+        RefreshFields()
+    End Sub
+
+    Private Sub CheckBoxGenerateHipGirderRafter_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxGenerateHipGirderRafter.CheckedChanged
+        RefreshFields()
+    End Sub
+
 #End Region 'GenerateCheckBoxes Changed
 
     Private Sub DialogGenerateTrusses_HelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles MyBase.HelpRequested
