@@ -96,12 +96,13 @@ Public Class DialogModifyTrussSystem
 
     Private Sub ButtonHipConfiguration_Click(sender As Object, e As EventArgs) Handles ButtonHipConfiguration.Click
 
-        Dim dlg As New DialogConfigGridHip(CheckBoxHipGirderTrusses.Checked, CheckBoxJackTrusses.Checked, m_config, m_GridEndType, True, False)
-        dlg.ShowDialog()
-        ' The field is reassigned here, so OK_Button_Click later writes into whichever dictionary
-        ' the jack dialog returned. Callers should read m_config from this form, not from the
-        ' dictionary they passed in.
-        If dlg.DialogResult = DialogResult.OK Then m_config = dlg.m_config
+        Using dlg As New DialogConfigGridHip(CheckBoxHipGirderTrusses.Checked, CheckBoxJackTrusses.Checked, m_config, m_GridEndType, True, False)
+            dlg.ShowDialog()
+            ' The field is reassigned here, so OK_Button_Click later writes into whichever dictionary
+            ' the jack dialog returned. Callers should read m_config from this form, not from the
+            ' dictionary they passed in.
+            If dlg.DialogResult = DialogResult.OK Then m_config = dlg.m_config
+        End Using
 
     End Sub
 
