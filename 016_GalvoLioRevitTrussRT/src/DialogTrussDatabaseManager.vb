@@ -242,6 +242,9 @@ Partial Public Class DialogTrussDatabaseManager
         cbVerticalWebs.Enabled = m_editmode
 
         RadioButtonTypeRoof.Enabled = Not m_editmode
+        RadioButtonTypeFloor.Enabled = Not m_editmode
+        RadioButtonGroupHipFrame.Enabled = Not m_editmode
+        RadioButtonGroupCantileverFrame.Enabled = Not m_editmode
 
         RadioButtonGroupGable.Enabled = Not m_editmode
         RadioButtonGroupHipGirder.Enabled = Not m_editmode
@@ -348,7 +351,7 @@ Partial Public Class DialogTrussDatabaseManager
         Select Case ctrl.Name
             Case "TextBoxTrussB", "TextBoxTopChordH", "TextBoxVerticalWebH", "TextBoxDiagonalWebH", "TextBoxBottomChordH",
                  "TextBoxTopChordB", "TextBoxVerticalWebB", "TextBoxDiagonalWebB", "TextBoxBottomChordB"
-                ' Accepts 20 to 500 metres, converted to project units and rounded to whole
+                ' Accepts 20 to 500 millimetres, converted to project units and rounded to whole
                 ' units.
                 Return MyGUI.CheckNumber(ctrl, Math.Round(Util.GuiUnits.MetersToUserUnits(20, Util.MyUnitSystem.Project)), Math.Round(Util.GuiUnits.MetersToUserUnits(500, Util.MyUnitSystem.Project)), mode, digits)
             Case Else
