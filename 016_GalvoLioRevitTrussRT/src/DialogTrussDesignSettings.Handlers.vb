@@ -49,7 +49,7 @@ Partial Public Class DialogTrussDesignSettings
 				' fails the check while Modify is ticked and the box is visible; otherwise it
 				' passes.
 				Case "TextBoxVWO", "TextBoxBMV", "TextBoxBMD", "TextBoxBEV", "TextBoxSPLM", "TextBoxHeelRatio", "TextBoxSPLC"
-					Dim result As Boolean = MyGUI.CheckNumber(ctrl, Math.Round(GuiUnits.MetersToUserUnits(0, CType(-1, MyUnitSystem))), Math.Round(GuiUnits.MetersToUserUnits(50000, CType(-1, MyUnitSystem))), showDlg And RadioButtonModeModify.Checked And ctrl.Visible, numDigits)
+					Dim result As Boolean = MyGUI.CheckNumber(ctrl, Math.Round(GuiUnits.MetersToUserUnits(0, CType(-1, MyUnitSystem))), Math.Round(GuiUnits.MetersToUserUnits(50000, CType(-1, MyUnitSystem))), showDlg And CheckBoxModifyTruss.Checked And ctrl.Visible, numDigits)
 					If CheckBoxModifyTruss.Checked And ctrl.Visible Then
 						Return result
 					Else
@@ -148,7 +148,7 @@ Partial Public Class DialogTrussDesignSettings
 			Dim config As TrussEndsAndOverhangConfiguration = manager.GetConfiguration()
 			' Only the selected overhang configuration takes the checkbox value. Every other entry
 			' is forced to False.
-			If (config IsNot Nothing) And (config.Configuration IsNot Nothing) And (config.Configuration.Count > 0) Then
+			If (config IsNot Nothing) AndAlso (config.Configuration IsNot Nothing) AndAlso (config.Configuration.Count > 0) Then
 				For Each ovh As TrussEndsAndOverhang In config.Configuration
 					If (ovh.SelectedConfig = True) Then
 						ovh.AttachTrussToRoofTopFaces = CheckBoxAttachTrussToRoofTopFaces.Checked
@@ -416,8 +416,9 @@ Partial Public Class DialogTrussDesignSettings
 	End Sub
 
 	Private Sub ButtonConfigureTrussEndsAndOverHangs_Click(sender As Object, e As EventArgs) Handles ButtonConfigureTrussEndsAndOverHangs.Click
-		Dim diag As New FormConfigureTrussEndsAndOverhang(m_Doc)
-		diag.ShowDialog()
+		Using diag As New FormConfigureTrussEndsAndOverhang(m_Doc)
+			diag.ShowDialog()
+		End Using
 	End Sub
 	Private Sub cbGenTrussTypes_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbGenTrussTypes.SelectedIndexChanged
 		Try
