@@ -245,7 +245,7 @@ Friend Class FormConfigureTrussEndsAndOverhang
     End Sub
     Private Sub TextBoxFramingLength_TextChanged(sender As Object, e As EventArgs)
 
-        If Me._loaded And Me.TextBoxCut.Visible Then
+        If Me._loaded And Me.TextBoxFramingLength.Visible Then
             If m_config IsNot Nothing Then
                 If Me.TextBoxFramingLength.GuiCheck(True, False, False) = True Then
 
