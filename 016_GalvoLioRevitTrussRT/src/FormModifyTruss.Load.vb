@@ -21,6 +21,7 @@ Partial Friend Class FormModifyTruss
     ''' load runs it again.
     ''' </summary>
     Private Sub DialogTruss_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim loadFailed As Boolean = False
         Try
             '20220323 找不到按钮的单独位置放置，用facade属性的前置条件时再启用这个按钮
             If ButtonOverhangFramingSettings IsNot Nothing Then
@@ -391,6 +392,8 @@ Partial Friend Class FormModifyTruss
             ' place.
             RefreshWebProfilesVisibility()
         Catch ex As Exception
+            loadFailed = True
+            TaskDialog.Show(Me.Text, ex.Message)
         End Try
 
         '初始化控件时
@@ -398,8 +401,14 @@ Partial Friend Class FormModifyTruss
 
         ' When HideForm is set, the dialog applies its values without waiting for the user. This
         ' runs after the saved values are restored, so the OK handler reads the restored
-        ' configuration. It also runs when the Try block above failed.
-        If HideForm Then ButtonOK_Click(Me, Nothing)
+        ' configuration. When the Try block above failed, the dialog closes with Cancel instead.
+        If HideForm Then
+            If loadFailed Then
+                ButtonCancel_Click(Me, Nothing)
+            Else
+                ButtonOK_Click(Me, Nothing)
+            End If
+        End If
     End Sub
 
 
