@@ -341,6 +341,7 @@ Partial Class FormModifyTruss
             Me.m_config = formCantilever.m_config
             Me.Calculate()
         End If
+        formCantilever.Dispose()
         formCantilever = Nothing
     End Sub
 
@@ -351,6 +352,7 @@ Partial Class FormModifyTruss
             ' Replaced on OK, but nothing is recalculated here.
             Me.m_config = formJack.m_config
         End If
+        formJack.Dispose()
         formJack = Nothing
     End Sub
 
@@ -367,6 +369,7 @@ Partial Class FormModifyTruss
         If formOF.DialogResult = DialogResult.OK Then
             Me.m_config = formOF.m_config
         End If
+        formOF.Dispose()
         formOF = Nothing
     End Sub
 
