@@ -196,6 +196,7 @@ Friend Class FormModifyTrussEndsAndOverhang
             m_config = dlg.m_config
         End If
 
+        dlg.Dispose()
         dlg = Nothing
     End Sub
 
