@@ -278,7 +278,7 @@ Friend Class UCConfigureTrussEndsAndOverhang
 
     Private Sub TextBoxFramingLength_TextChanged(sender As Object, e As EventArgs)
 
-        If _loaded = True And TextBoxCut.Visible = True Then
+        If _loaded = True And TextBoxFramingLength.Visible = True Then
 
             If (Not m_config Is Nothing) AndAlso Me.TextBoxFramingLength.GuiCheck(True, False, False) Then
 
