@@ -24,6 +24,13 @@ Namespace Tallenex.Mui.Forms
             AddHandler MuiHot.MuiHotCultureChanged, AddressOf MuiRefresh
         End Sub
 
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then
+                RemoveHandler MuiHot.MuiHotCultureChanged, AddressOf MuiRefresh
+            End If
+            MyBase.Dispose(disposing)
+        End Sub
+
         Public Sub MuiRefresh() Implements MuiControlInterface.MuiRefresh
             SetMuiText()
         End Sub
