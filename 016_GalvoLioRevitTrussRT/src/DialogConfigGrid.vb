@@ -507,11 +507,12 @@ Public Class DialogConfigGrid
     End Function
 
     Private Sub ButtonHipConfiguration_Click(sender As Object, e As EventArgs) Handles ButtonHipConfiguration.Click
-        Dim dialog As New DialogConfigGridHip(HipGirderTypeSelected(), CheckBoxJackTruss.Checked, m_config, m_GridEndType, False, m_JackOffsetSideCalculatedIsWrong)
-        dialog.ShowDialog()
-        ' On OK the sub-dialog's dictionary replaces m_config. On cancel, the current one
-        ' stays.
-        If dialog.DialogResult = System.Windows.Forms.DialogResult.OK Then m_config = dialog.m_config
+        Using dialog As New DialogConfigGridHip(HipGirderTypeSelected(), CheckBoxJackTruss.Checked, m_config, m_GridEndType, False, m_JackOffsetSideCalculatedIsWrong)
+            dialog.ShowDialog()
+            ' On OK the sub-dialog's dictionary replaces m_config. On cancel, the current one
+            ' stays.
+            If dialog.DialogResult = System.Windows.Forms.DialogResult.OK Then m_config = dialog.m_config
+        End Using
     End Sub
 
     Private Sub PictureBoxGirder_Click(sender As Object, e As EventArgs) Handles PictureBoxGirder.Click
