@@ -74,6 +74,11 @@ Public Class DormerFrameTests
         Dim form = Open(config)
         Assert.Equal({"Wall", "Interior"}, {form.ButtonFramePickBeamPosition1.Text, form.ComboBoxFramePositionByPickBeamY.Items(0).ToString()})
 
+        ' A length by the picked wall with its width added falls back to no fix once it is typed in.
+        form.CheckBoxFrameLengthByPickBeam1.Checked = True
+        form.ComboBoxFrameLengthByPickBeamFix.SelectedIndex = 5
+        form.CheckBoxFrameLengthManual.Checked = True
+        Assert.Equal(0, form.ComboBoxFrameLengthByPickBeamFix.SelectedIndex)
         form.TextBoxVerticalStudSpacing.Text = "400"
         form.ButtonOK.PerformClick()
         Assert.Equal(DialogResult.OK, form.DialogResult)

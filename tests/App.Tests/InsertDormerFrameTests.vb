@@ -112,6 +112,18 @@ Public Class InsertDormerFrameTests
     End Sub
 
     <Fact>
+    Public Sub LevelsBelowZeroAreListedByTheirElevation()
+        Dim uiApp = OpenModel(Dormer & "<element id='5' class='Level' name='Pit' elevation='-6'/><element id='6' class='Level' name='Basement' elevation='-5'/>")
+        Dim shown As New List(Of Object)
+        AnswerEach(Of FormDormerFrame)(Sub() Runs.Run(New InsertDormerFrame(), uiApp),
+            Sub(form)
+                shown.AddRange(form.ComboBoxFrameLevel.Items.Cast(Of Object)())
+                form.ButtonCancel.PerformClick()
+            End Sub)
+        Assert.Equal({"Pit (-1829)", "Basement (-1524)", "Level 1 (0)", "Level 2 (3048)"}, shown)
+    End Sub
+
+    <Fact>
     Public Sub WithoutTheFamiliesTheCommandFails()
         Dim message As String = Nothing
         Assert.Empty(Ui.MessagesOf(Sub() Assert.Equal(Result.Failed, Runs.Run(New InsertDormerFrame(), OpenModel(Beams), message))))

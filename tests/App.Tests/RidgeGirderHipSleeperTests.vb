@@ -98,6 +98,18 @@ Public Class RidgeGirderHipSleeperTests
         Assert.True(p.IsAlmostEqualTo(New XYZ(x, y, z), tolerance), p.ToString())
     End Sub
 
+    ''' <summary>
+    ''' Clicks the button and hands back what the click threw, so that it fails the test instead of stopping the run.
+    ''' </summary>
+    Private Shared Function ThrownBy(button As Button) As Exception
+        Try
+            button.PerformClick()
+            Return Nothing
+        Catch ex As Exception
+            Return ex
+        End Try
+    End Function
+
     <Fact>
     Public Sub RidgeBetweenTheRaftersTakesTheirMeetingPointAndCutsThemToItsSides()
         Dim uiApp = Open()
@@ -165,6 +177,30 @@ Public Class RidgeGirderHipSleeperTests
     End Sub
 
     <Fact>
+    Public Sub RidgeStaysOpenOnATextHCutOffTheCentreOrAnOversizedTopExtension()
+        For Each item In {(Type:=1, Box:="TextBoxHCutLeft", Text:="x", Message:="Error: Enter numeric value."),
+                         (Type:=2, Box:="TextBoxTopExtensionLeft", Text:="9999", Message:="Question: There are errors in calculations. Do you want to continue?")}
+            Dim uiApp = Open()
+            Dim result As Result
+            Dim thrown As Exception = Nothing
+            ' Off the centre, by the left top extension (the shoulder beam's); the message box is closed unanswered, so
+            ' the form stays until it is cancelled.
+            Dim messages = Ui.MessagesOf(Sub() result = Run(Of FormRidge)(uiApp, New CreateRidge(), "60 63",
+                                                                          Sub(form)
+                                                                              form.ComboBoxBeamType.SelectedIndex = item.Type
+                                                                              form.RadioButtonOffseted.Checked = True
+                                                                              form.RadioButtonTopExtensionLeft.Checked = True
+                                                                              form.Controls.Find(item.Box, True)(0).Text = item.Text
+                                                                              thrown = ThrownBy(form.ButtonOK)
+                                                                          End Sub,
+                                                                          Sub(form) form.ButtonCancel.PerformClick()))
+            Assert.Null(thrown)
+            Assert.Equal({item.Message}, messages)
+            Assert.Equal(Result.Cancelled, result)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub GirderPicksTheWallAndLiesUnderTheRaftersBesideIt()
         Dim uiApp = Open()
         Dim doc = uiApp.ActiveUIDocument.Document
@@ -206,6 +242,31 @@ Public Class RidgeGirderHipSleeperTests
         AssertPoint(5, 4 - 25 * Mm, 3756.15 * Mm, Axis(girder).GetEndPoint(0))
         AssertPoint(25 + 25 * Mm, 4 - 25 * Mm, 3756.15 * Mm, Axis(girder).GetEndPoint(1))
         Assert.Equal(0, girder.get_Parameter(BuiltInParameter.STRUCTURAL_BEND_DIR_ANGLE).AsDouble())
+    End Sub
+
+    <Fact>
+    Public Sub GirderStaysOpenOnATextWidthOfTheHipItMeets()
+        Dim uiApp = Open()
+        Dim doc = uiApp.ActiveUIDocument.Document
+        ' A hip at the slope's left (west) end, whose width the form lets the user edit.
+        Using t As New Transaction(doc, "hip")
+            t.Start()
+            doc.Create.NewFamilyInstance(Line.CreateBound(New XYZ(0, 0, 10), New XYZ(10, 10, 17.5)), CType(doc.GetElement(New ElementId(11)), FamilySymbol), Nothing, StructuralType.Beam)
+            t.Commit()
+        End Using
+        Dim result As Result
+        Dim thrown As Exception = Nothing
+        Dim messages = Ui.MessagesOf(Sub() result = Run(Of FormGirder)(uiApp, New CreateGirder(), "61 20",
+                                                                          Sub(form) form.ButtonPickWallOrBeam.PerformClick(),
+                                                                          Sub(form)
+                                                                              form.RadioButtonLeftBeamModify.Checked = True
+                                                                              form.TextBoxLeftBeamB.Text = "x"
+                                                                              thrown = ThrownBy(form.ButtonOK)
+                                                                          End Sub,
+                                                                          Sub(form) form.ButtonCancel.PerformClick()))
+        Assert.Null(thrown)
+        Assert.Equal({"Error: Enter numeric value."}, messages)
+        Assert.Equal(Result.Cancelled, result)
     End Sub
 
     <Fact>
