@@ -65,7 +65,7 @@ Friend Class UCConfigureTrussEndsAndOverhang
 
                 If Not m_trussEndsOverhangsProjectInfoPersistanse Is Nothing Then
                     Dim config As TrussEndsAndOverhangConfiguration = m_trussEndsOverhangsProjectInfoPersistanse.GetConfiguration
-                    If Not config Is Nothing And Not config.Configuration Is Nothing And config.Configuration.Count > 0 Then
+                    If Not config Is Nothing AndAlso Not config.Configuration Is Nothing AndAlso config.Configuration.Count > 0 Then
 
                         ' m_config must be filled before SelectedIndex is set, because the change
                         ' event runs RefreshTextBoxes, which indexes it at positions up to 6.
@@ -81,7 +81,7 @@ Friend Class UCConfigureTrussEndsAndOverhang
                         If CBool(Tallenex.Revit.Libs.MyConfigReg.LoadLastValue(CurrentPackage.Package.Definition.Id & "\" & CurrentComponent.Component.Definition.Id,
                                                     "GenConfigCantilivered", CoreConst.Cantilivered_Truss)) = False Then
                             For Each endAndOverhang In config.Configuration
-                                If endAndOverhang IsNot Nothing And endAndOverhang.SelectedConfig Then
+                                If endAndOverhang IsNot Nothing AndAlso endAndOverhang.SelectedConfig Then
                                     indexToSelect = endAndOverhang.EndType
                                     indexToSelect = GetIndexToSelect(endAndOverhang.EndType)
                                     Exit For
