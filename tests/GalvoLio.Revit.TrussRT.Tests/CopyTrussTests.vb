@@ -138,12 +138,16 @@ Public Class CopyTrussTests
         Ui.When(Of DialogChangeTrussType)(Sub(d)
                                               Assert.Equal("TrussB_Common: 45x145-45x145-45x95-45x95", d.ComboBoxTrussType.SelectedItem)
                                               d.ComboBoxTrussType.SelectedItem = "TrussB_Common: 45x195-45x145-45x95-45x95"
+                                              d.TextBoxPitch.Text = "95"
+                                              d.OK_Button.PerformClick()
+                                              Assert.True(d.Visible)
                                               d.TextBoxPitch.Text = "35"
                                               d.RadioButtonActionCopy.PerformClick()
                                               d.TextBoxMoveCopyDistance.Text = "-1524"
                                               d.CheckBoxIncrementNumber.Checked = True
                                               d.OK_Button.PerformClick()
                                           End Sub)
+        Ui.Answer("OK")
 
         Assert.Equal(Result.Succeeded, New ReplaceTrussWithTrussTypeFromProject().Start(uiApp, Nothing, False))
 

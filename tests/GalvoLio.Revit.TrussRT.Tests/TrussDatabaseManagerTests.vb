@@ -15,6 +15,7 @@ Public Class TrussDatabaseManagerTests
                 d.RadioButtonGroupCommon.PerformClick()
                 d.ListViewTypes.Items("45x145-45x145-45x95-45x95").Selected = True
                 d.ButtonCreate.PerformClick()
+                Assert.False(d.RadioButtonTypeFloor.Enabled)
                 d.cbBottomChords.SelectedIndex = d.cbBottomChords.FindStringExact("Timber Profile: 45x195")
                 Assert.Equal("45x145-45x195-45x95-45x95", d.TextBoxTypeName.Text)
                 d.ButtonCreateOK.PerformClick()

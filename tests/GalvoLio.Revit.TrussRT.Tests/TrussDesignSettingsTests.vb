@@ -21,6 +21,11 @@ Public Class TrussDesignSettingsTests
                 d.TextBoxTypeMark.Text = "J3"
                 d.TextBoxBEV.Text = "450"
                 d.cbGenTrussTypes.SelectedValue = "45x195-45x145-45x95-45x95"
+                Dim ends = d.UcConfigureTrussEndsAndOverhang1
+                ends.ComboBoxBeam.SelectedIndex = 3
+                ends.TextBoxFramingLength.GuiValue = 600 / 304.8
+                ends.ComboBoxBeam.SelectedIndex = 2
+                ends.TextBoxCut.GuiValue = 200 / 304.8
                 d.ButtonOK.PerformClick()
             End Sub)
 
@@ -33,6 +38,10 @@ Public Class TrussDesignSettingsTests
         Assert.Equal("J3", jack.get_Parameter(BuiltInParameter.ALL_MODEL_TYPE_MARK).AsString())
         Assert.Equal(450 / 304.8, jack.LookupParameter("BEV").AsDouble(), 9)
         Assert.Equal(7, TrussEndsOverhangsProjectInfoPersistanse.Init(doc).GetConfiguration().Configuration.Count)
+        Dim selected = TrussEndsOverhangsProjectInfoPersistanse.Init(doc).GetSelectedConfiguration()
+        Assert.Equal(2, selected.EndType)
+        Assert.Equal(200 / 304.8, selected.CSFTInput, 9)
+        Assert.Equal(0.0, selected.OFFrontVWOverhang, 9)
         Assert.Equal("45x195-45x145-45x95-45x95",
                      GalvoLio.Truss.AssemblyTT.Roof.Persistance.ProjectSpecificSettings.GetTrussInstanceInfo(doc.ProjectInformation, False, Nothing).DefaultType.ComposeName())
     End Sub
