@@ -174,18 +174,18 @@ Public Class DialogChangeTrussType
                 Dim res As Boolean = MyGUI.CheckNumber(ctrl, 0, 90, errorOk, fmt)
                 If ctrl.Visible And ctrl.Enabled And Not ctrl.ReadOnly Then Return res Else Return True
             Case "TextBoxOverhangStart", "TextBoxOverhangEnd"
-                ' Length bounds are given in meters, converted to user units and rounded to whole
+                ' Length bounds are given in millimetres, converted to user units and rounded to whole
                 ' units.
-                Dim res As Boolean = MyGUI.CheckNumber(ctrl, Math.Round(GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.MetersToUserUnits(-50000)), Math.Round(GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.MetersToUserUnits(50000)), errorOk, fmt)
+                Dim res As Boolean = MyGUI.CheckNumber(ctrl, Math.Round(GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.MillimetersToUserUnits(-50000)), Math.Round(GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.MillimetersToUserUnits(50000)), errorOk, fmt)
                 If ctrl.Visible And ctrl.Enabled And Not ctrl.ReadOnly And CheckBoxSetOverhang.Checked Then Return res Else Return True
             Case "TextBoxHeelHeight"
-                Dim res As Boolean = MyGUI.CheckNumber(ctrl, Math.Round(GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.MetersToUserUnits(-50000)), Math.Round(GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.MetersToUserUnits(50000)), errorOk, fmt)
+                Dim res As Boolean = MyGUI.CheckNumber(ctrl, Math.Round(GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.MillimetersToUserUnits(-50000)), Math.Round(GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.MillimetersToUserUnits(50000)), errorOk, fmt)
                 If ctrl.Visible And ctrl.Enabled And Not ctrl.ReadOnly Then Return res Else Return True
             Case "TextBoxButtCut"
-                Dim res As Boolean = MyGUI.CheckNumber(ctrl, Math.Round(GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.MetersToUserUnits(0)), Math.Round(GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.MetersToUserUnits(1000)), errorOk, fmt)
+                Dim res As Boolean = MyGUI.CheckNumber(ctrl, Math.Round(GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.MillimetersToUserUnits(0)), Math.Round(GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.MillimetersToUserUnits(1000)), errorOk, fmt)
                 If ctrl.Visible And ctrl.Enabled And Not ctrl.ReadOnly Then Return res Else Return True
             Case "TextBoxMoveCopyDistance"
-                Dim res As Boolean = MyGUI.CheckNumber(ctrl, Math.Round(GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.MetersToUserUnits(-100000)), Math.Round(GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.MetersToUserUnits(100000)), errorOk And ctrl.Visible And ctrl.Enabled, fmt)
+                Dim res As Boolean = MyGUI.CheckNumber(ctrl, Math.Round(GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.MillimetersToUserUnits(-100000)), Math.Round(GalvoLio.Truss.AssemblyTT.RT.Util.GuiUnits.MillimetersToUserUnits(100000)), errorOk And ctrl.Visible And ctrl.Enabled, fmt)
                 If ctrl.Visible And ctrl.Enabled And Not ctrl.ReadOnly Then Return res Else Return True
             Case "TextBoxArrayNumber"
                 ' Whole numbers only, from 1 to 100.

@@ -82,11 +82,11 @@ Public Class DialogConfigFrameTwoBeams
            "TextBoxBeamH"
 
         ' Bounds are rounded to whole user units.
-        Return MyGUI.CheckNumber(ctrl, Math.Round(GuiUnits.MetersToUserUnits(20)), Math.Round(GuiUnits.MetersToUserUnits(500)), state, intUnit)
+        Return MyGUI.CheckNumber(ctrl, Math.Round(GuiUnits.MillimetersToUserUnits(20)), Math.Round(GuiUnits.MillimetersToUserUnits(500)), state, intUnit)
 
       Case "TextBoxSpacing", "TextBoxOffset"
 
-        Return MyGUI.CheckNumber(ctrl, Math.Round(GuiUnits.MetersToUserUnits(0)), Math.Round(GuiUnits.MetersToUserUnits(50000)), state, intUnit)
+        Return MyGUI.CheckNumber(ctrl, Math.Round(GuiUnits.MillimetersToUserUnits(0)), Math.Round(GuiUnits.MillimetersToUserUnits(50000)), state, intUnit)
 
       Case Else
         MsgBox("Error: CheckField: field '" & ctrl.Name & "' not supported", MsgBoxStyle.Exclamation, "CheckFieldError")

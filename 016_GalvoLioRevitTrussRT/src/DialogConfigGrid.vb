@@ -252,21 +252,21 @@ Public Class DialogConfigGrid
         Dim nDigits As Integer = GuiUnits.RoundLength(MyUnitType.UT_Length)
         Select Case ctrl.Name
             Case "TextBoxRoofWidth"
-                CheckField = MyGUI.CheckNumber(ctrl, Round(GuiUnits.MetersToUserUnits(1)), Round(GuiUnits.MetersToUserUnits(50000)), raiseError, nDigits)
+                CheckField = MyGUI.CheckNumber(ctrl, Round(GuiUnits.MillimetersToUserUnits(1)), Round(GuiUnits.MillimetersToUserUnits(50000)), raiseError, nDigits)
             Case "TextBoxSpacing"
-                CheckField = MyGUI.CheckNumber(ctrl, Round(GuiUnits.MetersToUserUnits(1)), Round(GuiUnits.MetersToUserUnits(50000)), raiseError, nDigits)
+                CheckField = MyGUI.CheckNumber(ctrl, Round(GuiUnits.MillimetersToUserUnits(1)), Round(GuiUnits.MillimetersToUserUnits(50000)), raiseError, nDigits)
             Case "TextBoxSideOverhang"
-                CheckField = MyGUI.CheckNumber(ctrl, Round(GuiUnits.MetersToUserUnits(0)), Round(GuiUnits.MetersToUserUnits(50000)), raiseError, nDigits)
+                CheckField = MyGUI.CheckNumber(ctrl, Round(GuiUnits.MillimetersToUserUnits(0)), Round(GuiUnits.MillimetersToUserUnits(50000)), raiseError, nDigits)
             Case "TextBoxEndOverhang"
-                CheckField = MyGUI.CheckNumber(ctrl, Round(GuiUnits.MetersToUserUnits(0)), Round(GuiUnits.MetersToUserUnits(50000)), raiseError, nDigits)
+                CheckField = MyGUI.CheckNumber(ctrl, Round(GuiUnits.MillimetersToUserUnits(0)), Round(GuiUnits.MillimetersToUserUnits(50000)), raiseError, nDigits)
             Case "TextBoxValleyOverhang"
-                CheckField = MyGUI.CheckNumber(ctrl, Round(GuiUnits.MetersToUserUnits(0)), Round(GuiUnits.MetersToUserUnits(50000)), raiseError, nDigits)
+                CheckField = MyGUI.CheckNumber(ctrl, Round(GuiUnits.MillimetersToUserUnits(0)), Round(GuiUnits.MillimetersToUserUnits(50000)), raiseError, nDigits)
             Case "TextBoxTrussGirderPly"
                 CheckField = MyGUI.CheckNumber(ctrl, 1, 10, raiseError, 0)
             Case "TextBoxTrussSecondGirderPly"
                 CheckField = MyGUI.CheckNumber(ctrl, 1, 10, raiseError, 0)
             Case "TextBoxOffset"
-                CheckField = MyGUI.CheckNumber(ctrl, Round(GuiUnits.MetersToUserUnits(-50000)), Round(GuiUnits.MetersToUserUnits(50000)), raiseError, nDigits)
+                CheckField = MyGUI.CheckNumber(ctrl, Round(GuiUnits.MillimetersToUserUnits(-50000)), Round(GuiUnits.MillimetersToUserUnits(50000)), raiseError, nDigits)
             Case "TextBoxHeelHeight"
                 CheckField = ValidateHeelHeightTextbox(ctrl, raiseError, nDigits)
             Case "TextBoxSidePitch"
@@ -287,17 +287,17 @@ Public Class DialogConfigGrid
             Case "TextBoxValleyPitch"
                 CheckField = MyGUI.CheckNumber(ctrl, 0, 89, raiseError, 3)
             Case "TextBoxSheetingThickness"
-                CheckField = MyGUI.CheckNumber(ctrl, Round(GuiUnits.MetersToUserUnits(0)), Round(GuiUnits.MetersToUserUnits(1000)), raiseError, nDigits)
+                CheckField = MyGUI.CheckNumber(ctrl, Round(GuiUnits.MillimetersToUserUnits(0)), Round(GuiUnits.MillimetersToUserUnits(1000)), raiseError, nDigits)
             Case "TextBoxSetBack"
                 ' These fields never block OK: the range check runs, but True is returned
                 ' regardless.
-                MyGUI.CheckNumber(ctrl, Round(GuiUnits.MetersToUserUnits(0)), Round(GuiUnits.MetersToUserUnits(50000)), raiseError, nDigits)
+                MyGUI.CheckNumber(ctrl, Round(GuiUnits.MillimetersToUserUnits(0)), Round(GuiUnits.MillimetersToUserUnits(50000)), raiseError, nDigits)
                 CheckField = True
             Case "TextBoxActualSetBack", "TextBoxLeftRidge", "TextBoxRightRidge", "TextBoxLeftLineLength", "TextBoxRightLineLength"
-                MyGUI.CheckNumber(ctrl, Round(GuiUnits.MetersToUserUnits(0)), Round(GuiUnits.MetersToUserUnits(50000)), raiseError, nDigits)
+                MyGUI.CheckNumber(ctrl, Round(GuiUnits.MillimetersToUserUnits(0)), Round(GuiUnits.MillimetersToUserUnits(50000)), raiseError, nDigits)
                 CheckField = True
             Case "TextBoxTrussB", "TextBoxTrussH"
-                MyGUI.CheckNumber(ctrl, Round(GuiUnits.MetersToUserUnits(20)), Round(GuiUnits.MetersToUserUnits(500)), raiseError, nDigits)
+                MyGUI.CheckNumber(ctrl, Round(GuiUnits.MillimetersToUserUnits(20)), Round(GuiUnits.MillimetersToUserUnits(500)), raiseError, nDigits)
                 CheckField = True
             Case Else
                 ' Every TextBox passed to CheckField needs a Case here. Any other field shows
@@ -311,7 +311,7 @@ Public Class DialogConfigGrid
         ' The heel must be at least 0.0001 and must pass the heel ratio test against the top
         ' chord depth in TextBoxTrussH. A range failure shows the error label only. A ratio
         ' failure also turns the box red, and only a full pass clears both.
-        If MyGUI.CheckNumber(ctrl, 0.0001, Round(GuiUnits.MetersToUserUnits(50000)), raiseError, digitsAfterDecimal) Then
+        If MyGUI.CheckNumber(ctrl, 0.0001, Round(GuiUnits.MillimetersToUserUnits(50000)), raiseError, digitsAfterDecimal) Then
             Dim heelHeightEd As Double = MyGUI.GetNumber(ctrl, digitsAfterDecimal)
             Dim TCH_H As Double = MyGUI.GetNumber(TextBoxTrussH, digitsAfterDecimal)
             If Not DialogTrussDesignSettings.IsValidHellHeightByHeelRatio(heelHeightEd, TCH_H) Then

@@ -137,7 +137,7 @@ Public Class DialogConfigGridHip
             Case "TextBoxJackOffsetEnd", "TextBoxCornerRafterOffsetEnd", "TextBoxCornerRafterOffsetSide", "TextBoxJackOffsetSideCalculated", "TextBoxJackOffsetSideDefinable"
                 ' Bitwise And on TriState (True=-1, False=0, UseDefault=-2): an enabled box keeps
                 ' [error] unchanged, while a disabled box gives 0, which is TriState.False.
-                Return MyGUI.CheckNumber(ctrl, Math.Round(Util.GuiUnits.MetersToUserUnits(0, Util.MyUnitSystem.Current)), Math.Round(Util.GuiUnits.MetersToUserUnits(10000, Util.MyUnitSystem.Current)), ctrl.Enabled And [error], userUnitUnderline)
+                Return MyGUI.CheckNumber(ctrl, Math.Round(Util.GuiUnits.MillimetersToUserUnits(0, Util.MyUnitSystem.Current)), Math.Round(Util.GuiUnits.MillimetersToUserUnits(10000, Util.MyUnitSystem.Current)), ctrl.Enabled And [error], userUnitUnderline)
             Case "TextBoxEndJackTrussNumber", "TextBoxSideJackTrussNumber", "TextBoxSideJacksConnectTo"
                 ' Truss numbers must be whole values from 1 to 10.
                 Return MyGUI.CheckNumber(ctrl, 1, 10, ctrl.Enabled And [error], 0)

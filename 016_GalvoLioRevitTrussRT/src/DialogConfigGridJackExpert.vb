@@ -99,11 +99,11 @@ Public Class DialogConfigGridJackExpert
 
         Select Case ctrl.Name
             case "TextBoxMinLengthBEV", "TextBoxMinLengthBMD", "TextBoxMinLengthBMV", "TextBoxMinLengthTEV"
-                ' Bounds are 0 to 50000 m, converted to the current units and rounded to whole
+                ' Bounds are 0 to 50000 mm, converted to the current units and rounded to whole
                 ' units.
-                Return MyGUI.CheckNumber(ctrl, Math.Round(GuiUnits.MetersToUserUnits(0, MyUnitSystem.Current)), Math.Round(GuiUnits.MetersToUserUnits(50000, MyUnitSystem.Current)), TSshowError, roundLen)
+                Return MyGUI.CheckNumber(ctrl, Math.Round(GuiUnits.MillimetersToUserUnits(0, MyUnitSystem.Current)), Math.Round(GuiUnits.MillimetersToUserUnits(50000, MyUnitSystem.Current)), TSshowError, roundLen)
             Case "TextBoxJackTrussTypeControlNumber"
-                Return MyGUI.CheckNumber(ctrl, Math.Round(GuiUnits.MetersToUserUnits(1, MyUnitSystem.Current)), Math.Round(GuiUnits.MetersToUserUnits(10, MyUnitSystem.Current)), TSshowError, 0)
+                Return MyGUI.CheckNumber(ctrl, Math.Round(GuiUnits.MillimetersToUserUnits(1, MyUnitSystem.Current)), Math.Round(GuiUnits.MillimetersToUserUnits(10, MyUnitSystem.Current)), TSshowError, 0)
             Case Else
                 ' A renamed text box lands here and always fails, so this list must follow the
                 ' designer names.

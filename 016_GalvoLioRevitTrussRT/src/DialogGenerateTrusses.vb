@@ -261,11 +261,11 @@ Public Class DialogGenerateTrusses
         Dim decimals As Integer = Util.GuiUnits.RoundLength(Util.MyUnitType.Length, Util.MyUnitSystem.Project)
         Select Case ctrl.Name
             Case "TextBoxCopingDistance"
-                ' The 0 to 100 m limits are converted to project units and rounded to whole
-                ' numbers. In feet the upper limit is 328.08, which rounds to 328.
+                ' The 0 to 100 mm limits are converted to project units and rounded to whole
+                ' numbers. In inches the upper limit is 3.94, which rounds to 4.
                 Return MyGUI.CheckNumber(ctrl,
-                    Math.Round(Util.GuiUnits.MetersToUserUnits(0, Util.MyUnitSystem.Project)),
-                    Math.Round(Util.GuiUnits.MetersToUserUnits(100, Util.MyUnitSystem.Project)),
+                    Math.Round(Util.GuiUnits.MillimetersToUserUnits(0, Util.MyUnitSystem.Project)),
+                    Math.Round(Util.GuiUnits.MillimetersToUserUnits(100, Util.MyUnitSystem.Project)),
                     act, decimals)
 
             Case Else

@@ -140,9 +140,8 @@ Public Class DialogModifyTrussSystem
                 ' show (-2, -1 or 0), a disabled one (0) forces False.
                 Return MyGUI.CheckNumber(ctrl, 1, 10, show And ctrl.Enabled, 0) Or Not ctrl.Enabled
             Case "TextBoxSheetingThickness", "TextBoxButtCut"
-                ' The bounds are 0 to 1000 m, converted to user units and rounded; in millimetres
-                ' that would be 0 to 1000000.
-                Return MyGUI.CheckNumber(ctrl, Math.Round(GuiUnits.MetersToUserUnits(0, MyUnitSystem.Current)), Math.Round(GuiUnits.MetersToUserUnits(1000, MyUnitSystem.Current)), show And ctrl.Enabled, precision) Or Not ctrl.Enabled
+                ' The bounds are 0 to 1000 mm, converted to user units and rounded.
+                Return MyGUI.CheckNumber(ctrl, Math.Round(GuiUnits.MillimetersToUserUnits(0, MyUnitSystem.Current)), Math.Round(GuiUnits.MillimetersToUserUnits(1000, MyUnitSystem.Current)), show And ctrl.Enabled, precision) Or Not ctrl.Enabled
             Case Else
                 ' An unknown field name falls through and fails validation.
                 MsgBox("Error: CheckField: field '" & ctrl.Name & "' not supported", MsgBoxStyle.Exclamation, "CheckFieldError")

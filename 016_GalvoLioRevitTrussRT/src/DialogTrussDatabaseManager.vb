@@ -353,7 +353,7 @@ Partial Public Class DialogTrussDatabaseManager
                  "TextBoxTopChordB", "TextBoxVerticalWebB", "TextBoxDiagonalWebB", "TextBoxBottomChordB"
                 ' Accepts 20 to 500 millimetres, converted to project units and rounded to whole
                 ' units.
-                Return MyGUI.CheckNumber(ctrl, Math.Round(Util.GuiUnits.MetersToUserUnits(20, Util.MyUnitSystem.Project)), Math.Round(Util.GuiUnits.MetersToUserUnits(500, Util.MyUnitSystem.Project)), mode, digits)
+                Return MyGUI.CheckNumber(ctrl, Math.Round(Util.GuiUnits.MillimetersToUserUnits(20, Util.MyUnitSystem.Project)), Math.Round(Util.GuiUnits.MillimetersToUserUnits(500, Util.MyUnitSystem.Project)), mode, digits)
             Case Else
                 ' An unknown control name reports an error and fails the check.
                 MsgBox("Error: CheckField: field '" & ctrl.Name & "' not supported", MsgBoxStyle.Exclamation, "CheckFieldError")

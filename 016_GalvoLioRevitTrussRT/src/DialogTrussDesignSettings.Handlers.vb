@@ -45,11 +45,11 @@ Partial Public Class DialogTrussDesignSettings
 
 			Select Case ctrl.Name
 
-				' Length fields allow 0 to 50000 m, converted to user units. A bad value only
+				' Length fields allow 0 to 50000 mm, converted to user units. A bad value only
 				' fails the check while Modify is ticked and the box is visible; otherwise it
 				' passes.
 				Case "TextBoxVWO", "TextBoxBMV", "TextBoxBMD", "TextBoxBEV", "TextBoxSPLM", "TextBoxHeelRatio", "TextBoxSPLC"
-					Dim result As Boolean = MyGUI.CheckNumber(ctrl, Math.Round(GuiUnits.MetersToUserUnits(0, CType(-1, MyUnitSystem))), Math.Round(GuiUnits.MetersToUserUnits(50000, CType(-1, MyUnitSystem))), showDlg And CheckBoxModifyTruss.Checked And ctrl.Visible, numDigits)
+					Dim result As Boolean = MyGUI.CheckNumber(ctrl, Math.Round(GuiUnits.MillimetersToUserUnits(0, CType(-1, MyUnitSystem))), Math.Round(GuiUnits.MillimetersToUserUnits(50000, CType(-1, MyUnitSystem))), showDlg And CheckBoxModifyTruss.Checked And ctrl.Visible, numDigits)
 					If CheckBoxModifyTruss.Checked And ctrl.Visible Then
 						Return result
 					Else
@@ -64,10 +64,10 @@ Partial Public Class DialogTrussDesignSettings
 					Else
 						Return True
 					End If
-				' The coping distance allows 0 to 100 m. Unlike the others it is checked whatever
+				' The coping distance allows 0 to 100 mm. Unlike the others it is checked whatever
 				' the Modify box says.
 				Case "TextBoxCopingDistance"
-					Dim result = MyGUI.CheckNumber(ctrl, Math.Round(GuiUnits.MetersToUserUnits(0, CType(-1, MyUnitSystem))), Math.Round(GuiUnits.MetersToUserUnits(100, CType(-1, MyUnitSystem))), showDlg, numDigits)
+					Dim result = MyGUI.CheckNumber(ctrl, Math.Round(GuiUnits.MillimetersToUserUnits(0, CType(-1, MyUnitSystem))), Math.Round(GuiUnits.MillimetersToUserUnits(100, CType(-1, MyUnitSystem))), showDlg, numDigits)
 					Return result
 				Case Else
 					MsgBox("Error: CheckField: field '" & ctrl.Name & "' not supported", MsgBoxStyle.Exclamation, "CheckFieldError")

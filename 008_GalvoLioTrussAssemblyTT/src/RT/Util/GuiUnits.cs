@@ -63,7 +63,7 @@ namespace GalvoLio.Truss.AssemblyTT.RT.Util
         /// <summary>
         /// A length given in millimetres, in user units.
         /// </summary>
-        public static double MetersToUserUnits(double value, MyUnitSystem system = MyUnitSystem.Project)
+        public static double MillimetersToUserUnits(double value, MyUnitSystem system = MyUnitSystem.Project)
         {
             return IsMetric(system) ? value : value / MillimetersPerInch;
         }

@@ -99,7 +99,7 @@ Namespace Tallenex.Gui
         ''' <summary>
         ''' A length given in metric user units (millimetres) in the user units of the system.
         ''' </summary>
-        Public Shared Function MetersToUserUnits(ByVal value As Double, Optional unitSystem As MyUnitSystem = MyUnitSystem.Undefined) As Double
+        Public Shared Function MillimetersToUserUnits(ByVal value As Double, Optional unitSystem As MyUnitSystem = MyUnitSystem.Undefined) As Double
             Return value / ValueByUnitSystem(1.0, m_MillimetresPerInch, unitSystem)
         End Function
 

@@ -618,10 +618,10 @@ Friend Class FormCollar
                     Me.LabelCalculatedLimitsNote.Visible = True
                 End If
             Else
-                ' Without limits the ridge range falls back to 300 to 10000 m in user units. The
+                ' Without limits the ridge range falls back to 300 to 10000 mm in user units. The
                 ' level and girder ranges fall back to ±50000 user units.
-                Me.m_LimitHFromTopMin = GuiUnits.MetersToUserUnits(300)
-                Me.m_LimitHFromTopMax = GuiUnits.MetersToUserUnits(10000)
+                Me.m_LimitHFromTopMin = GuiUnits.MillimetersToUserUnits(300)
+                Me.m_LimitHFromTopMax = GuiUnits.MillimetersToUserUnits(10000)
                 Me.LabelCalculatedLimits.MuiArg0 = ""
                 Me.LabelCalculatedLimits.MuiArg1 = ""
                 Me.LabelCalculatedLimits.Visible = False

@@ -187,8 +187,8 @@ Partial Friend Class FormRidge
             PictureBoxZOffsetLock.Visible = True
             ' Top-extension ridges keep their h cut; no recalculation is attempted.
             If m_SourceRidgeIsTopExtension = False Then
-                ' The search range is -100 m to 1000 ft, both converted to user units.
-                If ApplyHCutToZOffset(GuiUnits.MetersToUserUnits(-100, MyUnitSystem.Undefined), GuiUnits.FeetToUserUnits(1000, MyUnitSystem.Undefined)) Then
+                ' The search range is -100 mm to 1000 ft, both converted to user units.
+                If ApplyHCutToZOffset(GuiUnits.MillimetersToUserUnits(-100, MyUnitSystem.Undefined), GuiUnits.FeetToUserUnits(1000, MyUnitSystem.Undefined)) Then
                     MuiMessageBox.ShowNotice("Notice_RidgeHCutRecalculated",
                                              "'h Cut' recalculated to fit to selected Ridge beam z-direction offset.",
                                              Nothing, False)
