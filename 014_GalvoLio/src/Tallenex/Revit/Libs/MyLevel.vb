@@ -42,11 +42,11 @@ Namespace Tallenex.Revit.Libs
             'Aggiungo al dicLevel
             For Each oLevel As Autodesk.Revit.DB.Level In collector
                 'Chiave numerica sulla quota, con un contatore che aumenta finché ci saranno doppioni, così l'ordinamento segue la quota
-                Dim sElev As Tuple(Of Double, Integer) = Tuple.Create(oLevel.ProjectElevation, 0)
-                Do While dicLevel.ContainsKey(sElev)
-                    sElev = Tuple.Create(oLevel.ProjectElevation, sElev.Item2 + 1)
+                Dim keyElev As Tuple(Of Double, Integer) = Tuple.Create(oLevel.ProjectElevation, 0)
+                Do While dicLevel.ContainsKey(keyElev)
+                    keyElev = Tuple.Create(oLevel.ProjectElevation, keyElev.Item2 + 1)
                 Loop
-                dicLevel(sElev) = oLevel
+                dicLevel(keyElev) = oLevel
             Next
 
             'reimposto con Name secondo indice
