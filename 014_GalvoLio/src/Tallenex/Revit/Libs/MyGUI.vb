@@ -111,16 +111,14 @@ Namespace Tallenex.Revit.Libs
             'disegno item selezionato
             If (e.State And DrawItemState.Focus) = DrawItemState.Focus Then
                 g.FillRectangle(brushText, e.Bounds)
-                Dim image As Image = itemImage
                 ' Centres the image vertically with integer division: a 20 px row and a 16 px
                 ' image give an offset of 2.
-                g.DrawImage(image, 3, e.Bounds.Top + CInt((e.Bounds.Height - image.Height) \ 2))
-                g.DrawString(text, combo.Font, brushBackground, e.Bounds.Left + image.Width + 5, e.Bounds.Top)
+                g.DrawImage(itemImage, 3, e.Bounds.Top + CInt((e.Bounds.Height - itemImage.Height) \ 2))
+                g.DrawString(text, combo.Font, brushBackground, e.Bounds.Left + itemImage.Width + 5, e.Bounds.Top)
             Else
                 g.FillRectangle(brushBackground, e.Bounds)
-                Dim image As Image = itemImage
-                g.DrawImage(image, 3, e.Bounds.Top + CInt((e.Bounds.Height - image.Height) \ 2))
-                g.DrawString(text, combo.Font, brushText, e.Bounds.Left + image.Width + 5, e.Bounds.Top)
+                g.DrawImage(itemImage, 3, e.Bounds.Top + CInt((e.Bounds.Height - itemImage.Height) \ 2))
+                g.DrawString(text, combo.Font, brushText, e.Bounds.Left + itemImage.Width + 5, e.Bounds.Top)
             End If
             'rilascio risorse
             brushText.Dispose()
