@@ -74,7 +74,13 @@ Public Class RidgeGirderHipSleeperTests
                                        End If
                                        If Not waiting(dialog) Then Return
                                        busy = True
-                                       If given < answers.Length Then answers(given)(dialog) Else dialog.Close()
+                                       Try
+                                           If given < answers.Length Then answers(given)(dialog) Else dialog.Close()
+                                       Catch ex As Exception
+                                           ' A failed answer cancels the dialog, so that the run ends and the failure shows.
+                                           failure = ex.ToString()
+                                           dialog.DialogResult = DialogResult.Cancel
+                                       End Try
                                        given += 1
                                        waiting(dialog) = dialog.Visible
                                        busy = False
@@ -97,18 +103,6 @@ Public Class RidgeGirderHipSleeperTests
     Private Shared Sub AssertPoint(x As Double, y As Double, z As Double, p As XYZ, Optional tolerance As Double = 0.0001)
         Assert.True(p.IsAlmostEqualTo(New XYZ(x, y, z), tolerance), p.ToString())
     End Sub
-
-    ''' <summary>
-    ''' Clicks the button and hands back what the click threw, so that it fails the test instead of stopping the run.
-    ''' </summary>
-    Private Shared Function ThrownBy(button As Button) As Exception
-        Try
-            button.PerformClick()
-            Return Nothing
-        Catch ex As Exception
-            Return ex
-        End Try
-    End Function
 
     <Fact>
     Public Sub RidgeBetweenTheRaftersTakesTheirMeetingPointAndCutsThemToItsSides()
@@ -182,7 +176,6 @@ Public Class RidgeGirderHipSleeperTests
                          (Type:=2, Box:="TextBoxTopExtensionLeft", Text:="9999", Message:="Question: There are errors in calculations. Do you want to continue?")}
             Dim uiApp = Open()
             Dim result As Result
-            Dim thrown As Exception = Nothing
             ' Off the centre, by the left top extension (the shoulder beam's); the message box is closed unanswered, so
             ' the form stays until it is cancelled.
             Dim messages = Ui.MessagesOf(Sub() result = Run(Of FormRidge)(uiApp, New CreateRidge(), "60 63",
@@ -191,10 +184,9 @@ Public Class RidgeGirderHipSleeperTests
                                                                               form.RadioButtonOffseted.Checked = True
                                                                               form.RadioButtonTopExtensionLeft.Checked = True
                                                                               form.Controls.Find(item.Box, True)(0).Text = item.Text
-                                                                              thrown = ThrownBy(form.ButtonOK)
+                                                                              form.ButtonOK.PerformClick()
                                                                           End Sub,
                                                                           Sub(form) form.ButtonCancel.PerformClick()))
-            Assert.Null(thrown)
             Assert.Equal({item.Message}, messages)
             Assert.Equal(Result.Cancelled, result)
         Next
@@ -255,16 +247,14 @@ Public Class RidgeGirderHipSleeperTests
             t.Commit()
         End Using
         Dim result As Result
-        Dim thrown As Exception = Nothing
         Dim messages = Ui.MessagesOf(Sub() result = Run(Of FormGirder)(uiApp, New CreateGirder(), "61 20",
                                                                           Sub(form) form.ButtonPickWallOrBeam.PerformClick(),
                                                                           Sub(form)
                                                                               form.RadioButtonLeftBeamModify.Checked = True
                                                                               form.TextBoxLeftBeamB.Text = "x"
-                                                                              thrown = ThrownBy(form.ButtonOK)
+                                                                              form.ButtonOK.PerformClick()
                                                                           End Sub,
                                                                           Sub(form) form.ButtonCancel.PerformClick()))
-        Assert.Null(thrown)
         Assert.Equal({"Error: Enter numeric value."}, messages)
         Assert.Equal(Result.Cancelled, result)
     End Sub
