@@ -785,7 +785,7 @@ namespace GalvoLio.Revit.SmartDimensions.Forms
 
         private void dgData_CellValueChanged(object sender, DataGridViewCellEventArgs e)
         {
-            if (e.RowIndex == 0)
+            if (e.RowIndex == 0 && e.ColumnIndex != 0)
             {
                 DataGridViewCellStyle greyStyle = new DataGridViewCellStyle();
                 greyStyle.BackColor = System.Drawing.Color.LightGray;
@@ -1432,7 +1432,7 @@ namespace GalvoLio.Revit.SmartDimensions.Forms
 
             DataTable curDataView = new DataTable();
             DataSetSerializationInfo dataSSI = (DataSetSerializationInfo)AppDomainUtils.ApplicationData.DeserializeXml(typeof(DataSetSerializationInfo), PreselectedWallDimensioningXML.xmlFileName, true);
-            if (dataSSI != null && (string)cb.SelectedItem != "")
+            if (dataSSI != null && !string.IsNullOrEmpty((string)cb.SelectedItem))
             {
                 dgData.DataSource = dataSSI.Ds.Tables[(string)cb.SelectedItem].DefaultView;
                 FillFieldsByConfiguration((string)cb.SelectedItem, dataSSI);

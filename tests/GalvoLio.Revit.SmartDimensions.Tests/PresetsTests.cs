@@ -85,4 +85,26 @@ public class PresetsTests
         Assert.DoesNotContain(presets.dimensionOffsets, o => o.name == "Walls (Internal Dimensioning)");
         Assert.Equal(presets.Ds.Tables.Count, presets.filteringCategories.Count);
     }
+
+    [Fact]
+    public void PresetsReadInACommaCultureShowTheirLengthsAndTakeALabel()
+    {
+        var uiApp = OpenModel();
+        var culture = System.Threading.Thread.CurrentThread.CurrentCulture;
+        System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("de-DE");
+        try
+        {
+            Run(uiApp, "WallDimensioningPresets", new string[0],
+                On<WallDimensioningConfigurationForm>(f =>
+                {
+                    Assert.Equal("1500", f.Find<TextBox>("tbMeasuringHeight").Text);
+                    f.Find<DataGridView>("dgData")[0, 0].Value = "Walls";
+                    f.BeginInvoke(new System.Action(f.Close));
+                }));
+        }
+        finally
+        {
+            System.Threading.Thread.CurrentThread.CurrentCulture = culture;
+        }
+    }
 }

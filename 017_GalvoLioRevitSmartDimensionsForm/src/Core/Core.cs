@@ -31,6 +31,8 @@ namespace GalvoLio.Revit.SmartDimensions.Core
 
         public void StartProtected()
         {
+            // The presets keep their lengths in the English number format their defaults are written in.
+            Tallenex.Mui.Utils.Culture.SetEnglishDecimalNumberFormat();
             switch (action)
             {
                 case "MultipleWallsDimensioning":
