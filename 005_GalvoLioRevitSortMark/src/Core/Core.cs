@@ -286,10 +286,13 @@ namespace GalvoLio.Revit.SortMark.Core
                 // The progress window is hidden first so the error dialog is not covered by it.
                 Progress.Hide();
                 // The group may still be null, or already be finished, when the exception is
-                // thrown. Its own rollback error is swallowed so the original exception is the one
-                // shown.
+                // thrown. A transaction still open inside it is rolled back first, since the group
+                // cannot be rolled back around it. Their own rollback errors are swallowed so the
+                // original exception is the one shown.
                 try
                 {
+                    if (_transaction?.GetStatus() == TransactionStatus.Started)
+                        _transaction.RollBack();
                     _transactionGroup.RollBack();
                 }
                 catch (Exception)
